@@ -1,0 +1,95 @@
+using System;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+
+namespace ESRI.ArcGIS.JTX.SoldeTro
+{
+	/// <summary>
+	/// COM dual interface for a layout constraint over a node list; the runtime binds calls by
+	/// vtable order and by DispId, so members must stay in this order with these ids, including
+	/// those repeated from the base interface.
+	/// </summary>
+	[ComImport]
+	[Guid("49675962-9702-4837-9EE9-30C84EBDF34E")]
+	[TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
+	public interface ITSLowestLevelConstraint : ITSSingleNodeListLayoutConstraint
+	{
+		[DispId(1610743808)]
+		int ID
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610743808)]
+			get;
+		}
+
+		[DispId(1610809344)]
+		string name
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610809344)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610809344)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.BStr)]
+			set;
+		}
+
+		[DispId(1610809346)]
+		int priority
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610809346)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610809346)]
+			[param: In]
+			set;
+		}
+
+		[DispId(1610874880)]
+		ITSConstraintType type
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610874880)]
+			get;
+		}
+
+		/// <summary>
+		/// Asks the component whether the constraint can apply to the given graph.
+		/// </summary>
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1610874881)]
+		bool valid([In][MarshalAs(UnmanagedType.Interface)] ITSDGraph graph);
+
+		/// <summary>
+		/// Adds a node to the constrained list and returns a node object from the component.
+		/// </summary>
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1610940416)]
+		[return: MarshalAs(UnmanagedType.Interface)]
+		ITSDNode addNode([In][MarshalAs(UnmanagedType.Interface)] ITSDNode node);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1610940417)]
+		void clear();
+
+		/// <summary>
+		/// The live node list held by the constraint; clear and removeNode change what it holds.
+		/// </summary>
+		[DispId(1610940418)]
+		ITSDList nodeList
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1610940418)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1610940419)]
+		[return: MarshalAs(UnmanagedType.Interface)]
+		ITSDNode removeNode([In][MarshalAs(UnmanagedType.Interface)] ITSDNode node);
+	}
+}

@@ -1,0 +1,5 @@
+''' <summary>
+''' Empty class with no members or state.
+''' </summary>
+Public Class PreConditions
+End Class

@@ -1,0 +1,36 @@
+''' <summary>
+''' Geoprocessing item list for a step. The property grid edits it through GPItemEditor.
+''' </summary>
+<Serializable(), _
+System.ComponentModel.Editor(GetType(GPItemEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+Public Class StepGPInfo
+   Inherits StepPropertyHlpr
+
+   Public Sub New()
+      MyBase.New()
+   End Sub
+
+   Public Sub New(ByVal arrItemList As System.Collections.IList)
+      MyBase.New(arrItemList)
+   End Sub
+
+   ''' <summary>
+   ''' Shows resource text in the grid instead of the base "(Collection)".
+   ''' </summary>
+   Public Overrides Function ToString() As String
+      Return My.Resources.sGPItems
+   End Function
+
+   Protected Overrides Function CloneMe() As Object
+      Dim pStepGPInfo As New StepGPInfo(CType(MyBase.CloneItems(), System.Collections.IList))
+      Return pStepGPInfo
+   End Function
+
+   ''' <summary>
+   ''' Shadows the base so callers get a typed copy without a cast.
+   ''' </summary>
+   Public Shadows Function Clone() As StepGPInfo
+      Return CType(CloneMe(), StepGPInfo)
+   End Function
+
+End Class
