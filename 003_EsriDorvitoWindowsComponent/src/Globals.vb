@@ -168,6 +168,9 @@ Public Class Globals
         IconSunken = 7              '// Same as IconSunkenOuer.
         IconSunkenInner = 8         '// Display inner sunken effect.
         IconSunkenOuter = 9         '// Display outer sunken effect.
+        Flat = IconFlat             '// The names the form designers use.
+        Dot = 10
+        MultiColor = 11
     End Enum
 
     '// Tick-mark style for checked menu items.
@@ -182,12 +185,19 @@ Public Class Globals
         DefaultColor = 1        '// -- Default color [define as SystemColor.Control].
         CustomColor = 2         '// -- Single color specified.
         GradientColor = 3       '// -- Gradient color.
+        Solid = CustomColor     '// -- The names the form designers use.
+        FillImage = 4
     End Enum
 
     '// MenuBar item fill style.
     Public Enum MenuBarItemFillStyles
         FillColor = 0       '// -- Fill solid color.
         FillGradient = 1    '// -- Gradient fill.
+        FillSolid = FillColor   '// -- The names the drawing code and the form designers use.
+        Original = FillColor
+        Solid = FillColor
+        GradientFill = FillGradient
+        __Automatic = 2
     End Enum
 
 
@@ -211,6 +221,12 @@ Public Class Globals
         ''' Custom has no colour table in this class.
         ''' </summary>
         Custom = 9                          '// Define the customized menu style.
+        Office2000 = Office2003_XPBlue      '// The names the drawing code and the form designers use.
+        ArcMap = Office2003_XPBlue
+        ChromeBar = 10
+        KM_MBM = 11
+        OfficeXP = 12
+        Standard = 13
     End Enum
 
     '// Pic_area drawing constant.

@@ -234,6 +234,13 @@ Public Class ConfigParameters
         End Get
     End Property
 
+    ''' <summary>The String value at the given parameter's name, as the default property reads it.</summary>
+    Public ReadOnly Property Item(ByVal sParameterName As String) As String
+        Get
+            Return ReadString(sParameterName)
+        End Get
+    End Property
+
     ''' <summary>
     ''' Returns the Long value at the given parameter's name
     ''' </summary>
