@@ -5,7 +5,7 @@ Namespace IO
 
         ''' <summary>True when the name holds a folder part.</summary>
         Public Shared Function HasPath(ByVal sFile As String) As Boolean
-            Return Not String.IsNullOrEmpty(System.IO.Path.GetDirectoryName(sFile))
+            Return Not String.IsNullOrEmpty(sFile) AndAlso Not String.IsNullOrEmpty(System.IO.Path.GetDirectoryName(sFile))
         End Function
 
         ''' <summary>The folder part of a file name, with or without a trailing separator.</summary>
@@ -17,6 +17,11 @@ Namespace IO
         ''' <summary>The name of the file without its folder.</summary>
         Public Shared Function GetFileNameFromPath(ByVal sFile As String) As String
             Return System.IO.Path.GetFileName(sFile)
+        End Function
+
+        ''' <summary>A new, empty temporary file; its full name.</summary>
+        Public Shared Function GetTempFileName() As String
+            Return System.IO.Path.GetTempFileName()
         End Function
 
         Public Shared Function GetTempPath() As String

@@ -123,13 +123,7 @@ Public MustInherit Class BaseSymmetric
             ms, _
             mCrypto.CreateDecryptor, _
             CryptoStreamMode.Read)
-        Dim br As New BinaryReader(cs)
-        Try
-            While (br.PeekChar() <> -1)
-                msout.WriteByte(br.ReadByte())
-            End While
-        Catch ex As EndOfStreamException
-        End Try
+        cs.CopyTo(msout)
         cs.Close()
         ms.Close()
         msout.Position = 0

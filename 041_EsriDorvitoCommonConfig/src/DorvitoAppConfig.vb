@@ -30,9 +30,9 @@ Public Class DorvitoAppConfig
     ''' </summary>
     Public Shared Instance As DorvitoAppConfig = New DorvitoAppConfig
 
-    Public Shared ReadOnly CONFIG_ENCRYPTION_SECTION_NAME As String = "DORVITOConfigEncryption"
+    Public Const CONFIG_ENCRYPTION_SECTION_NAME As String = "DORVITOConfigEncryption"
 
-    Public Shared ReadOnly CONFIG_APP_SECTION_NAME As String = "DORVITOConfig"
+    Public Const CONFIG_APP_SECTION_NAME As String = "DORVITOConfig"
 
 
     ''' <summary>

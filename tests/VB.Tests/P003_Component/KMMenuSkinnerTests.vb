@@ -1,0 +1,49 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Esri.Dorvito.Windows.Component
+
+<Collection("WinForms")>
+Public Class KMMenuSkinnerTests
+    ' Raises the paint events that Windows raises for an owner-drawn menu item.
+    Private Class PaintedMenuItem
+        Inherits MenuItem
+        Public Sub New(ByVal sText As String)
+            MyBase.New(sText)
+        End Sub
+        Public Sub Paint(ByVal g As Graphics, ByVal rc As Rectangle)
+            OnDrawItem(New DrawItemEventArgs(g, SystemInformation.MenuFont, rc, 0, DrawItemState.None))
+        End Sub
+        Public Function Measure(ByVal g As Graphics) As MeasureItemEventArgs
+            Dim e As New MeasureItemEventArgs(g, 0)
+            OnMeasureItem(e)
+            Return e
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ItemGivenSettingsIsOwnerDrawnInThem()
+        Dim skinner As New KMMenuSkinner
+        Dim item As New PaintedMenuItem("&Open job")
+        Dim other As New MenuItem("Close")
+        Dim mnu As New ContextMenu({item, other})
+        skinner.SetMenuFontColor(item, Color.Red)
+        Assert.True(item.OwnerDraw)
+        Assert.False(other.OwnerDraw)
+
+        Using bmp As New Bitmap(200, 30), g As Graphics = Graphics.FromImage(bmp)
+            Dim e As MeasureItemEventArgs = item.Measure(g)
+            Assert.True(e.ItemHeight >= Globals.MIN_MENU_HEIGHT)
+            Assert.True(e.ItemWidth > Globals.PIC_AREA_SIZE * 2)
+            item.Paint(g, New Rectangle(0, 0, 200, 30))
+            Dim iRed As Integer = 0
+            For x As Integer = Globals.PIC_AREA_SIZE To 199
+                For y As Integer = 0 To 29
+                    Dim c As Color = bmp.GetPixel(x, y)
+                    If c.R > 200 AndAlso c.G < 100 AndAlso c.B < 100 Then iRed += 1
+                Next
+            Next
+            Assert.True(iRed > 10, "the caption is drawn in the item's font colour")
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(150, 2).ToArgb())
+        End Using
+    End Sub
+End Class
