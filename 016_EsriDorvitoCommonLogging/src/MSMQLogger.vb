@@ -71,6 +71,10 @@ Public Class MSMQLogger
     ''' failure or later.
     ''' </summary>
     Private Shared ReadOnly MaxAttempts As Int32 = 5
+    ''' <summary>
+    ''' Set once a send to this instance's queue fails; read only where the queue provider has no CanWrite.
+    ''' </summary>
+    Private mbSendFailed As Boolean = False
 #End Region 'Variables
 
 #Region "Constructors"
@@ -128,12 +132,15 @@ Public Class MSMQLogger
     ''' <remarks></remarks>
     Public ReadOnly Property CanConnect() As Boolean
         Get
-            ' Any exception from CanWrite counts as a failed attempt toward MaxAttempts and
+            ' Any other exception from CanWrite counts as a failed attempt toward MaxAttempts and
             ' reports False. A plain False from CanWrite is not counted.
             Dim bCanWrite As Boolean = False
             If mq IsNot Nothing Then
                 Try
                     bCanWrite = mq.CanWrite
+                Catch ex As NotImplementedException
+                    ' Mono's queue providers have no CanWrite: the queue counts as writable until a send to it fails.
+                    bCanWrite = Not mbSendFailed
                 Catch ex As System.Exception
                     NumTries = NumTries + 1
                     bCanWrite = False
@@ -180,8 +187,9 @@ Public Class MSMQLogger
                 ' One successful send resets the shared failure count for all instances.
                 NumTries = 0
             Catch ex As System.Exception
+                mbSendFailed = True
                 ' Both reports go back through this class's Log overrides, so they are
-                ' themselves attempted on the same queue.
+                ' themselves attempted on the same queue (not where CanWrite is missing: see mbSendFailed).
                 MyBase.LogException("Exception sending to queue '" & QueueName & "'", ex)
                 MyBase.Log("Check that the Windows Message Queue Add-on is installed and the specified private queue '" & msQueueName & "'is enabled.")
                 NumTries = NumTries + 1
