@@ -202,16 +202,17 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int verticalSpacingBetweenNodes { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [System.Runtime.InteropServices.DispId(1610874895)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [System.Runtime.InteropServices.DispId(1610874895)] [param: System.Runtime.InteropServices.In()] set; }
     }
 
-    /// <summary>
-    /// DefaultMember names hWnd, yet this interface declares no such member. Reflection-based
-    /// default-member lookups on this type will not find a matching member here.
-    /// </summary>
     [System.Reflection.DefaultMemberAttribute("hWnd")]
     [System.Runtime.InteropServices.GuidAttribute("1A56EB0F-C416-4CC0-9F85-636F473C60EC")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute((System.Int16)(4160))]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface ITSOverviewWindowControl
     {
+        int hWnd { get; }
+        [System.Runtime.InteropServices.DispId(1610743809)] ITSEDisplayPreferences displayPreferences { get; set; }
+        [System.Runtime.InteropServices.DispId(1610743811)] ITSETool overviewTool { get; }
+        [System.Runtime.InteropServices.DispId(1610743812)] int marqueeColor { get; set; }
+        [System.Runtime.InteropServices.DispId(1610743814)] int marqueeWidth { get; set; }
         /// <summary>
         /// The flag crosses as a COM boolean, so passing false and true switches the component's
         /// redraw state as the native side reads it.

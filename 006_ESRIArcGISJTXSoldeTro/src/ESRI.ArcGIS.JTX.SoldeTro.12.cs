@@ -131,6 +131,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x60020007)]
         public virtual extern void setRedraw([System.Runtime.InteropServices.InAttribute()] bool redraw);
+        public virtual extern int hWnd { get; }
+        public virtual extern ITSEInspectorCurrentPage currentPage { get; set; }
+        public virtual extern ITSEInspectorShowPages showPages { get; set; }
+        public virtual extern int firstColumnWidth { get; set; }
     }
     
     /// <summary>
@@ -152,5 +156,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x60020008)]
         public virtual extern void setRedraw([System.Runtime.InteropServices.InAttribute()] bool redraw);
+        public virtual extern int hWnd { get; }
+        public virtual extern ITSEDisplayPreferences displayPreferences { get; set; }
+        public virtual extern ITSETool overviewTool { get; }
+        public virtual extern int marqueeColor { get; set; }
+        public virtual extern int marqueeWidth { get; set; }
     }
 }

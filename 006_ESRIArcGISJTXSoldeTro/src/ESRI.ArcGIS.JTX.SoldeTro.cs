@@ -34,9 +34,6 @@ internal sealed partial class ITSObjectInspectorEvents_EventProvider :
 		}
 		public void Dispose()
 		{
-			// Cleanup runs first, then suppressing finalization stops the finalizer from running
-			// it again.
-			this.Finalize();
 			System.GC.SuppressFinalize(this);
 		}
 	}
@@ -67,8 +64,6 @@ internal sealed partial class ITSOverviewWindowEvents_EventProvider :
 		}
 		public void Dispose()
 		{
-			// Cleanup runs first, then suppressing finalization stops it from repeating.
-			this.Finalize();
 			System.GC.SuppressFinalize(this);
 		}
 	}

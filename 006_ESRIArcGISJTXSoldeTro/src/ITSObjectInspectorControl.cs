@@ -6,12 +6,15 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// Only the redraw toggle is declared; the DispId must stay as given so late-bound calls still
-    /// resolve.
+    /// The DispIds must stay as given so late-bound calls still resolve.
     /// </summary>
     [ComImport, TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), Guid("F1B61296-B003-4B2B-9652-7946AE414FBD"), DefaultMember("hWnd")]
     public interface ITSObjectInspectorControl
     {
+        int hWnd { get; }
+        [DispId(1610743809)] ITSEInspectorCurrentPage currentPage { get; [param: In] set; }
+        [DispId(1610743811)] ITSEInspectorShowPages showPages { get; [param: In] set; }
+        [DispId(1610743813)] int firstColumnWidth { get; [param: In] set; }
         /// <summary>
         /// Pass false before batch changes and true afterwards to repaint once.
         /// </summary>

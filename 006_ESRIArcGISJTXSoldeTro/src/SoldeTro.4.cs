@@ -19,7 +19,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// then 0x6002xxxx, then 0x6003xxxx. Late-bound callers go through IDispatch and depend on
         /// these exact numbers, so keep them when editing.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60010000)]
+        [DispId(0x60010000)]
         int ID { get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020000)]
@@ -63,14 +63,14 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// through one interface reads back through another on the same object. DispId 0x6002000d
         /// is skipped because a property's getter and setter each take a slot.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000c)]
+        [DispId(0x6002000c)]
         int userField { get; [param: In] set; }
 
         /// <summary>
         /// This is marshaled as a raw IUnknown, so the value must be a COM-visible object. The
         /// runtime holds the returned object through a runtime callable wrapper.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000e)]
+        [DispId(0x6002000e)]
         object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
 
         /// <summary>
@@ -85,7 +85,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [return: MarshalAs(UnmanagedType.Interface)]
         ITSGraph addGraph();
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030002)]
+        [DispId(0x60030002)]
         bool containsChildGraphs { get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030003)]
@@ -97,7 +97,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030005)]
         void emptyTopology();
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030006)]
+        [DispId(0x60030006)]
         bool fileReadRunning { get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030007)]
@@ -108,10 +108,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [return: MarshalAs(UnmanagedType.Interface)]
         ITSGraph insertGraph([In, MarshalAs(UnmanagedType.Interface)] ITSGraph graph);
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030009)]
+        [DispId(0x60030009)]
         int numberOfGraphs { get; }
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003000a)]
+        [DispId(0x6003000a)]
         ITSDList graphList { [return: MarshalAs(UnmanagedType.Interface)] get; }
 
         /// <summary>
@@ -122,7 +122,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [return: MarshalAs(UnmanagedType.Interface)]
         ITSEdge incidentEdge([In, MarshalAs(UnmanagedType.Interface)] ITSGraph sourceGraph, [In, MarshalAs(UnmanagedType.Interface)] ITSGraph targetGraph, [In] bool undirected = false);
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003000c)]
+        [DispId(0x6003000c)]
         ITSGraph intergraph { [return: MarshalAs(UnmanagedType.Interface)] get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6003000d)]
@@ -157,7 +157,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
     public interface ITSGraphMember : ITSGraphObject
     {
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60010000)]
+        [DispId(0x60010000)]
         int ID { get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020000)]
@@ -196,10 +196,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000b)]
         bool isPathNode();
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000c)]
+        [DispId(0x6002000c)]
         int userField { get; [param: In] set; }
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000e)]
+        [DispId(0x6002000e)]
         object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030000)]
@@ -211,7 +211,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030001)]
         bool setChildGraph([In, MarshalAs(UnmanagedType.Interface)] ITSGraph childGraph);
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(0x60030002)]
+        [DispId(0x60030002)]
         ITSGraph childGraph { [return: MarshalAs(UnmanagedType.Interface)] get; }
     }
 
@@ -224,7 +224,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
     public interface ITSGraphObject : ITSObject
     {
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60010000)]
+        [DispId(0x60010000)]
         int ID { get; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020000)]
@@ -263,10 +263,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000b)]
         bool isPathNode();
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000c)]
+        [DispId(0x6002000c)]
         int userField { get; [param: In] set; }
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x6002000e)]
+        [DispId(0x6002000e)]
         object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
     }
 
@@ -279,24 +279,24 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
     public interface ITSGraphXMLReader : ITSTopLevelXMLReader
     {
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60010000)]
+        [DispId(0x60010000)]
         int ID { get; }
 
         /// <summary>
         /// BStr marshaling copies the string across the boundary in each direction. A null string
         /// is passed as a null BSTR.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020000)]
+        [DispId(0x60020000)]
         string fileName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
 
         /// <summary>
         /// DispIds rise in steps of two here because each read/write property takes a getter and a
         /// setter id.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020002)]
+        [DispId(0x60020002)]
         ITSObjectTable objectTable { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
 
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020004)]
+        [DispId(0x60020004)]
         string schemaLocation { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
 
         /// <summary>
@@ -316,7 +316,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// <summary>
         /// Set this before calling read or readString, so that the setting applies to that read.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60020008)]
+        [DispId(0x60020008)]
         bool validating { get; [param: In] set; }
 
         /// <summary>
@@ -330,7 +330,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// <summary>
         /// graph is the only member of the 0x6003xxxx block, so new reader members belong after it.
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030000)]
+        [DispId(0x60030000)]
         ITSGraph graph { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
     }
 }

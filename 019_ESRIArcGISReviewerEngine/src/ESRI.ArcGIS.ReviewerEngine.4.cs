@@ -102,6 +102,9 @@ namespace ESRI.ArcGIS.ReviewerEngine
         [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.Interface)]
         ESRI.ArcGIS.esriSystem.IArray GetOrderedCheckGroup([In, MarshalAs(UnmanagedType.BStr)] string sGroupName);
+        int Count { get; }
+        [return: MarshalAs(UnmanagedType.Interface)]
+        IRevCheck get_RevCheck([In] int Index);
     }
 
     [ComImport, Guid("321C4ED5-3E47-454B-B004-8196ACB53534"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation | TypeLibTypeFlags.FNonExtensible)]

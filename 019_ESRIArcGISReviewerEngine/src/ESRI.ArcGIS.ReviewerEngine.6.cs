@@ -157,6 +157,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
     [ComImport]
     public class RevBatchJobClass : RevBatchJob, IRevBatchJob, IRevBatchJobLoadError, IXMLSerialize
     {
+        public virtual extern int Count { get; }
+        public virtual extern IRevCheck get_RevCheck([In] int Index);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void Add([In, MarshalAs(UnmanagedType.BStr)] string sGroupName, [In, MarshalAs(UnmanagedType.Interface)] IRevCheck iprevCheck);
         /// <summary>

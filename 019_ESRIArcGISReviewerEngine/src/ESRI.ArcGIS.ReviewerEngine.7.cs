@@ -18,6 +18,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	public class RevResourceRelationshipClassClass : RevResourceRelationshipClass, IRevResource, 
 		IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName
 	{
+		public virtual extern object Resource { get; }
+		public virtual extern reviewerResourceType ResourceType { get; }
 		/// <summary>
 		/// One public GetClassID serves IPersist. IPersistStream declares the same signature, so
 		/// its copy below is implemented explicitly to keep the two from clashing.
@@ -97,6 +99,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	public class RevResourceRowClass : RevResourceRow, IRevResource, IRevResourceRowConfig, 
 		IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName, IRevResourceProperties
 	{
+		public virtual extern object Resource { get; }
+		public virtual extern reviewerResourceType ResourceType { get; }
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void GetClassID(out System.Guid pClassID);
 
@@ -273,6 +277,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	public class RevResourceTopoFeatureClass : RevResourceTopoFeature, IRevResourceTopoFeature, 
 		IRevResource, IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName
 	{
+		public virtual extern object Resource { get; }
+		public virtual extern reviewerResourceType ResourceType { get; }
 		/// <summary>
 		/// lOID identifies a feature in ipFC. The pair is passed to the native object together, so
 		/// the ID is read against that feature class.
@@ -328,6 +334,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	public class RevResourceWorkspaceClass : RevResourceWorkspace, IRevResource, 
 		IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName
 	{
+		public virtual extern object Resource { get; }
+		public virtual extern reviewerResourceType ResourceType { get; }
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void GetClassID(out System.Guid pClassID);
 

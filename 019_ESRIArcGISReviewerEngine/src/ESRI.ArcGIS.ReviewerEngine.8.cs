@@ -232,6 +232,7 @@ namespace ESRI.ArcGIS.ReviewerEngine {
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class RevValencyCheckClass : RevValencyCheck, IRevCheck {
+        public virtual extern IRevResourceCollection ResourceCollection { get; }
         
         /// <summary>
         /// The int return value is passed back from the native Run call unchanged.

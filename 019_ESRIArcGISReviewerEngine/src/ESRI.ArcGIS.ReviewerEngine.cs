@@ -240,7 +240,6 @@ namespace ESRI.ArcGIS.ReviewerEngine
 
 		public void Dispose()
 		{
-			this.Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -363,7 +362,6 @@ namespace ESRI.ArcGIS.ReviewerEngine
 
 		public void Dispose()
 		{
-			this.Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}

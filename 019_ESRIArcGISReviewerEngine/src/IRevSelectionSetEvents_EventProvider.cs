@@ -128,7 +128,6 @@ namespace ESRI.ArcGIS.ReviewerEngine
 
 		public void Dispose()
 		{
-			this.Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}

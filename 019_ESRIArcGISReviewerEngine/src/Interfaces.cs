@@ -592,7 +592,14 @@ namespace ESRI.ArcGIS.ReviewerEngine
 		reviewerRTTopology = 10,
 		reviewerRTFolder = 11,
 		reviewerRTJSON = 12,
-		reviewerRTFeatureService = 13
+		reviewerRTFeatureService = 13,
+		reviewerResourceWorkspace = reviewerRTWorkspace,
+		reviewerResourceTable = reviewerRTTable,
+		reviewerResourceFeatureClass = reviewerRTFeatureClass,
+		reviewerResourceNetwork = reviewerRTGeometricNetwork,
+		reviewerResourceRaster = 14,
+		reviewerResourceTin = 15,
+		reviewerResourceImageWorkspace = 16
 	}
 
 	/// <summary>

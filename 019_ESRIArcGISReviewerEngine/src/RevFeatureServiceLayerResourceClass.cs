@@ -19,6 +19,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 #pragma warning disable 169
     public class RevFeatureServiceLayerResourceClass : RevFeatureServiceLayerResource, IRevResource, IRevResourceContainer, IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName, IRevResourceProperties, IRevLayerResource
     {
+        public virtual extern object Resource { get; }
+        public virtual extern reviewerResourceType ResourceType { get; }
         /// <summary>
         /// Every member is InternalCall extern with no managed body; behaviour, errors and argument
         /// rules come from the native engine and surface as COM exceptions.

@@ -16,6 +16,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 #pragma warning disable 169
     public class RevFolderResourceClass : RevFolderResource, IRevResource, IRevResourceContainer, IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName
 	{
+        public virtual extern object Resource { get; }
+        public virtual extern reviewerResourceType ResourceType { get; }
         /// <summary>
         /// This resource offers no layer name, definition query or resource properties, unlike the
         /// feature service layer resource.

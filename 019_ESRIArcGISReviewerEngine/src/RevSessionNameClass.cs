@@ -14,6 +14,7 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	[ComImport()]
 	public class RevSessionNameClass : RevSessionName, IRevSessionName, ESRI.ArcGIS.esriSystem.IPersist, ESRI.ArcGIS.esriSystem.IPersistStream, ESRI.ArcGIS.esriSystem.IXMLSerialize, ESRI.ArcGIS.esriSystem.IClone
 	{
+		public virtual extern string Name { get; }
 		/// <summary>
 		/// Sets this name from a loaded session so that Open can later return a session.
 		/// </summary>

@@ -15,6 +15,8 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	public class RevTopologyResourceClass : RevTopologyResource, IRevResource, IRevResourceContainer, IPersist, IPersistStream, IXMLSerialize, IClone, IRevResourceName
 	{
+		public virtual extern object Resource { get; }
+		public virtual extern reviewerResourceType ResourceType { get; }
 		/// <summary>
 		/// Returns a filter the caller can build on; RemoveAllFilters and AddFilterSet change the
 		/// filters held by this resource.

@@ -14,6 +14,7 @@ namespace ESRI.ArcGIS.ReviewerEngine
 	[TypeLibType(TypeLibTypeFlags.FCanCreate)]
 	public class RevTopologyRulesCheckClass : RevTopologyRulesCheck, IRevCheck 
 	{
+		public virtual extern IRevResourceCollection ResourceCollection { get; }
 		/// <summary>
 		/// Processing errors go into the supplied ProcErrors collection and results into
 		/// ipResultEnum, so both must be created before the call; the returned int comes straight

@@ -400,9 +400,6 @@ namespace ESRI.ArcGIS.ReviewerEngine
 
 		public void Dispose()
 		{
-			// SuppressFinalize follows the explicit Finalize call so the finalizer thread does not
-			// run it a second time.
-			this.Finalize();
 			GC.SuppressFinalize(this);
 		}
 	}

@@ -86,7 +86,10 @@ namespace ESRI.ArcGIS.Geoprocessing
 		esriGPCustomTool = 4,
 		esriGPServerTool = 5,
 		esriGPPythonScriptTool = 6,
-		esriGPTaskTool = 7
+		esriGPTaskTool = 7,
+		esriGPToolTypeFunction = esriGPFunctionTool,
+		esriGPToolTypeModel = esriGPModelTool,
+		esriGPToolTypeScript = esriGPScriptTool
 	}
 
 	[Guid("B320A645-D873-4B1D-92C1-36A40A52CD16")]

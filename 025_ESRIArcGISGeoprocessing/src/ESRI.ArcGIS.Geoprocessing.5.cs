@@ -66,10 +66,9 @@ namespace ESRI.ArcGIS.Geoprocessing
 		[SpecialName]
 		public virtual extern void set_LayerID([In] int LayerID);
 		/// <summary>
-		/// Explicit implementation of IGPLayer.FIDSet, reachable only through an IGPLayer
-		/// reference; IGPTableView.FIDSet below is a separate slot on the same object.
+		/// The layer's FIDSet; IGPTableView.FIDSet below is a separate slot on the same object.
 		/// </summary>
-		extern IFIDSet ESRI.ArcGIS.DataSourcesFile.IGPLayer.FIDSet
+		public virtual extern IFIDSet FIDSet
 		{
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[return: MarshalAs(UnmanagedType.Interface)]

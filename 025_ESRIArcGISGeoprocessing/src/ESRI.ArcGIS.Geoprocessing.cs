@@ -566,11 +566,9 @@ namespace ESRI.ArcGIS.Geoprocessing {
         }
         
         /// <summary>
-        /// SuppressFinalize after the explicit Finalize call keeps the runtime from calling
-        /// Finalize again for this object.
+        /// SuppressFinalize keeps the runtime from calling Finalize for this object.
         /// </summary>
         public void Dispose() {
-            this.Finalize();
             System.GC.SuppressFinalize(this);
         }
     }
@@ -880,10 +878,9 @@ namespace ESRI.ArcGIS.Geoprocessing {
         }
 
         /// <summary>
-        /// SuppressFinalize keeps the runtime from calling Finalize a second time for this object.
+        /// SuppressFinalize keeps the runtime from calling Finalize for this object.
         /// </summary>
         public void Dispose() {
-            this.Finalize();
             System.GC.SuppressFinalize(this);
         }
     }
@@ -1034,10 +1031,9 @@ namespace ESRI.ArcGIS.Geoprocessing {
         }
         
         /// <summary>
-        /// SuppressFinalize keeps the runtime from calling Finalize again after this explicit call.
+        /// SuppressFinalize keeps the runtime from calling Finalize for this object.
         /// </summary>
         public void Dispose() {
-            this.Finalize();
             System.GC.SuppressFinalize(this);
         }
     }

@@ -172,6 +172,13 @@ public class GPTableViewClass : GPTableView, ESRI.ArcGIS.DataSourcesFile.IGPTabl
     public virtual extern string get_DisplayName();
     [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.CompilerServices.SpecialName]
     public virtual extern void set_DisplayName([In, MarshalAs(UnmanagedType.BStr)] string pDisplayName);
+    extern string ESRI.ArcGIS.DataSourcesFile.IGPTableView.NameString { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+    extern IGPFieldInfo ESRI.ArcGIS.DataSourcesFile.IGPTableView.FieldInfo { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+    extern string ESRI.ArcGIS.DataSourcesFile.IGPTableView.WhereClause { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+    extern int ESRI.ArcGIS.DataSourcesFile.IGPTableView.LayerID { get; [param: In] set; }
+    extern IFIDSet ESRI.ArcGIS.DataSourcesFile.IGPTableView.FIDSet { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+    extern string ESRI.ArcGIS.DataSourcesFile.IGPTableView.MapName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+    extern string ESRI.ArcGIS.DataSourcesFile.IGPTableView.DisplayName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
     /// <summary>
     /// Returned as a plain IUnknown-based object, so callers must cast to the expected interface.
     /// The cast throws InvalidCastException if the native object does not support it.

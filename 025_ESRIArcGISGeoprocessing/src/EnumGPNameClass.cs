@@ -21,6 +21,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.CompilerServices.SpecialName]
         public extern virtual int get_Count();
+        extern int ESRI.ArcGIS.esriSystem.IArray.Count { get; }
     
         /// <summary>
         /// Elements come back as bare IUnknown; cast to IGPName, the type Next returns.

@@ -117,6 +117,8 @@ namespace ESRI.ArcGIS.Geoprocessing
         public virtual extern string get_WhereClause();
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void set_WhereClause([In, MarshalAs(UnmanagedType.BStr)] string pWhereClause);
+        extern IGPFieldInfo IGPTableView.FieldInfo { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+        extern string IGPTableView.WhereClause { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
         /// <summary>
         /// Explicit IGPTableView implementation; the public get_LayerID/set_LayerID serve the layer
         /// interface, while this one is reached only through an IGPTableView reference.

@@ -83,5 +83,6 @@ namespace ESRI.ArcGIS.Geoprocessing
 		/// </summary>
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		void RemoveValue([In, MarshalAs(UnmanagedType.Interface)]  ESRI.ArcGIS.Geodatabase.IGPValue pValue);
+		int RecordCount { get; }
 	}
 }

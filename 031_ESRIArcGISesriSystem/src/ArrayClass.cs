@@ -28,6 +28,10 @@ namespace ESRI.ArcGIS.esriSystem
         public extern virtual void Remove([In]int Index);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public extern virtual void RemoveAll();
+        public extern virtual int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.IUnknown)]
+        public extern virtual object get_Element([In]int Index);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public extern virtual void Replace([In]int Index, [In][MarshalAs(UnmanagedType.IUnknown)]object unk);
         [MethodImpl(MethodImplOptions.InternalCall)]

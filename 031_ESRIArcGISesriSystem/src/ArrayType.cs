@@ -23,6 +23,10 @@ namespace ESRI.ArcGIS.esriSystem {
         void Remove([In] int Index);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void RemoveAll();
+        int Count { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+        [return: MarshalAs(UnmanagedType.IUnknown)]
+        object get_Element([In] int Index);
     }
 
 

@@ -19,5 +19,6 @@ namespace ESRI.ArcGIS.esriSystem
         [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.IUnknown)]
         public extern virtual object CreateNext();
+        public extern virtual UID CategoryID { [MethodImpl(MethodImplOptions.InternalCall)] [param: In, MarshalAs(UnmanagedType.Interface)] set; }
     }
 }

@@ -28,5 +28,15 @@ namespace ESRI.ArcGIS.esriSystem
         public extern virtual void OnCreate([In, MarshalAs(UnmanagedType.IDispatch)] object Hook);
         [MethodImpl(MethodImplOptions.InternalCall)]
         public extern virtual void OnClick();
+        public extern virtual bool Enabled { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public extern virtual bool Checked { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public extern virtual string Name { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+        public extern virtual string Caption { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+        public extern virtual string Tooltip { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+        public extern virtual string Message { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+        public extern virtual string HelpFile { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+        public extern virtual int HelpContextID { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public extern virtual int Bitmap { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public extern virtual string Category { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
     }
 }

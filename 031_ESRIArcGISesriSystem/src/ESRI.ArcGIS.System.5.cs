@@ -749,6 +749,8 @@ namespace ESRI.ArcGIS.esriSystem {
         esriCaseAppearanceUpper,
         
         esriCaseAppearanceLower,
+        
+        esriLowerCase = esriCaseAppearanceLower,
     }
 
     /// <summary>

@@ -51,6 +51,8 @@ namespace ESRI.ArcGIS.esriSystem {
         
         esriLicenseExtensionCodeWorkflowManager = 40,
         
+        esriLicenseExtensionCodeJTX = esriLicenseExtensionCodeWorkflowManager,
+        
         esriLicenseExtensionCodeDesigner = 43,
         
         esriLicenseExtensionCodeVector = 44,

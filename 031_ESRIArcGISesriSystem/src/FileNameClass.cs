@@ -12,6 +12,7 @@ namespace ESRI.ArcGIS.esriSystem
     {
         [MethodImpl(MethodImplOptions.InternalCall)][return: MarshalAs(UnmanagedType.IUnknown)]
         public virtual extern object Open();
+        public virtual extern string NameString { [return: MarshalAs(UnmanagedType.BStr)] get; }
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void GetClassID(out Guid pClassID);
         /// <summary>

@@ -15,5 +15,6 @@ public interface ICategoryFactory
 [MethodImpl(MethodImplOptions.InternalCall)]
 [return: MarshalAs(UnmanagedType.IUnknown)]
 object CreateNext() ;
+UID CategoryID { [MethodImpl(MethodImplOptions.InternalCall)] [param: In, MarshalAs(UnmanagedType.Interface)] set; }
 }
 }

@@ -88,7 +88,6 @@ namespace ESRI.ArcGIS.esriSystem
 
 	public void Dispose()
 	{
-		Finalize();
 		GC.SuppressFinalize(this);
 	}
 }

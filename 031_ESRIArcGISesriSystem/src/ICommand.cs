@@ -15,5 +15,15 @@ public interface ICommand
 void OnCreate([In(), MarshalAs(UnmanagedType.IDispatch)] object Hook) ;
 [MethodImpl(MethodImplOptions.InternalCall)]
 void OnClick() ;
+bool Enabled { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+bool Checked { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+string Name { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+string Caption { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+string Tooltip { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+string Message { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+string HelpFile { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+int HelpContextID { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+int Bitmap { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+string Category { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
 }
 }

@@ -13,5 +13,6 @@ namespace ESRI.ArcGIS.esriSystem
         /// </summary>
         [return: MarshalAs(UnmanagedType.IUnknown)]
         object Open();
+        string NameString { [return: MarshalAs(UnmanagedType.BStr)] get; }
     }
 }

@@ -23,5 +23,10 @@ namespace ESRI.ArcGIS.esriSystem {
         /// </summary>
         [DispId(3)]
         bool Compare([In()] [MarshalAs(UnmanagedType.Interface)] API.esriSystem.UID otherID);
+
+        [DispId(0)]
+        object Value { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In(), MarshalAs(UnmanagedType.Struct)] set; }
+
+        int SubType { get; [param: In()] set; }
     }
 }

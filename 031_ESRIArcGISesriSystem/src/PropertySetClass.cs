@@ -55,9 +55,8 @@ namespace ESRI.ArcGIS.esriSystem
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void RemoveProperty([In] [MarshalAs(UnmanagedType.BStr)] string Name);
 
-		/// <summary>
-		/// Count exists only on IPropertySet2, so it can be read only through that interface.
-		/// </summary>
+		public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+
 		extern int IPropertySet2.Count
 		{
 			[MethodImpl(MethodImplOptions.InternalCall)]

@@ -34,5 +34,7 @@ namespace ESRI.ArcGIS.esriSystem
 
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void Reset();
+
+		public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
 	}
 }

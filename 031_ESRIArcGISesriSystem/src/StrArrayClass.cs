@@ -21,6 +21,12 @@ namespace ESRI.ArcGIS.esriSystem
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void RemoveAll();
 
+		public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[return: MarshalAs(UnmanagedType.BStr)]
+		public virtual extern string get_Element([In] int Index);
+
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void Add([In] [MarshalAs(UnmanagedType.BStr)] string Element);
 

@@ -29,6 +29,16 @@ namespace ESRI.ArcGIS.esriSystem
 	
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void OnClick();
+		public virtual extern bool Enabled { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		public virtual extern bool Checked { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		public virtual extern string Name { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+		public virtual extern string Caption { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+		public virtual extern string Tooltip { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+		public virtual extern string Message { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+		public virtual extern string HelpFile { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
+		public virtual extern int HelpContextID { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		public virtual extern int Bitmap { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		public virtual extern string Category { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.BStr)] get; }
 	
 		/// <summary>
 		/// X and Y are ints passed unchanged to the native tool; button and shift are passed as raw

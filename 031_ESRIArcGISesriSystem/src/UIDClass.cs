@@ -27,6 +27,11 @@ namespace ESRI.ArcGIS.esriSystem
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[DispId(3)]
 		public virtual extern bool Compare([In][MarshalAs(UnmanagedType.Interface)] UID otherID);
+
+		[DispId(0)]
+		public virtual extern object Value { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
+
+		public virtual extern int SubType { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: In] set; }
 	
 		/// <summary>
 		/// GetClassID is declared twice: once public for IPersist and once explicitly for

@@ -3261,9 +3261,6 @@ namespace SoldeTro {
         }
         
         public void Dispose() {
-            this.Finalize();
-            // SuppressFinalize follows the cleanup call so the finalizer does not repeat it once
-            // the object has been disposed.
             System.GC.SuppressFinalize(this);
         }
     }
