@@ -1,7 +1,7 @@
 Namespace Exception
 
     ''' <summary>Formats an exception, its inner exceptions and their stack traces as one text for logging.</summary>
-    Public Class ExceptionWrapper
+    Friend Class ExceptionWrapper
         Private ReadOnly m_Exception As System.Exception
 
         Public Sub New(ByVal ex As System.Exception)

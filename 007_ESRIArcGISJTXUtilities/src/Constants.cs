@@ -1,7 +1,6 @@
 using System;
 using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.Carto;
-using ESRI.ArcGIS.System;
 
 using ESRI.ArcGIS.Framework;
 

@@ -57,7 +57,7 @@ namespace ESRI.ArcGIS.JTX.Utilities
         /// </summary>
         public static string GetJTXCATIDString(JTXCATIDType eCATID)
         {
-            return ESRI.ArcGIS.JTX.CommonUtilities.JTXUtilities.GetJTXCATIDString(eCATID);
+            return ESRI.ArcGIS.JTX.CommonUtilities.JTXUtilities.GetJTXCATIDString((ESRI.ArcGIS.JTX.CommonUtilities.JTXUtilities.JTXCATIDType)eCATID);
         }
         public static string GetJTXInstallDirectory()
         {

@@ -116,6 +116,7 @@ namespace ESRI.ArcGIS.JTX.Utilities
                 case TAMClassType.SDK_ARCMAP:
                     return "Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.dll";
                 case TAMClassType.SDK_ARCMAP_DOCKABLEWINDOW:
+                case TAMClassType.TaskAssistantHelper:
                     return "Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.DockableWindow.dll";
                 case TAMClassType.SDK_ARCMAP_STEPEXECUTION:
                     return "Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.StepExecution.dll";
@@ -142,5 +143,6 @@ namespace ESRI.ArcGIS.JTX.Utilities
         SDK_STEPDESIGNER,
         SDK_STEPINFO,
         SDK_TASKASSISTANTCONTROL,
+        TaskAssistantHelper,
     }
 }

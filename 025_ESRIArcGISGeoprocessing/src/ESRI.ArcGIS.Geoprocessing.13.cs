@@ -31,6 +31,7 @@ namespace ESRI.ArcGIS.Geoprocessing {
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
         [System.Runtime.CompilerServices.SpecialName()]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
@@ -232,6 +233,7 @@ namespace ESRI.ArcGIS.Geoprocessing {
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
         [System.Runtime.CompilerServices.SpecialName()]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]

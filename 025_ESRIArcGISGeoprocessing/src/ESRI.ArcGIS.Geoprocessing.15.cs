@@ -119,6 +119,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         public virtual extern ESRI.ArcGIS.esriSystem.IArray get_SaveGxObjectFilters();
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string get_DisplayName();
         [return: MarshalAs(UnmanagedType.Interface)]

@@ -214,6 +214,7 @@ namespace ESRI.ArcGIS.Geoprocessing
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[return: MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string get_Name();
+		extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 		
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[return: MarshalAs(UnmanagedType.BStr)]

@@ -280,6 +280,7 @@ public class GPTableViewTypeClass : GPTableViewType, ESRI.ArcGIS.DataSourcesFile
     [return: MarshalAs(UnmanagedType.BStr)]
     [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.CompilerServices.SpecialName]
     public virtual extern string get_Name();
+    extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
     [return: MarshalAs(UnmanagedType.BStr)]
     [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.CompilerServices.SpecialName]
     public virtual extern string get_DisplayName();

@@ -20,6 +20,7 @@ namespace ESRI.ArcGIS.Geoprocessing
 		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 		[return : MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string get_Name();
+		extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 		[return : MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string get_DisplayName();

@@ -19,6 +19,7 @@ namespace ESRI.ArcGIS.Geoprocessing {
         [System.Runtime.CompilerServices.SpecialNameAttribute()]
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
         
         /// <summary>
         /// SpecialName marks this and the other get_ methods as property accessors. Renaming one

@@ -18,6 +18,7 @@ namespace ESRI.ArcGIS.Geoprocessing {
         [System.Runtime.CompilerServices.SpecialNameAttribute()]
         [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
         
         /// <summary>
         /// The display name is marshalled as a BStr and returned to the caller as a managed string.

@@ -15,6 +15,7 @@ namespace ESRI.ArcGIS.Geoprocessing
 
 		[return : MarshalAs(UnmanagedType.BStr)]
 		public extern virtual string get_Name();
+		extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 
 		[return : MarshalAs(UnmanagedType.BStr)]
 		public extern virtual string get_DisplayName();

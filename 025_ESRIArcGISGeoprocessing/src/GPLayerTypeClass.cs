@@ -23,6 +23,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         [return: MarshalAs(UnmanagedType.BStr)]
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName]
         public virtual extern string get_Name();
+        extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
         [return: MarshalAs(UnmanagedType.BStr)]
         [SpecialName, MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern string get_DisplayName();

@@ -23,6 +23,7 @@ namespace ESRI.ArcGIS.Geoprocessing
 		[SpecialName]
 		[return: MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string get_Name();
+		extern string ESRI.ArcGIS.Geodatabase.IGPDataType.Name { get; }
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[SpecialName]
 		[return: MarshalAs(UnmanagedType.BStr)]

@@ -3,9 +3,9 @@
 ''' unchanged.
 ''' </summary>
 Public Enum enumParameterDialogEditStyle
-    [Default] = 0
-    DropDown = 1
-    BrowseSimple = 2
-    BrowseComplex = 3
-    ListItem = 4
+    None = 0
+    ComboBox = 1
+    BrowseSingle = 2
+    BrowseSingleWithAdditional = 3
+    List = 4
 End Enum

@@ -253,7 +253,7 @@ Partial Public Class CmdItemParams
     OpenFileDialog1.FilterIndex = 1
     OpenFileDialog1.FileName = ""
 
-    If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+    If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
       txtParamsBrowse.Text = OpenFileDialog1.FileName
     End If
   End Sub

@@ -159,7 +159,7 @@ Partial Public Class ConstructionToolItem
     End Function
 
 
-    Private Function Implements_Clone() As Object Implements ICloneable.Clone
+    Private Function CloneMe() As Object Implements ICloneable.Clone
         Return New ConstructionToolItem(Me)
     End Function
 

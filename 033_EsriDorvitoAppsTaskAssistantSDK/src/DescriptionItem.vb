@@ -245,7 +245,7 @@ Partial Public Class DescriptionItem
 
 #Region "internal (friend) methods"
 
-    Private Function Cloneincoming() As Object Implements ICloneable.Clone
+    Private Function CloneMe() As Object Implements ICloneable.Clone
 
         ' Returns a new instance built by the copy constructor.
         Return New DescriptionItem(Me)

@@ -32,7 +32,7 @@ Public Class LayerItemEditor
 
         If Not edSvc Is Nothing Then
 
-            If edSvc.ShowDialog(olayerItemEditor) <> Windows.Forms.DialogResult.Cancel Then
+            If edSvc.ShowDialog(olayerItemEditor) <> System.Windows.Forms.DialogResult.Cancel Then
                 oStepLayersRead = olayerItemEditor.GetSelectedStepLayerInfo
             End If
         End If

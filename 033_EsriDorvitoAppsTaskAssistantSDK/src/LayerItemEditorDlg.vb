@@ -27,6 +27,8 @@ Public Class LayerItemEditorDlg
     ''' Per-layer edits, keyed by the lower-cased layer name.
     ''' </summary>
     Private mdictSelLayerInfo As HybridDictionary
+    Private mpSelStepLayerInfo As StepLayerInfo
+    Private mpOrigSelLayerInfo As StepLayerInfo
 
     Public Sub New()
         MyBase.New()

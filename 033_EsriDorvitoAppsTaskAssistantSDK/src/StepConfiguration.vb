@@ -623,8 +623,18 @@ Public Class StepConfiguration
 	''' Get all the Toolboxes
 	''' </summary>
        Public Function GetAllToolboxes() As IList Implements IStepConfiguration.GetAllToolboxes
-     	Return new  ArrayList(mdictGPItems.Values)
+     	Return New STCToolboxes(mdictGPItems.Values)
 	End Function
+
+	''' <summary>
+	''' The toolboxes (GPItemToolboxConfig) that GetAllToolboxes lists.
+	''' </summary>
+	Public Class STCToolboxes
+		Inherits ArrayList
+		Public Sub New(ByVal colToolboxes As ICollection)
+			MyBase.New(colToolboxes)
+		End Sub
+	End Class
 
 	''' <summary>
 	''' Get all the Toolbox names

@@ -105,12 +105,12 @@ Imports System.ComponentModel.Design
     End Enum
     Public Enum enumStepEvaluation
         NotEvaluated = 0
-        Evaluated_Ok = 1
-        Evaluated_Invalid = 2
-        Evaluated_InvaliddStepOrder = 3
+        PROCEED = 1
+        mInvalid = 2
+        mMissingLayer = 3
     End Enum
     Public Enum enumStepStatus
-        [Ready] = 0
+        stepNone = 0
         [Executed] = 1
     End Enum
     <Category("Internal"), Browsable(False)> Public Property Status() As enumStepStatus
@@ -242,7 +242,7 @@ Imports System.ComponentModel.Design
         ' instances on a reset step.
         OnStepInitialized(EventArgs.Empty)
         mTreeNodeType = enumTreeNodeType.Unknown
-        mStepStatus = enumStepStatus.Ready
+        mStepStatus = enumStepStatus.stepNone
         mStepEvaluation = enumStepEvaluation.NotEvaluated
         msEvalMsg = ""
         If Not mValidationItems Is Nothing Then
@@ -329,7 +329,7 @@ Imports System.ComponentModel.Design
         End Set
     End Property
     ''' <summary>Name of this step (content of step name tag)</summary>
-    <LocalizedCategory("Application"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoName"), DefaultValue(""), AlwaysVisibleAttributeAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttName")> Public Property Name() As String
+    <LocalizedCategory("Application"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoName"), DefaultValue(""), AlwaysVisibleAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttName")> Public Property Name() As String
         Get
             Return msName
         End Get
@@ -341,7 +341,7 @@ Imports System.ComponentModel.Design
         End Set
     End Property
     ''' <summary>Description of this step</summary>
-    <LocalizedCategory("Application"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoDesc"), DefaultValue(""), AlwaysVisibleAttributeAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttDesc")> Public Property Description() As DescriptionItem
+    <LocalizedCategory("Application"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoDesc"), DefaultValue(""), AlwaysVisibleAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttDesc")> Public Property Description() As DescriptionItem
         Get
             Return mDescription
         End Get
@@ -365,7 +365,7 @@ Imports System.ComponentModel.Design
             Return mStepId
         End Get
     End Property
-    <LocalizedCategory("Appearance"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoNodeStyle"), AlwaysVisibleAttributeAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttNodeStyle")> Public Property Style() As StepNodeStyleInfo
+    <LocalizedCategory("Appearance"), Browsable(True), [ReadOnly](False), LocalizedDisplayName("StepInfoNodeStyle"), AlwaysVisibleAttribute, TemplateEditingAttribute, TaskEditingAttribute, LocalizedDescription("DescAttNodeStyle")> Public Property Style() As StepNodeStyleInfo
         Get
             ' A new wrapper is returned on each read. Changes made to it take effect only when
             ' it is assigned back.
@@ -1419,7 +1419,7 @@ Imports System.ComponentModel.Design
     ''' Goes through the copy constructor, so the clone gets a new Id and compares as unequal to
     ''' the original.
     ''' </summary>
-    Private Function ICloneable_Clone() As Object Implements System.ICloneable.Clone
+    Private Function CloneMe() As Object Implements System.ICloneable.Clone
         Return New StepInfo(Me)
     End Function
     Public Function Clone() As StepInfo

@@ -501,7 +501,7 @@ Partial Public Class TargetLayerItem
 
 #Region "ICloneable Members"
     ''' <summary>creates a copy TargetLayerItem object</summary>
-    Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
+    Private Function CloneMe() As Object Implements ICloneable.Clone
 
         Return New TargetLayerItem(Me)
     End Function

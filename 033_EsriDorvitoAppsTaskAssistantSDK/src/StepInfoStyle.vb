@@ -656,7 +656,7 @@ Partial Public Class StepInfoStyle
     ''' The ICloneable route goes through the copy constructor, so images are duplicated by
     ''' CopyStyleInfo.
     ''' </summary>
-    Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
+    Private Function CloneMe() As Object Implements ICloneable.Clone
         Return New StepInfoStyle(Me)
     End Function
 

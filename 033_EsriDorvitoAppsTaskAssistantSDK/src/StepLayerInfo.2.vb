@@ -2,6 +2,7 @@
 System.ComponentModel.Editor(GetType(LayerItemEditor), GetType(System.Drawing.Design.UITypeEditor))> _
 Partial Public Class StepLayerInfo
    Inherits StepPropertyHlpr
+   Private msDataFrameName As String
 
    ''' <summary>
    ''' Layer list for one data frame. The list-only constructor leaves DataFrameName unset.

@@ -8,6 +8,7 @@ Imports Esri.Dorvito.Common.ConfigFile
 
 
 Partial Public Class LayerInfoEventArgs : Inherits EventArgs
+    Private mpSteplayerInfo As StepLayerInfo
 
     Sub New(ByVal pStepLayerInfo As StepLayerInfo)
         mpSteplayerInfo = pStepLayerInfo

@@ -1,6 +1,7 @@
 <Serializable()> _
 Partial Public MustInherit Class StepPropertyHlpr
    Implements ICloneable
+   Protected marrItemInfo As System.Collections.ArrayList
 
    ''' <summary>
    ''' The parameterless constructor starts with an empty list. Subclasses set their grid label

@@ -490,43 +490,43 @@ Partial Public Class StyleManager
 
     Public ReadOnly Property RootStyle() As StepInfoStyle
         Get
-            Return Me.Item(RootStyleName)
+            Return Me.DefaultStyle(RootStyleName)
         End Get
     End Property
 
     Public ReadOnly Property ParentStyle() As StepInfoStyle
         Get
-            Return Me.Item(ParentStyleName)
+            Return Me.DefaultStyle(ParentStyleName)
         End Get
     End Property
 
     Public ReadOnly Property TaskStyle() As StepInfoStyle
         Get
-            Return Me.Item(TaskStyleName)
+            Return Me.DefaultStyle(TaskStyleName)
         End Get
     End Property
 
     Public ReadOnly Property HelpStyle() As StepInfoStyle
         Get
-            Return Me.Item(HelpStyleName)
+            Return Me.DefaultStyle(HelpStyleName)
         End Get
     End Property
 
     Public ReadOnly Property MandatoryStyle() As StepInfoStyle
         Get
-            Return Me.Item(MandatoryStyleName)
+            Return Me.DefaultStyle(MandatoryStyleName)
         End Get
     End Property
 
     Public ReadOnly Property WarningStyle() As StepInfoStyle
         Get
-            Return Me.Item(WarningStyleName)
+            Return Me.DefaultStyle(WarningStyleName)
         End Get
     End Property
 
     Public ReadOnly Property InformationStyle() As StepInfoStyle
         Get
-            Return Me.Item(InformationStyleName)
+            Return Me.DefaultStyle(InformationStyleName)
         End Get
     End Property
 

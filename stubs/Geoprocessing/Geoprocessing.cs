@@ -225,6 +225,9 @@ namespace ESRI.ArcGIS.Geoprocessing
         object ToolBox { get; set; }
         object outputCoordinateSystem { get; set; }
         string GetMessages(ref object severity);
+        object Dissolve(object inFeatures, object outFeatureClass, object dissolveField, object statisticsFields, object multiPart);
+        object CopyFeatures(object inFeatures, object outFeatureClass);
+        object Identity(object inFeatures, object identityFeatures, object outFeatureClass, object joinAttributes, object clusterTolerance, object relationship);
     }
     public interface IEnumGPToolName
     {

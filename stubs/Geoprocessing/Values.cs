@@ -37,9 +37,9 @@ namespace ESRI.ArcGIS.Geoprocessing
         public void Empty() { m_value = null; }
     }
 
-    public class GPStringTypeClass : IGPDataType { }
+    public class GPStringTypeClass : IGPDataType { public string Name { get { return "GPString"; } } }
 
-    public class GPBooleanTypeClass : IGPDataType { }
+    public class GPBooleanTypeClass : IGPDataType { public string Name { get { return "GPBoolean"; } } }
 
     public class GPValueTableClass : IGPValueTable, IGPValue
     {
@@ -103,5 +103,9 @@ namespace ESRI.ArcGIS.Geoprocessing
         {
             throw new System.Runtime.InteropServices.COMException("No geoprocessing engine is available to run " + Name + ".");
         }
+        /// <summary>The toolbox tools run as Execute runs them.</summary>
+        public object Dissolve(object inFeatures, object outFeatureClass, object dissolveField, object statisticsFields, object multiPart) { return Execute("Dissolve", null, null); }
+        public object CopyFeatures(object inFeatures, object outFeatureClass) { return Execute("CopyFeatures", null, null); }
+        public object Identity(object inFeatures, object identityFeatures, object outFeatureClass, object joinAttributes, object clusterTolerance, object relationship) { return Execute("Identity", null, null); }
     }
 }

@@ -324,6 +324,13 @@ namespace Infragistics.Win.Misc
     {
         private Appearance m_appearance;
 
+        /// <summary>The space around the button's content, as a width and height.</summary>
+        public new System.Drawing.Size Padding
+        {
+            get { return new System.Drawing.Size(base.Padding.Left, base.Padding.Top); }
+            set { base.Padding = new Padding(value.Width, value.Height, value.Width, value.Height); }
+        }
+
         public Appearance Appearance
         {
             get { return m_appearance; }

@@ -1,0 +1,95 @@
+// Stand-in for the host's desktop Framework library: the names that the program's code uses.
+namespace ESRI.ArcGIS.Framework
+{
+    public interface IApplication
+    {
+        string Name { get; }
+        IDocument Document { get; }
+        ITemplates Templates { get; }
+        void SaveDocument(string saveAsPath);
+        esriSystem.IExtension FindExtensionByCLSID(esriSystem.UID extensionCLSID);
+        esriSystem.IExtension FindExtensionByName(string extensionName);
+        ICommandItem CurrentTool { get; set; }
+    }
+    public interface IDocument { ICommandBars CommandBars { get; } }
+    public interface IDocumentDirty2 { void SetClean(); }
+    public interface ITemplates
+    {
+        int Count { get; }
+        string this[int index] { get; }
+    }
+    public interface IDockableWindowDef
+    {
+        void OnCreate(object hook);
+        void OnDestroy();
+        string Caption { get; }
+        int ChildHWND { get; }
+        string Name { get; }
+        object UserData { get; }
+    }
+    public interface IDockableWindowImageDef { int Bitmap { get; } }
+    public interface IComPropertyPageSite { void PageChanged(); }
+    public interface IComPropertyPage
+    {
+        int Priority { get; set; }
+        string Title { get; set; }
+        int Width { get; }
+        int Height { get; }
+        int Activate();
+        void Deactivate();
+        bool Applies(esriSystem.ISet objects);
+        void SetObjects(esriSystem.ISet objects);
+        IComPropertyPageSite PageSite { set; }
+        bool IsPageDirty { get; }
+        void Apply();
+        void Cancel();
+        void Show();
+        void Hide();
+        string HelpFile { get; }
+        int get_HelpContextID(int controlID);
+    }
+
+
+    public interface ICommandBars { ICommandItem Find(object identifier, bool noRecurse, bool noCreate); }
+    public interface ICommandItem { string Name { get; } SystemUI.ICommand Command { get; } void Execute(); }
+    public interface IProgressDialogFactory { esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND); }
+    public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } void ShowDialog(); void HideDialog(); }
+    [System.Runtime.InteropServices.CoClass(typeof(ProgressDialogFactoryClass))] public interface ProgressDialogFactory : IProgressDialogFactory { }
+    public class ProgressDialogFactoryClass : ProgressDialogFactory
+    {
+        public esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND) { return new ProgressDialogClass(); }
+    }
+    /// <summary>A progress dialog: its message, range and position; the stand-in shows no window.</summary>
+    public class ProgressDialogClass : esriSystem.IStepProgressor, IProgressDialog2
+    {
+        public string Message { get; set; }
+        public int MinRange { get; set; }
+        public int MaxRange { get; set; } = 100;
+        public int StepValue { get; set; } = 1;
+        public int Position { get; set; }
+        public bool CancelEnabled { get; set; }
+        public string Title { get; set; }
+        public bool Visible { get; private set; }
+        public void Show() { Visible = true; }
+        public void Hide() { Visible = false; }
+        public void ShowDialog() { Visible = true; }
+        public void HideDialog() { Visible = false; }
+        public void Step() { Position = System.Math.Min(MaxRange, Position + StepValue); }
+    }
+    /// <summary>The host's commands, found by the ProgID or the GUID they are registered under.</summary>
+    public class CommandBarsClass : ICommandBars
+    {
+        public System.Collections.Generic.List<ICommandItem> Items { get; } = new System.Collections.Generic.List<ICommandItem>();
+        public ICommandItem Find(object identifier, bool noRecurse, bool noCreate)
+        {
+            string id = System.Convert.ToString((identifier as esriSystem.IUID)?.Value ?? identifier);
+            return Items.Find(i => string.Equals(i.Name, id, System.StringComparison.OrdinalIgnoreCase));
+        }
+    }
+    public class TemplatesClass : ITemplates
+    {
+        private readonly System.Collections.Generic.List<string> m_paths = new System.Collections.Generic.List<string>();
+        public int Count => m_paths.Count;
+        public string this[int index] => m_paths[index];
+    }
+}

@@ -1,0 +1,176 @@
+// Stand-in for the workflow core's database, configuration and connection classes. Connections are files
+// <alias>.jtc in the connection folder (HKLM\Software\ESRI\WMX\10.8, value ConnPath); each names its data file:
+// <JTXConnection dataFile="SampleDatabase.xml"/>, a relative path being read from the connection file's folder,
+// else from the program's folder. The active database is HKCU\Environment, value DEFAULT_JTX_DB.
+using System;
+using System.IO;
+using System.Linq;
+using Microsoft.Win32;
+using System.Xml.Linq;
+
+namespace ESRI.ArcGIS.JTX
+{
+    public class JTXDatabaseConnectionManagerClass : IJTXDatabaseConnectionManager
+    {
+        internal static string ConnectionDirectory
+        {
+            get
+            {
+                using (RegistryKey key = Registry.LocalMachine.OpenSubKey(@"Software\ESRI\WMX\10.8"))
+                    return Environment.ExpandEnvironmentVariables(key?.GetValue("ConnPath") as string ?? "");
+            }
+        }
+
+        internal static string ConnectionFile(string alias)
+        {
+            return Path.Combine(ConnectionDirectory, alias + ".jtc");
+        }
+
+        public string[] DatabaseNames
+        {
+            get
+            {
+                string dir = ConnectionDirectory;
+                if (dir.Length == 0 || !Directory.Exists(dir))
+                    return new string[0];
+                return Directory.GetFiles(dir, "*.jtc").Select(Path.GetFileNameWithoutExtension).OrderBy(n => n).ToArray();
+            }
+        }
+
+        public string ActiveDatabaseName
+        {
+            get
+            {
+                using (RegistryKey key = Registry.CurrentUser.OpenSubKey("Environment"))
+                    return key?.GetValue("DEFAULT_JTX_DB") as string ?? "";
+            }
+        }
+
+        public void SetActiveDatabase(string alias)
+        {
+            if (!File.Exists(ConnectionFile(alias)))
+                throw new ArgumentException("No connection named " + alias);
+            using (RegistryKey key = Registry.CurrentUser.CreateSubKey("Environment"))
+                key.SetValue("DEFAULT_JTX_DB", alias);
+        }
+
+        public void RemoveConnection(string alias)
+        {
+            File.Delete(ConnectionFile(alias));
+        }
+
+        public IJTXDatabaseConnection GetConnection(string alias)
+        {
+            return (IJTXDatabaseConnection)new JTXDatabaseManagerClass().GetDatabase(alias);
+        }
+    }
+
+    public class JTXDatabaseManagerClass : IJTXDatabaseManager
+    {
+        private static IJTXDatabase s_active;
+
+        public string ActiveDatabaseName => new JTXDatabaseConnectionManagerClass().ActiveDatabaseName;
+
+        public IJTXDatabase GetActiveDatabase(bool bForceNew)
+        {
+            string alias = ActiveDatabaseName;
+            if (bForceNew || s_active == null || s_active.Alias != alias)
+                s_active = GetDatabase(alias);
+            return s_active;
+        }
+
+        public IJTXDatabase GetDatabase(string alias)
+        {
+            string jtc = JTXDatabaseConnectionManagerClass.ConnectionFile(alias);
+            if (string.IsNullOrEmpty(alias) || !File.Exists(jtc))
+                throw new ArgumentException("No database connection named '" + alias + "'");
+            string dataFile = (string)XDocument.Load(jtc).Root.Attribute("dataFile");
+            string path = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(jtc)), dataFile);
+            if (!File.Exists(path))
+                path = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile);
+            return new JTXDatabase(alias, new JTXDataStore(path));
+        }
+    }
+
+    /// <summary>One open database: its alias and the data read from its data file.</summary>
+    public partial class JTXDatabase : IJTXDatabase2, IJTXDatabaseConnection
+    {
+        private readonly JTXConfiguration m_config;
+
+        public JTXDatabase(string alias, JTXDataStore store)
+        {
+            Alias = alias;
+            Store = store;
+            m_config = new JTXConfiguration(store);
+        }
+
+        public JTXDataStore Store { get; }
+        public string Alias { get; }
+        public string Name => Alias;
+        public IJTXConfiguration ConfigurationManager => m_config;
+        // Jobs and notifications are not held by this stand-in yet.
+        public IJTXJobManager JobManager => new JTXJobManager(this);
+        public IJTXNotificationManager NotificationManager => new JTXNotificationManager(this);
+        // JTXWorkspace, TransactionManager and GetDataWorkspace: JTXChanges.cs.
+        public string QualifyDatasetName(string name) { return name; }
+
+        // The data workspaces: table DataWorkspaces, columns id and name, the other columns its connection properties.
+        private XElement[] DataWorkspaceRows => Store.Rows("DataWorkspaces").ToArray();
+        public int DataWorkspaceCount => DataWorkspaceRows.Length;
+        public IJTXWorkspaceConfiguration get_DataWorkspace(int index) { return new JTXWorkspaceConfiguration(Store, DataWorkspaceRows[index]); }
+
+        public void LogMessage(int level, int category, string message)
+        {
+            System.Diagnostics.Trace.WriteLine(string.Format("{0} [{1}/{2}] {3}", Alias, level, category, message));
+        }
+    }
+
+    /// <summary>The configuration tables of one database.</summary>
+    internal partial class JTXConfiguration : IJTXConfiguration2, IJTXConfigurationEdit, IJTXConfigurationProperties, IJTXNotificationConfiguration
+    {
+        private readonly JTXDataStore m_store;
+        public JTXConfiguration(JTXDataStore store) { m_store = store; }
+
+        public IJTXUserSet Users => new JTXUserSet(m_store.Rows("Users").Select(r => (IJTXUser)new JTXUser(m_store, r)));
+        public IJTXUserGroupSet UserGroups => new JTXUserGroupSet(m_store.Rows("Groups").Select(r => (IJTXUserGroup)new JTXUserGroup(m_store, r)));
+        public IJTXPrivilegeSet Privileges => new JTXPrivilegeSet(m_store.Rows("Privileges").Select(r => (IJTXPrivilege)new JTXPrivilege(m_store, r)));
+        public IJTXActivityTypeSet ActivityTypes => new JTXActivityTypeSet(m_store.Rows("ActivityTypes").Select(r => (IJTXActivityType)new JTXActivityType(m_store, r)));
+        public IJTXStatusSet Statuses => new JTXStatusSet(m_store.Rows("Statuses").Select(r => (IJTXStatus)new JTXStatus(m_store, r)));
+        public IJTXPrioritySet Priorities => new JTXPrioritySet(m_store.Rows("Priorities").Select(r => (IJTXPriority)new JTXPriority(m_store, r)));
+        public IJTXNotificationTypeSet NotificationTypes => new JTXNotificationTypeSet(m_store.Rows("NotificationTypes").Select(r => (IJTXNotificationType)new JTXNotificationType(m_store, r)));
+
+        public IJTXUser GetUser(string userName)
+        {
+            XElement row = m_store.Find("Users", "name", userName);
+            return row == null ? null : new JTXUser(m_store, row);
+        }
+
+        public IJTXUserGroup GetUserGroup(string groupName)
+        {
+            XElement row = m_store.Find("Groups", "name", groupName);
+            return row == null ? null : new JTXUserGroup(m_store, row);
+        }
+
+        public IJTXActivityType GetActivityType(string name)
+        {
+            XElement row = m_store.Find("ActivityTypes", "name", name);
+            return row == null ? null : new JTXActivityType(m_store, row);
+        }
+
+        public IJTXNotificationType GetNotificationType(string type)
+        {
+            XElement row = m_store.Find("NotificationTypes", "type", type);
+            return row == null ? null : new JTXNotificationType(m_store, row);
+        }
+
+        public bool PropertyExists(string name) { return m_store.Find("Properties", "name", name) != null; }
+
+        public string GetProperty(string name) { return (string)m_store.Find("Properties", "name", name)?.Attribute("value"); }
+
+        public void SetProperty(string name, string value)
+        {
+            XElement row = m_store.Find("Properties", "name", name) ?? m_store.AddRow("Properties", new XElement("Property", new XAttribute("name", name)));
+            row.SetAttributeValue("value", value);
+        }
+    }
+}

@@ -1,0 +1,56 @@
+// Stand-in for the host's SystemUI library: the names that the program's code uses.
+using System.Runtime.InteropServices;
+
+namespace ESRI.ArcGIS.SystemUI
+{
+    public interface ICommand
+    {
+        void OnCreate(object Hook);
+        void OnClick();
+        bool Enabled { get; }
+        bool Checked { get; }
+        string Name { get; }
+        string Caption { get; }
+        string Tooltip { get; }
+        string Message { get; }
+        string HelpFile { get; }
+        int HelpContextID { get; }
+        int Bitmap { get; }
+        string Category { get; }
+    }
+
+    public interface IArcGISSingleSignon
+    {
+        void GetCurrentToken(ref string token, ref string referer, ref int expiration, ref string userName);
+        void GetToken(int hParentWnd, ref string token, ref string referer, ref int expiration, ref string userName);
+    }
+
+    public interface IArcGISPortal
+    {
+        string Name { get; }
+    }
+
+    /// <summary>
+    /// The portal sign-in service cannot be had here: no one is signed in, and a sign-in attempt fails as a
+    /// cancelled one does (E_FAIL).
+    /// </summary>
+    public class ArcGISSingleSignonClass : IArcGISSingleSignon, IArcGISPortal
+    {
+        public string Name => "";
+        public void GetCurrentToken(ref string token, ref string referer, ref int expiration, ref string userName) { }
+        public void GetToken(int hParentWnd, ref string token, ref string referer, ref int expiration, ref string userName)
+        {
+            throw new COMException("Portal sign-in is not available", unchecked((int)0x80004005));
+        }
+    }
+    public interface ITool
+    {
+        void OnMouseDown(int button, int shift, int x, int y);
+        void OnMouseMove(int button, int shift, int x, int y);
+        void OnMouseUp(int button, int shift, int x, int y);
+        void OnDblClick();
+        bool Deactivate();
+        int Cursor { get; }
+    }
+    public enum esriCommandStyles { esriCommandStyleTextOnly, esriCommandStyleIconOnly, esriCommandStyleIconAndText }
+}
