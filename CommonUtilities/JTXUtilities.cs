@@ -285,7 +285,12 @@ namespace ESRI.ArcGIS.JTX.CommonUtilities
         /// <summary>A date as an SQL literal of the workspace's database.</summary>
         public static string GenerateDBMSDate(IWorkspace ipWorkspace, DateTime dtValue)
         {
-            string strDate = dtValue.ToString(Constants.QUERY_SHORT_DATE_FORMAT + " " + Constants.QUERY_SHORT_TIME_FORMAT, CultureInfo.InvariantCulture);
+            return GenerateDBMSDate(ipWorkspace, dtValue.ToString(Constants.QUERY_SHORT_DATE_FORMAT + " " + Constants.QUERY_SHORT_TIME_FORMAT, CultureInfo.InvariantCulture));
+        }
+
+        /// <summary>A date given as text (a date or a date token) as an SQL literal of the workspace's database.</summary>
+        public static string GenerateDBMSDate(IWorkspace ipWorkspace, string strDate)
+        {
             switch (GetDBMS(ipWorkspace))
             {
                 case esriConnectionDBMS.esriDBMS_Oracle:

@@ -212,7 +212,7 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools
                 featuresByOID[OID].Add(from, featureRecord);
             }
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(cursor);
+            if (System.Runtime.InteropServices.Marshal.IsComObject(cursor)) System.Runtime.InteropServices.Marshal.ReleaseComObject(cursor);
 
             // join with JTX Job tables to get Job information
             IJTXChangeFactory2 changeFactory = new JTXChangeFactory() as IJTXChangeFactory2;
@@ -266,7 +266,7 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools
                     jobDatesMap.Add(d, r);
                 }
                 // release the cursor
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(cursor);
+                if (System.Runtime.InteropServices.Marshal.IsComObject(cursor)) System.Runtime.InteropServices.Marshal.ReleaseComObject(cursor);
             }
             db.LogMessage(5, 500, "GetChangesFromWhereClause: Done building JobSessionRecords");
 

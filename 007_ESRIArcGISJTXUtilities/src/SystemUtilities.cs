@@ -38,7 +38,7 @@ namespace ESRI.ArcGIS.JTX.Utilities
         {
             return ESRI.ArcGIS.JTX.CommonUtilities.SystemUtilities.TypeFromFieldType(eFieldType);
         }
-        public static ESRI.ArcGIS.SystemUI.ICommand GetCOMToolbarItem(string strClassID)
+        public static ESRI.ArcGIS.esriSystem.ICommand GetCOMToolbarItem(string strClassID)
         {
             object pObj = null;
 
@@ -60,16 +60,16 @@ namespace ESRI.ArcGIS.JTX.Utilities
 
             // Null when the created object is not an ICommand, not only when creation returned
             // null.
-            return pObj as ESRI.ArcGIS.SystemUI.ICommand;
+            return pObj as ESRI.ArcGIS.esriSystem.ICommand;
         }
-        public static ESRI.ArcGIS.SystemUI.ICommand GetDotNetToolbarItem(string assembly, string className)
+        public static ESRI.ArcGIS.esriSystem.ICommand GetDotNetToolbarItem(string assembly, string className)
         {
             // Null comes back both when loading fails and when the type is not an ICommand.
             object pObj = ReflectionUtilities.LoadAssemblyFromFile(assembly, className);
             if (pObj == null)
                 return null;
 
-            return pObj as ESRI.ArcGIS.SystemUI.ICommand;
+            return pObj as ESRI.ArcGIS.esriSystem.ICommand;
         }
         public static void CreateComponentCategory(string strName, UID uid)
         {

@@ -5,6 +5,7 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.Geometry;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTXUI.JTXShared;
 using ESRI.ArcGIS.JTXUI.QueryBuilder;
@@ -549,7 +550,7 @@ namespace ESRI.ArcGIS.JTXUI
         {
             // MouseEventArgs coordinates are relative to the tree, which is what ElementFromPoint
             // expects.
-            UIElement element = m_tree.UIElement.ElementFromPoint(new Point(x, y));
+            Infragistics.Win.UIElement element = m_tree.UIElement.ElementFromPoint(new Point(x, y));
             if (element != null)
             {
                 UltraTreeNode node = element.GetContext(typeof(UltraTreeNode)) as UltraTreeNode;
@@ -1159,7 +1160,7 @@ namespace ESRI.ArcGIS.JTXUI
             // Folders and the Search node carry no query, so there is nothing to export for them.
             if(!(m_pseudoSelectedNode.Tag is IJTXJobQuery) && !(m_pseudoSelectedNode.Tag is IJTXTempJobQuery))
                 return;
-            SaveFileDialog saveFileDialog = new SaveFileDialog();
+            System.Windows.Forms.SaveFileDialog saveFileDialog = new System.Windows.Forms.SaveFileDialog();
             saveFileDialog.RestoreDirectory = true;
             saveFileDialog.Filter = Properties.Resources.CSVFileFilter;
             saveFileDialog.OverwritePrompt = true;

@@ -14,7 +14,6 @@ using ESRI.ArcGIS.Geometry;
 using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.SystemUI;
-using ESRI.ArcGIS.AxControls;
 using ESRI.ArcGIS.DataSourcesGDB;
 
 // JTX Namespaces
@@ -24,6 +23,8 @@ using ESRI.ArcGIS.JTXUI.Properties;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 
+using ReflectionUtilities = ESRI.ArcGIS.JTX.CommonUtilities.ReflectionUtilities;
+using TextUtilities = ESRI.ArcGIS.JTX.CommonUtilities.TextUtilities;
 namespace ESRI.ArcGIS.JTXUI
 {
 	/// <summary>
@@ -146,7 +147,7 @@ namespace ESRI.ArcGIS.JTXUI
 						// Coordinates are written only for floating areas. Docked areas are placed
 						// by their dock location, and loading reads coordinates only for floating
 						// areas too.
-						if (objArea.DockLocation == IJTXSubViewManagerDockLocation.FloatingLocation)
+						if (objArea.DockLocation == IJTXSubViewManagerDockLocation.eFloating)
 						{
 							areaElement.SetAttribute("location_x", objArea.Location.X.ToString());
 							areaElement.SetAttribute("location_y", objArea.Location.Y.ToString());
@@ -337,7 +338,7 @@ namespace ESRI.ArcGIS.JTXUI
 			newArea.Size = new Size(intWidth, intHeight);
 			newArea.PaneStyle = ConvertChildPaneStyle(strGroupStyle);
 
-			if (dockLocation == IJTXSubViewManagerDockLocation.FloatingLocation)
+			if (dockLocation == IJTXSubViewManagerDockLocation.eFloating)
 			{
 				string strLocationX = xmlNode.GetAttribute("location_x", "");
 				string strLocationY = xmlNode.GetAttribute("location_y", "");
@@ -649,29 +650,29 @@ namespace ESRI.ArcGIS.JTXUI
 		{
 			switch (strDockLocation)
 			{
-				case "left": return IJTXSubViewManagerDockLocation.LeftLocation;
-				case "right": return IJTXSubViewManagerDockLocation.RightLocation;
-				case "top": return IJTXSubViewManagerDockLocation.TopLocation;
-				case "bottom": return IJTXSubViewManagerDockLocation.BottomLocation;
-				case "floating": return IJTXSubViewManagerDockLocation.FloatingLocation;
+				case "left": return IJTXSubViewManagerDockLocation.eLeft;
+				case "right": return IJTXSubViewManagerDockLocation.eRight;
+				case "top": return IJTXSubViewManagerDockLocation.eTop;
+				case "bottom": return IJTXSubViewManagerDockLocation.eBottom;
+				case "floating": return IJTXSubViewManagerDockLocation.eFloating;
 			}
 
 			// An unknown or missing dock location falls back to the bottom.
-			return IJTXSubViewManagerDockLocation.BottomLocation;
+			return IJTXSubViewManagerDockLocation.eBottom;
 		}
 
 		public static IJTXSubViewManagerGroupPaneStyle ConvertChildPaneStyle(string childPaneStyle)
 		{
 			switch (childPaneStyle)
 			{
-				case "horizontal": return IJTXSubViewManagerGroupPaneStyle.HorizontalPaneStyle;
-				case "sliding": return IJTXSubViewManagerGroupPaneStyle.SlidingPaneStyle;
-				case "tab": return IJTXSubViewManagerGroupPaneStyle.TabbedPaneStyle;
-				case "vertical": return IJTXSubViewManagerGroupPaneStyle.VericalPaneStyle;
+				case "horizontal": return IJTXSubViewManagerGroupPaneStyle.eHorizontal;
+				case "sliding": return IJTXSubViewManagerGroupPaneStyle.eHorizontalNoTabs;
+				case "tab": return IJTXSubViewManagerGroupPaneStyle.eTabs;
+				case "vertical": return IJTXSubViewManagerGroupPaneStyle.eVertical;
 			}
 
 			// An unknown or missing style falls back to horizontal.
-			return IJTXSubViewManagerGroupPaneStyle.HorizontalPaneStyle;
+			return IJTXSubViewManagerGroupPaneStyle.eHorizontal;
 		}
 
 		/// <summary>

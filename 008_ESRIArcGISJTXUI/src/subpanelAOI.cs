@@ -10,6 +10,9 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.Geometry;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
+using SystemUtilities = ESRI.ArcGIS.JTX.Utilities.SystemUtilities;
+using TextUtilities = ESRI.ArcGIS.JTX.CommonUtilities.TextUtilities;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTXUI.Properties;
 using ESRI.ArcGIS.JTXUI.JTXShared;
@@ -497,7 +500,7 @@ namespace ESRI.ArcGIS.JTXUI
 				}
 
 				m_toolbarControl.AddItem(ipCmd, -1, -1, bStartGroup,
-					0, ESRI.ArcGIS.SystemUI.esriCommandStyles.esriCommandStyleIconOnly);
+					0, ESRI.ArcGIS.esriSystem.esriCommandStyles.esriCommandStyleIconOnly);
 			}
 
 		}

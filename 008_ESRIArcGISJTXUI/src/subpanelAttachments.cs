@@ -9,6 +9,8 @@ using Infragistics.Win.UltraWinListView;
 using Infragistics;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
+using SystemUtilities = ESRI.ArcGIS.JTX.CommonUtilities.SystemUtilities;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTXUI.Properties;
 using ESRI.ArcGIS.esriSystem;

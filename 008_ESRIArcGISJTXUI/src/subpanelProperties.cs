@@ -10,6 +10,8 @@ using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
+using JTXUtilities = ESRI.ArcGIS.JTX.CommonUtilities.JTXUtilities;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTXUI.Forms;
 using ESRI.ArcGIS.JTXUI.Properties;

@@ -19,6 +19,9 @@ using ESRI.ArcGIS.CatalogUI;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using ReflectionUtilities = ESRI.ArcGIS.JTX.CommonUtilities.ReflectionUtilities;
+using SystemUtilities = ESRI.ArcGIS.JTX.CommonUtilities.SystemUtilities;
+using TextUtilities = ESRI.ArcGIS.JTX.CommonUtilities.TextUtilities;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.Geodatabase;
 

@@ -60,11 +60,11 @@ namespace ESRI.ArcGIS.JTXUI
             m_toolbarControl.SetBuddyControl(m_mapControl);
 
             //Add toolbar
-            m_toolbarControl.AddToolbarDef("esriControls.ControlsMapNavigationToolbar", -1, false, 0, esriCommandStyles.esriCommandStyleIconOnly);
+            m_toolbarControl.AddToolbarDef("esriControls.ControlsMapNavigationToolbar", -1, false, 0, ESRI.ArcGIS.esriSystem.esriCommandStyles.esriCommandStyleIconOnly);
             // Add a Select Features tool to the tool palette
-            m_toolbarControl.AddItem("esriControls.ControlsSelectFeaturesTool", -1, -1, true, 0, esriCommandStyles.esriCommandStyleIconOnly);
+            m_toolbarControl.AddItem("esriControls.ControlsSelectFeaturesTool", -1, -1, true, 0, ESRI.ArcGIS.esriSystem.esriCommandStyles.esriCommandStyleIconOnly);
             // Add a Refresh View command to the tool palette
-            m_toolbarControl.AddItem("esriControls.ControlsMapRefreshViewCommand", -1, -1, true, 0, esriCommandStyles.esriCommandStyleIconOnly);
+            m_toolbarControl.AddItem("esriControls.ControlsMapRefreshViewCommand", -1, -1, true, 0, ESRI.ArcGIS.esriSystem.esriCommandStyles.esriCommandStyleIconOnly);
         }
 
         /// <summary>

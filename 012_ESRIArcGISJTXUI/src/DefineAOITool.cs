@@ -7,7 +7,6 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.Carto;
 using ESRI.ArcGIS.DataSourcesGDB;
-using ESRI.ArcGIS.ADF.CATIDs;
 using ESRI.ArcGIS.Geometry;
 
 namespace ESRI.ArcGIS.JTXUI

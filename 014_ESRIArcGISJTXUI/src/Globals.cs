@@ -72,6 +72,28 @@ namespace ESRI.ArcGIS.JTXUI
 		/// The group pane is added to the collection before being wrapped, so the returned wrapper
 		/// always refers to an attached pane.
 		/// </summary>
+		// The names that the UI configuration XML uses for dock locations and pane styles (panelView reads them back).
+		static internal string ConvertDockLocationToString( IJTXSubViewManagerDockLocation eDockLocation )
+		{
+			switch (eDockLocation)
+			{
+				case IJTXSubViewManagerDockLocation.eLeft: return "left";
+				case IJTXSubViewManagerDockLocation.eRight: return "right";
+				case IJTXSubViewManagerDockLocation.eTop: return "top";
+				case IJTXSubViewManagerDockLocation.eFloating: return "floating";
+				default: return "bottom";
+			}
+		}
+		static internal string ConvertChildPaneStyle( IJTXSubViewManagerGroupPaneStyle ePaneStyle )
+		{
+			switch (ePaneStyle)
+			{
+				case IJTXSubViewManagerGroupPaneStyle.eHorizontalNoTabs: return "sliding";
+				case IJTXSubViewManagerGroupPaneStyle.eTabs: return "tab";
+				case IJTXSubViewManagerGroupPaneStyle.eVertical: return "vertical";
+				default: return "horizontal";
+			}
+		}
 		static internal IJTXSubViewGroup AddContainer( DockablePanesCollection panes )
 		{
 			DockableGroupPane groupPane = new DockableGroupPane();

@@ -27,11 +27,6 @@ namespace ESRI.ArcGIS.JTXUI
     {
         private const string lastModKeyName = "ConfigLastModTime";
 
-		public delegate void OnAddViewEventHandler(ViewEventUnaryArgs args);
-		public delegate void OnViewChangedEventHandler(ViewEventBinaryArgs args);
-		public delegate void OnViewClosingEventHandler(ViewEventUnaryArgs args);
-		public delegate void OnViewClosedEventHandler(ViewEventUnaryArgs args);
-
 		public event OnAddViewEventHandler OnAddView;
 		public event OnViewChangedEventHandler OnViewChangedEventHandler;
 		public event OnViewClosingEventHandler OnViewClosingEventHandler;

@@ -238,6 +238,7 @@ namespace ESRI.ArcGIS.JTXUI
 
 				checkBox_autoRun.Checked = Step.AutoRun;
 				checkBox_startsConcurrency.Checked = Step.CanSpawnConcurrency;
+				checkBox_async.Checked = Step.Async;
 			
 				// Load the step's type to get the description
 				ESRI.ArcGIS.JTX.IJTXStepType ipStepType = m_ipDatabase.ConfigurationManager.GetStepTypeByID(Step.StepTypeID);

@@ -47,6 +47,8 @@ Imports Esri.Dorvito.Windows.Component
     Private miNewStepCounter As Integer
     Private msUserConfigFile As String
     Private mbLogEvents As Boolean
+    ' The undo and redo stacks of the selected step's edits.
+    Private mpTxEditor As New TxEditor
     Private mbInitControl As Boolean
     Private mbConfigFileWasLoaded As Boolean
     Private mbRunningInArcmap As Boolean
@@ -148,6 +150,7 @@ Imports Esri.Dorvito.Windows.Component
                         .UpdatePropertyGridAttributes()
                     End With
                     PropertyGrid1.SelectedObject = Value
+                    mpTxEditor.BeginEdit(Value)
                     ' A snapshot taken at selection time, not a live reference. ResetStep copies
                     ' it back, so Reset returns the step to its state when it was selected, not
                     ' when it was last saved.
@@ -369,7 +372,11 @@ Imports Esri.Dorvito.Windows.Component
         ElseIf mnuMenuItem Is mnuSaveConfigFile Then
             SaveConfigFile("")
         ElseIf mnuMenuItem Is mnuUndoEdit Then
+            If SelectedStep IsNot Nothing Then mpTxEditor.UndoEdit(SelectedStep)
+            PropertyGrid1.Refresh()
         ElseIf mnuMenuItem Is mnuRedoEdit Then
+            If SelectedStep IsNot Nothing Then mpTxEditor.RedoEdit(SelectedStep)
+            PropertyGrid1.Refresh()
 
         ElseIf mnuMenuItem Is mnuClearStep Then
             ClearStep()

@@ -8,6 +8,8 @@ Friend Class TxEditor
 
     Private mbStepIsDirty As Boolean = False
     Private mpStackUndo As New TxStack
+    ' The states that an undo replaced, newest on top; a new edit empties it.
+    Private mpStackRedo As New TxStack
     Private mpRegisteredStepInfo As StepInfo = Nothing
 
     ' In design mode (when the Step Designer is opened), the task assistant framework
@@ -92,6 +94,7 @@ Friend Class TxEditor
         If (mpStackUndo.IsEmpty = False) Then
             mpStackUndo.Clear()
         End If
+        mpStackRedo.Clear()
         mbStepIsDirty = False
         mpRegisteredStepInfo = pStepInfo
         AddHandler mpRegisteredStepInfo.PropertyChanged, AddressOf HandlePropertyChanged
@@ -144,6 +147,7 @@ Friend Class TxEditor
         If (mpStackUndo.IsEmpty = False) Then
             ' Never pop the last entry. The BeginEdit snapshot must stay for Cancel and Reset.
             If (mpStackUndo.Count > 1) Then
+                mpStackRedo.Push(New TxStepInfo(mpStackUndo.TxPeekLabel, pStepInfoCopy))
                 pStepInfo.CopyStepInfo(mpStackUndo.TxPop)
                 OnUndoStepEdit(New StepEditEventArgs(pStepInfoCopy, pStepInfo, False))
             End If
@@ -157,6 +161,16 @@ Friend Class TxEditor
 
         Return pStepInfo
 
+    End Function
+
+    ' method to restore the properties that the last undo replaced; the current ones go back on the undo stack.
+    Public Function RedoEdit(ByVal pStepInfo As StepInfo) As StepInfo
+        If (mpStackRedo.IsEmpty = False) Then
+            mpStackUndo.Push(New TxStepInfo(mpStackRedo.TxPeekLabel, New StepInfo(pStepInfo)))
+            pStepInfo.CopyStepInfo(mpStackRedo.TxPop)
+            mbStepIsDirty = True
+        End If
+        Return pStepInfo
     End Function
 
     ' monitor the 'mbStepIsDirty' bit, and prompt the user to save
@@ -204,6 +218,7 @@ Friend Class TxEditor
             End If
             mpStackUndo.Clear()
         End If
+        mpStackRedo.Clear()
 
         mbStepIsDirty = False
         Return pStepInfo
@@ -218,6 +233,7 @@ Friend Class TxEditor
         ' Every cached edit marks the step dirty. Only UndoEdit back to the baseline, EndEdit,
         ' CancelEdit or BeginEdit clears the flag.
         mbStepIsDirty = True
+        mpStackRedo.Clear()
         mpStackUndo.Push(pTxStepInfo)
     End Sub
 

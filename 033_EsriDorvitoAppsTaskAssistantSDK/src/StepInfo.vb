@@ -644,11 +644,14 @@ Imports System.ComponentModel.Design
                 ' that TypeDescriptor keeps for the StepInfo type, so it affects every
                 ' StepInfo shown afterwards until this method runs again.
                 Dim field1 As System.Reflection.FieldInfo = pAttType.GetField("isReadOnly", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                ' Mono keeps the value in the compiler's backing field of IsReadOnly.
+                If field1 Is Nothing Then field1 = pAttType.GetField("<IsReadOnly>k__BackingField", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
                 field1.SetValue(pReadOnlyAtt, Not mbCanEditStep)
 
                 Dim pEditorAtt As EditorAttribute = CType(pPropDesc.Attributes(GetType(EditorAttribute)), EditorAttribute)
                 If Not pEditorAtt Is Nothing Then
                     Dim field2 As System.Reflection.FieldInfo = pEditorAtt.GetType.GetField("typeName", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+                    If field2 Is Nothing Then field2 = pEditorAtt.GetType.GetField("<EditorTypeName>k__BackingField", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
                     ' Records the editor type name under the property name, so an editor
                     ' swapped out below can be put back later.
                     StepInfoEditorAttributes.Instance.AddEditorAttribute(pPropDesc.Name, field2.GetValue(pEditorAtt).ToString)

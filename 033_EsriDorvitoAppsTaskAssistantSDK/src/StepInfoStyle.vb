@@ -529,6 +529,8 @@ Partial Public Class StepInfoStyle
             If pProperty.Attributes.Contains(New ComponentModel.BrowsableAttribute(True)) Then
                 Dim ReadOnlyAtt As ComponentModel.ReadOnlyAttribute = DirectCast(pProperty.Attributes(GetType(ComponentModel.ReadOnlyAttribute)), ComponentModel.ReadOnlyAttribute)
                 Dim BasePropField As System.Reflection.FieldInfo = ReadOnlyAtt.GetType().GetField("isReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+                ' Mono keeps the value in the compiler's backing field of IsReadOnly.
+                If BasePropField Is Nothing Then BasePropField = ReadOnlyAtt.GetType().GetField("<IsReadOnly>k__BackingField", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
                 BasePropField.SetValue(ReadOnlyAtt, Me.mbIsReserved)
             End If
         Next

@@ -9,6 +9,7 @@ Public Class TemplateItemEditorCtl
 
     Friend WithEvents tvwTemplates As New TreeView
     Private mCurrent As New StepTemplateInfo()
+    Private mpSelected As TreeNode
 
     ''' <summary>Raised when a template node is selected.</summary>
     Public Event AfterNodeSelected(ByVal sender As Object, ByVal e As TreeViewEventArgs)
@@ -24,7 +25,7 @@ Public Class TemplateItemEditorCtl
     ''' <summary>True when a template node is selected.</summary>
     Public ReadOnly Property SelectionMade() As Boolean
         Get
-            Return tvwTemplates.SelectedNode IsNot Nothing AndAlso tvwTemplates.SelectedNode.Parent IsNot Nothing
+            Return mpSelected IsNot Nothing
         End Get
     End Property
 
@@ -36,6 +37,7 @@ Public Class TemplateItemEditorCtl
         Dim sFilter As String = If(sText, "").ToLower
         tvwTemplates.BeginUpdate()
         tvwTemplates.Nodes.Clear()
+        mpSelected = Nothing
         If lstLayers IsNot Nothing Then
             For Each pLayer As LayerItemConfig In lstLayers
                 If pLayer.ContainsTemplateWithText(sFilter) Then
@@ -61,6 +63,7 @@ Public Class TemplateItemEditorCtl
     Public Sub SetCurrentTemplate(ByVal pTemplate As StepTemplateInfo)
         mCurrent = New StepTemplateInfo(pTemplate)
         tvwTemplates.SelectedNode = Nothing
+        mpSelected = Nothing
         For Each pRoot As TreeNode In tvwTemplates.Nodes
             Dim bLayer As Boolean = If(pTemplate.IsComposite, pRoot.Tag Is Nothing, pRoot.Tag IsNot Nothing AndAlso String.Compare(pRoot.Text, pTemplate.LayerName, True) = 0)
             If bLayer Then
@@ -77,7 +80,7 @@ Public Class TemplateItemEditorCtl
     ''' <summary>The selected template, in the data frame of the current one; an empty one without a selection.</summary>
     Public Function GetSelectedTemplate() As StepTemplateInfo
         If Not SelectionMade Then Return New StepTemplateInfo()
-        Dim pNode As TreeNode = tvwTemplates.SelectedNode
+        Dim pNode As TreeNode = mpSelected
         Dim sLayer As String = If(pNode.Parent.Tag Is Nothing, "#Composite#", pNode.Parent.Text)
         Dim pResult As New StepTemplateInfo(mCurrent.DataFrameName, sLayer, pNode.Text)
         pResult.ConstructionTool.Tool = CType(pNode.Tag, TemplateItemConfig).DefaultToolGuidAsString
@@ -85,6 +88,7 @@ Public Class TemplateItemEditorCtl
     End Function
 
     Private Sub tvwTemplates_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tvwTemplates.AfterSelect
-        If e.Node.Parent IsNot Nothing Then RaiseEvent AfterNodeSelected(Me, e)
+        mpSelected = If(e.Node.Parent Is Nothing, Nothing, e.Node)
+        If mpSelected IsNot Nothing Then RaiseEvent AfterNodeSelected(Me, e)
     End Sub
 End Class

@@ -668,6 +668,8 @@ Public Class frmStyleManager
             cItem2.[GetType]()
         Next
 
+        ' Mono's property grid has no such view, and its splitter keeps its place.
+        If PropertyGrid1.[GetType]().GetField("gridView", System.Reflection.BindingFlags.NonPublic Or BindingFlags.[Instance]) Is Nothing Then Return
         Dim oPropertyGridView As Object = PropertyGrid1.[GetType]().InvokeMember("gridView", System.Reflection.BindingFlags.NonPublic Or BindingFlags.[Instance] Or BindingFlags.GetField, Nothing, PropertyGrid1, Nothing)
         'Get all Grid GridEntries
         Dim feary As System.Windows.Forms.GridItemCollection = DirectCast(oPropertyGridView.GetType().GetField("allGridEntries", BindingFlags.NonPublic Or BindingFlags.DeclaredOnly Or BindingFlags.[Instance]).GetValue(oPropertyGridView), System.Windows.Forms.GridItemCollection)

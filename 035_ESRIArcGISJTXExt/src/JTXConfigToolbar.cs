@@ -3,6 +3,7 @@ using System.Runtime.InteropServices;
 using ESRI.ArcGIS.ADF.CATIDs;
 using ESRI.ArcGIS.SystemUI;
 using ESRI.ArcGIS.Framework;
+using ESRI.ArcGIS.esriSystem;
 
 namespace ESRI.ArcGIS.JTXExt
 {

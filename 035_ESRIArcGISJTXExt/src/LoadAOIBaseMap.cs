@@ -25,7 +25,7 @@ namespace ESRI.ArcGIS.JTXExt
     /// </summary>
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("259B1F01-2CA6-4b02-8C2A-CF99B243D3B3")]
-    public class LoadAOIBaseMap : ESRI.ArcGIS.SystemUI.ICommand
+    public class LoadAOIBaseMap : ESRI.ArcGIS.esriSystem.ICommand
     {
         #region Class Constructors
         public LoadAOIBaseMap()

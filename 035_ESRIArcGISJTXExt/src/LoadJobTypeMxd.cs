@@ -25,7 +25,7 @@ namespace ESRI.ArcGIS.JTXExt
     /// </summary>
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("758D53BE-B1F8-43e0-9C9B-9B34A562D858")]
-    public class LoadJobTypeMxd : ESRI.ArcGIS.SystemUI.ICommand
+    public class LoadJobTypeMxd : ESRI.ArcGIS.esriSystem.ICommand
     {
         #region Constructors
         public LoadJobTypeMxd()

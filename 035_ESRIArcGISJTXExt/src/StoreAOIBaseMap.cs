@@ -25,7 +25,7 @@ namespace ESRI.ArcGIS.JTXExt
     /// </summary>
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("03F22447-CAD7-4b4e-B6B6-5FEE6E840132")]
-    public class StoreAOIBaseMap : ESRI.ArcGIS.SystemUI.ICommand 
+    public class StoreAOIBaseMap : ESRI.ArcGIS.esriSystem.ICommand 
     {
         #region Class Constructors
         public StoreAOIBaseMap()

@@ -68,7 +68,7 @@ namespace ESRI.ArcGIS.JTXUI
             //otherwise doubles will try to be doubles based on local language
 			
 
-            object[] inputArgs = Array.ConvertAll<string, object>(args, s => s);
+            object[] inputArgs = System.Array.ConvertAll<string, object>(args, s => s);
 
             string regPath = "";
             // This runs before the licence check, so registering a connection file needs no
@@ -414,20 +414,20 @@ namespace ESRI.ArcGIS.JTXUI
             if (e.Control == true)
             {
                 if (e.KeyCode == System.Windows.Forms.Keys.S)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.Save);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.SaveAll);
                 else if (e.KeyCode == System.Windows.Forms.Keys.N)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.AddStepBefore);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.CreateSimpleJob);
                 else if (e.KeyCode == System.Windows.Forms.Keys.F)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.FindStep);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.FindJob);
             }
             else
             {
                 if (e.KeyCode == System.Windows.Forms.Keys.F5)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.Resolve);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.FocusOnContents);
                 else if (e.KeyCode == System.Windows.Forms.Keys.F6)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.StartEditingSteps);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.RotateTabRight);
                 else if (e.KeyCode == System.Windows.Forms.Keys.F7)
-                    m_jtxViewControl.ExecuteCommand(Shortcut.StopEditingSteps);
+                    m_jtxViewControl.ExecuteCommand(Shortcut.RotateTabLeft);
             }
         }
 

@@ -90,7 +90,7 @@ Public Class TAConfig
             If (mpParams.HasParameter("UserDataPath") = False) Then
                 '-- Initialize to C:<InstallDrive>\Program Files\ESRI\Task Assistant Manager\Data
                 '-- This is the default/asumed install location
-                Return ("C:\Program Files\Esri\Task Assistant Manager\Data")
+                Return ("C:\Program Files\Esri\Task Assistant Manager\Data\")
             End If
 
             '-- Read the path value from the config parameters...make sure there is a trailing backslash
@@ -114,7 +114,7 @@ Public Class TAConfig
                 End If
 
                 '-- Try to read the data output path on the local path next!
-                mpParams.WriteString("UserDataPath", sPath)
+                mpParams.WriteString("UserDataPath") = sPath
             End If
 
             '-- Force each to end with a trailing backslash
@@ -123,7 +123,7 @@ Public Class TAConfig
         Set(ByVal value As String)
             ' Stored as given; the existence check and trailing separator are applied only when
             ' reading.
-            mpParams.WriteString("UserDataPath", value)
+            mpParams.WriteString("UserDataPath") = value
         End Set
     End Property
 
@@ -148,7 +148,7 @@ Public Class TAConfig
             Return (mpParams.ReadBoolean("AutoLoadWorkflows"))
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("AutoLoadWorkflows", value)
+            mpParams.WriteBoolean("AutoLoadWorkflows") = value
         End Set
     End Property
 
@@ -164,7 +164,7 @@ Public Class TAConfig
             Return (DefaultExecuteOnlyMode)
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("ExecuteOnlyMode", value)
+            mpParams.WriteBoolean("ExecuteOnlyMode") = value
         End Set
     End Property
     ''' <summary>
@@ -187,7 +187,7 @@ Public Class TAConfig
             Return (DefaultShowCheckBoxes)
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("ShowCheckBoxes", value)
+            mpParams.WriteBoolean("ShowCheckBoxes") = value
         End Set
     End Property
     ''' <summary>
@@ -209,7 +209,7 @@ Public Class TAConfig
             Return (DefaultAutoCheckOnSelect)
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("AutoCheckOnSelect", value)
+            mpParams.WriteBoolean("AutoCheckOnSelect") = value
         End Set
     End Property
     Public ReadOnly Property HasAutoCheckOnSelectParam() As Boolean
@@ -231,7 +231,7 @@ Public Class TAConfig
             Return (DefaultRestrictOpenClose)
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("RestrictGUIOpenClose", value)
+            mpParams.WriteBoolean("RestrictGUIOpenClose") = value
         End Set
     End Property
 
@@ -245,7 +245,7 @@ Public Class TAConfig
             Return (DefaultAutoTranslateWorkflows)
         End Get
         Set(ByVal value As Boolean)
-            mpParams.WriteBoolean("AutoTranslateWorkflows", value)
+            mpParams.WriteBoolean("AutoTranslateWorkflows") = value
         End Set
     End Property
 

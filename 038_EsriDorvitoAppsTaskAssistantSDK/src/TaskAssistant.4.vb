@@ -562,7 +562,7 @@ Partial Public Class TaskAssistant
         If Not pStep Is Nothing Then
             ' Edits are accepted only in workflow definition mode. Outside it, nothing changes
             ' and the result is False.
-            If Mode <> enumTAMode.modeWorkflowDefinition Then Return False
+            If Mode <> enumTAMode.modeCustomize Then Return False
 
             If pStep.TreeNode Is Nothing Then
                 'add this new one
@@ -612,7 +612,7 @@ Partial Public Class TaskAssistant
     ''' </summary>
     Public Function RefreshStep(ByVal pStep As StepInfo) As Boolean
         If Not pStep Is Nothing Then
-            If pStep.Status = StepInfo.enumStepStatus.Completed Then
+            If pStep.Status = StepInfo.enumStepStatus.Executed Then
                 If Not mbShowStepState Then
                     'only remove the 'checked (completed)' aspect if not able to show it
                     pStep.TreeNode.Checked = False
@@ -634,7 +634,7 @@ Partial Public Class TaskAssistant
     Public Function RenameStep(ByVal pStep As StepInfo, ByVal sLabel As String) As Boolean
         ' The mode is checked before the node, so outside definition mode a step with no node
         ' also returns False.
-        If Mode <> enumTAMode.modeWorkflowDefinition Then Return False
+        If Mode <> enumTAMode.modeCustomize Then Return False
 
         If pStep.TreeNode Is Nothing Then
             Return False

@@ -471,10 +471,10 @@ Partial Public Class TaskAssistant
                 Case Keys.F12   'ctrl-F12 will toggle Design/ExecuteOnly modes
                     'Only switch modes if specified to do so
                     If (e.Control) AndAlso (Me.CanChangeMode) Then
-                        If (Me.Mode = enumTAMode.modeDesign) Then
+                        If (Me.Mode = enumTAMode.modeCustomize) Then
                             Me.Mode = enumTAMode.modeExecuteOnly
                         ElseIf (Me.Mode = enumTAMode.modeExecuteOnly) Then
-                            Me.Mode = enumTAMode.modeDesign
+                            Me.Mode = enumTAMode.modeCustomize
                         End If
                     End If
                 Case Keys.F5    'F5 will refresh the steps within TaskAssistant
@@ -495,10 +495,10 @@ Partial Public Class TaskAssistant
             ' Ctrl-F12 is the only shortcut handled in this branch.
             If (e.Control And e.KeyCode = Keys.F12) AndAlso (Me.CanChangeMode) Then
                 'Only switch modes if specified to do so
-                If (Me.Mode = enumTAMode.modeDesign) Then
+                If (Me.Mode = enumTAMode.modeCustomize) Then
                     Me.Mode = enumTAMode.modeExecuteOnly
                 ElseIf (Me.Mode = enumTAMode.modeExecuteOnly) Then
-                    Me.Mode = enumTAMode.modeDesign
+                    Me.Mode = enumTAMode.modeCustomize
                 End If
             End If
         End If
@@ -511,7 +511,7 @@ Partial Public Class TaskAssistant
         Dim [step] As StepInfo = e.Node.Tag
         ' Stepping back onto an in-progress step resets it to not started. This happens only
         ' when steps are neither locked nor held to their order and step state is shown.
-        If ([step].Status = StepInfo.enumStepStatus.inprogress) AndAlso (Not LockSteps And Not EnforceStepOrder And mbShowStepState) Then [step].Status = StepInfo.enumStepStatus.notstarted
+        If ([step].Status = StepInfo.enumStepStatus.Executed) AndAlso (Not LockSteps And Not EnforceStepOrder And mbShowStepState) Then [step].Status = StepInfo.enumStepStatus.stepNone
 
         'Raise the OnBeforeStepSelected() event
         OnBeforeStepSelected(New StepEventArgs([step]))
@@ -811,7 +811,7 @@ Partial Public Class TaskAssistant
                 imageIndex = 1
 
                 'Not showing progress symbol if in Design mode
-                If Not (Mode = enumTAMode.modeDesign) Then mbShowIcon = False
+                If Not (Mode = enumTAMode.modeCustomize) Then mbShowIcon = False
             End If
 
             'If in execute or view mode, do not show the exclamation mark for "Not validated"
@@ -820,7 +820,7 @@ Partial Public Class TaskAssistant
                 ' The 6 pixels are the 4-pixel mark plus a 2-pixel gap.
                 iconLeft = iconLeft + 6
             End If
-        ElseIf (EnforceStepOrder) AndAlso ([step].Status = StepInfo.enumStepStatus.notstarted And [step].Evaluation = StepInfo.enumStepEvaluation.none) Then
+        ElseIf (EnforceStepOrder) AndAlso ([step].Status = StepInfo.enumStepStatus.stepNone And [step].Evaluation = StepInfo.enumStepEvaluation.NotEvaluated) Then
             e.Graphics.DrawImageUnscaled(ImageListWorkflow.Images(0), iconLeft, e.Node.Bounds.Top, 4, 16)  'Width "4" pixels. Height 16 pixels.
             iconLeft = iconLeft + 6
         End If

@@ -724,7 +724,7 @@ Partial Public Class TaskAssistant
         'the step at the clicked tree node location is completed
         Dim s As StepInfo = GetStepAt(mptMouse)
         If s Is Nothing = False Then
-            mnuResetStep.Enabled = (s.Status = enumStepStatus.COMPLETED)
+            mnuResetStep.Enabled = (s.Status = enumStepStatus.Executed)
         Else
             mnuResetStep.Enabled = False
         End If
@@ -891,7 +891,7 @@ Partial Public Class TaskAssistant
 
         'Toggles the visibility of the menu items and buttons relative to run/design mode.
         'Don't remove this.  Popup handles the enable, this does the visibility.
-        ToggleUIVisibilityForExecuteMode(Mode = enumTAMode.modeDesign)
+        ToggleUIVisibilityForExecuteMode(Mode = enumTAMode.modeCustomize)
 
         'Set the visibility of the open/close buttons
         Dim bVisible As Boolean

@@ -55,10 +55,10 @@ Partial Public Class TaskAssistant
 
             Try
                 If Mode = enumTAMode.modeCustomize Then
-                    If mStyleFileActionOnOpenWorkflow = enumStyleFileReadAction.AskUser Then
+                    If mStyleFileActionOnOpenWorkflow = enumStyleFileReadAction.ProcessSeparately Then
                         ' Once "OverwriteStyles" is stored in the profile, the comparison is
                         ' skipped for good and the default of overwriting applies.
-                        If Not mpCurrentUserProfile(False).HasParameter("OverwriteStyles") Then
+                        If Not mpCurrentUserProfile.UserParams(False).HasParameter("OverwriteStyles") Then
                             Dim lStyles As IList = ReadWriteStepInfoStyle.ReadStylesFromFile(sStyleFile)
                             If Not lStyles Is Nothing Then
                                 If lStyles.Count > 0 Then
@@ -97,7 +97,7 @@ Partial Public Class TaskAssistant
                 bOverwriteStyles = frmOverwriteStyle.OverwriteAllStyles
 
                 If frmOverwriteStyle.DoNotShowDialogAgain Then
-                    mpCurrentUserProfile(False).RawParameters.Add("OverwriteStyles", True)
+                    mpCurrentUserProfile.UserParams(False).RawParameters.Add("OverwriteStyles", True)
                     mpCurrentUserProfile.WriteParams()
                 End If
 
@@ -131,7 +131,7 @@ Partial Public Class TaskAssistant
                     If Mode = enumTAMode.modeCustomize Then
                         ' In customize mode the merged style list is also saved as the custom
                         ' styles.
-                        ReadWriteStepInfoStyle.SaveCustomStylesToFile(mStyleManager.StepInfoStyles)
+                        ReadWriteStepInfoStyle.SaveCustomStylesToFile(DirectCast(mStyleManager.StepInfoStyles, StepInfoStyleList))
                     End If
                     mStyleManager.ResetSessionStyleLists()
                     Log("ReadWorkflowFromFile - reading style file finished")
@@ -396,7 +396,7 @@ Partial Public Class TaskAssistant
     ''' </summary>
     Private Function ContainsUnsupportedWorkflowElements(ByVal ipStartStep As StepInfo) As Boolean
         Dim bContainsUnsupportedWorkflowElements As Boolean = False
-        Dim pSteps As ICollection = Me(ipStartStep)
+        Dim pSteps As ICollection = Me.Steps(ipStartStep)
         Dim bUsingClassicSnapping As Boolean = False
         Dim bUsingEditTemplates As Boolean = True
 

@@ -60,11 +60,11 @@ Partial Public Class TaskAssistant
         Dim bmpAppToUse As Bitmap = Nothing
         ' ImageListGP holds one icon per tool type, at positions 0, 1 and 2. Any other tool type
         ' gets no image, and UpdatePalette then shows the empty button image.
-        If pGPItemConfig.mToolType = GPItemConfig.GPToolType.mGPHomeToolbox Then
+        If pGPItemConfig.mToolType = GPItemConfig.GPToolType.GPFunctionTool Then
             bmpAppToUse = ImageListGP.Images(0)
-        ElseIf pGPItemConfig.mToolType = GPItemConfig.GPToolType.mGPProject Then
+        ElseIf pGPItemConfig.mToolType = GPItemConfig.GPToolType.GPModelTool Then
             bmpAppToUse = ImageListGP.Images(1)
-        ElseIf pGPItemConfig.mToolType = GPItemConfig.GPToolType.mPortalTool Then
+        ElseIf pGPItemConfig.mToolType = GPItemConfig.GPToolType.GPScriptTool Then
             bmpAppToUse = ImageListGP.Images(2)
         End If
 
@@ -105,7 +105,7 @@ Partial Public Class TaskAssistant
         ' mEmptyButtonIndex must be a valid position in ImageListTA. It is also used whenever a
         ' palette item has no image.
         tbtnPalette.Image = ImageListTA.Images(mEmptyButtonIndex)
-        tbtnPalette.DropDown = Nothing
+        ' Clearing the items empties the drop-down (setting DropDown to Nothing throws under Mono).
         tbtnPalette.DropDownItems.Clear()
         tbtnPalette.Enabled = False
         tbtnPalette.Visible = False
@@ -232,7 +232,7 @@ Partial Public Class TaskAssistant
         If bExec Then
             Mode = enumTAMode.modeExecuteOnly
         Else
-            Mode = enumTAMode.modeDesign
+            Mode = enumTAMode.modeCustomize
         End If
 
         ' initialize all of the dragndrop-related info

@@ -72,7 +72,6 @@ Partial Public Class TaskAssistant
         enumStyleManager = 15
     End Enum
 
-    Private Const WM_ERASEBKGND As Integer = 20
 
 #Region "Variable Declarations"
 #Region "Enumerations"
@@ -95,7 +94,7 @@ Partial Public Class TaskAssistant
     End Enum
 
     Public Enum enumTAMode
-        modeDesign = 0
+        modeCustomize = 0
         modeExecuteOnly = 1
         modeViewOnly = 2
     End Enum
@@ -290,7 +289,7 @@ Partial Public Class TaskAssistant
             frmValidationItems = New frmValidate
         End If
         ' The list is loaded in design mode or not depending on the current mode.
-        Me.frmValidationItems.LoadValidationItems(colStepInfoErrors, Me.Mode = enumTAMode.modeDesign)
+        Me.frmValidationItems.LoadValidationItems(colStepInfoErrors, Me.Mode = enumTAMode.modeCustomize)
 
         ' Every step is expanded, without repainting between nodes, before the list is shown.
         If Me.frmValidationItems.ErrorCount > 0 Or Me.frmValidationItems.WarningCount > 0 Then
@@ -365,7 +364,7 @@ Partial Public Class TaskAssistant
         Dim pStepInfo As StepInfo = DirectCast(pNode.Tag, StepInfo)
         pStepInfo.ResetValidationItems()
         pStepInfo.Status = enumStepStatus.stepNone
-        pStepInfo.Evaluation = enumStepEvaluation.evalNone
+        pStepInfo.Evaluation = enumStepEvaluation.NotEvaluated
         pStepInfo.EvaluationMessage = ""
         pNode.Checked = False 'for radio button style node
         RefreshStep(pStepInfo)
@@ -393,11 +392,11 @@ Partial Public Class TaskAssistant
             'This step has been reset so set all steps after it to disabled
             vColSteps = GetFollowingSteps(pStepInfo)
             For Each vStepInfo In vColSteps
-                vStepInfo.Evaluation = enumStepEvaluation.evalIsDisabled
+                vStepInfo.Evaluation = enumStepEvaluation.mMissingLayer
                 vStepInfo.Status = enumStepStatus.stepNone
                 RefreshStep(vStepInfo)
             Next
-            pStepInfo.Evaluation = enumStepEvaluation.evalIsEnabled
+            pStepInfo.Evaluation = enumStepEvaluation.PROCEED
             RefreshStep(pStepInfo)
         End If
     End Sub
@@ -442,9 +441,9 @@ Partial Public Class TaskAssistant
             ' nothing changes.
             For Each vStepInfo In colSteps
                 If vStepInfo IsNot colSteps(0) Then
-                    vStepInfo.Evaluation = enumStepEvaluation.evalIsDisabled
+                    vStepInfo.Evaluation = enumStepEvaluation.mMissingLayer
                 Else
-                    vStepInfo.Evaluation = enumStepEvaluation.evalIsEnabled
+                    vStepInfo.Evaluation = enumStepEvaluation.PROCEED
                 End If
                 RefreshStep(vStepInfo)
             Next
@@ -471,7 +470,7 @@ Partial Public Class TaskAssistant
 
 #Region "User profile parameter functions"
     Private Function LoadUserProfileWorkflows(ByVal sMXDNameToCheck As String, ByVal bPrompt As Boolean) As Boolean
-        Dim pConfigParameters As ConfigParameters = mpCurrentUserProfile.ConfigParams
+        Dim pConfigParameters As ConfigParameters = mpCurrentUserProfile.UserParams
         ' The key is the map file name with its extension replaced by ".mxd". For example,
         ' "C:\Maps\Roads.MXD" becomes "Roads.mxd". The full original path is still passed on.
         ' Returns False when no key matches.
@@ -566,25 +565,25 @@ Partial Public Class TaskAssistant
             bShowStatus = False
         End If
         ' Steps that are enabled or unevaluated and have no status get no status tooltip.
-        If (pStepInfo.Evaluation = enumStepEvaluation.evalIsEnabled Or pStepInfo.Evaluation = enumStepEvaluation.evalNone) _
+        If (pStepInfo.Evaluation = enumStepEvaluation.PROCEED Or pStepInfo.Evaluation = enumStepEvaluation.NotEvaluated) _
         And pStepInfo.Status = enumStepStatus.stepNone Then
             bShowStatus = False
         End If
         ' A completed step shows its status only when LockSteps or EnforceStepOrder is set. For
         ' other steps, EnforceStepOrder keeps only disabled steps and EvaluateSteps keeps only
         ' not-enabled steps. When both are set, both tests apply.
-        If pStepInfo.Status = enumStepStatus.stepCompleted Then
+        If pStepInfo.Status = enumStepStatus.Executed Then
             If (Not Me.LockSteps) And (Not Me.EnforceStepOrder) Then
                 bShowStatus = False
             End If
         Else
             If Me.EnforceStepOrder Then
-                If pStepInfo.Evaluation <> enumStepEvaluation.evalIsDisabled Then
+                If pStepInfo.Evaluation <> enumStepEvaluation.mMissingLayer Then
                     bShowStatus = False
                 End If
             End If
             If Me.EvaluateSteps Then
-                If pStepInfo.Evaluation <> enumStepEvaluation.evalIsNotEnabled Then
+                If pStepInfo.Evaluation <> enumStepEvaluation.mInvalid Then
                     bShowStatus = False
                 End If
             End If
@@ -633,13 +632,13 @@ Partial Public Class TaskAssistant
                 Me.frmStatusTooltip.Location = ptWhere
                 frmStatusTooltip.Show(tvwsteps)
             End If
-            If pStepInfo.Status = enumStepStatus.stepCompleted Then
+            If pStepInfo.Status = enumStepStatus.Executed Then
                 Me.frmStatusTooltip.Message = My.Resources.sStepDisabledExecuted + vbCrLf _
                                                + vbCrLf + My.Resources.sStepDisabledReset
-            ElseIf pStepInfo.Evaluation = enumStepEvaluation.evalIsNotEnabled Then
+            ElseIf pStepInfo.Evaluation = enumStepEvaluation.mInvalid Then
                 Me.frmStatusTooltip.Message = My.Resources.sStepDisabledNotExecuted + vbCrLf _
                                                + vbCrLf + pStepInfo.EvaluationMessage
-            ElseIf pStepInfo.Evaluation = enumStepEvaluation.evalIsDisabled Then
+            ElseIf pStepInfo.Evaluation = enumStepEvaluation.mMissingLayer Then
                 Me.frmStatusTooltip.Message = My.Resources.sStepDisabledNotExecuted + vbCrLf _
                                                + vbCrLf + My.Resources.sStepDisabledEnforceOrder
             End If

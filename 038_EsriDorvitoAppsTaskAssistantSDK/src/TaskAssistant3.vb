@@ -72,7 +72,8 @@ Partial Public Class TaskAssistant
         mpCurrentUserProfile = New UserProfileParameters(TAMCommon.CurrentUserDataPath)
         mpAllUserProfile = New UserProfileParameters(TAMCommon.AllUsersDataPath)
         tbarTaskAssistant.Renderer = New Esri.Dorvito.Windows.ArcGISToolstripRenderer()
-        tbtnPalette.DropDown = Nothing
+        ' The palette starts with an empty drop-down (setting DropDown to Nothing throws under Mono).
+        tbtnPalette.DropDownItems.Clear()
         Log("Done Constructor")
     End Sub
 

@@ -30,7 +30,7 @@ Partial Public Class TaskAssistant
     ''' closes all workflows.
     ''' </summary>
     Public Sub DoDeleteStep(pStep As StepInfo)
-        If Mode <> enumTAMode.modeAuthor Then
+        If Mode <> enumTAMode.modeCustomize Then
             Return
         End If
         If pStep Is Nothing Then
@@ -49,7 +49,7 @@ Partial Public Class TaskAssistant
     ''' A Nothing node closes only the workflow under mptMouse, not all of them.
     ''' </summary>
     Private Sub DoDeleteStep(node As TreeNode)
-        If Mode <> enumTAMode.modeAuthor Then
+        If Mode <> enumTAMode.modeCustomize Then
             Return
         End If
         If node Is Nothing Then
@@ -252,7 +252,7 @@ Partial Public Class TaskAssistant
     End Sub
 
     Private Sub CopyWorkflow(bCopyAll As Boolean)
-        If Mode <> enumTAMode.modeAuthor Then
+        If Mode <> enumTAMode.modeCustomize Then
             Return
         End If
         ' A copy clears any pending cut, so the next paste removes nothing.
@@ -269,7 +269,7 @@ Partial Public Class TaskAssistant
     End Sub
 
     Private Sub PasteWorkflow(bPasteUnderNode As Boolean, ePaste As enumPasteSteps, bUseSelectedNode As Boolean)
-        If Mode <> enumTAMode.modeAuthor Then
+        If Mode <> enumTAMode.modeCustomize Then
             Return
         End If
         If Clipboard.GetDataObject().GetDataPresent(GetType(String)) Then
@@ -310,7 +310,7 @@ Partial Public Class TaskAssistant
                     bTempIgnoreSelect = mbIgnoreSelect
                     Try
                         mbIgnoreSelect = True ' NOTE -MUST NOT force AddNewStep to update TOC
-                        If ePaste = enumPasteSteps.enumPasteStepOnly Then
+                        If ePaste = enumPasteSteps.enumPasteSingleStep Then
                             ReadWorkflowFromXML(pSelectedNode, Nothing, sXML, True)
 
                         ElseIf ePaste = enumPasteSteps.enumPasteStepAndChildren Then

@@ -59,7 +59,7 @@ Public Class WorkflowProperties
         edtAuthor.Enabled = Not bReadonly
 
         ' Cancel or close leaves workflowItem untouched and raises no event.
-        If Me.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If Me.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             If bReadonly = False Then
                 workflowItem.Author = edtAuthor.Text
                 RaiseEvent WorkflowPropertiesModified(Me, New WorkflowInfoEventArgs(workflowItem))

@@ -175,12 +175,12 @@ Friend Class WorkflowWriter
     End Sub
 
     Private Sub Log(ByVal sMsg As String)
-        Dim logger As ILog = NewLogger.DefaultLogger
+        Dim logger As BaseLogger = NewLogger.DefaultLogger
         logger.Log(sMsg)
     End Sub
 
     Private Sub LogException(ByVal sMsg As String, ByVal ex As Exception)
-        Dim logger As ILog = NewLogger.DefaultLogger
+        Dim logger As BaseLogger = NewLogger.DefaultLogger
         logger.LogException(sMsg, ex)
     End Sub
 

@@ -26,7 +26,7 @@ Public Class frmAssociate
     End Sub
     Private Sub frmAssociate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        CtlAssociate1.Init(mpUserParams.WorkingConfigParams, msCurrentWorkflow)
+        CtlAssociate1.Init(mpUserParams.UserParams, msCurrentWorkflow)
 
     End Sub
     Private Sub CtlAssociate1_Close() Handles CtlAssociate1.OnClose

@@ -22,8 +22,8 @@ Public Class frmFixDataframe
     End Function
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         If cmbDataFrames.SelectedIndex >= 0 Then
-            btnOk.DialogResult = Windows.Forms.DialogResult.OK
-            Me.DialogResult = Windows.Forms.DialogResult.OK
+            btnOk.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Hide()
         End If
     End Sub

@@ -23,8 +23,8 @@ Public Class frmFixTemplate
         ' With no selection the dialog stays open, so OK is only reached after the user picks a
         ' template.
         If ctrlTemplates.SelectionMade Then
-            btnOk.DialogResult = Windows.Forms.DialogResult.OK
-            Me.DialogResult = Windows.Forms.DialogResult.OK
+            btnOk.DialogResult = System.Windows.Forms.DialogResult.OK
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Hide()
         End If
     End Sub

@@ -336,7 +336,7 @@ Public Class frmValidate
             'fix based on type of error
             Dim newPropVal As String = ""
             Select Case valItem.ValidationType
-                Case enumValidationItemType.BadDataFrame
+                Case enumValidationItemType.errDataFrame
                     ' Exceptions from the dialog or the assignment are swallowed, so a failed fix
                     ' just leaves the step as it was.
                     Try
@@ -348,7 +348,7 @@ Public Class frmValidate
                     Catch
                     Finally
                     End Try
-                Case enumValidationItemType.BadLayer
+                Case enumValidationItemType.errLayers
                     Try
                         Dim layerName As String = valItem.GetErrorItem
                         Dim fixLayer As New frmFixLayer()
@@ -376,7 +376,7 @@ Public Class frmValidate
                     Catch
                     Finally
                     End Try
-                Case enumValidationItemType.BadTargetLayer
+                Case enumValidationItemType.errTargetLayer
                     Try
 
                         Dim fixTargetLayer As New frmFixTargetLayer()
@@ -393,7 +393,7 @@ Public Class frmValidate
                     Catch
                     Finally
                     End Try
-                Case enumValidationItemType.BadTemplate
+                Case enumValidationItemType.errTemplate
                     Try
                         Dim fixTemplate As New frmFixTemplate()
                         Dim newTemplateItem As StepTemplateInfo = fixTemplate.GetNewTemplate(valItem.ValidationMsg, StepConfiguration.Instance.GetLayerItems(currStepInfo.DataFrame), StepConfiguration.Instance.GetCompositeTemplates(currStepInfo.DataFrame), currStepInfo.TemplateItem)
@@ -409,13 +409,13 @@ Public Class frmValidate
                     Finally
                     End Try
                 ' These validation types have no fix dialog and only show a message.
-                Case enumValidationItemType.BadQueryFilterDefinition
+                Case enumValidationItemType.errElementNotSupported
                     MessageBox.Show(My.Resources.sValidateFixError + ControlChars.NewLine + My.Resources.sValidateFixError4, My.Resources.sValidateFixErrorCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Case enumValidationItemType.FeatureTemplateGroupingBroken
+                Case enumValidationItemType.warningNoDescription
                     MessageBox.Show(My.Resources.sValidateFixWarning + ControlChars.NewLine + My.Resources.sValidateFixWarningNoDescription, My.Resources.sValidateFixErrorCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Case enumValidationItemType.FeatureTemplateGroupingNoConfig
+                Case enumValidationItemType.warningNotConfigured
                     MessageBox.Show(My.Resources.sValidateFixWarning + ControlChars.NewLine + My.Resources.sValidateFixWarningNoConfiguration, My.Resources.sValidateFixErrorCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Case enumValidationItemType.FeatureTemplateGroupingParentConfigured
+                Case enumValidationItemType.warningParentConfigured
                     MessageBox.Show(My.Resources.sValidateFixWarning + ControlChars.NewLine + My.Resources.sValidateFixWarningParentConfigured, My.Resources.sValidateFixErrorCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Case Else
                     MessageBox.Show(My.Resources.sValidateFixError + ControlChars.NewLine + My.Resources.sValidateFixError2 + ControlChars.NewLine + My.Resources.sValidateFixError3, My.Resources.sValidateFixErrorCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -26,6 +26,22 @@ Public Class EditorEventHandler
     Private mdTemplatesRemoved As IEditEvents5_OnTemplatesRemovedEventHandler
     Private mdTemplateModified As IEditEvents5_OnTemplateModifiedEventHandler
 
+    ''' <summary>
+    ''' Listens to the editor of the application.
+    ''' </summary>
+    Public Sub New(ByVal ipApp As IApplication)
+        mpApp = New AppHelper(ipApp)
+        mdStartEditing = AddressOf EditorEventsOnStartEditing
+        mdStopEditing = AddressOf EditorEventsOnStopEditing
+        mdStopOperation = AddressOf EditorEvents2OnStopOperation
+        mdStartOperation = AddressOf EditorEvents2OnStartOperation
+        mdSaveEdits = AddressOf EditorEvents2OnSaveEdits
+        mdTemplatesAdded = AddressOf EditorEvents5OnTemplatesAdded
+        mdTemplatesRemoved = AddressOf EditorEvents5OnTemplatesRemoved
+        mdTemplateModified = AddressOf EditorEvents5OnTemplateModified
+        WireUpEditorEvents()
+    End Sub
+
 #Region "Editor Event Definitions"
 
     ' Edit Events

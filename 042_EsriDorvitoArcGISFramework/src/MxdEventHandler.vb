@@ -73,6 +73,26 @@ Public Class MxdEventHandler
   ''' </summary>
   Private mdViewEventsSelectionChanged As IActiveViewEvents_SelectionChangedEventHandler
 
+    ''' <summary>
+    ''' Listens to the application's document and to its focus map.
+    ''' </summary>
+    Public Sub New(ByVal ipApp As IApplication)
+        m_ipApp = ipApp
+        mdDocEventsNewDoc = AddressOf DocumentEventsNewDocument
+        mdDocEventsOpenDoc = AddressOf DocumentEventsOpenDocument
+        mdDocEventsCloseDoc = AddressOf DocumentEventsCloseDocument
+        mdDocEventsActiveViewChanged = AddressOf DocumentEventsActiveViewChanged
+        mdDocEventsMapsChanged = AddressOf DocumentEventsMapsChanged
+        mdViewEventsItemAdded = AddressOf ActiveViewEventsItemAdded
+        mdViewEventsItemDeleted = AddressOf ActiveViewEventsItemDeleted
+        mdViewEventsMapChanged = AddressOf ActiveViewEventsFocusMapChanged
+        mdViewEventsContentsCleared = AddressOf ActiveViewEventsContentsCleared
+        mdViewEventsContentsChanged = AddressOf ActiveViewEventsContentsChanged
+        mdViewEventsSelectionChanged = AddressOf ActiveViewEventsSelectionChanged
+        WireUpDocumentEvents()
+        If m_ipApp.Document IsNot Nothing Then WireUpActiveViewEvents()
+    End Sub
+
 #Region "Events"
 
 #Region "IDocumentEvents"

@@ -48,9 +48,8 @@ namespace JTXDesktopSteps
 		{
 			IJTXJobManager jobMgr = m_ipDatabase.JobManager;
 
-			//Get the job and its parent job.
+			//Get the job.
 			IJTXJob2 job = jobMgr.GetJob(jobID) as IJTXJob2;
-			IJTXJob2 pJob = jobMgr.GetJob(job.ParentJob) as IJTXJob2;
 
 			SelectAttachmentTypeForm frmType = new SelectAttachmentTypeForm();
 			if (frmType.ShowDialog() == DialogResult.OK)

@@ -14,6 +14,7 @@ using Infragistics.Win.UltraWinToolbars;
 using Infragistics.Win.UltraWinListView;
 using Infragistics.Win.UltraWinTree;
 using System.IO;
+using Array = System.Array;
 
 namespace ESRI.ArcGIS.JTXUI
 {

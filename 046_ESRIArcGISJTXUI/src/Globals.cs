@@ -13,6 +13,8 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTX.Utilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
+using JTXUtilities = ESRI.ArcGIS.JTX.CommonUtilities.JTXUtilities;
 using ESRI.ArcGIS.JTXUI.Properties;
 
 using Infragistics.Win.UltraWinToolbars;

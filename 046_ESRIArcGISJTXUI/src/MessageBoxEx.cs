@@ -136,6 +136,12 @@ namespace ESRI.ArcGIS.JTXUI
             }
         }
 
+        /// <summary>The values of ButtonPressed.</summary>
+        public static class MessageBoxExButton
+        {
+            public const int Button1 = 1, Button2 = 2, CancelButton = 3;
+        }
+
         /// <summary>
         /// 1 is the first button, 2 the second ("all") button, and 3 is cancel.
         /// </summary>

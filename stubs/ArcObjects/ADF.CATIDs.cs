@@ -25,6 +25,11 @@ namespace ESRI.ArcGIS.ADF.CATIDs
         public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx Commands"); }
         public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx Commands"); }
     }
+    public static class MxCommandBars
+    {
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx CommandBars"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx CommandBars"); }
+    }
     public static class LayerPropertyPages
     {
         public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Layer Property Pages"); }

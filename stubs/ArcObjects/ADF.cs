@@ -1,7 +1,7 @@
 // Stand-in for the host's ADF base classes of commands and tools: they keep the texts and bitmap that the
 // subclass sets and answer ICommand/ITool with them.
 using System.Drawing;
-using ESRI.ArcGIS.SystemUI;
+using ESRI.ArcGIS.esriSystem;
 
 namespace ESRI.ArcGIS.ADF.BaseClasses
 {
@@ -33,6 +33,10 @@ namespace ESRI.ArcGIS.ADF.BaseClasses
         public virtual void OnMouseMove(int Button, int Shift, int X, int Y) { }
         public virtual void OnMouseUp(int Button, int Shift, int X, int Y) { }
         public virtual void OnDblClick() { }
+        public virtual void OnKeyDown(int keyCode, int Shift) { }
+        public virtual void OnKeyUp(int keyCode, int Shift) { }
+        public virtual bool OnContextMenu(int X, int Y) { return false; }
+        public virtual void Refresh(int hdc) { }
         public virtual bool Deactivate() { return true; }
         public virtual int Cursor => m_cursor == null ? 0 : m_cursor.Handle.ToInt32();
     }

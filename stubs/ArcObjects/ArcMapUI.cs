@@ -10,7 +10,8 @@ namespace ESRI.ArcGIS.ArcMapUI
 {
     public interface IMxDocument : IDocument
     {
-        IActiveView ActiveView { get; }
+        IActiveView ActiveView { get; set; }
+        IPageLayout PageLayout { get; set; }
         IMap FocusMap { get; set; }
         IMaps Maps { get; }
         IContentsView CurrentContentsView { get; set; }
@@ -50,7 +51,9 @@ namespace ESRI.ArcGIS.ArcMapUI
             get { return m_focusMap; }
             set { m_focusMap = value; ActiveViewChanged?.Invoke(); }
         }
-        public IActiveView ActiveView => (IActiveView)m_focusMap;
+        /// <summary>The view shown: a map shown becomes the focus map.</summary>
+        public IActiveView ActiveView { get { return (IActiveView)m_focusMap; } set { FocusMap = value.FocusMap; } }
+        public IPageLayout PageLayout { get; set; } = new PageLayoutClass();
         public IContentsView CurrentContentsView { get; set; }
         public int ContentsViewCount => m_views.Count;
         public IContentsView ContentsView(int Index) { return m_views[Index]; }
@@ -117,11 +120,12 @@ namespace ESRI.ArcGIS.ArcMapUI
     public class MxApplicationClass : IApplication, IMxApplication
     {
         public string Name => "ArcMap";
+        public string Caption { get; set; } = "ArcMap";
         public IDocument Document { get; } = new MxDocumentClass();
         public ITemplates Templates { get; } = new TemplatesClass();
         public void SaveDocument(string saveAsPath) { if (saveAsPath != null) ((MxDocumentClass)Document).Path = saveAsPath; }
         public void NewDocument(bool selectTemplate, string templatePath) { ((MxDocumentClass)Document).Replace(null); }
-        public void OpenDocument(string path) { ((MxDocumentClass)Document).Replace(path); }
+        public void OpenDocument(string path) { ((MxDocumentClass)Document).Replace(path); Caption = System.IO.Path.GetFileName(path) + " - ArcMap"; }
         public List<IExtension> Extensions { get; } = new List<IExtension>();
         /// <summary>An extension by its class GUID or its ProgID, the class's full name.</summary>
         public IExtension FindExtensionByCLSID(UID extensionCLSID)

@@ -16,6 +16,7 @@ namespace ESRI.ArcGIS.Carto
         void ContentsChanged();
         IScreenDisplay ScreenDisplay { get; }
         IMap FocusMap { get; }
+        IEnvelope Extent { get; set; }
         void PartialRefresh(esriViewDrawPhase phase, object Data, IEnvelope envelope);
         void Refresh();
     }
@@ -25,7 +26,10 @@ namespace ESRI.ArcGIS.Carto
     public interface IMap { int LayerCount { get; } ILayer get_Layer(int Index); Carto.IEnumLayer get_Layers(esriSystem.UID pUID, bool p1); string Name { get; set; } ISpatialReference SpatialReference { get; set; } void AddLayer(ILayer Layer); ILayer Layer(int Index); IEnumLayer Layers(UID uid, bool recursive); void DeleteLayer(ILayer Layer); void MoveLayer(ILayer Layer, int toIndex); IAnnotateMap AnnotationEngine { get; } }
     public interface ILayer { string Name { get; set; } bool Visible { get; set; } void Draw(esriDrawPhase DrawPhase, IDisplay Display, ITrackCancel TrackCancel); }
     public interface IDataLayer2 { esriSystem.IName DataSourceName { get; set; } }
-    public interface IMapDocument { }
+    public interface IMapDocument { string DocumentFilename { get; } IPageLayout PageLayout { get; } }
+    public interface IPageLayout { }
+    public interface IMapFrame { IMap Map { get; set; } }
+    public interface IRasterCatalogLayer { void Create(DataSourcesRaster.IRasterCatalogTable catalogTable); }
     public interface IThumbnailInfo { }
     public interface ITileCacheInfo { }
     public enum esriSelectionResultEnum { esriSelectionResultNew }
@@ -80,6 +84,7 @@ namespace ESRI.ArcGIS.Carto
     /// </summary>
     public class MapClass : Map, IMapOverposter, IMap, IActiveView, IActiveViewEvents_Event, IGraphicsContainer
     {
+        public IEnvelope Extent { get; set; }
         private readonly List<ILayer> m_layers = new List<ILayer>();
         private readonly CompositeGraphicsLayerClass m_graphics = new CompositeGraphicsLayerClass();
         public string Name { get; set; } = "Layers";
@@ -296,7 +301,7 @@ namespace ESRI.ArcGIS.Carto
     public interface ILayerExtensions { int ExtensionCount { get; } object Extension(int Index); void AddExtension(object ext); }
     public interface IEditTemplate { string Name { get; } ILayer Layer { get; } }
     public interface IEditTemplateManager { int Count { get; } IEditTemplate EditTemplate(int Index); }
-    public interface IMaps { int Count { get; } IMap Item(int Index); void Add(IMap Map); }
+    public interface IMaps { int Count { get; } IMap Item(int Index); void Add(IMap Map); void Reset(); }
     public interface ISelectionEnvironment { int SearchTolerance { get; set; } }
     public delegate void IActiveViewEvents_ItemAddedEventHandler(object Item);
     public delegate void IActiveViewEvents_ItemDeletedEventHandler(object Item);
@@ -345,7 +350,22 @@ namespace ESRI.ArcGIS.Carto
         public int Count => m_maps.Count;
         public IMap Item(int Index) { return m_maps[Index]; }
         public void Add(IMap Map) { m_maps.Add(Map); }
+        public void Reset() { }
         public void Clear() { m_maps.Clear(); }
+    }
+    /// <summary>The page layout of a document: the elements placed on it.</summary>
+    public class PageLayoutClass : CompositeGraphicsLayerClass, IPageLayout { }
+    /// <summary>A frame on the page layout that shows a map.</summary>
+    public class MapFrameClass : ElementStandIn, IMapFrame
+    {
+        public IMap Map { get; set; }
+        internal override ISymbol DrawSymbol => null;
+    }
+    /// <summary>A layer of the rasters that a raster catalog table lists.</summary>
+    public class RasterCatalogLayerClass : IRasterCatalogLayer
+    {
+        private DataSourcesRaster.IRasterCatalogTable m_table;
+        public void Create(DataSourcesRaster.IRasterCatalogTable catalogTable) { m_table = catalogTable; }
     }
     public class SelectionEnvironmentClass : ISelectionEnvironment { public int SearchTolerance { get; set; } }
 }

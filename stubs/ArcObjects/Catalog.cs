@@ -5,7 +5,10 @@ namespace ESRI.ArcGIS.Catalog
 {
     public interface IGxObject { esriSystem.IName InternalObjectName { get; } object FullName { get; } string Name { get; } object ClassID { get; } void Refresh(); }
     public interface IGxObjectContainer { Catalog.IEnumGxObject Children { get; } }
-    public interface IGxObjectFilter { }
+    public interface IGxObjectFilter { bool CanDisplayObject(IGxObject obj); bool CanSaveObject(IGxObject Location, string newObjectName, ref bool objectAlreadyExists); }
+    public interface IGxDataset { Geodatabase.IDataset Dataset { get; } }
+    public class GxFilterTablesClass : CatalogUI.GxFilter { }
+    public enum esriDoubleClickResult { esriDCRDefault, esriDCRChooses, esriDCRShowChildren }
     public interface IEnumGxObject { void Reset(); Catalog.IGxObject Next(); }
     public interface IGxLayer { Carto.ILayer Layer { get; set; } }
     public interface IGxAGSConnection { GISClient.IAGSServerConnectionName AGSServerConnectionName { get; } }

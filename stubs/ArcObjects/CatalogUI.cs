@@ -36,8 +36,20 @@ namespace ESRI.ArcGIS.CatalogUI
             return files.Count > 0;
         }
     }
-    public class GxFilterGeoDatasetsClass : IGxObjectFilter { }
-    public class GxFilterDatasetsAndLayersClass : IGxObjectFilter { }
+    public class GxFilterGeoDatasetsClass : GxFilter { }
+    public class GxFilterDatasetsAndLayersClass : GxFilter { }
+    public class GxFilterToolsClass : GxFilter { }
+
+    /// <summary>The dialog picks files, so a filter shows every item and saves under a name not yet taken.</summary>
+    public abstract class GxFilter : IGxObjectFilter
+    {
+        public bool CanDisplayObject(IGxObject obj) { return true; }
+        public bool CanSaveObject(IGxObject Location, string newObjectName, ref bool objectAlreadyExists)
+        {
+            objectAlreadyExists = System.IO.File.Exists(System.IO.Path.Combine((string)Location.FullName, newObjectName));
+            return true;
+        }
+    }
 
     /// <summary>A file picked in the dialog.</summary>
     internal class GxFile : IGxObject

@@ -18,7 +18,7 @@ namespace ESRI.ArcGIS.DisplayUI
 
     /// <summary>
     /// The host's symbol selector: a dialog that lists colours for the symbol added; OK gives back the symbol
-    /// in the chosen colour, Cancel leaves it as it was.
+    /// as a new symbol in the chosen colour, Cancel leaves it as it was.
     /// </summary>
     public class SymbolSelectorClass : SymbolSelector
     {
@@ -47,9 +47,9 @@ namespace ESRI.ArcGIS.DisplayUI
                 Color c = Color.FromName((string)colors.SelectedItem);
                 ISymbol symbol = m_symbols[0];
                 IRgbColor rgb = new RgbColorClass { Red = c.R, Green = c.G, Blue = c.B };
-                if (symbol is IMarkerSymbol m) m.Color = rgb;
-                else if (symbol is ILineSymbol l) l.Color = rgb;
-                else if (symbol is IFillSymbol f) f.Color = rgb;
+                if (symbol is IMarkerSymbol m) m_symbols[0] = new SimpleMarkerSymbolClass { Color = rgb, Size = m.Size };
+                else if (symbol is ILineSymbol l) m_symbols[0] = new SimpleLineSymbolClass { Color = rgb, Width = l.Width };
+                else if (symbol is IFillSymbol f) m_symbols[0] = new SimpleFillSymbolClass { Color = rgb, Outline = f.Outline };
                 return true;
             }
         }

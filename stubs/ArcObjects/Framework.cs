@@ -10,6 +10,8 @@ namespace ESRI.ArcGIS.Framework
         esriSystem.IExtension FindExtensionByCLSID(esriSystem.UID extensionCLSID);
         esriSystem.IExtension FindExtensionByName(string extensionName);
         ICommandItem CurrentTool { get; set; }
+        string Caption { get; set; }
+        void OpenDocument(string path);
     }
     public interface IDocument { ICommandBars CommandBars { get; } }
     public interface IDocumentDirty2 { void SetClean(); }
@@ -51,9 +53,9 @@ namespace ESRI.ArcGIS.Framework
 
 
     public interface ICommandBars { ICommandItem Find(object identifier, bool noRecurse, bool noCreate); }
-    public interface ICommandItem { string Name { get; } SystemUI.ICommand Command { get; } void Execute(); }
+    public interface ICommandItem { string Name { get; } esriSystem.ICommand Command { get; } void Execute(); }
     public interface IProgressDialogFactory { esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND); }
-    public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } void ShowDialog(); void HideDialog(); }
+    public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } int Animation { get; set; } void ShowDialog(); void HideDialog(); }
     [System.Runtime.InteropServices.CoClass(typeof(ProgressDialogFactoryClass))] public interface ProgressDialogFactory : IProgressDialogFactory { }
     public class ProgressDialogFactoryClass : ProgressDialogFactory
     {
@@ -69,6 +71,7 @@ namespace ESRI.ArcGIS.Framework
         public int Position { get; set; }
         public bool CancelEnabled { get; set; }
         public string Title { get; set; }
+        public int Animation { get; set; }
         public bool Visible { get; private set; }
         public void Show() { Visible = true; }
         public void Hide() { Visible = false; }

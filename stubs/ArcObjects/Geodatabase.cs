@@ -76,7 +76,7 @@ namespace ESRI.ArcGIS.Geodatabase
     }
     public interface IRowBuffer { }
     public interface ISelectionSet { int Count { get; } void Search(Geodatabase.IQueryFilter pQI, bool p1, out Geodatabase.ICursor pFCursor); }
-    public interface ITable : IClass
+    public partial interface ITable : IClass
     {
         ICursor Update(IQueryFilter QueryFilter, bool Recycling);
         IFields Fields { get; }
@@ -91,7 +91,7 @@ namespace ESRI.ArcGIS.Geodatabase
     public interface ITopologyRule { }
     public interface IVersion { IVersionInfo VersionInfo { get; } bool HasParent(); string VersionName { get; } }
     public interface IWorkspace { esriSystem.IPropertySet ConnectionProperties { get; } IEnumDatasetName get_DatasetNames(esriDatasetType DatasetType); Geodatabase.IEnumDataset get_Datasets(Geodatabase.esriDatasetType esriDTFeatureDataset); IEnumDatasetName DatasetNames(esriDatasetType DatasetType); IEnumDataset Datasets(esriDatasetType DatasetType); }
-    public interface IFeatureWorkspace { ITable OpenTable(string Name); IFeatureClass OpenFeatureClass(string Name); IQueryDef CreateQueryDef(); }
+    public partial interface IFeatureWorkspace { ITable OpenTable(string Name); IFeatureClass OpenFeatureClass(string Name); IQueryDef CreateQueryDef(); }
     public interface IDatabaseConnectionInfo2 { esriConnectionDBMS ConnectionDBMS { get; } }
     public enum esriConnectionDBMS { esriDBMS_Unknown, esriDBMS_Oracle, esriDBMS_Informix, esriDBMS_SQLServer, esriDBMS_DB2, esriDBMS_PostgreSQL }
     /// <summary>A query filter keeps the where clause set on it.</summary>
@@ -182,7 +182,7 @@ namespace ESRI.ArcGIS.Geodatabase
     /// versions, with GDB_FROM_DATE and GDB_TO_DATE), aliasName, and domains="FIELD:1=Name|2=Name;...".
     /// Where clauses are worked out by WhereClause.
     /// </summary>
-    internal class GdbWorkspace : IWorkspace, IFeatureWorkspace, IWorkspaceEdit, IDatabaseConnectionInfo2
+    internal partial class GdbWorkspace : IWorkspace, IFeatureWorkspace, IWorkspaceEdit, IDatabaseConnectionInfo2
     {
         public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements("Table").Select(t => (IDataset)new GdbTable(this, t))); }
         internal readonly XElement Root;
@@ -278,7 +278,7 @@ namespace ESRI.ArcGIS.Geodatabase
         public string get_Name(int Index) { return m_codes[Index][1]; }
     }
 
-    internal class GdbTable : ITable, IObjectClass, IDataset, IArchivableObject, IArchivableClass, IArchiveRegistrationInfo, ISubtypes
+    internal partial class GdbTable : ITable, IObjectClass, IDataset, IArchivableObject, IArchivableClass, IArchiveRegistrationInfo, ISubtypes
     {
         public string BrowseName => Name; public IEnumDataset Subsets => new GdbEnumDataset(new IDataset[0]); public void DeleteSearchedRows(IQueryFilter filter) { foreach (GdbRow r in Query(filter).Rows().ToList()) r.Element.Remove(); }
         internal readonly GdbWorkspace Workspace;
@@ -636,7 +636,7 @@ namespace ESRI.ArcGIS.Geodatabase
     public interface IQueryDef2 { string SubFields { get; set; } string Tables { set; } string PrefixClause { set; } Geodatabase.ICursor Evaluate(); string WhereClause { set; } }
     public interface ISQLSyntax { void ParseTableName(string name, out string owner, out string db, out string table); }
     public interface IVersionedWorkspace { Geodatabase.IEnumVersionInfo Versions { get; } Geodatabase.IVersion FindVersion(string m_strSelectedVersion); }
-    public interface IVersionInfo { string VersionName { get; } object Access { get; } }
+    public interface IVersionInfo { IVersionInfo Parent { get; } string VersionName { get; } esriVersionAccess Access { get; } }
     public interface IEnumVersionInfo { void Reset(); Geodatabase.IVersionInfo Next(); }
     public interface IWorkspaceDomains { Geodatabase.IDomain get_DomainByName(object p0); }
 

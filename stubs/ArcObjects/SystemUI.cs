@@ -1,24 +1,9 @@
-// Stand-in for the host's SystemUI library: the names that the program's code uses.
+// Stand-in for the host's SystemUI library: the names that the program's code uses. The command contracts
+// (ICommand, ITool, esriCommandStyles, IToolBarDef, ...) have their one home in 031's ESRI.ArcGIS.esriSystem.
 using System.Runtime.InteropServices;
 
 namespace ESRI.ArcGIS.SystemUI
 {
-    public interface ICommand
-    {
-        void OnCreate(object Hook);
-        void OnClick();
-        bool Enabled { get; }
-        bool Checked { get; }
-        string Name { get; }
-        string Caption { get; }
-        string Tooltip { get; }
-        string Message { get; }
-        string HelpFile { get; }
-        int HelpContextID { get; }
-        int Bitmap { get; }
-        string Category { get; }
-    }
-
     public interface IArcGISSingleSignon
     {
         void GetCurrentToken(ref string token, ref string referer, ref int expiration, ref string userName);
@@ -43,14 +28,4 @@ namespace ESRI.ArcGIS.SystemUI
             throw new COMException("Portal sign-in is not available", unchecked((int)0x80004005));
         }
     }
-    public interface ITool
-    {
-        void OnMouseDown(int button, int shift, int x, int y);
-        void OnMouseMove(int button, int shift, int x, int y);
-        void OnMouseUp(int button, int shift, int x, int y);
-        void OnDblClick();
-        bool Deactivate();
-        int Cursor { get; }
-    }
-    public enum esriCommandStyles { esriCommandStyleTextOnly, esriCommandStyleIconOnly, esriCommandStyleIconAndText }
 }

@@ -489,6 +489,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         string ToolCategory { get; }
         esriGPToolType ToolType { get; }
         esriSystem.IArray ParameterInfo { get; }
+        IGPToolbox2 Toolbox { get; }
     }
     public interface IGPToolInfo { }
     public interface IGPToolName

@@ -11,7 +11,7 @@ namespace Infragistics.Win.UltraWinListView
     public enum UltraListViewStyle { Details, SingleColumn }
     public enum SelectionType { Default, Single }
     public enum CheckBoxStyle { Default, CheckBox }
-    public enum Sorting { None, Ascending }
+    public enum Sorting { None, Ascending, Descending }
 
     public delegate void ItemSelectionChangedEventHandler(object sender, ItemSelectionChangedEventArgs e);
     public delegate void ItemDoubleClickEventHandler(object sender, ItemDoubleClickEventArgs e);
@@ -39,7 +39,9 @@ namespace Infragistics.Win.UltraWinListView
         private int m_width = 100;
         private Sorting m_sorting;
 
-        public string Key { get; set; }
+        /// <summary>An unset key reads as empty.</summary>
+        public string Key { get { return m_key ?? ""; } set { m_key = value; } }
+        private string m_key;
         public DefaultableBoolean AllowMoving { get; set; }
         public DefaultableBoolean AllowSizing { get; set; }
         public DefaultableBoolean AllowSorting { get; set; }
@@ -316,7 +318,8 @@ namespace Infragistics.Win.UltraWinListView
             set
             {
                 m_view = value;
-                base.View = value == UltraListViewStyle.Details ? System.Windows.Forms.View.Details : System.Windows.Forms.View.List;
+                // Both show one item a row under the column headers; ListView's List view would wrap into columns.
+                base.View = System.Windows.Forms.View.Details;
             }
         }
 
@@ -336,9 +339,22 @@ namespace Infragistics.Win.UltraWinListView
         internal void SortBy(UltraListViewColumnBase column)
         {
             int index = column == m_mainColumn ? 0 : m_subItemColumns.IndexOf(column.Key) + 1;
-            ListViewItemSorter = Comparer<ListViewItem>.Create((x, y) =>
+            int sign = column.Sorting == Infragistics.Win.UltraWinListView.Sorting.Descending ? -1 : 1;
+            ListViewItemSorter = Comparer<ListViewItem>.Create((x, y) => sign *
                 string.Compare(index < x.SubItems.Count ? x.SubItems[index].Text : "", index < y.SubItems.Count ? y.SubItems[index].Text : "", StringComparison.CurrentCulture));
             Sort();
+        }
+
+        /// <summary>A click on a column's header sorts by it, ascending first and then the other way; the other columns are unsorted.</summary>
+        protected override void OnColumnClick(ColumnClickEventArgs e)
+        {
+            base.OnColumnClick(e);
+            UltraListViewColumnBase column = e.Column == 0 ? (UltraListViewColumnBase)m_mainColumn : m_subItemColumns[e.Column - 1];
+            Infragistics.Win.UltraWinListView.Sorting next = column.Sorting == Infragistics.Win.UltraWinListView.Sorting.Ascending ? Infragistics.Win.UltraWinListView.Sorting.Descending : Infragistics.Win.UltraWinListView.Sorting.Ascending;
+            m_mainColumn.Sorting = Infragistics.Win.UltraWinListView.Sorting.None;
+            foreach (UltraListViewSubItemColumn c in m_subItemColumns)
+                c.Sorting = Infragistics.Win.UltraWinListView.Sorting.None;
+            column.Sorting = next;
         }
 
         protected override void OnSelectedIndexChanged(EventArgs e)

@@ -979,7 +979,7 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools.Forms
                 // has a matching stop.
                 editWorkspace.StopEditOperation();
                 //not going to release the pRow so that the rows are not moved
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor);
+                if (System.Runtime.InteropServices.Marshal.IsComObject(pCursor)) System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor);
             }
         }
         private void FeatureSelected(TreeNode node) {
@@ -1863,6 +1863,26 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools.Forms
             {
                 return this.Handle.ToInt32();
             }
+        }
+
+        /// <summary>
+        /// The window that ArcMap created; the History Inspector tool lists its findings there.
+        /// </summary>
+        internal static HistoryInspectorForm Instance;
+
+        /// <summary>
+        /// ArcMap hands in the application: the window follows the document's active view, draws the picked
+        /// change after each draw of that view, and projects shapes into the focus map's spatial reference.
+        /// </summary>
+        public void OnCreate(object hook)
+        {
+            Instance = this;
+            m_app = (IApplication)hook;
+            m_afterDraw = new IActiveViewEvents_AfterDrawEventHandler(AfterDraw);
+            m_AVCDocument = new IDocumentEvents_ActiveViewChangedEventHandler(OnActiveViewChanged);
+            ((IDocumentEvents_Event)m_app.Document).ActiveViewChanged += m_AVCDocument;
+            m_spatRefMap = ((IMxDocument)m_app.Document).FocusMap.SpatialReference;
+            OnActiveViewChanged();
         }
 
         public void OnDestroy()

@@ -7,7 +7,6 @@ using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI.Properties;
 
 //ESRI namespaces
-using ESRI.ArcGIS.JTXUI.JTXJobView;
 
 namespace ESRI.ArcGIS.JTXUI.Controls
 {

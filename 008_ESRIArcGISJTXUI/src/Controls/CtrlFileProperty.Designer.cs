@@ -3,7 +3,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
     internal partial class CtrlFileProperty
     {
         private System.ComponentModel.IContainer components = null;
-        private System.Windows.Forms.TextBox txtBoxValue;
+        protected System.Windows.Forms.TextBox txtBoxValue;
         private System.Windows.Forms.Label lblPropertyName;
         private System.Windows.Forms.Button cmdBrowse;
 

@@ -100,7 +100,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
                 this.PropertyUpdated(this, new ExtPropChangedArgs(string.IsNullOrEmpty(txtBoxValue.Text)));
         }
 
-        private void cmdBrowse_Click(object sender, EventArgs e)
+        protected virtual void cmdBrowse_Click(object sender, EventArgs e)
         {
             OpenFileDialog pDlg = new OpenFileDialog();
             // The record supplies the OpenFileDialog filter string, such as "Text|*.txt".

@@ -453,7 +453,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
           {
             // Value[0] is the display field and Value[1] is the store field, following the
             // SubFields order set above.
-            pPairs.Add(new FieldPair(pRow.Value[0], pRow.Value[1]));
+            pPairs.Add(new FieldPair(pRow.get_Value(0), pRow.get_Value(1)));
         }
           m_pTableLists.Add(pQuery, pPairs);
         }
@@ -614,7 +614,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
           try
           {
             pGrid.DisplayLayout.Bands[0].Columns[alias].EditorComponent = GetDomainEditor(pContainerSchema.get_Domain(index));
-            pGrid.DisplayLayout.Bands[0].Columns[alias].Style = ColumnStyle.DropDownList;
+            pGrid.DisplayLayout.Bands[0].Columns[alias].Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList;
           }
           catch (Exception e)
           {
@@ -631,7 +631,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
             pGrid.DisplayLayout.Bands[0].Columns[alias].EditorComponent = GetTableListEditor(pContainerSchema.get_TableListClass(index), 
                                                                                            pContainerSchema.get_TableListDisplayField(index), 
                                                                                            pContainerSchema.get_TableListStoreField(index));
-            pGrid.DisplayLayout.Bands[0].Columns[alias].Style = ColumnStyle.DropDownList;
+            pGrid.DisplayLayout.Bands[0].Columns[alias].Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownList;
           }
           catch (Exception e)
           {

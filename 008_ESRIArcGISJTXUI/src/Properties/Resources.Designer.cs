@@ -1747,5 +1747,895 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
                 return ResourceManager.GetString("Yes", resourceCulture);
             }
         }
+            internal static string QueryFieldChooserFieldCol {
+            get {
+                return ResourceManager.GetString("QueryFieldChooserFieldCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFieldChooserFromTableCol {
+            get {
+                return ResourceManager.GetString("QueryFieldChooserFromTableCol", resourceCulture);
+            }
+        }
+
+        internal static string ErrorInitializingQueryBuilder {
+            get {
+                return ResourceManager.GetString("ErrorInitializingQueryBuilder", resourceCulture);
+            }
+        }
+
+        internal static string SelectStarNotAllowed {
+            get {
+                return ResourceManager.GetString("SelectStarNotAllowed", resourceCulture);
+            }
+        }
+
+        internal static string MustSpecifyQueryTableAndField {
+            get {
+                return ResourceManager.GetString("MustSpecifyQueryTableAndField", resourceCulture);
+            }
+        }
+
+        internal static string DuplicateQueryName {
+            get {
+                return ResourceManager.GetString("DuplicateQueryName", resourceCulture);
+            }
+        }
+
+        internal static string ErrorDuplicateQuery {
+            get {
+                return ResourceManager.GetString("ErrorDuplicateQuery", resourceCulture);
+            }
+        }
+
+        internal static string SaveQueryError {
+            get {
+                return ResourceManager.GetString("SaveQueryError", resourceCulture);
+            }
+        }
+
+        internal static string JTQFilter {
+            get {
+                return ResourceManager.GetString("JTQFilter", resourceCulture);
+            }
+        }
+
+        internal static string InvalidJobQueryFile {
+            get {
+                return ResourceManager.GetString("InvalidJobQueryFile", resourceCulture);
+            }
+        }
+
+        internal static string NewQuery {
+            get {
+                return ResourceManager.GetString("NewQuery", resourceCulture);
+            }
+        }
+
+        internal static string QueryFieldAliasDatabaseFieldCol {
+            get {
+                return ResourceManager.GetString("QueryFieldAliasDatabaseFieldCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFieldAliasPresentationCol {
+            get {
+                return ResourceManager.GetString("QueryFieldAliasPresentationCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFilterAndOrCol {
+            get {
+                return ResourceManager.GetString("QueryFilterAndOrCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFilterFieldCol {
+            get {
+                return ResourceManager.GetString("QueryFilterFieldCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFilterOperatorCol {
+            get {
+                return ResourceManager.GetString("QueryFilterOperatorCol", resourceCulture);
+            }
+        }
+
+        internal static string QueryFilterValueCol {
+            get {
+                return ResourceManager.GetString("QueryFilterValueCol", resourceCulture);
+            }
+        }
+
+        internal static string ServiceNoConnection {
+            get {
+                return ResourceManager.GetString("ServiceNoConnection", resourceCulture);
+            }
+        }
+
+        internal static string ServiceEditorPanelGeneral {
+            get {
+                return ResourceManager.GetString("ServiceEditorPanelGeneral", resourceCulture);
+            }
+        }
+
+        internal static string ServiceInvalidMinInstances {
+            get {
+                return ResourceManager.GetString("ServiceInvalidMinInstances", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionError {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionError", resourceCulture);
+            }
+        }
+
+        internal static string ServiceInvalidMaxInstances {
+            get {
+                return ResourceManager.GetString("ServiceInvalidMaxInstances", resourceCulture);
+            }
+        }
+
+        internal static string ServiceInvalidTimeout {
+            get {
+                return ResourceManager.GetString("ServiceInvalidTimeout", resourceCulture);
+            }
+        }
+
+        internal static string ServiceUsageTimeout {
+            get {
+                return ResourceManager.GetString("ServiceUsageTimeout", resourceCulture);
+            }
+        }
+
+        internal static string ServiceWaitTimeout {
+            get {
+                return ResourceManager.GetString("ServiceWaitTimeout", resourceCulture);
+            }
+        }
+
+        internal static string ServiceIdleTimeout {
+            get {
+                return ResourceManager.GetString("ServiceIdleTimeout", resourceCulture);
+            }
+        }
+
+        internal static string ServiceEditorPanelPooling {
+            get {
+                return ResourceManager.GetString("ServiceEditorPanelPooling", resourceCulture);
+            }
+        }
+
+        internal static string ServiceEditorPanelParameters {
+            get {
+                return ResourceManager.GetString("ServiceEditorPanelParameters", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionServerCreate {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionServerCreate", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionServerTypeUnknown {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionServerTypeUnknown", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionServerTypeAGS {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionServerTypeAGS", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionServerTypeAGO {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionServerTypeAGO", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionServerTypeSDS {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionServerTypeSDS", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionPublishedStatus {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionPublishedStatus", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionOverwriteControl {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionOverwriteControl", resourceCulture);
+            }
+        }
+
+        internal static string ServiceEditorPanelCapabilities {
+            get {
+                return ResourceManager.GetString("ServiceEditorPanelCapabilities", resourceCulture);
+            }
+        }
+
+        internal static string ServiceEditorPanelAOICapabilities {
+            get {
+                return ResourceManager.GetString("ServiceEditorPanelAOICapabilities", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionInvalidServiceName {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionInvalidServiceName", resourceCulture);
+            }
+        }
+
+        internal static string LabelContinue {
+            get {
+                return ResourceManager.GetString("LabelContinue", resourceCulture);
+            }
+        }
+
+        internal static string LabelNext {
+            get {
+                return ResourceManager.GetString("LabelNext", resourceCulture);
+            }
+        }
+
+        internal static string ErrorGeneratingReportHTML {
+            get {
+                return ResourceManager.GetString("ErrorGeneratingReportHTML", resourceCulture);
+            }
+        }
+
+        internal static string HTMLFilter {
+            get {
+                return ResourceManager.GetString("HTMLFilter", resourceCulture);
+            }
+        }
+
+        internal static string SaveReportTitle {
+            get {
+                return ResourceManager.GetString("SaveReportTitle", resourceCulture);
+            }
+        }
+
+        internal static string FileWriteError {
+            get {
+                return ResourceManager.GetString("FileWriteError", resourceCulture);
+            }
+        }
+
+        internal static string IndicatorRoundedRectangle {
+            get {
+                return ResourceManager.GetString("IndicatorRoundedRectangle", resourceCulture);
+            }
+        }
+
+        internal static string IndicatorRectangle {
+            get {
+                return ResourceManager.GetString("IndicatorRectangle", resourceCulture);
+            }
+        }
+
+        internal static string IndicatorOval {
+            get {
+                return ResourceManager.GetString("IndicatorOval", resourceCulture);
+            }
+        }
+
+        internal static string IndicatorDiamond {
+            get {
+                return ResourceManager.GetString("IndicatorDiamond", resourceCulture);
+            }
+        }
+
+        internal static string IndicatorParallelogram {
+            get {
+                return ResourceManager.GetString("IndicatorParallelogram", resourceCulture);
+            }
+        }
+
+        internal static string StepTypePlatformDesktop {
+            get {
+                return ResourceManager.GetString("StepTypePlatformDesktop", resourceCulture);
+            }
+        }
+
+        internal static string StepTypePlatformServer {
+            get {
+                return ResourceManager.GetString("StepTypePlatformServer", resourceCulture);
+            }
+        }
+
+        internal static string StepTypePlatformBoth {
+            get {
+                return ResourceManager.GetString("StepTypePlatformBoth", resourceCulture);
+            }
+        }
+
+        internal static string InvalidPlatformEnumeration {
+            get {
+                return ResourceManager.GetString("InvalidPlatformEnumeration", resourceCulture);
+            }
+        }
+
+        internal static string EmbeddedFile {
+            get {
+                return ResourceManager.GetString("EmbeddedFile", resourceCulture);
+            }
+        }
+
+        internal static string StepTypeExecProgram {
+            get {
+                return ResourceManager.GetString("StepTypeExecProgram", resourceCulture);
+            }
+        }
+
+        internal static string StepTypeExecCLSID {
+            get {
+                return ResourceManager.GetString("StepTypeExecCLSID", resourceCulture);
+            }
+        }
+
+        internal static string StepTypeExecURL {
+            get {
+                return ResourceManager.GetString("StepTypeExecURL", resourceCulture);
+            }
+        }
+
+        internal static string StepTypeExecFilePath {
+            get {
+                return ResourceManager.GetString("StepTypeExecFilePath", resourceCulture);
+            }
+        }
+
+        internal static string StepTypeExecQuestion {
+            get {
+                return ResourceManager.GetString("StepTypeExecQuestion", resourceCulture);
+            }
+        }
+
+        internal static string SpecifyName {
+            get {
+                return ResourceManager.GetString("SpecifyName", resourceCulture);
+            }
+        }
+
+        internal static string InvalidCharactersStepTypeName {
+            get {
+                return ResourceManager.GetString("InvalidCharactersStepTypeName", resourceCulture);
+            }
+        }
+
+        internal static string DescriptionTooLong {
+            get {
+                return ResourceManager.GetString("DescriptionTooLong", resourceCulture);
+            }
+        }
+
+        internal static string ArgsNone {
+            get {
+                return ResourceManager.GetString("ArgsNone", resourceCulture);
+            }
+        }
+
+        internal static string EmptyData {
+            get {
+                return ResourceManager.GetString("EmptyData", resourceCulture);
+            }
+        }
+
+        internal static string StepIsLegacy {
+            get {
+                return ResourceManager.GetString("StepIsLegacy", resourceCulture);
+            }
+        }
+
+        internal static string StepError {
+            get {
+                return ResourceManager.GetString("StepError", resourceCulture);
+            }
+        }
+
+        internal static string ArgNamesValid {
+            get {
+                return ResourceManager.GetString("ArgNamesValid", resourceCulture);
+            }
+        }
+
+        internal static string ArgNamesInvalid {
+            get {
+                return ResourceManager.GetString("ArgNamesInvalid", resourceCulture);
+            }
+        }
+
+        internal static string UnableToValidateArgs {
+            get {
+                return ResourceManager.GetString("UnableToValidateArgs", resourceCulture);
+            }
+        }
+
+        internal static string ExpectedArguments {
+            get {
+                return ResourceManager.GetString("ExpectedArguments", resourceCulture);
+            }
+        }
+
+        internal static string NoArgDesc {
+            get {
+                return ResourceManager.GetString("NoArgDesc", resourceCulture);
+            }
+        }
+
+        internal static string NoEditorForStep {
+            get {
+                return ResourceManager.GetString("NoEditorForStep", resourceCulture);
+            }
+        }
+
+        internal static string EditorUnavailable {
+            get {
+                return ResourceManager.GetString("EditorUnavailable", resourceCulture);
+            }
+        }
+
+        internal static string UnableToInvokeEditor {
+            get {
+                return ResourceManager.GetString("UnableToInvokeEditor", resourceCulture);
+            }
+        }
+
+        internal static string NavigateUp {
+            get {
+                return ResourceManager.GetString("NavigateUp", resourceCulture);
+            }
+        }
+
+        internal static string IntegerValidation {
+            get {
+                return ResourceManager.GetString("IntegerValidation", resourceCulture);
+            }
+        }
+
+        internal static string RowsField {
+            get {
+                return ResourceManager.GetString("RowsField", resourceCulture);
+            }
+        }
+
+        internal static string ColumnsField {
+            get {
+                return ResourceManager.GetString("ColumnsField", resourceCulture);
+            }
+        }
+
+        internal static string DoubleValidation {
+            get {
+                return ResourceManager.GetString("DoubleValidation", resourceCulture);
+            }
+        }
+
+        internal static string WidthField {
+            get {
+                return ResourceManager.GetString("WidthField", resourceCulture);
+            }
+        }
+
+        internal static string HeightField {
+            get {
+                return ResourceManager.GetString("HeightField", resourceCulture);
+            }
+        }
+
+        internal static string Version {
+            get {
+                return ResourceManager.GetString("Version", resourceCulture);
+            }
+        }
+
+        internal static string JobRelationshipQueryWarning {
+            get {
+                return ResourceManager.GetString("JobRelationshipQueryWarning", resourceCulture);
+            }
+        }
+
+        internal static string JobRelationshipQueryFields {
+            get {
+                return ResourceManager.GetString("JobRelationshipQueryFields", resourceCulture);
+            }
+        }
+
+        internal static string JobRelationshipQueryFieldDescriptions {
+            get {
+                return ResourceManager.GetString("JobRelationshipQueryFieldDescriptions", resourceCulture);
+            }
+        }
+
+        internal static string RetrievingChildJobs {
+            get {
+                return ResourceManager.GetString("RetrievingChildJobs", resourceCulture);
+            }
+        }
+
+        internal static string AssignGroup {
+            get {
+                return ResourceManager.GetString("AssignGroup", resourceCulture);
+            }
+        }
+
+        internal static string AssignUser {
+            get {
+                return ResourceManager.GetString("AssignUser", resourceCulture);
+            }
+        }
+
+        internal static string Unassigned {
+            get {
+                return ResourceManager.GetString("Unassigned", resourceCulture);
+            }
+        }
+
+        internal static string CmdSelectByAttribute {
+            get {
+                return ResourceManager.GetString("CmdSelectByAttribute", resourceCulture);
+            }
+        }
+
+        internal static string Uncategorized {
+            get {
+                return ResourceManager.GetString("Uncategorized", resourceCulture);
+            }
+        }
+
+        internal static string ConnectionSucceeded {
+            get {
+                return ResourceManager.GetString("ConnectionSucceeded", resourceCulture);
+            }
+        }
+
+        internal static string Success {
+            get {
+                return ResourceManager.GetString("Success", resourceCulture);
+            }
+        }
+
+        internal static string ConnectionFailed {
+            get {
+                return ResourceManager.GetString("ConnectionFailed", resourceCulture);
+            }
+        }
+
+        internal static string TOCCaptionRemoveLayer {
+            get {
+                return ResourceManager.GetString("TOCCaptionRemoveLayer", resourceCulture);
+            }
+        }
+
+        internal static string MissingRequiredFields {
+            get {
+                return ResourceManager.GetString("MissingRequiredFields", resourceCulture);
+            }
+        }
+
+        internal static string SharingPanelWorkflowPackage {
+            get {
+                return ResourceManager.GetString("SharingPanelWorkflowPackage", resourceCulture);
+            }
+        }
+
+        internal static string FileExists {
+            get {
+                return ResourceManager.GetString("FileExists", resourceCulture);
+            }
+        }
+
+        internal static string ConfirmSaveAs {
+            get {
+                return ResourceManager.GetString("ConfirmSaveAs", resourceCulture);
+            }
+        }
+
+        internal static string SelectGeoDatasetOpenButton {
+            get {
+                return ResourceManager.GetString("SelectGeoDatasetOpenButton", resourceCulture);
+            }
+        }
+
+        internal static string SelectGeoDatasetDialogTitle {
+            get {
+                return ResourceManager.GetString("SelectGeoDatasetDialogTitle", resourceCulture);
+            }
+        }
+
+        internal static string UnknownSourceSR {
+            get {
+                return ResourceManager.GetString("UnknownSourceSR", resourceCulture);
+            }
+        }
+
+        internal static string MissingStatus {
+            get {
+                return ResourceManager.GetString("MissingStatus", resourceCulture);
+            }
+        }
+
+        internal static string StatusReadyToWork {
+            get {
+                return ResourceManager.GetString("StatusReadyToWork", resourceCulture);
+            }
+        }
+
+        internal static string StatusWorking {
+            get {
+                return ResourceManager.GetString("StatusWorking", resourceCulture);
+            }
+        }
+
+        internal static string StatusDoneWorking {
+            get {
+                return ResourceManager.GetString("StatusDoneWorking", resourceCulture);
+            }
+        }
+
+        internal static string QualifyFieldname {
+            get {
+                return ResourceManager.GetString("QualifyFieldname", resourceCulture);
+            }
+        }
+
+        internal static string LOIOverlapWarning {
+            get {
+                return ResourceManager.GetString("LOIOverlapWarning", resourceCulture);
+            }
+        }
+
+        internal static string LOIOverlapCaption {
+            get {
+                return ResourceManager.GetString("LOIOverlapCaption", resourceCulture);
+            }
+        }
+
+        internal static string AddOrRemoveButtons {
+            get {
+                return ResourceManager.GetString("AddOrRemoveButtons", resourceCulture);
+            }
+        }
+
+        internal static string NavigationPaneOptions {
+            get {
+                return ResourceManager.GetString("NavigationPaneOptions", resourceCulture);
+            }
+        }
+
+        internal static string ShowFewerButtons {
+            get {
+                return ResourceManager.GetString("ShowFewerButtons", resourceCulture);
+            }
+        }
+
+        internal static string ShowMoreButtons {
+            get {
+                return ResourceManager.GetString("ShowMoreButtons", resourceCulture);
+            }
+        }
+
+        internal static string JTXViewControlNullPointer {
+            get {
+                return ResourceManager.GetString("JTXViewControlNullPointer", resourceCulture);
+            }
+        }
+
+        internal static string JTXSubViewManagerNullPointer {
+            get {
+                return ResourceManager.GetString("JTXSubViewManagerNullPointer", resourceCulture);
+            }
+        }
+
+        internal static string JTXViewManagerNullPointer {
+            get {
+                return ResourceManager.GetString("JTXViewManagerNullPointer", resourceCulture);
+            }
+        }
+
+        internal static string CannotFindJTXConfigFile {
+            get {
+                return ResourceManager.GetString("CannotFindJTXConfigFile", resourceCulture);
+            }
+        }
+
+        internal static System.Drawing.Bitmap TokenBuilder {
+            get {
+                object obj = ResourceManager.GetObject("TokenBuilder", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap ServerArcGISAdd16 {
+            get {
+                object obj = ResourceManager.GetObject("ServerArcGISAdd16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap UsersFolder16 {
+            get {
+                object obj = ResourceManager.GetObject("UsersFolder16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap Users16 {
+            get {
+                object obj = ResourceManager.GetObject("Users16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap GroupsFolder16 {
+            get {
+                object obj = ResourceManager.GetObject("GroupsFolder16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap Groups16 {
+            get {
+                object obj = ResourceManager.GetObject("Groups16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap Empty {
+            get {
+                object obj = ResourceManager.GetObject("Empty", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap NavListBoxSmall {
+            get {
+                object obj = ResourceManager.GetObject("NavListBoxSmall", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap WorkflowPackage16 {
+            get {
+                object obj = ResourceManager.GetObject("WorkflowPackage16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+
+        internal static System.Drawing.Bitmap DrawPolygon16 {
+            get {
+                object obj = ResourceManager.GetObject("DrawPolygon16", resourceCulture);
+                return ((System.Drawing.Bitmap)(obj));
+            }
+        }
+            internal static string OK {
+            get {
+                return ResourceManager.GetString("OK", resourceCulture);
+            }
+        }
+
+        internal static string Cancel {
+            get {
+                return ResourceManager.GetString("Cancel", resourceCulture);
+            }
+        }
+
+        internal static string ServiceDefinitionLocation {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionLocation", resourceCulture);
+            }
+        }
+
+        internal static string ServiceName {
+            get {
+                return ResourceManager.GetString("ServiceName", resourceCulture);
+            }
+        }
+
+        internal static string ServiceFolder {
+            get {
+                return ResourceManager.GetString("ServiceFolder", resourceCulture);
+            }
+        }
+
+        internal static string PublishService {
+            get {
+                return ResourceManager.GetString("PublishService", resourceCulture);
+            }
+        }
+
+        internal static string SaveServiceDefinition {
+            get {
+                return ResourceManager.GetString("SaveServiceDefinition", resourceCulture);
+            }
+        }
+
+        internal static string Responses {
+            get {
+                return ResourceManager.GetString("Responses", resourceCulture);
+            }
+        }
+
+        internal static string BufferDistance {
+            get {
+                return ResourceManager.GetString("BufferDistance", resourceCulture);
+            }
+        }
+
+        internal static string Units {
+            get {
+                return ResourceManager.GetString("Units", resourceCulture);
+            }
+        }
+
+        internal static string KeepAsPoint {
+            get {
+                return ResourceManager.GetString("KeepAsPoint", resourceCulture);
+            }
+        }
+
+        internal static string Sharing {
+            get {
+                return ResourceManager.GetString("Sharing", resourceCulture);
+            }
+        }
+
+        internal static string ShareEveryone {
+            get {
+                return ResourceManager.GetString("ShareEveryone", resourceCulture);
+            }
+        }
+
+        internal static string ShareGroups {
+            get {
+                return ResourceManager.GetString("ShareGroups", resourceCulture);
+            }
+        }
+
+        internal static string ItemDescription {
+            get {
+                return ResourceManager.GetString("ItemDescription", resourceCulture);
+            }
+        }
+
+        internal static string ItemSummary {
+            get {
+                return ResourceManager.GetString("ItemSummary", resourceCulture);
+            }
+        }
+
+        internal static string ItemTags {
+            get {
+                return ResourceManager.GetString("ItemTags", resourceCulture);
+            }
+        }
+
+        internal static string ItemCredits {
+            get {
+                return ResourceManager.GetString("ItemCredits", resourceCulture);
+            }
+        }
+
+        internal static string ItemConstraints {
+            get {
+                return ResourceManager.GetString("ItemConstraints", resourceCulture);
+            }
+        }
+
+        internal static string SharePackageToPortal {
+            get {
+                return ResourceManager.GetString("SharePackageToPortal", resourceCulture);
+            }
+        }
     }
 }

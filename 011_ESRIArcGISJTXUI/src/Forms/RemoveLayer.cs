@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using ESRI.ArcGIS.ADF.CATIDs;
 using ESRI.ArcGIS.Controls;
 using ESRI.ArcGIS.Carto;
 using ESRI.ArcGIS.JTXUI.Properties;

@@ -15,11 +15,18 @@ namespace ESRI.ArcGIS.JTXUI.Forms
     {
         private TreeView m_tree;
 
-        public TreeDropdown()
+        public TreeDropdown() : this(new TreeView())
+        {
+        }
+
+        /// <summary>
+        /// Hosts the given tree in the drop-down.
+        /// </summary>
+        protected TreeDropdown(TreeView tree)
         {
             InitializeComponent();
 
-            m_tree = new TreeView();
+            m_tree = tree;
             // Fixed 250 height; editor_Resize keeps the width matched to the editor after this.
             m_tree.Size = new Size(this.editor.Width, 250);
             m_tree.KeyDown += new KeyEventHandler(tree_KeyDown);

@@ -8,6 +8,7 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
 using ESRI.ArcGIS.esriSystem;
 
 using JTXUI = ESRI.ArcGIS.JTXUI;
@@ -509,7 +510,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 txtBoxJobDescription.Text = m_pBaseJob.Description;
                 // The area of interest can be copied only when the configuration allows
                 // overlapping areas, since every copy gets the same extent.
-                checkBoxCopyAOI.Enabled = ConfigurationCache.AOIOverlapType == aoiOverlapType.allow;
+                checkBoxCopyAOI.Enabled = ConfigurationCache.AOIOverlapType == aoiOverlapType.aoiOverlapAllowed;
             }
             catch (System.Exception Ex) 
             {
@@ -929,7 +930,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 {
                     ipWorkspace = m_pDatabase.DataWorkspace as IVersionedWorkspace;
                 }
-                Forms.frmManageVersions dlg = new Forms.frmManageVersions(ipWorkspace.Versions);
+                promptSelectVersion dlg = new promptSelectVersion(ipWorkspace.Versions);
 
                 dlg.ShowDialog();
                 return dlg.Version;

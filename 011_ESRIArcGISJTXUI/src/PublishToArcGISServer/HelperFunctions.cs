@@ -4,6 +4,7 @@ using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 
+using Constants = ESRI.ArcGIS.JTX.CommonUtilities.Constants;
 using ESRI.ArcGIS.GISClient;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.CatalogUI;

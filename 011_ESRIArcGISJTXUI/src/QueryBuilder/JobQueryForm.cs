@@ -8,6 +8,7 @@ using ESRI.ArcGIS.Framework;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 
+using TextUtilities = ESRI.ArcGIS.JTX.CommonUtilities.TextUtilities;
 using ESRI.ArcGIS.JTXUI.Properties;
 using ESRI.ArcGIS.JTX.Utilities;
 using ESRI.ArcGIS.Geodatabase;

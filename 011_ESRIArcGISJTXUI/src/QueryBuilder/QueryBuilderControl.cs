@@ -494,7 +494,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                     IFeatureClass fClass = m_pTable as IFeatureClass;
                     for (int i = 0; i < fields.FieldCount; i++)
                     {
-                        IField field = fields.Field[i];
+                        IField field = fields.get_Field(i);
                         //Filter out Geometry, LOB, and Raster field
                         if (field.Type != esriFieldType.esriFieldTypeGeometry
                             && field.Type != esriFieldType.esriFieldTypeBlob
@@ -504,7 +504,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                                 && field != fClass.AreaField
                                 && field != fClass.LengthField))
                             {
-                                ltbFields.Items.Add(fields.Field[i].Name);
+                                ltbFields.Items.Add(fields.get_Field(i).Name);
                             }
                         }
                     }
@@ -870,7 +870,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                 m_lUniqueValues = pData.UniqueValueCount;
 
                 int fieldIndex = pTable.FindField(strField);
-                esriFieldType fieldType = pTable.Fields.Field[fieldIndex].Type;
+                esriFieldType fieldType = pTable.Fields.get_Field(fieldIndex).Type;
 
                 // A second cursor is opened because the first one was handed to the statistics
                 // object to compute the distinct count.
@@ -886,7 +886,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                 // than cursor order.
                 while (row != null && lCount < lNumValues)
                 {
-                    object value = row.Value[fieldIndex];
+                    object value = row.get_Value(fieldIndex);
                     if (value == DBNull.Value)
                         bNullExists = true;
                     else

@@ -564,7 +564,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                                 {
                                     ValueListItem item1 = new ValueListItem();
 
-                                    item1.DataValue = row.Value[0];
+                                    item1.DataValue = row.get_Value(0);
                                     item1.Tag = null;
                                     list.ValueListItems.Add(item1);
 

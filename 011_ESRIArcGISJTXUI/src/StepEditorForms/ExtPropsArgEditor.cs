@@ -131,7 +131,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
 		{
 			// Drops any qualifier from the table name, so "a.b.Tbl" with "Fld" gives "Tbl.Fld". A
 			// name without a dot is kept whole, because LastIndexOf returns -1.
-			return tableName[(tableName.LastIndexOf(".") + 1)..] + "." + fieldName;
+			return tableName.Substring(tableName.LastIndexOf(".") + 1) + "." + fieldName;
 		}
 
 		#region Event Handlers

@@ -230,7 +230,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
             {
                 int rowIndex = gridParameters.Rows.Add();
                 DataGridViewRow row = gridParameters.Rows[rowIndex];
-                IGPParameter pParameter = (IGPParameter)pArray.Element[x];
+                IGPParameter pParameter = (IGPParameter)pArray.get_Element(x);
                 IGPParameterEdit pParameterEdit = (IGPParameterEdit)pParameter;
 
                 row.Cells[0].Value = pParameter.Name;

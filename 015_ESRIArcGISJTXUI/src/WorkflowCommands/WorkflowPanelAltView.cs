@@ -1,6 +1,7 @@
 using System;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTXUI;
+using ESRI.ArcGIS.JTXWorkflowPanel;
 
 namespace ESRI.ArcGIS.JTXUI.WorkflowCommands
 {

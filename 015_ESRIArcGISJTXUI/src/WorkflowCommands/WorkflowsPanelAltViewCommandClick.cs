@@ -7,7 +7,7 @@ namespace ESRI.ArcGIS.JTXUI.WorkflowCommands
     /// Toolbar command that opens the alternate view window. It is enabled at all times, whatever
     /// job or workflow is loaded.
     /// </summary>
-    public class WorkflowsPanelAltViewCommandClick : BaseWorkflowCommand
+    internal class WorkflowsPanelAltViewCommandClick : BaseWorkflowCommand
     {
 
         public WorkflowsPanelAltViewCommandClick()

@@ -63,7 +63,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
             if (selectedObjects.Count != 1)
                 return;
 
-            JTXUI.Forms.frmFSWorkspaceProperties wsProps = new JTXUI.Forms.frmFSWorkspaceProperties();
+            JTXUI.frmFSWorkspaceProperties wsProps = new JTXUI.frmFSWorkspaceProperties();
             IJTXDatabase db = m_configApp.GetCurrentDatabase();
             IJTXDatabaseConnectionManager cm = new JTXDatabaseConnectionManagerClass();
             // The connection is resolved by the current database's alias, so the new workspace is

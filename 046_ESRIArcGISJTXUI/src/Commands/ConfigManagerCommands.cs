@@ -9,7 +9,6 @@ using ESRI.ArcGIS.JTX;
 using System.Collections.Generic;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 using Microsoft.Win32;
-using ESRI.ArcGIS.Version;
 using System.IO;
 using System.Xml.Schema;
 using System.ComponentModel.Design;
@@ -30,6 +29,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
         /// group start and text shown.
         /// </summary>
         protected bool[]  m_groups, m_showtext = null;
+
+        public BasicToolbar(string name, IJTXToolbarItem[] items) : this(name, items, null, null) { }
+
+        public BasicToolbar(string name, IJTXToolbarItem[] items, bool[] group) : this(name, items, group, null) { }
 
         public BasicToolbar(string name, IJTXToolbarItem[] items, bool[] group, bool[] showtext)
         {

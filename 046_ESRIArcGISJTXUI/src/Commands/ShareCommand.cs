@@ -149,10 +149,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 
 				foreach (IJTXConfigObject obj in this.m_configApp.SelectedObjects)
 				{
-					if (!(obj is ConfigObjects.IJTXConfigObjectSerialize))
+					if (!(obj is IJTXConfigObjectSerialize))
 						return false;
 
-					if (!((ConfigObjects.IJTXConfigObjectSerialize)obj).Serializable)
+					if (!((IJTXConfigObjectSerialize)obj).Serializable)
 						return false;
 				}
 

@@ -24,7 +24,6 @@ using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI.Forms;
 using ESRI.ArcGIS.JTX.Forms;
 
-using ESRI.ArcGIS.JTXUI.JTXWorkflowPanel;
 
 
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects

@@ -19,11 +19,6 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
         ESRI.ArcGIS.JTX.IJTXJobType JobType { get; }
     }
 
-    internal interface IQueryObject
-    {
-        JTX.IJTXJobQuery JobQuery { get; }
-    }
-  
     internal interface IStepTypeObject
     {
         JTX.IJTXStepType StepType { get; }

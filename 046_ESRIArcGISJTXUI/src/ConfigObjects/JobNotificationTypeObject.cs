@@ -7,7 +7,6 @@ using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.ArcMapUI;
 
-using ESRI.ArcGIS.JTXUI.CommandHelpers;
 using ESRI.ArcGIS.JTXUI.Commands;
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 {

@@ -2,7 +2,6 @@ using System.Collections.Generic;
 
 using ESRI.ArcGIS.JTX.CommonUtilities;
 
-using ESRI.ArcGIS.JTXUI.CommandHelpers;
 using ESRI.ArcGIS.JTXUI.Commands;
 
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects

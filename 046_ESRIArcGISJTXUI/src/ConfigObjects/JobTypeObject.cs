@@ -6,7 +6,6 @@ using System.Runtime.InteropServices;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 
-using ESRI.ArcGIS.JTXUI.CommandHelpers;
 using ESRI.ArcGIS.JTXUI.Commands;
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 {

@@ -11,12 +11,13 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 
 #endregion
 
-    public interface IQueryObject : IConfigObjectBase
+    internal interface IQueryObject : IJTXConfigObject
     {
         /// <summary>
         /// Gets the Job Query pointed to by this node
         /// </summary>
         IJTXJobQuery Query { get; }
+        IJTXJobQuery JobQuery { get; }
     }
 
     /// <summary>

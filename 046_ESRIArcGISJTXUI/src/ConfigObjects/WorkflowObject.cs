@@ -3,6 +3,7 @@ using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTXUI.Commands;
+using ESRI.ArcGIS.JTXUI.Forms;
 
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 {

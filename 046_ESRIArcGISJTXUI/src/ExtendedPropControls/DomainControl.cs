@@ -2,7 +2,6 @@ using System;
 using System.Windows.Forms;
 using ESRI.ArcGIS.Geodatabase;
 using ESRI.ArcGIS.JTX;
-using ESRI.ArcGIS.JTX.UI;
 using ESRI.ArcGIS.JTXUI.Properties;
 
 namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls

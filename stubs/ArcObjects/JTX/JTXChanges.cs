@@ -132,7 +132,7 @@ namespace ESRI.ArcGIS.JTX
     /// </summary>
     public class JTXExtensionClass : IJTXExtension, IExtension, IExtensionConfig
     {
-        public string Name => "JTX Extension";
+        public string Name { get; set; } = "JTX Extension";
         public IJTXDatabase Database { get; set; }
         public IJTXJob Job { get; set; }
         public esriExtensionState State { get; set; } = esriExtensionState.esriESEnabled;

@@ -72,15 +72,15 @@ namespace ESRI.ArcGIS.JTX
         protected int Int(string column) { return (int?)Row.Attribute(column) ?? 0; }
     }
 
-    internal class JTXUser : JTXRecord, IJTXUser3
+    internal partial class JTXUser : JTXRecord, IJTXUser3
     {
         public JTXUser(JTXDataStore s, XElement r) : base(s, r) { }
         public string UserName => Text("name");
         public string FullName => Text("fullName");
-        public bool IsAdministrator => (bool?)Row.Attribute("administrator") ?? false;
+        public bool IsAdministrator { get { return (bool?)Row.Attribute("administrator") ?? false; } set { Row.SetAttributeValue("administrator", value); } }
     }
 
-    internal class JTXUserGroup : JTXRecord, IJTXUserGroup
+    internal partial class JTXUserGroup : JTXRecord, IJTXUserGroup
     {
         public JTXUserGroup(JTXDataStore s, XElement r) : base(s, r) { }
         public string Name => Text("name");
@@ -91,7 +91,7 @@ namespace ESRI.ArcGIS.JTX
             .Where(u => u != null).Select(u => (IJTXUser)new JTXUser(Store, u)));
     }
 
-    internal class JTXPrivilege : JTXRecord, IJTXPrivilege2
+    internal partial class JTXPrivilege : JTXRecord, IJTXPrivilege2
     {
         public JTXPrivilege(JTXDataStore s, XElement r) : base(s, r) { }
         public string Name => Text("name");
@@ -102,7 +102,7 @@ namespace ESRI.ArcGIS.JTX
             .Where(g => g != null).Select(g => (IJTXUserGroup)new JTXUserGroup(Store, g)));
     }
 
-    internal class JTXActivityType : JTXRecord, IJTXActivityType
+    internal partial class JTXActivityType : JTXRecord, IJTXActivityType
     {
         public JTXActivityType(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => Int("id");
@@ -131,6 +131,7 @@ namespace ESRI.ArcGIS.JTX
     {
         public JTXNotificationType(JTXDataStore s, XElement r) : base(s, r) { }
         public string Type => Text("type");
+        public string GUID => Text("guid");
         public string SubjectTemplate => Text("subjectTemplate");
         public string[] Subscribers => Store.Rows("NotificationSubscribers")
             .Where(n => (string)n.Attribute("type") == Type).Select(n => (string)n.Attribute("email")).ToArray();
@@ -140,7 +141,7 @@ namespace ESRI.ArcGIS.JTX
     {
         public JTXWorkspaceConfiguration(JTXDataStore s, XElement r) : base(s, r) { }
         public string DatabaseID => Text("id");
-        public string Name => Text("name");
+        public string Name { get { return Text("name"); } set { Row.SetAttributeValue("name", value); } }
         public esriSystem.IPropertySet BasicConnectionProperties
         {
             get
@@ -148,6 +149,9 @@ namespace ESRI.ArcGIS.JTX
                 JTXPropertySet props = new JTXPropertySet();
                 foreach (XAttribute a in Row.Attributes().Where(a => a.Name != "id" && a.Name != "name"))
                     props.SetProperty(a.Name.LocalName, a.Value);
+                // The workspace factories open the stand-in geodatabase that DATABASE names.
+                if (Row.Attribute("dataFile") != null)
+                    props.SetProperty("DATABASE", System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(Store.FileName)), (string)Row.Attribute("dataFile")));
                 return props;
             }
         }

@@ -10,7 +10,7 @@ using System.Xml.Linq;
 
 namespace ESRI.ArcGIS.JTX
 {
-    public class JTXDatabaseConnectionManagerClass : IJTXDatabaseConnectionManager
+    public partial class JTXDatabaseConnectionManagerClass : IJTXDatabaseConnectionManager
     {
         internal static string ConnectionDirectory
         {
@@ -88,7 +88,20 @@ namespace ESRI.ArcGIS.JTX
             string path = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(jtc)), dataFile);
             if (!File.Exists(path))
                 path = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile);
-            return new JTXDatabase(alias, new JTXDataStore(path));
+            return new JTXDatabase(alias, Open(Path.GetFullPath(path)));
+        }
+
+        /// <summary>The databases opened on one data file share its data, as connections to one database do; a data file changed on disk is read again.</summary>
+        private static readonly System.Collections.Generic.Dictionary<string, JTXDataStore> s_stores = new System.Collections.Generic.Dictionary<string, JTXDataStore>();
+        private static JTXDataStore Open(string path)
+        {
+            string key = path + "|" + File.GetLastWriteTimeUtc(path).Ticks;
+            lock (s_stores)
+            {
+                if (!s_stores.TryGetValue(key, out JTXDataStore store))
+                    s_stores[key] = store = new JTXDataStore(path);
+                return store;
+            }
         }
     }
 

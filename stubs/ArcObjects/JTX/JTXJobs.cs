@@ -146,10 +146,9 @@ namespace ESRI.ArcGIS.JTX
             return row == null ? null : new JTXJobType(m_store, row);
         }
 
-        public IJTXAuxContainerConfigSet GetRelatedContainers(int jobTypeID) { return null; }
     }
 
-    internal class JTXTableRelationship : JTXRow, IJTXTableRelationship
+    internal partial class JTXTableRelationship : JTXRow, IJTXTableRelationship
     {
         public JTXTableRelationship(JTXDataStore s, XElement r) : base(s, r) { }
         public string TableName => Get("TABLE_NAME");
@@ -169,10 +168,8 @@ namespace ESRI.ArcGIS.JTX
             return new JTXJob(m_db, row);
         }
 
-        public IJTXJobSet GetJobs(ref int[] jobIDs)
-        {
-            return new JTXJobSet(jobIDs.Select(GetJob));
-        }
+        public IJTXJobSet GetJobs(ref int[] jobIDs) { return GetJobs(jobIDs); }
+        public IJTXJobSet GetJobs(int[] jobIDs) { return new JTXJobSet(jobIDs.Select(GetJob)); }
 
         /// <summary>Copies of the job's row, each with a new id and "Copy of" name.</summary>
         public IJTXJobSet CloneJob(IJTXJob2 job, int copies, bool autoCommitWorkflow)
@@ -259,9 +256,9 @@ namespace ESRI.ArcGIS.JTX
             return (int)row.Attribute("ATTACHMENT_ID");
         }
 
-        public void AddAttachmentWithData(string fileName, IMemoryBlobStream data, jtxFileStorageType storageType, out int attachmentID)
+        public void AddAttachmentWithData(string fileName, IMemoryBlobStream data, string fileType, out int attachmentID)
         {
-            attachmentID = AddAttachment(fileName, storageType, "");
+            attachmentID = AddAttachment(fileName, jtxFileStorageType.jtxStoreInDB, "");
         }
 
         public void DeleteAttachment(int attachmentID)
@@ -297,14 +294,13 @@ namespace ESRI.ArcGIS.JTX
     }
 
     /// <summary>A job type: a row of JTX_JOB_TYPES.</summary>
-    internal class JTXJobType : JTXRow, IJTXJobType3, IJTXJobTypeAuxProperties, IJTXJobTypeShutdown
+    internal partial class JTXJobType : JTXRow, IJTXJobType3, IJTXJobTypeAuxProperties, IJTXJobTypeShutdown
     {
         public JTXJobType(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("JOB_TYPE_ID");
         public string Name => Get("JOB_TYPE_NAME");
         public string Category => Get("CATEGORY") ?? "";
         public bool CanDataWorkspaceChange => (bool?)Row.Attribute("CAN_CHANGE_DATA_WORKSPACE") ?? true;
-        public Carto.IMap AOIBaseMap => null;
         public string DefaultDescription => Get("DEFAULT_DESCRIPTION") ?? "";
         public string DefaultParentVersionName => Get("DEFAULT_PARENT_VERSION") ?? "";
         public IJTXPriority DefaultPriority { get { XElement p = Data.Find("Priorities", "value", Get("DEFAULT_PRIORITY") ?? "0"); return p == null ? null : new JTXPriority(Data, p); } }
@@ -389,7 +385,7 @@ namespace ESRI.ArcGIS.JTX
     }
 
     /// <summary>A folder of job queries: a row of JTX_QUERY_CONTAINERS.</summary>
-    internal class JTXJobQueryContainer : JTXRow, IJTXJobQueryContainer
+    internal partial class JTXJobQueryContainer : JTXRow, IJTXJobQueryContainer
     {
         public JTXJobQueryContainer(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("CONTAINER_ID");
@@ -686,6 +682,34 @@ namespace ESRI.ArcGIS.JTX
             JTXTables.Find(m_db.Store, "JTX_JOBS", "JOB_ID", jobID)?.Remove();
             if (deleteHistory)
                 JTXTables.Rows(m_db.Store, "JTX_HISTORY").Where(r => (int?)r.Attribute("JOB_ID") == jobID).Remove();
+        }
+    }
+}
+
+namespace ESRI.ArcGIS.JTX
+{
+    internal class JTXAuxContainerConfigSet : JTXSet<IJTXAuxContainerConfig2>, IJTXAuxContainerConfigSet { public JTXAuxContainerConfigSet(IEnumerable<IJTXAuxContainerConfig2> i) : base(i) { } }
+
+    /// <summary>An extended property table of the job types: a row of JTX_AUX_PROPS (TABLE_NAME, CARDINALITY, FOREIGN_KEY, FIELDS).</summary>
+    internal partial class JTXAuxContainerConfig : JTXRow, IJTXAuxContainerConfig2
+    {
+        public JTXAuxContainerConfig(JTXDataStore s, XElement r) : base(s, r) { }
+        private string[] Fields => (Get("FIELDS") ?? "").Split(',').Select(f => f.Trim()).Where(f => f.Length > 0).ToArray();
+        public string TableName => Get("TABLE_NAME");
+        public esriRelCardinality Cardinality => (esriRelCardinality)GetInt("CARDINALITY");
+        public string ForeignKeyField => Get("FOREIGN_KEY") ?? "JOB_ID";
+        public int Count => Fields.Length;
+        public string get_FieldName(int index) { return Fields[index]; }
+        public esriFieldType get_DataType(int index) { return esriFieldType.esriFieldTypeString; }
+    }
+
+    internal partial class JTXConfiguration
+    {
+        public IJTXAuxContainerConfigSet GetRelatedContainers(IJTXJobType jobType)
+        {
+            return new JTXAuxContainerConfigSet(JTXTables.Rows(m_store, "JTX_AUX_PROPS")
+                .Where(r => jobType == null || (int?)r.Attribute("JOB_TYPE_ID") == null || (int?)r.Attribute("JOB_TYPE_ID") == jobType.ID)
+                .Select(r => (IJTXAuxContainerConfig2)new JTXAuxContainerConfig(m_store, r)));
         }
     }
 }

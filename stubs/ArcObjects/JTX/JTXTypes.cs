@@ -6,7 +6,7 @@ namespace ESRI.ArcGIS.JTX
 {
     public enum jtxFileStorageType { jtxStoreInDB, jtxFileLink, jtxURL, jtxFileStorageTypeBlob = jtxStoreInDB, jtxFileStorageTypeLink = jtxFileLink, jtxFileStorageTypeURL = jtxURL }
     public enum jtxJobTypeState { jtxJobTypeStateDraft, jtxJobTypeStateActive, jtxJobTypeStateRetired }
-    public enum jtxExecutionType { jtxExecProgram, jtxExecCustomStep, jtxExecLaunchURL, jtxExecProcedure, jtxExecAskQuestion, jtxEmbeddedFile }
+    public enum jtxExecutionType { jtxExecProgram, jtxExecCustomStep, jtxExecLaunchURL, jtxExecProcedure, jtxExecAskQuestion, jtxEmbeddedFile, jtxExecutionTypeExecutable = jtxExecProgram }
     public enum jtxStepTypePlatform { jtxPlatformDesktop, jtxPlatformServer, jtxPlatformDesktopAndServer }
     public enum jtxAssignmentType { jtxAssignmentTypeUnassigned, jtxAssignmentTypeUser, jtxAssignmentTypeGroup, jtxATNone = jtxAssignmentTypeUnassigned, jtxATUser = jtxAssignmentTypeUser, jtxATGroup = jtxAssignmentTypeGroup, jtxAssignTypeNone = jtxAssignmentTypeUnassigned, jtxAssignTypeUser = jtxAssignmentTypeUser }
 
@@ -24,7 +24,7 @@ namespace ESRI.ArcGIS.JTX
         IJTXQuery CreateQuery();
         Geodatabase.IWorkspace DataWorkspace { get; }
     }
-    public interface IJTXDatabase2 : IJTXDatabase
+    public partial interface IJTXDatabase2 : IJTXDatabase
     {
         Geodatabase.IWorkspace GetDataWorkspace(string databaseID, string version);
         bool SupportsMultipleDatabases { get; }
@@ -39,7 +39,7 @@ namespace ESRI.ArcGIS.JTX
         string ActiveDatabaseName { get; }
     }
 
-    public interface IJTXDatabaseConnectionManager
+    public partial interface IJTXDatabaseConnectionManager
     {
         string[] DatabaseNames { get; }
         string ActiveDatabaseName { get; }
@@ -47,25 +47,25 @@ namespace ESRI.ArcGIS.JTX
         void RemoveConnection(string alias);
         IJTXDatabaseConnection GetConnection(string alias);
     }
-    public interface IJTXDatabaseConnection
+    public partial interface IJTXDatabaseConnection
     {
         int DataWorkspaceCount { get; }
         IJTXWorkspaceConfiguration get_DataWorkspace(int index);
     }
-    public interface IJTXWorkspaceConfiguration
+    public partial interface IJTXWorkspaceConfiguration
     {
         IJTXWorkspaceLogin AddLogin(string jtxUserName, string userName, string password, bool encrypted);
         void UpdateLogin(string jtxUserName, string userName, string password, bool encrypted);
         void TestConnection(string userName, string password, bool encrypted);
         string DatabaseID { get; }
-        string Name { get; }
+        string Name { get; set; }
     }
-    public interface IJTXWorkspaceConfiguration2 : IJTXWorkspaceConfiguration
+    public partial interface IJTXWorkspaceConfiguration2 : IJTXWorkspaceConfiguration
     {
         IPropertySet BasicConnectionProperties { get; }
     }
 
-    public interface IJTXConfiguration
+    public partial interface IJTXConfiguration : IJTXConfigurationManager
     {
         IJTXUserSet Users { get; }
         IJTXUserGroupSet UserGroups { get; }
@@ -78,11 +78,19 @@ namespace ESRI.ArcGIS.JTX
         IJTXJobQueryContainer GetPublicQueryContainer();
         IJTXJobQueryContainer GetUserQueryContainer(string userName);
         IJTXStatus GetStatusByID(int statusID);
+        IJTXStepType2 GetStepTypeByID(int stepTypeID);
         Carto.IMap BaseMap { get; }
         IJTXHoldTypeSet HoldTypes { get; }
+        IJTXJobTypeSet JobTypes { get; }
     }
-    public interface IJTXConfiguration2 : IJTXConfiguration { IJTXTableRelationshipSet TableRelationships { get; } }
-    public interface IJTXConfigurationEdit : IJTXConfiguration
+    public partial interface IJTXConfiguration2 : IJTXConfiguration
+    {
+        IJTXTableRelationshipSet TableRelationships { get; }
+        IJTXTaskAssistantWorkflowRecordSet TaskAssistantWorkflowRecords { get; }
+        IJTXTaskAssistantWorkflowRecord GetTaskAssistantWorkflowRecord(string alias);
+        void AddTaskAssistantWorkflowRecord(string alias, string xmlFileName, string styleFileName);
+    }
+    public partial interface IJTXConfigurationEdit : IJTXConfiguration
     {
         IJTXActivityTypeSet ActivityTypes { get; }
         IJTXStepTypeEdit CreateStepType();
@@ -93,7 +101,7 @@ namespace ESRI.ArcGIS.JTX
         string GetProperty(string name);
         void SetProperty(string name, string value);
     }
-    public interface IJTXNotificationConfiguration
+    public partial interface IJTXNotificationConfiguration
     {
         IJTXNotificationTypeSet NotificationTypes { get; }
         IJTXNotificationType GetNotificationType(string type);
@@ -106,7 +114,7 @@ namespace ESRI.ArcGIS.JTX
     }
     public interface IJTXUser3 : IJTXUser
     {
-        bool IsAdministrator { get; }
+        bool IsAdministrator { get; set; }
     }
     public interface IJTXUserGroup
     {
@@ -119,7 +127,7 @@ namespace ESRI.ArcGIS.JTX
         string Name { get; }
         string Description { get; }
     }
-    public interface IJTXPrivilege2 : IJTXPrivilege
+    public partial interface IJTXPrivilege2 : IJTXPrivilege
     {
         IJTXUserGroupSet UserGroups { get; }
     }
@@ -145,6 +153,7 @@ namespace ESRI.ArcGIS.JTX
     public interface IJTXNotificationType
     {
         string Type { get; }
+        string GUID { get; }
         string SubjectTemplate { get; }
         string[] Subscribers { get; }
     }
@@ -162,13 +171,14 @@ namespace ESRI.ArcGIS.JTX
     {
         IJTXJob GetJob(int jobID);
         IJTXJobSet GetJobs(ref int[] jobIDs);
+        IJTXJobSet GetJobs(int[] jobIDs);
         IJTXJobSet CloneJob(IJTXJob2 job, int copies, bool autoCommitWorkflow);
         void DeleteJob(int jobID, bool deleteHistory);
     }
     public interface IJTXJob
     {
         int ID { get; }
-        string Name { get; }
+        string Name { get; set; }
         IJTXJobType JobType { get; }
         jtxAssignmentType AssignedType { get; set; }
         string AssignedTo { get; set; }
@@ -196,11 +206,12 @@ namespace ESRI.ArcGIS.JTX
         void Store();
     }
     public interface IJTXJobSet { int Count { get; } IJTXJob this[int index] { get; } }
-    public interface IJTXJobType
+    public partial interface IJTXJobType
     {
         int ID { get; }
         string Name { get; }
         Carto.IMap AOIBaseMap { get; }
+        IJTXMap JobMap { get; }
         string DefaultDescription { get; }
         string DefaultParentVersionName { get; }
         IJTXPriority DefaultPriority { get; }
@@ -208,12 +219,33 @@ namespace ESRI.ArcGIS.JTX
         DateTime DefaultDueDate { get; }
         double DefaultJobDuration { get; }
     }
+    /// <summary>A workflow (a job type's, or a job's own copy): its steps, the paths between them and its diagram.</summary>
     public interface IJTXWorkflowConfiguration
     {
         int ID { get; }
         string Name { get; }
         IJTXStep GetStep(int stepID);
         int[] GetAllSteps();
+        IJTXPath[] GetPaths();
+        IJTXPath AddPath(int fromStepID, int toStepID);
+        void DeletePath(IJTXPath path);
+        void DeleteStep(int stepID);
+        /// <summary>The diagram's layout, as the diagram control writes it.</summary>
+        string Layout { get; set; }
+        void SaveModel();
+    }
+    /// <summary>A path from one step to the next, taken when the step's return code matches (none: the default path).</summary>
+    public interface IJTXPath
+    {
+        int FromStepID { get; }
+        int ToStepID { get; }
+        int[] ReturnCodes { get; set; }
+        string Operator { get; set; }
+        string Name { get; set; }
+        jtxAssignmentType AssignedType { get; set; }
+        string AssignedTo { get; set; }
+        int StatusID { get; set; }
+        void Store();
     }
 
     public interface IJTXNotificationManager

@@ -12,21 +12,22 @@ namespace ESRI.ArcGIS.JTX
         IJTXDataWorkspaceName ActiveDatabase { get; }
         double PercentageComplete { get; }
         void SetActiveDatabase(string databaseID);
+        void DeleteVersionEx(IWorkspace workspace, string databaseID, string versionName);
     }
     public interface IJTXJob3 : IJTXJob2 { }
     public interface IJTXJob4 : IJTXJob3
     {
         int GetPendingDays(bool bUseHolds);
-        void AddAttachmentWithData(string fileName, IMemoryBlobStream data, jtxFileStorageType storageType, out int attachmentID);
+        void AddAttachmentWithData(string fileName, IMemoryBlobStream data, string fileType, out int attachmentID);
     }
     public interface IJTXJob5 : IJTXJob4 { string UnavailableBy { get; } }
     public interface IJTXJob6 : IJTXJob5 { }
     public interface IJTXJob7 : IJTXJob6 { IGeometry LOIExtent { get; set; } }
-    public interface IJTXJobType2 : IJTXJobType { bool CanDataWorkspaceChange { get; } }
+    public partial interface IJTXJobType2 : IJTXJobType { bool CanDataWorkspaceChange { get; } }
     public interface IJTXJobType3 : IJTXJobType2 { string Category { get; } }
     public interface IJTXJobTypeAuxProperties { string GetProperty(string name); }
     public interface IJTXJobTypeShutdown { void ShutdownAOIBaseMap(); }
-    public interface IJTXDatabase4 : IJTXDatabase2 { string RepositoryName { get; } }
+    public partial interface IJTXDatabase4 : IJTXDatabase2 { string RepositoryName { get; } }
     public interface IJTXDatabaseShutdown { void Shutdown(); }
     public interface IJTXDataWorkspaceNameSet { int Count { get; } IJTXDataWorkspaceName this[int index] { get; } }
     public interface IJTXConfigurationManager { }
@@ -46,8 +47,8 @@ namespace ESRI.ArcGIS.JTX
         string[] ContainerNames { get; }
         IJTXAuxRecordContainer GetRecordContainer(string name);
     }
-    public interface IJTXAuxPropertiesConfig { IJTXAuxContainerConfigSet GetRelatedContainers(int jobTypeID); }
-    public interface IJTXAuxContainerConfig2
+    public interface IJTXAuxPropertiesConfig { IJTXAuxContainerConfigSet GetRelatedContainers(IJTXJobType jobType); }
+    public partial interface IJTXAuxContainerConfig2
     {
         string TableName { get; }
         esriRelCardinality Cardinality { get; }
@@ -190,12 +191,32 @@ namespace ESRI.ArcGIS.JTX
     public interface IJTXJobQueryContainerSet { int Count { get; } IJTXJobQueryContainer this[int index] { get; } }
     public interface IJTXJobQuerySet { int Count { get; } IJTXJobQuery this[int index] { get; } }
     public interface IJTXQueryTokenSettings { bool TokenParse { get; set; } }
-    public interface IJTXReport { string Name { get; } string GenerateFormattedReport(); }
+    public partial interface IJTXReport { string Name { get; } string GenerateFormattedReport(); }
     public interface IJTXReportQuery { string SysWhereClause { get; } string FieldNames { get; } }
-    public interface IJTXStep { int ID { get; } }
-    public interface IJTXStep2 : IJTXStep { int StepPercComplete { get; } }
-    public interface IJTXStep3 : IJTXStep2 { string StepName { get; } }
-    public interface IJTXStepType { int ID { get; } string Name { get; } }
+    /// <summary>A step of a workflow: its options and assignment, kept by Store.</summary>
+    public interface IJTXStep
+    {
+        int ID { get; }
+        int StepID { get; }
+        int StepTypeID { get; }
+        bool Async { get; set; }
+        bool AutoRun { get; set; }
+        bool CanSpawnConcurrency { get; set; }
+        bool CanSkip { get; set; }
+        bool SelfCheck { get; set; }
+        jtxAssignmentType AssignedType { get; set; }
+        string AssignedTo { get; set; }
+        void Store();
+    }
+    public interface IJTXStep2 : IJTXStep { int StepPercComplete { get; set; } }
+    public interface IJTXStep3 : IJTXStep2 { string StepName { get; set; } }
+    public interface IJTXStep4 : IJTXStep3
+    {
+        int StatusID { get; set; }
+        double DefaultPercComplete { get; set; }
+        string NotificationType { get; set; }
+    }
+    public partial interface IJTXStepType { int ID { get; } string Name { get; } bool Visible { get; } object[] Arguments { get; } }
     public interface IJTXStepType2 : IJTXStepType
     {
         string Description { get; }
@@ -234,6 +255,7 @@ namespace ESRI.ArcGIS.JTX
         bool ValidateArguments(ref object[] args);
         string ArgumentDescriptions { get; }
         object[] InvokeEditor(int hWndParent, object[] args);
+        int Execute(int jobID, int stepID, ref object[] argv, ref IJTXCustomStepFeedback ipFeedback);
     }
     public interface IJTXCustomStepSafe
     {
@@ -242,8 +264,19 @@ namespace ESRI.ArcGIS.JTX
         string ArgumentDescriptions { get; }
         string[] InvokeEditor(int hWndParent, string[] args);
     }
-    public interface IJTXWorkflowExecution { int[] GetCurrentSteps(); }
-    public interface IJTXTableRelationship { string TableName { get; } string LinkField { get; } }
+    /// <summary>The progress of a job along its workflow: its current steps, which move on along the paths.</summary>
+    public interface IJTXWorkflowExecution
+    {
+        int[] GetCurrentSteps();
+        bool IsWorkflowCommitted { get; }
+        void CommitWorkflow();
+        bool IsStepStarted(int stepID);
+        void MarkStepAsStarted(int stepID);
+        IJTXExecuteInfo RunStep(int stepID);
+        int[] MarkStepAsDone(int stepID);
+    }
+    public interface IJTXExecuteInfo { int ReturnCode { get; } }
+    public partial interface IJTXTableRelationship { string TableName { get; } string LinkField { get; } }
     public interface IJTXTableRelationshipSet { int Count { get; } IJTXTableRelationship this[int index] { get; } }
     public interface IJTXTokenManager
     {

@@ -217,5 +217,65 @@ Namespace My.Resources
                 Return ResourceManager.GetString("sTOCNotFoundException", resourceCulture)
             End Get
         End Property
+        
+        Friend ReadOnly Property sGPError() As String
+            Get
+                Return ResourceManager.GetString("sGPError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sGPExportLayerError2() As String
+            Get
+                Return ResourceManager.GetString("sGPExportLayerError2", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sGPIdentifyError() As String
+            Get
+                Return ResourceManager.GetString("sGPIdentifyError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sGPLayerError() As String
+            Get
+                Return ResourceManager.GetString("sGPLayerError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sGPPathError() As String
+            Get
+                Return ResourceManager.GetString("sGPPathError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sLabelAccessError() As String
+            Get
+                Return ResourceManager.GetString("sLabelAccessError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sLabelCastError() As String
+            Get
+                Return ResourceManager.GetString("sLabelCastError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sLabelConfigureError() As String
+            Get
+                Return ResourceManager.GetString("sLabelConfigureError", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sLabelDefault() As String
+            Get
+                Return ResourceManager.GetString("sLabelDefault", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property sSymbolizeError() As String
+            Get
+                Return ResourceManager.GetString("sSymbolizeError", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

@@ -1,0 +1,234 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using ESRI.ArcGIS.JTX;
+using ESRI.ArcGIS.JTXUI;
+using ESRI.ArcGIS.JTXUI.Forms;
+using ESRI.ArcGIS.JTXUI.QueryBuilder;
+using ESRI.ArcGIS.JTXUI.StepEditorForms;
+using ESRI.ArcGIS.PublishToArcGISOnline.Forms;
+using Xunit;
+
+/// <summary>The jobs of 011 (shared UI of the desktop client and configuration manager) on the stand-in's sample database.</summary>
+[Collection("WinForms")]
+public class UICoreTests
+{
+    /// <summary>A fresh copy of the sample database, with its cache filled as the client does on start.</summary>
+    static JTXDatabase Db()
+    {
+        string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".xml");
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml"), file);
+        var db = new JTXDatabase("Sample", new JTXDataStore(file));
+        ConfigurationCache.InitializeCache(db);
+        return db;
+    }
+
+    static T Find<T>(Control form, string name) where T : Control => (T)form.Controls.Find(name, true)[0];
+
+    /// <summary>Runs the action on the modal dialog of type T once it is shown.</summary>
+    static void OnDialog<T>(Action<T> act) where T : Form
+    {
+        EventHandler h = null;
+        h = (s, e) =>
+        {
+            T f = Application.OpenForms.OfType<T>().FirstOrDefault(x => x.Visible);
+            if (f == null) return;
+            Application.Idle -= h;
+            act(f);
+        };
+        Application.Idle += h;
+    }
+
+    [Fact]
+    public void QueryBuilderStoresTheChosenFieldsAndFilterAndTheQueryRuns()
+    {
+        var db = Db();
+        IJTXJobQueryContainer folder = db.ConfigurationManager.GetPublicQueryContainer().SubContainers[0];
+        using (var form = new JobQueryForm(db, folder))
+        {
+            form.Show();
+            Find<TextBox>(form, "textBox_queryName").Text = "Alice's jobs";
+            Find<QueryFieldChooserControl>(form, "queryFieldChooserControl").LoadFieldsFromString("", "JTX_JOBS.JOB_ID,JTX_JOBS.JOB_NAME");
+            Find<QueryFilterControl>(form, "queryFilterControl").SQL = "JTX_JOBS.ASSIGNED_TO = 'alice'";
+            Find<Button>(form, "button_okay").PerformClick();
+            Assert.Equal(DialogResult.OK, form.DialogResult);
+        }
+        IJTXJobQuery query = Enumerable.Range(0, folder.Queries.Count).Select(i => folder.Queries[i]).Single(q => q.Name == "Alice's jobs");
+        Assert.Equal("JTX_JOBS.JOB_ID,JTX_JOBS.JOB_NAME", query.FieldNames);
+        Assert.Equal("JTX_JOBS.ASSIGNED_TO = 'alice'", query.WhereClause);
+        Assert.Equal(new[] { 1 }, new JTXQueryResults(null, query).JobIDs);
+    }
+
+    [Fact]
+    public void StepTypeEditorAddsAnExecutableStepType()
+    {
+        var db = Db();
+        OnDialog<frmStepType>(f =>
+        {
+            Find<TextBox>(f, "txtName").Text = "Run report";
+            Find<RadioButton>(f, "radioButton_executable").Checked = true;
+            Find<TextBox>(f, "textBox_program").Text = "report.exe";
+            Find<TextBox>(f, "textBox_arguments").Text = "/job:[JOB:ID]";
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        IJTXStepType added = new frmStepType(db).AddStepType(null);
+        var step = (IJTXStepType2)added;
+        Assert.Equal("Run report", step.Name);
+        Assert.Equal(jtxExecutionType.jtxExecProgram, step.ExecutionType);
+        Assert.Equal("report.exe", step.ProgramCalled);
+    }
+
+    [Fact]
+    public void ExtendedPropertiesArgumentEditorReturnsTheCheckedFields()
+    {
+        var db = Db();
+        OnDialog<ExtPropsArgEditor>(f =>
+        {
+            TreeView tree = Find<TreeView>(f, "tvwExProps");
+            tree.Nodes[0].Nodes[1].Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        new ExtPropsArgEditor(db).ShowDialog(new object[0], out object[] args);
+        Assert.Contains(args, a => a.ToString().Contains("PARCEL_INFO.OWNER"));
+    }
+
+    [Fact]
+    public void CloneJobsMakesTheNumberOfCopiesAsked()
+    {
+        var db = Db();
+        OnDialog<frmCloneJobs>(f =>
+        {
+            Find<TextBox>(f, "textNumCopies").Text = "2";
+            Find<Button>(f, "CmdOK").PerformClick();
+        });
+        var form = new frmCloneJobs(db, db.JobManager.GetJob(1));
+        Assert.Equal(DialogResult.OK, form.ShowDialog());
+        Assert.Equal(2, form.JobSet.Count);
+        Assert.Equal("Parcel split", form.JobSet[0].Name);
+    }
+
+    [Fact]
+    public void JobRelationshipViewerShowsTheParentAndChildJobs()
+    {
+        var db = Db();
+        using (var viewer = new JobRelationshipViewer())
+        {
+            viewer.ShowJobRelationships(new App(), db, db.JobManager.GetJob(3));
+            TreeView tree = Find<TreeView>(viewer, "ultraJobTreeViewer");
+            Assert.Equal("Parcel split", tree.Nodes[0].Text);
+            Assert.Equal("Parcel split (review)", tree.Nodes[0].Nodes[0].Text);
+        }
+    }
+
+    [Fact]
+    public void IndividualLoginIsAddedForTheDataWorkspace()
+    {
+        var db = Db();
+        IJTXWorkspaceConfiguration workspace = db.get_DataWorkspace(0);
+        OnDialog<IndividualLoginProperties>(f =>
+        {
+            Find<ComboBox>(f, "cboJTXUsername").Text = "alice";
+            Find<TextBox>(f, "txtUsername").Text = "gisuser";
+            Find<TextBox>(f, "txtPassword").Text = "secret";
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        Assert.True(new IndividualLoginProperties(db).AddLogin(workspace, out IJTXWorkspaceLogin login));
+        Assert.Equal("alice", login.JTXUserName);
+        Assert.Equal("gisuser", login.UserName);
+    }
+
+    [Fact]
+    public void TokenBuilderAddsTheChosenToken()
+    {
+        var db = Db();
+        OnDialog<TokenBuilder>(f =>
+        {
+            ListView cats = Find<ListView>(f, "lvwTokenCats");
+            cats.Items[0].Selected = true;
+            ListView tokens = Find<ListView>(f, "lvwTokens");
+            tokens.Items.Cast<ListViewItem>().First(i => i.Text == "[JOB:NAME]").Selected = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        string expression = "Job ";
+        Assert.Equal(DialogResult.OK, new TokenBuilder().ShowDialog(db, ref expression));
+        Assert.Equal("Job [JOB:NAME]", expression);
+    }
+
+    [Fact]
+    public void PublishWizardStopsAtThePropertySetComClass()
+    {
+        var db = Db();
+        Assert.ThrowsAny<Exception>(() => new PublishAsService(db, null));
+    }
+
+    [Fact]
+    public void SharePackageFormHandsOnThePackageDescription()
+    {
+        var form = new frmSharePackage("Workflows");
+        form.Show();
+        Find<TextBox>(form, "m_summary").Text = "Workflows of the city";
+        Find<TextBox>(form, "m_tags").Text = "workflow";
+        Find<Control>(form, "cmdShare").Select();
+        ((Button)Find<Control>(form, "cmdShare")).PerformClick();
+        Assert.Equal("Workflows of the city", form.Description.Summary);
+        Assert.EndsWith("Workflows.wpk", form.Description.Path);
+        Assert.Contains("<snippet>Workflows of the city</snippet>", form.Description.GetItemInfo());
+    }
+
+    [Fact]
+    public void MainSplashShowsCaptionAndProgress()
+    {
+        using (var splash = new MainSplash())
+        {
+            splash.Show();
+            splash.SetCaption("Connecting");
+            splash.ProgressMax = 10;
+            splash.ProgressValue = 4;
+            Assert.Equal("Connecting", Find<Label>(splash, "label_subcaption").Text);
+            Assert.Equal(4, splash.ProgressValue);
+        }
+    }
+
+    [Fact]
+    public void JobUtilitiesUpdateStatusLogAndNotify()
+    {
+        var db = Db();
+        IJTXJob job = db.JobManager.GetJob(2);
+        JobUtilities.UpdateStatusOfJob(db, job, true);
+        Assert.Equal("Ready To Work", job.Status.Name);
+        JobUtilities.LogJobAction(db, job, "Comment", "checked the hydrants", null);
+        Assert.Contains(db.Store.Rows("JTX_HISTORY"), r => (string)r.Attribute("COMMENTS") == "checked the hydrants");
+        JobUtilities.SendNotification("JobAssigned", db, job, null);
+        Assert.Contains(db.Store.Rows("JTX_NOTIFICATIONS"), r => (string)r.Attribute("SUBJECT") == "Job 2 assigned to you");
+    }
+
+    /// <summary>The application as the viewer sees it: no job view is open.</summary>
+    class App : IJTXApplication
+    {
+        public IJTXView CurrentView { get; } = new JTXJobView();
+        public IJTXDatabase CurrentDatabase => null;
+        public IJTXToolbarGroupDef MainMenu => null;
+        public int ToolbarCount => 0;
+        public IJTXToolbarGroupDef GetToolbar(int index) => null;
+        public string StatusMessage { get; set; }
+        public object Owner => null;
+        public void Shutdown() { }
+        public void Suspend() { }
+        public void Resume() { }
+        public void SetCurrentDatabase(IJTXDatabase db) { }
+        public void RequestLoadViews() { }
+        public void RequestCurrentViewChange(IJTXView v) { }
+        public void RequestClearAllViews() { }
+#pragma warning disable 67
+        public event OnAddViewEventHandler OnAddView;
+        public event OnViewChangedEventHandler OnViewChanged;
+        public event OnViewClosingEventHandler OnViewClosing;
+        public event OnViewClosedEventHandler OnViewClosed;
+        public event OnDatabaseChangedEventHandler OnDatabaseChanged;
+        public event OnStatusBarMessageUpdatedEventHandler OnStatusBarMessageUpdated;
+        public event OnApplicationShutdownEventHandler OnApplicationShutdown;
+        public event OnApplicationSuspendEventHandler OnApplicationSuspend;
+        public event OnApplicationResumeEventHandler OnApplicationResume;
+    }
+}

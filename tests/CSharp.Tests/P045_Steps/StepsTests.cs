@@ -1,0 +1,272 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using ESRI.ArcGIS.JTX;
+using ESRI.ArcGIS.JTX.CommonUtilities;
+using ESRI.ArcGIS.JTXUI;
+using JTXDesktopSteps;
+using JTXDesktopSteps.EditorForms;
+using Microsoft.Win32;
+using Xunit;
+
+/// <summary>
+/// The custom steps and step forms (045) as the workflow engine runs them: created, OnCreate with the database,
+/// ValidateArguments and Execute on a job, on a copy of the sample database whose administrator root is the user
+/// running the tests, to whom job 1 is assigned.
+/// </summary>
+[Collection("WinForms")]
+public class StepsTests : IDisposable
+{
+    readonly string m_dir = Path.Combine(Path.GetTempPath(), "P045_" + Guid.NewGuid().ToString("N"));
+    readonly JTXDatabase m_db;
+
+    public StepsTests()
+    {
+        Directory.CreateDirectory(m_dir);
+        string bin = AppDomain.CurrentDomain.BaseDirectory;
+        File.Copy(Path.Combine(bin, "SampleData.xml"), Path.Combine(m_dir, "SampleData.xml"));
+        File.WriteAllText(Path.Combine(m_dir, "Data.xml"), File.ReadAllText(Path.Combine(bin, "SampleDatabase.xml"))
+            .Replace("\"root\"", "\"" + Environment.UserName + "\"").Replace("ASSIGNED_TO=\"alice\"", "ASSIGNED_TO=\"" + Environment.UserName + "\""));
+        File.WriteAllText(Path.Combine(m_dir, "P045.jtc"), "<JTXConnection dataFile=\"Data.xml\"/>");
+        m_db = new JTXDatabase("P045", new JTXDataStore(Path.Combine(m_dir, "Data.xml")));
+        // The program that runs the engine has filled the configuration cache with its database.
+        ConfigurationCache.InvalidateCache();
+        ConfigurationCache.InitializeCache(m_db);
+    }
+
+    public void Dispose()
+    {
+        ConfigurationCache.InvalidateCache();
+        Directory.Delete(m_dir, true);
+    }
+
+    IJTXJob Job(int id) => m_db.JobManager.GetJob(id);
+
+    T Step<T>() where T : IJTXCustomStep, new()
+    {
+        T step = new T();
+        step.OnCreate(m_db);
+        return step;
+    }
+
+    static int Execute(IJTXCustomStep step, int job, params object[] argv)
+    {
+        Assert.True(step.ValidateArguments(ref argv));
+        IJTXCustomStepFeedback feedback = null;
+        return step.Execute(job, 1, ref argv, ref feedback);
+    }
+
+    static T Find<T>(Control c, string name) where T : Control => (T)c.Controls.Find(name, true)[0];
+    static Button Button(Control c, string text) => All(c).OfType<Button>().First(b => b.Text == text);
+    static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
+
+    /// <summary>Acts on the next modal dialog once it shows; the action closes it.</summary>
+    static void Answer(Action<Form> act)
+    {
+        var timer = new Timer { Interval = 100 };
+        timer.Tick += (s, e) =>
+        {
+            Form box = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible);
+            if (box == null) return;
+            timer.Stop();
+            act(box);
+        };
+        timer.Start();
+    }
+
+    /// <summary>Sets registry values for the action and puts the old ones back.</summary>
+    static void WithValues(RegistryKey root, string path, Dictionary<string, string> values, Action action)
+    {
+        Dictionary<string, object> saved;
+        using (RegistryKey key = root.CreateSubKey(path))
+        {
+            saved = key.GetValueNames().ToDictionary(n => n, n => key.GetValue(n));
+            foreach (var kv in values) key.SetValue(kv.Key, kv.Value);
+        }
+        try { action(); }
+        finally
+        {
+            using (RegistryKey key = root.CreateSubKey(path))
+            {
+                foreach (string n in key.GetValueNames()) key.DeleteValue(n);
+                foreach (var kv in saved) key.SetValue(kv.Key, kv.Value);
+            }
+        }
+    }
+
+    [Fact]
+    public void AddAttachmentsAddsTheChosenFilesToTheJobAndStopsAtThePropertySetOfTheLog()
+    {
+        Answer(f =>
+        {
+            All(f).OfType<RadioButton>().ElementAt(1).Checked = true;
+            Find<TextBox>(f, "txtAttachment").Text = "/data/plan.pdf";
+            Button(f, "Add").PerformClick();
+            Button(f, "OK").PerformClick();
+        });
+        // The log's overrides are a COM property set, which cannot be created here.
+        Assert.Throws<DllNotFoundException>(() => Execute(Step<AddAttachments>(), 1));
+        IJTXAttachment attachment = Job(1).Attachments[0];
+        Assert.Equal("/data/plan.pdf", attachment.Folder);
+        Assert.Equal(jtxFileStorageType.jtxFileLink, attachment.StoreType);
+    }
+
+    [Fact]
+    public void CancelledAttachmentsAddNothing()
+    {
+        Answer(f => Button(f, "Cancel").PerformClick());
+        Assert.Equal(0, Execute(Step<AddAttachments>(), 1));
+        Assert.Equal(0, Job(1).Attachments.Count);
+    }
+
+    [Fact]
+    public void CopyFileCopiesTheFileIntoTheFolderAndOverwritesNothing()
+    {
+        string src = Path.Combine(m_dir, "plan.txt"), dest = Directory.CreateDirectory(Path.Combine(m_dir, "out")).FullName;
+        File.WriteAllText(src, "new");
+        Assert.Equal(1, Execute(Step<CopyFile>(), 1, "/src:" + src, "/dest:" + dest));
+        Assert.Equal("new", File.ReadAllText(Path.Combine(dest, "plan.txt")));
+
+        File.WriteAllText(Path.Combine(dest, "plan.txt"), "old");
+        Assert.Throws<IOException>(() => Execute(Step<CopyFile>(), 1, "/src:" + src, "/dest:" + dest));
+        Assert.Equal("old", File.ReadAllText(Path.Combine(dest, "plan.txt")));
+    }
+
+    [Fact]
+    public void CopyFileAsksForAnEmptyFolderAndCopiesNothingWhenCancelled()
+    {
+        string src = Path.Combine(m_dir, "plan.txt");
+        File.WriteAllText(src, "new");
+        Form asked = null;
+        Answer(f => { asked = f; f.DialogResult = DialogResult.Cancel; });
+        Assert.Equal(0, Execute(Step<CopyFile>(), 1, "/src:" + src, "/dest:"));
+        Assert.NotNull(asked);
+        object[] unknown = { "/source:" + src };
+        Assert.False(new CopyFile().ValidateArguments(ref unknown));
+    }
+
+    /// <summary>EditExtendedProperties starts in the install folder's Bin, which does not exist: the working directory stays.</summary>
+    void WithInstallDir(Action action) =>
+        WithValues(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, new Dictionary<string, string> { { "InstallDir", Path.Combine(m_dir, "none") } }, action);
+
+    [Fact]
+    public void EditExtendedPropertiesShowsTheChosenPropertiesOfTheJobAndSavesTheEdit()
+    {
+        WithInstallDir(() =>
+        {
+            string[] shown = null;
+            Answer(f =>
+            {
+                shown = All(f).OfType<TextBox>().Where(t => t.Visible).Select(t => t.Text).ToArray();
+                All(f).OfType<TextBox>().First(t => t.Text == "M. Garcia").Text = "J. Doe";
+                All(f).OfType<Button>().First(b => b.DialogResult != DialogResult.Cancel).PerformClick();
+            });
+            Assert.Equal(1, Execute(Step<EditExtendedProperties>(), 1, "/Property:PARCEL_INFO.OWNER"));
+            Assert.Equal(new[] { "M. Garcia" }, shown);
+            IJTXAuxRecord record = ((IJTXAuxProperties)Job(1)).GetRecordContainer("PARCEL_INFO").GetRecords()[0];
+            Assert.Equal("J. Doe", record.get_Data(1));
+        });
+    }
+
+    [Fact]
+    public void OpenMapAndOpenTaskSayTheyCannotRunHereAndFail()
+    {
+        foreach (IJTXCustomStep step in new IJTXCustomStep[] { Step<OpenMap>(), Step<OpenTask>() })
+        {
+            bool said = false;
+            Answer(f => { said = true; f.Close(); });
+            Assert.Equal(-1, Execute(step, 1));
+            Assert.True(said);
+        }
+    }
+
+    [Fact]
+    public void TheDropDownQuestionReturnsTheChosenAnswerItsValueAndTheNote()
+    {
+        Answer(f =>
+        {
+            Find<ComboBox>(f, "cboOptions").SelectedIndex = 1;
+            Find<TextBox>(f, "txtNote").Text = "lot 3 is too small";
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        IJTXQuestionStepDropDownForm form = new AskQuestionDDForm();
+        Assert.Equal("No", form.ShowQuestion("Is the split correct?|Review||note", "Yes=5|No=7", out int response, out string note));
+        Assert.Equal(7, response);
+        Assert.Equal("lot 3 is too small", note);
+    }
+
+    [Fact]
+    public void TheButtonQuestionFormStopsAtItsScreenScalingCall()
+    {
+        // It reads the screen's pixel density from gdi32, which has no such function here.
+        Assert.Throws<EntryPointNotFoundException>(() => new AskQuestionForm());
+    }
+
+    [Fact]
+    public void DeleteVersionAsksForTheLoginAndDeletesTheJobsVersion()
+    {
+        IJTXJob job = Job(2);
+        WithValues(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, new Dictionary<string, string> { { "ConnPath", m_dir } }, () =>
+        WithValues(Registry.CurrentUser, "Environment", new Dictionary<string, string> { { "DEFAULT_JTX_DB", "P045" } }, () =>
+        {
+            Answer(f => Button(f, "Cancel").PerformClick());
+            Assert.False(new DeleteVersionUI().DeleteVersionWithPrompt(job));
+            Assert.Equal("bob.HydrantSurvey2", job.VersionName);
+
+            Answer(f =>
+            {
+                Find<TextBox>(f, "txtUser").Text = "bob";
+                Find<TextBox>(f, "txtPassword").Text = "secret";
+                Button(f, "OK").PerformClick();
+            });
+            // The workspace is released as a COM object, which the stand-in's workspace is not.
+            Assert.Throws<ArgumentException>(() => new DeleteVersionUI().DeleteVersionWithPrompt(job));
+            Assert.Equal("", job.VersionName);
+        }));
+    }
+
+    [Fact]
+    public void TheExtendedPropertiesEditorGivesBackTheCheckedPropertiesAsTheStepReadsThem() => WithInstallDir(() =>
+    {
+        IJTXCustomStep step = Step<EditExtendedProperties>();
+        Answer(f =>
+        {
+            TreeNode table = Find<TreeView>(f, "tvwExProps").Nodes[0];
+            Assert.True(table.Checked);
+            table.Nodes.Cast<TreeNode>().Single(n => n.Text == "AREA").Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        object[] args = step.InvokeEditor(0, new object[] { "/Property:PARCEL_INFO.OWNER" });
+        Assert.True(step.ValidateArguments(ref args));
+        StepUtilities.GetArguments(ref args, "Property", true, out string[] props);
+        Assert.Equal(new[] { "PARCEL_INFO.OWNER", "PARCEL_INFO.AREA" }, props);
+
+        Answer(f => Find<Button>(f, "cmdCancel").PerformClick());
+        object[] kept = { "/Property:PARCEL_INFO.AREA" };
+        Assert.Same(kept, step.InvokeEditor(0, kept));
+    });
+
+    [Fact]
+    public void TheToolEditorKeepsTheLicencesAndTheLogFlagOfTheStep()
+    {
+        WithValues(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, new Dictionary<string, string> { { Constants.ARCGIS_INSTALLDIR_KEY, m_dir } }, () =>
+        {
+            string[] checkedOnOpen = null;
+            Answer(f =>
+            {
+                CheckedListBox licences = Find<CheckedListBox>(f, "chkLicenses");
+                checkedOnOpen = licences.CheckedItems.Cast<object>().Select(o => o.ToString()).ToArray();
+                licences.SetItemChecked(licences.Items.Cast<object>().ToList().FindIndex(o => o.ToString() == "Network"), true);
+                Find<Button>(f, "cmdOK").PerformClick();
+            });
+            object[] args;
+            Assert.Equal(DialogResult.OK, new LaunchGPToolArgEditor(m_db).ShowDialog(new object[] { "/license:10", "/attach" }, out args));
+            Assert.Equal(new[] { "Spatial Analyst" }, checkedOnOpen);
+            Assert.True(StepUtilities.GetArgument(ref args, "attach", true, out _));
+            StepUtilities.GetArguments(ref args, "license", true, out string[] licenceCodes);
+            Assert.Equal(new[] { "8", "10" }, licenceCodes);
+        });
+    }
+}

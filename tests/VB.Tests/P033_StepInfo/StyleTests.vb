@@ -1,0 +1,44 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Esri.Dorvito.Apps.TaskAssistantSDK
+
+Namespace P033
+    <Collection("WinForms")>
+    Public Class StyleTests
+
+        <Fact>
+        Public Sub StylesExportedToAFileAreImportedBySelection()
+            Dim pStyles As New StepInfoStyleList()
+            For Each sName As String In {"Review", "Survey"}
+                Dim pStyle As StepInfoStyle = ReadWriteStepInfoStyle.MakeStyle(sName, True)
+                pStyle.FontColor = Color.DarkRed
+                pStyles.Add(pStyle)
+            Next
+            Dim sFile As String = P038.TAHost.TempFile("export.TMStyle")
+            Assert.True(ReadWriteStepInfoStyle.ExportStylesToFile(pStyles, sFile))
+
+            Dim dlg As New frmImportExportStyles(ReadWriteStepInfoStyle.ReadStylesFromFile(sFile))
+            Dim sListed As String = Nothing
+            P038.AssociationTests.WhenShown(Of frmImportExportStyles)(
+                Sub(frm)
+                    Dim tree As TreeView = CType(frm.Controls.Find("tvwStyles", True)(0), TreeView)
+                    sListed = P038.TAHost.Names(tree.Nodes)
+                    CType(frm.Controls.Find("btnClearAll", True)(0), Button).PerformClick()
+                    tree.Nodes(1).Checked = True
+                    CType(frm.Controls.Find("btnImportExport", True)(0), Button).PerformClick()
+                End Sub)
+            dlg.ShowDialog()
+            Assert.Equal("Review,Survey", sListed)
+            Dim pImported As StepInfoStyle = dlg.SelectedStyles().Cast(Of StepInfoStyle)().Single()
+            Assert.Equal("Survey", pImported.Name)
+            Assert.Equal(Color.DarkRed.ToArgb(), pImported.FontColor.ToArgb())
+            dlg.Dispose()
+
+            Dim mgr As New StyleManager()
+            mgr.Initialize(True)
+            Assert.True(mgr.ReadStyleFile(sFile, True, False))
+            Assert.True(mgr.StyleExists("Review"))
+            Assert.NotNull(mgr.TaskStyle)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,85 @@
+Imports System.Windows.Forms
+Imports Esri.Dorvito.Apps.TaskAssistantSDK
+
+Namespace P038
+    <Collection("WinForms")>
+    Public Class TaskAssistantTests
+
+        <Fact>
+        Public Sub OpenWorkflowFileShowsItsStepsInTheTree()
+            Dim frm As Form = Nothing
+            Using ta As TaskAssistant = TAHost.Open(frm)
+                Dim sFile As String = TAHost.TempFile("open.xml", TAHost.Workflow)
+                ta.OpenWorkflow(sFile)
+                Assert.Equal("Edit parcels(Select parcels,Split parcel(Draw the line))", TAHost.Names(ta.TreeView.Nodes))
+                Assert.Equal(sFile, ta.WorkflowFile)
+                Assert.Equal("Layers", CType(ta.TreeView.Nodes(0).Nodes(1).Tag, StepInfo).DataFrame)
+                frm.Dispose()
+            End Using
+        End Sub
+        <Fact>
+        Public Sub NewWorkflowIsSavedSavedAsAndClosed()
+            Dim frm As Form = Nothing
+            Using ta As TaskAssistant = TAHost.Open(frm)
+                TAHost.Tool(ta, "tbtnNew")
+                ta.AddNewStep("Capture", "Capture the points")
+                Dim sFile As String = TAHost.TempFile("new.xml"), sCopy As String = TAHost.TempFile("copy.xml")
+                ta.SaveWorkflow(sFile)
+                ta.AddNewStep("Check", "")
+                ta.SaveWorkflow(False, False)
+                ta.SaveWorkflow(sCopy)
+                For Each f As String In {sFile, sCopy}
+                    Dim doc As New Xml.XmlDocument()
+                    doc.Load(f)
+                    Assert.Equal("Workflow|Capture|Check", String.Join("|", doc.SelectNodes("/root/root_task//name").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText)))
+                    Assert.Equal("10.7.0.700", doc.SelectSingleNode("/root/Version").InnerText)
+                Next
+                ta.CloseWorkflow(True)
+                Assert.Equal(0, ta.TreeView.Nodes.Count)
+                frm.Dispose()
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub StepsAreAddedRenamedMovedCopiedPastedAndDeleted()
+            Dim frm As Form = Nothing
+            Using ta As TaskAssistant = TAHost.Open(frm)
+                ta.OpenWorkflow(TAHost.TempFile("edit.xml", TAHost.Workflow))
+                Dim root As TreeNode = ta.TreeView.Nodes(0)
+                ta.RenameStep(CType(root.Nodes(0).Tag, StepInfo), "Pick parcels")
+                ta.TreeView.SelectedNode = root.Nodes(1)
+                TAHost.Tool(ta, "tbtnNewStep")
+                ta.TreeView.LabelEdit = False
+                Assert.Equal("Edit parcels(Pick parcels,Split parcel(Draw the line),New Step)", TAHost.Names(ta.TreeView.Nodes))
+                ta.TreeView.SelectedNode = root.Nodes(2)
+                TAHost.Tool(ta, "tbtnMoveStepRight")
+                Assert.Equal("Edit parcels(Pick parcels,Split parcel(Draw the line,New Step))", TAHost.Names(ta.TreeView.Nodes))
+                TAHost.Tool(ta, "tbtnMoveStepLeft")
+                Assert.Equal("Edit parcels(Pick parcels,Split parcel(Draw the line),New Step)", TAHost.Names(ta.TreeView.Nodes))
+                ta.DoDeleteStep(CType(root.Nodes(2).Tag, StepInfo))
+                TAHost.Press(ta, root.Nodes(0), MouseButtons.Right)
+                TAHost.MenuItem(ta, "Copy Step").PerformClick()
+                TAHost.Press(ta, root.Nodes(1), MouseButtons.Right)
+                TAHost.MenuItem(ta, "Paste Step").PerformClick()
+                Assert.Equal("Edit parcels(Pick parcels,Split parcel(Draw the line,Pick parcels))", TAHost.Names(ta.TreeView.Nodes))
+                frm.Dispose()
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub ClosedWorkflowIsReopenedFromTheRecentList()
+            Dim frm As Form = Nothing
+            Using ta As TaskAssistant = TAHost.Open(frm)
+                Dim sFile As String = TAHost.TempFile("mru.xml", TAHost.Workflow)
+                ta.OpenWorkflow(sFile)
+                ta.CloseWorkflow(True)
+                Dim recent As MenuItem = TAHost.MenuItem(ta, "Recent Workflows").MenuItems(0)
+                Assert.Contains("mru.xml", recent.Text)
+                recent.PerformClick()
+                Assert.Equal(sFile, ta.WorkflowFile)
+                Assert.Equal("Edit parcels", ta.TreeView.Nodes(0).Text)
+                frm.Dispose()
+            End Using
+        End Sub
+    End Class
+End Namespace
