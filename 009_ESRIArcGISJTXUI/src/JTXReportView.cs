@@ -608,7 +608,7 @@ namespace ESRI.ArcGIS.JTXUI
             if (m_subviewManager == null)
                 m_subviewManager = new JTXUI.JTXSubViewManager(this, true/*AllowDock*/, false/*m_allowReorder*/, false/*m_allowSort*/);
 
-            m_subviewManager.DockControl(reportViewer, ipReport.Title, ipReport.Name, JTXUI.IJTXSubViewManagerDockLocation.jtxTop, 0, m_reportIcon, 800, 600, false, "");
+            m_subviewManager.DockControl(reportViewer, ipReport.Title, ipReport.Name, JTXUI.IJTXSubViewManagerDockLocation.eTop, 0, m_reportIcon, 800, 600, false, "");
         }
 
         #endregion

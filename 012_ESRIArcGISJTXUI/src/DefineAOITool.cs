@@ -13,11 +13,12 @@ namespace ESRI.ArcGIS.JTXUI
 {
     /// <summary>
     /// ArcGIS toolbar tool that lets the user draw an area of interest and stores the finished
-    /// polygon on the buddy map control's CustomProperty for other code to read.
+    /// polygon on the buddy map control's CustomProperty and as the AOI panel's current AOI.
     /// </summary>
-    class DefineAOITool : BaseTool
+    class DefineAOITool : BaseTool, IJTXAOICommand
     {
         private IMapControl4 m_mapControl;
+        private IJTXAOIPanel m_aoiPanel;
 
         public DefineAOITool()
         {
@@ -43,8 +44,17 @@ namespace ESRI.ArcGIS.JTXUI
             IPolygon pPolygon = (IPolygon)pRubberBand.TrackNew(m_mapControl.ActiveView.ScreenDisplay, pSym);
             // Each new drag replaces the stored area of interest.
             m_mapControl.CustomProperty = (object)pPolygon;
+            m_aoiPanel.CurrentAOI = pPolygon;
             // Only the foreground is redrawn, so the map layers are not redrawn.
             m_mapControl.Refresh(esriViewDrawPhase.esriViewForeground, null, null);
+        }
+
+        /// <summary>
+        /// The AOI panel attaches its commands before it adds them to its toolbar.
+        /// </summary>
+        public void Attach(IJTXAOIPanel aoiPanel)
+        {
+            m_aoiPanel = aoiPanel;
         }
 
     }

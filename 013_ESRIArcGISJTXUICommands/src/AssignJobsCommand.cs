@@ -36,7 +36,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 
             // Privileges are read once at attach time, so a privilege change takes effect only
             // after the command is attached again.
-            string[] sPrivileges = ConfigurationCache.GetPrivileges();
+            List<string> sPrivileges = ConfigurationCache.GetPrivileges();
             m_bCanAssignAnyJob = sPrivileges.Contains(Constants.PRIV_ASSIGN_ANY_JOB);
             m_bCanUpdateHeldJob = ConfigurationCache.HasPrivilege(Constants.PRIV_CAN_UPDATE_PROPS_FOR_HELD_JOBS);
         }

@@ -12,10 +12,13 @@ namespace ESRI.ArcGIS.Controls
     /// The map control is an ActiveX control that cannot be hosted here: a plain control stands in its place. It
     /// keeps the map, its layers, extent and the shapes drawn on it, and draws nothing.
     /// </summary>
-    public class AxMapControl : System.Windows.Forms.Control
+    public class AxMapControl : System.Windows.Forms.Control, System.ComponentModel.ISupportInitialize, IMapControl3, IMapControl4
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         private Carto.IMap m_map = new Carto.MapClass();
         public System.Windows.Forms.AxHost.State OcxState { get; set; }
+        public object CustomProperty { get; set; }
         public Carto.IMap Map { get { return m_map; } set { m_map = value; OnMapReplaced?.Invoke(this, new IMapControlEvents2_OnMapReplacedEvent()); } }
         public Carto.IActiveView ActiveView => (Carto.IActiveView)m_map;
         public Geometry.ISpatialReference SpatialReference { get { return m_map.SpatialReference; } set { m_map.SpatialReference = value; } }
@@ -34,13 +37,24 @@ namespace ESRI.ArcGIS.Controls
     }
 
     /// <summary>The toolbar control is an ActiveX control that cannot be hosted here: a plain control that keeps its commands.</summary>
-    public class AxToolbarControl : System.Windows.Forms.Control
+    public class AxToolbarControl : System.Windows.Forms.Control, System.ComponentModel.ISupportInitialize, IToolbarControl
     {
+        public void BeginInit() { }
+        public void EndInit() { }
         private readonly System.Collections.Generic.List<object> m_items = new System.Collections.Generic.List<object>();
         public System.Windows.Forms.AxHost.State OcxState { get; set; }
         public object Buddy { get; private set; }
         public int Count => m_items.Count;
-        public void SetBuddyControl(object buddy) { Buddy = buddy; }
+        /// <summary>
+        /// The real control keeps a buddy set at design time in its OcxState, which is not read here: the commands added
+        /// before the first buddy are created again with it.
+        /// </summary>
+        public void SetBuddyControl(object buddy)
+        {
+            bool first = Buddy == null;
+            Buddy = buddy;
+            if (first) foreach (esriSystem.ICommand command in System.Linq.Enumerable.OfType<esriSystem.ICommand>(m_items)) command.OnCreate(this);
+        }
         public void AddItem(object item, int subType, int index, bool beginGroup, int groupSpacing, esriSystem.esriCommandStyles style)
         {
             if (item is esriSystem.ICommand command) command.OnCreate(this);

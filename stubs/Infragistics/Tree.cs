@@ -221,12 +221,22 @@ namespace Infragistics.Win.UltraWinTree
             return found.Length > 0 ? (UltraTreeNode)found[0] : null;
         }
 
+        private bool m_sortPending;
+
         internal void SortNodes(SortType sort)
         {
             if (sort == SortType.Ascending)
             {
-                TreeViewNodeSorter = Comparer<UltraTreeNode>.Create(Override.Compare);
-                Sort();
+                if (TreeViewNodeSorter == null)
+                    TreeViewNodeSorter = Comparer<UltraTreeNode>.Create(Override.Compare);
+                // Once shown, the nodes are sorted when the current change is done, so code walking them keeps its place.
+                if (!IsHandleCreated)
+                    Sort();
+                else if (!m_sortPending)
+                {
+                    m_sortPending = true;
+                    BeginInvoke((Action)(() => { m_sortPending = false; Sort(); }));
+                }
             }
             else
                 TreeViewNodeSorter = null;

@@ -2,7 +2,6 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTXUI.Commands.Properties;
-using ESRI.ArcGIS.JTXUI.subpanels;
 using ESRI.ArcGIS.JTXUI;
 using ESRI.ArcGIS.JTXWorkflowPanel;
 

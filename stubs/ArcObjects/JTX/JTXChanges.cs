@@ -48,8 +48,8 @@ namespace ESRI.ArcGIS.JTX
         IJTXChange CreateFromRows2(IJTXDatabase database, int jobID, string databaseID, IDataset dataset, string oidField,
             jtxTransactionType changeType, DateTime changeTime, IRow before, IRow after, string loggedBy);
     }
-    public interface IJTXTransaction { DateTime TransactionDate { get; } int JobID { get; } }
-    public interface IJTXTransactionSet { int Count { get; } IJTXTransaction this[int index] { get; } }
+    public interface IJTXTransaction { DateTime TransactionDate { get; } int JobID { get; } int ID { get; } string XML { get; } }
+    public interface IJTXTransactionSet { int Count { get; } IJTXTransaction this[int index] { get; } string XML { get; } IJTXTransaction Next(); }
     public interface IJTXTransactionManager { IJTXTransactionSet GetLoggedTransactions(IQueryFilter filter); }
     public interface IJTXExtension { IJTXDatabase Database { get; } IJTXJob Job { get; } }
 
@@ -119,12 +119,25 @@ namespace ESRI.ArcGIS.JTX
             int date = cursor.FindField("TRANSACTION_DATE"), job = cursor.FindField("JOB_ID");
             JTXTransactionSet set = new JTXTransactionSet();
             for (IRow r = cursor.NextRow(); r != null; r = cursor.NextRow())
-                set.Add(new JTXTransaction { TransactionDate = (DateTime)r.get_Value(date), JobID = (int)r.get_Value(job) });
+                set.Add(new JTXTransaction { ID = r.OID, TransactionDate = (DateTime)r.get_Value(date), JobID = (int)r.get_Value(job) });
             return set;
         }
     }
-    internal class JTXTransaction : IJTXTransaction { public DateTime TransactionDate { get; set; } public int JobID { get; set; } }
-    internal class JTXTransactionSet : List<IJTXTransaction>, IJTXTransactionSet { }
+    /// <summary>A logged transaction; its XML is one Transaction element.</summary>
+    internal class JTXTransaction : IJTXTransaction
+    {
+        public int ID { get; set; }
+        public DateTime TransactionDate { get; set; }
+        public int JobID { get; set; }
+        public string XML => new XElement("Transaction", new XAttribute("ID", ID), new XAttribute("JobID", JobID),
+            new XAttribute("TransactionDate", TransactionDate.ToString("s", System.Globalization.CultureInfo.InvariantCulture))).ToString();
+    }
+    /// <summary>The transactions in turn (Next), or all of them in one Transactions element (XML).</summary>
+    internal class JTXTransactionSet : JTXSet<IJTXTransaction>, IJTXTransactionSet
+    {
+        public JTXTransactionSet() : base(new IJTXTransaction[0]) { }
+        public string XML => "<Transactions>" + string.Concat(this.Select(t => t.XML)) + "</Transactions>";
+    }
 
     /// <summary>
     /// The workflow core's ArcMap extension: the database it works on and the job open in ArcMap. On Startup it

@@ -106,6 +106,7 @@ namespace ESRI.ArcGIS.JTX
         string FirstName { set; }
         string LastName { set; }
         string FullName { set; }
+        string Email { set; }
         void Store();
     }
     public interface IJTXUserGroup2 : IJTXUserGroup { string UID { get; } }
@@ -149,7 +150,7 @@ namespace ESRI.ArcGIS.JTX
     public partial interface IJTXTableRelationship { string Name { get; } esriRelCardinality Cardinality { get; } }
     public interface IJTXJobQueryContainer2 : IJTXJobQueryContainer { IJTXJobQuery GetJobQueryByID(int id); }
 
-    public interface IJTXChangeRule { int ID { get; } string Name { get; } string Description { get; } }
+    public interface IJTXChangeRule { int ID { get; } string Name { get; } string Description { get; } object Notifier { get; } void Store(); }
     public interface IJTXChangeRuleSet { int Count { get; } IJTXChangeRule this[int index] { get; } }
     public interface IJTXSpatialNotificationManager { IJTXChangeRuleSet ChangeRules { get; } void DeleteChangeRule(int id); }
 
@@ -577,16 +578,35 @@ namespace ESRI.ArcGIS.JTX
         public string Description => Get("DESCRIPTION") ?? "";
     }
 
-    /// <summary>A report: a row of JTX_REPORTS (REPORT_ID, GUID, NAME, DESCRIPTION, HIERARCHY); its text is the report's name and description.</summary>
-    internal class JTXReport : JTXRow, IJTXReport, IJTXIdentifier
+    /// <summary>
+    /// A report: a row of JTX_REPORTS (REPORT_ID, GUID, NAME, TITLE, DESCRIPTION, HIERARCHY, VARIABLES); its text is the
+    /// report's name and description, where each [variable] of VARIABLES (names split by ';') stands for the value given to it.
+    /// </summary>
+    internal class JTXReport : JTXRow, IJTXReport, IJTXIdentifier, IJTXReportVariables
     {
+        private esriSystem.IPropertySet m_values = new JTXPropertySet();
         public JTXReport(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("REPORT_ID");
         public string GUID => Get("GUID");
         public string Name => Get("NAME");
+        public string Title => Get("TITLE");
         public string Description => Get("DESCRIPTION") ?? "";
         public string Hierarchy => Get("HIERARCHY");
-        public string GenerateFormattedReport() { return Name + Environment.NewLine + Description; }
+        private string[] Variables => (Get("VARIABLES") ?? "").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries);
+        public esriSystem.IPropertySet ReportVariables
+        {
+            get
+            {
+                JTXPropertySet set = new JTXPropertySet();
+                foreach (string v in Variables) set.SetProperty(v, m_values.GetProperty(v) ?? "");
+                return set;
+            }
+        }
+        public esriSystem.IPropertySet ReportVariableValues { set { m_values = value; } }
+        public string GenerateFormattedReport()
+        {
+            return Variables.Aggregate(Name + Environment.NewLine + Description, (text, v) => text.Replace("[" + v + "]", Convert.ToString(m_values.GetProperty(v))));
+        }
     }
 
     /// <summary>A group's permission on an object: a row of JTX_OBJECT_PERMISSIONS (OBJECT_GUID, GROUP_NAME).</summary>
@@ -608,7 +628,7 @@ namespace ESRI.ArcGIS.JTX
     }
 
     /// <summary>A spatial notification rule: a row of JTX_SPAT_NOTIF_RULES (RULE_ID, NAME, DESCRIPTION).</summary>
-    internal class JTXChangeRule : JTXRow, IJTXChangeRule
+    internal partial class JTXChangeRule : JTXRow, IJTXChangeRule
     {
         public JTXChangeRule(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("RULE_ID");

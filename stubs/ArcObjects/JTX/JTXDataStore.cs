@@ -127,7 +127,7 @@ namespace ESRI.ArcGIS.JTX
         public string Description => Text("description");
     }
 
-    internal class JTXNotificationType : JTXRecord, IJTXNotificationType
+    internal partial class JTXNotificationType : JTXRecord, IJTXNotificationType
     {
         public JTXNotificationType(JTXDataStore s, XElement r) : base(s, r) { }
         public string Type => Text("type");

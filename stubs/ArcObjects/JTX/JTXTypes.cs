@@ -111,6 +111,7 @@ namespace ESRI.ArcGIS.JTX
     {
         string UserName { get; }
         string FullName { get; }
+        string Email { get; }
     }
     public interface IJTXUser3 : IJTXUser
     {
@@ -156,6 +157,9 @@ namespace ESRI.ArcGIS.JTX
         string GUID { get; }
         string SubjectTemplate { get; }
         string[] Subscribers { get; }
+        void Subscribe(string email);
+        void UnSubscribe(string email);
+        void Store();
     }
 
     // The sets of configuration objects: Count, an index and a Reset/Next cursor.
@@ -204,6 +208,8 @@ namespace ESRI.ArcGIS.JTX
         bool VersionExists();
         Geodatabase.IVersion CreateVersion(Geodatabase.esriVersionAccess access);
         void Store();
+        bool CanClose();
+        void Close();
     }
     public interface IJTXJobSet { int Count { get; } IJTXJob this[int index] { get; } }
     public partial interface IJTXJobType

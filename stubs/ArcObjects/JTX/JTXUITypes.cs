@@ -19,6 +19,8 @@ namespace ESRI.ArcGIS.JTX
     {
         int GetPendingDays(bool bUseHolds);
         void AddAttachmentWithData(string fileName, IMemoryBlobStream data, string fileType, out int attachmentID);
+        void Reopen();
+        void RecreateWorkflow(bool autoCommitWorkflow);
     }
     public interface IJTXJob5 : IJTXJob4 { string UnavailableBy { get; } }
     public interface IJTXJob6 : IJTXJob5 { }
@@ -191,7 +193,9 @@ namespace ESRI.ArcGIS.JTX
     public interface IJTXJobQueryContainerSet { int Count { get; } IJTXJobQueryContainer this[int index] { get; } }
     public interface IJTXJobQuerySet { int Count { get; } IJTXJobQuery this[int index] { get; } }
     public interface IJTXQueryTokenSettings { bool TokenParse { get; set; } }
-    public partial interface IJTXReport { string Name { get; } string GenerateFormattedReport(); }
+    public partial interface IJTXReport { string Name { get; } string Title { get; } string GenerateFormattedReport(); }
+    /// <summary>The variables a report asks for before it runs, and the values given to them.</summary>
+    public interface IJTXReportVariables { IPropertySet ReportVariables { get; } IPropertySet ReportVariableValues { set; } }
     public interface IJTXReportQuery { string SysWhereClause { get; } string FieldNames { get; } }
     /// <summary>A step of a workflow: its options and assignment, kept by Store.</summary>
     public interface IJTXStep
@@ -296,7 +300,7 @@ namespace ESRI.ArcGIS.JTX
     public interface IJTXLOIUtilities { bool DoesLOIOverlap(IJTXDatabase database, IGeometry loi, int jobTypeID, int jobID, out string overlappingJobs); }
     public interface IJTXRuntimeUtilities { object CoCreateObject(string clsid); }
     public interface IJTXSystemUtilities3 { string GetToolboxPath(); }
-    public enum jtxJobStage { jtxJobStageDefining, jtxJobStageConfiguring, jtxJobStageWorking, jtxJobStageReviewing, jtxJobStageClosed, jtxJobStageSuspended, jtxJobStageArchived, jtxJSComplete = jtxJobStageClosed }
+    public enum jtxJobStage { jtxJobStageDefining, jtxJobStageConfiguring, jtxJobStageWorking, jtxJobStageReviewing, jtxJobStageClosed, jtxJobStageSuspended, jtxJobStageArchived, jtxJobStageCompleted, jtxJSComplete = jtxJobStageClosed }
     public enum jtxStepDescriptionType { jtxStepDescriptionNone, jtxStepDescriptionHTML, jtxStepDescriptionURL, jtxStepDescriptionNoneLegacy, esriStepDescTypeError, esriStepDescNone = jtxStepDescriptionNone, esriStepDescEmbeddedHTML = jtxStepDescriptionHTML, esriStepDescURL = jtxStepDescriptionURL }
     public enum jtxStepTypeIndicator { jtxStepIndicatorRoundedRectangle, jtxStepIndicatorRectangle, jtxStepIndicatorOval, jtxStepIndicatorDiamond, jtxStepIndicatorParallelogram }
     public enum jtxExtendedPropertiesDisplayType

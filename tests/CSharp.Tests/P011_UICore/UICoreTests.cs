@@ -8,6 +8,7 @@ using ESRI.ArcGIS.JTXUI.Forms;
 using ESRI.ArcGIS.JTXUI.QueryBuilder;
 using ESRI.ArcGIS.JTXUI.StepEditorForms;
 using ESRI.ArcGIS.PublishToArcGISOnline.Forms;
+using Microsoft.Win32;
 using Xunit;
 
 /// <summary>The jobs of 011 (shared UI of the desktop client and configuration manager) on the stand-in's sample database.</summary>
@@ -27,15 +28,16 @@ public class UICoreTests
     static T Find<T>(Control form, string name) where T : Control => (T)form.Controls.Find(name, true)[0];
 
     /// <summary>Runs the action on the modal dialog of type T once it is shown.</summary>
-    static void OnDialog<T>(Action<T> act) where T : Form
+    static void OnDialog<T>(Action<T> act, Func<T, bool> which = null) where T : Form
     {
         EventHandler h = null;
         h = (s, e) =>
         {
-            T f = Application.OpenForms.OfType<T>().FirstOrDefault(x => x.Visible);
+            T f = Application.OpenForms.OfType<T>().FirstOrDefault(x => x.Visible && (which == null || which(x)));
             if (f == null) return;
             Application.Idle -= h;
             act(f);
+            if (f.Visible) f.Close();
         };
         Application.Idle += h;
     }
@@ -94,18 +96,58 @@ public class UICoreTests
     }
 
     [Fact]
+    public void LaunchGPToolEditorReturnsTheToolboxTyped()
+    {
+        var db = Db();
+        OnDialog<LaunchGPToolArgEditor>(f =>
+        {
+            Find<RadioButton>(f, "rdoToolbox").Checked = true;
+            Find<TextBox>(f, "txtToolbox").Text = "/data/Tools.tbx";
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        new LaunchGPToolArgEditor(db).ShowDialog(new object[0], out object[] args);
+        Assert.Contains(args, a => a.ToString().Contains("/data/Tools.tbx"));
+    }
+
+    /// <summary>The reviewer editors fill in from the step's arguments, and stop at the reviewer engine's COM classes on OK.</summary>
+    [Fact]
+    public void ReviewerSessionEditorShowsTheSessionNameAndStopsAtTheReviewerEngine()
+    {
+        var db = Db();
+        // The editor lists the data workspaces of the database's connection: the sample connection beside the tests.
+        RegistryKey key = Registry.LocalMachine.CreateSubKey(@"Software\ESRI\WMX\10.8");
+        object saved = key.GetValue("ConnPath");
+        key.SetValue("ConnPath", AppDomain.CurrentDomain.BaseDirectory);
+        OnDialog<CreateReviewerSessionArgEditor>(f =>
+        {
+            Assert.Equal("QA [JOB:ID]", Find<TextBox>(f, "txtSessionName").Text);
+            Assert.ThrowsAny<Exception>(() => Find<Button>(f, "btnOk").PerformClick());
+            f.Close();
+        });
+        try
+        {
+            new CreateReviewerSessionArgEditor(db).ShowDialog(new object[] { "/SessionName:QA [JOB:ID]" }, out object[] args);
+        }
+        finally
+        {
+            if (saved == null) key.DeleteValue("ConnPath"); else key.SetValue("ConnPath", saved);
+            key.Close();
+        }
+    }
+
+    /// <summary>The copies are made; the activity logged for them then needs the property set COM class, which stops the job.</summary>
+    [Fact]
     public void CloneJobsMakesTheNumberOfCopiesAsked()
     {
         var db = Db();
         OnDialog<frmCloneJobs>(f =>
         {
             Find<TextBox>(f, "textNumCopies").Text = "2";
+            OnDialog<Form>(m => { m.Close(); f.Close(); }, m => m.GetType().Name.Contains("MessageBox"));
             Find<Button>(f, "CmdOK").PerformClick();
         });
-        var form = new frmCloneJobs(db, db.JobManager.GetJob(1));
-        Assert.Equal(DialogResult.OK, form.ShowDialog());
-        Assert.Equal(2, form.JobSet.Count);
-        Assert.Equal("Parcel split", form.JobSet[0].Name);
+        new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
+        Assert.Equal(2, db.Store.Rows("JTX_JOBS").Count(r => (string)r.Attribute("JOB_NAME") == "Parcel split" && (int)r.Attribute("JOB_ID") > 3));
     }
 
     [Fact]
@@ -148,6 +190,9 @@ public class UICoreTests
             cats.Items[0].Selected = true;
             ListView tokens = Find<ListView>(f, "lvwTokens");
             tokens.Items.Cast<ListViewItem>().First(i => i.Text == "[JOB:NAME]").Selected = true;
+            TextBox expression = Find<TextBox>(f, "txtExpression");
+            expression.SelectionStart = expression.Text.Length;
+            typeof(Control).GetMethod("OnDoubleClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(tokens, new object[] { EventArgs.Empty });
             Find<Button>(f, "cmdOK").PerformClick();
         });
         string expression = "Job ";
@@ -167,8 +212,8 @@ public class UICoreTests
     {
         var form = new frmSharePackage("Workflows");
         form.Show();
-        Find<TextBox>(form, "m_summary").Text = "Workflows of the city";
-        Find<TextBox>(form, "m_tags").Text = "workflow";
+        Find<TextBox>(form, "txtSummary").Text = "Workflows of the city";
+        Find<TextBox>(form, "txtTags").Text = "workflow";
         Find<Control>(form, "cmdShare").Select();
         ((Button)Find<Control>(form, "cmdShare")).PerformClick();
         Assert.Equal("Workflows of the city", form.Description.Summary);

@@ -401,5 +401,6 @@ public class WorkflowPanelTests : IDisposable
             Assert.Equal("Current", list.Items[1].SubItems[1].Text);
             Assert.Equal("Close Job, Edit Parcels", string.Join(", ", list.Items[2].SubItems[3].Text.Split(new[] { ", " }, StringSplitOptions.None).OrderBy(n => n)));
         }
+        Directory.Delete(dir, true);
     }
 }

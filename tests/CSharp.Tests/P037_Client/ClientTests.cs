@@ -43,6 +43,12 @@ public class ClientTests : IDisposable
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", null);
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ShowViewPanel", null);
         Set(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P037");
+        // The Jobs view keeps its docked panels in the user's copy of the UI configuration when the client shuts down;
+        // the tests start without one.
+        string copy = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Constants.APPDATA_FOLDER, "jtxuiconfig.xml");
+        byte[] kept = File.Exists(copy) ? File.ReadAllBytes(copy) : null;
+        File.Delete(copy);
+        m_restore.Add(() => { if (kept != null) File.WriteAllBytes(copy, kept); else File.Delete(copy); });
         ConfigurationCache.InvalidateCache();
     }
 
@@ -54,14 +60,23 @@ public class ClientTests : IDisposable
         Directory.Delete(m_dir, true);
     }
 
-    /// <summary>Sets (or, for null, removes) a registry value for this test; Dispose puts the old one back.</summary>
+    /// <summary>
+    /// Sets (or, for null, removes) a registry value for this test; Dispose puts the old one back. Mono's registry
+    /// writes its file some seconds later and reads it again once no key is open, so each change is flushed at once.
+    /// </summary>
     void Set(RegistryKey root, string path, string name, object value)
+    {
+        object old = root.OpenSubKey(path)?.GetValue(name);
+        Put(root, path, name, value);
+        m_restore.Add(() => Put(root, path, name, old));
+    }
+
+    static void Put(RegistryKey root, string path, string name, object value)
     {
         using (RegistryKey key = root.CreateSubKey(path))
         {
-            object old = key.GetValue(name);
-            m_restore.Add(() => { using (RegistryKey k = root.CreateSubKey(path)) if (old == null) k.DeleteValue(name, false); else k.SetValue(name, old); });
             if (value == null) key.DeleteValue(name, false); else key.SetValue(name, value);
+            key.Flush();
         }
     }
 
@@ -123,7 +138,8 @@ public class ClientTests : IDisposable
         string jtc = Path.Combine(m_dir, "Site.JTC");
         File.WriteAllText(jtc, "<JTXConnection dataFile=\"P037.xml\"/>");
         Func<string> said = Answer();
-        Assert.False(new MainForm().Initialize(new[] { "/register:" + jtc }));
+        using (var start = new MainForm())
+            Assert.False(start.Initialize(new[] { "/register:" + jtc }));
         Assert.Equal(Resources.UnableToInitialize, said());
         Assert.Equal("P037", Registry.CurrentUser.OpenSubKey("Environment").GetValue("DEFAULT_JTX_DB"));
 
@@ -145,6 +161,7 @@ public class ClientTests : IDisposable
             Assert.Equal(new[] { "CheckInExtension", "Shutdown" }, licence.Calls.Take(2));
         }
     }
+
     [Fact]
     public void TheMainWindowOpensOnTheAliasOrTheDefaultShowsItsViewsMenuAndToolbarsSwitchesViewsAndChangesTheDatabase()
     {

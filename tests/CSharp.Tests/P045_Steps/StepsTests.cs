@@ -21,6 +21,7 @@ public class StepsTests : IDisposable
 {
     readonly string m_dir = Path.Combine(Path.GetTempPath(), "P045_" + Guid.NewGuid().ToString("N"));
     readonly JTXDatabase m_db;
+    readonly List<Timer> m_timers = new List<Timer>();
 
     public StepsTests()
     {
@@ -38,6 +39,7 @@ public class StepsTests : IDisposable
 
     public void Dispose()
     {
+        m_timers.ForEach(t => t.Dispose());
         ConfigurationCache.InvalidateCache();
         Directory.Delete(m_dir, true);
     }
@@ -62,10 +64,11 @@ public class StepsTests : IDisposable
     static Button Button(Control c, string text) => All(c).OfType<Button>().First(b => b.Text == text);
     static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
 
-    /// <summary>Acts on the next modal dialog once it shows; the action closes it.</summary>
-    static void Answer(Action<Form> act)
+    /// <summary>Acts on the next modal dialog once it shows; the action closes it. The test's end stops the wait.</summary>
+    void Answer(Action<Form> act)
     {
         var timer = new Timer { Interval = 100 };
+        m_timers.Add(timer);
         timer.Tick += (s, e) =>
         {
             Form box = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible);

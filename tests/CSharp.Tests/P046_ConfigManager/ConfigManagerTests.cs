@@ -74,7 +74,11 @@ public class ConfigManagerTests : IDisposable
     static UltraListView List(ConfigManagerForm f) => Get<UltraListView>(f, "lvwProperties");
     static UltraTreeNode Node(ConfigManagerForm f, string text) => All(Tree(f).Nodes).First(n => n.Text == text);
     static IEnumerable<UltraTreeNode> All(TreeNodesCollection nodes) => nodes.Cast<UltraTreeNode>().SelectMany(n => new[] { n }.Concat(All(n.Nodes)));
-    static string[] Roots(ConfigManagerForm f) => Tree(f).Nodes.Cast<UltraTreeNode>().Select(n => n.Text).ToArray();
+    static string[] Roots(ConfigManagerForm f)
+    {
+        Application.DoEvents();
+        return Tree(f).Nodes.Cast<UltraTreeNode>().Select(n => n.Text).ToArray();
+    }
     static string Db(string alias) => Res.DatabasePrefix + " " + alias;
     static string[] Rows(ConfigManagerForm f) => List(f).Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Take(List(f).Columns.Count).Select(s => s.Text))).ToArray();
     static IEnumerable<Control> Controls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(Controls(x)));
@@ -152,6 +156,7 @@ public class ConfigManagerTests : IDisposable
             Assert.Equal(new[] { Db("Other"), Db("P046") + " (" + Res.DefaultSuffix + ")", Db("Versioned") }, Roots(f));
             Tree(f).Nodes[1].Selected = true;
             Click(Command<ConnectCommand>(f));
+            Application.DoEvents();
             Assert.Equal(new[] { Res.GeodatabaseFolder, Res.JobComponentsFolder, Res.MainQueriesFolder, Res.MapsFolder, Res.NotificationsFolder, Res.ReportsFolder, Res.SecurityFolder },
                 Tree(f).Nodes[1].Nodes.Cast<UltraTreeNode>().Select(n => n.Text));
             Assert.False(Command<ConnectCommand>(f).Enabled);
@@ -299,13 +304,17 @@ public class ConfigManagerTests : IDisposable
     }
 
     [Fact]
-    public void AboutShowsTheVersionAndExitSavesTheWindowPlacementThatTheNextStartRestores()
+    public void AboutHelpAndExitWhichSavesTheWindowPlacementThatTheNextStartRestores()
     {
         using (ConfigManagerForm f = Open())
         {
             string version = null;
             Click(Command<AboutCommand>(f), form => { version = Controls(form).OfType<Label>().Last().Text; return DialogResult.OK; });
             Assert.Contains(typeof(ConfigManagerForm).Assembly.GetName().Version.ToString(), version);
+            // Help opens the help file of the install folder; Mono has no help viewer for it and says so.
+            string help = null;
+            Click(Command<HelpCommand>(f), box => { help = Message(box); return DialogResult.OK; });
+            Assert.Contains(Constants.HELPCHM_NAME, help);
 
             f.Bounds = new Rectangle(40, 30, 700, 500);
             Click(Command<ExitCommand>(f));

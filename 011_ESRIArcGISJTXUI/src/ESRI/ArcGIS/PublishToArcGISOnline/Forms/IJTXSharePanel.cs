@@ -63,6 +63,8 @@ namespace ESRI.ArcGIS.PublishToArcGISOnline.Forms
 			control.Location = new System.Drawing.Point(10, m_y + 18);
 			control.Size = new System.Drawing.Size(380, height);
 			control.Anchor = AnchorStyles.Left | AnchorStyles.Right | AnchorStyles.Top;
+			if (control.Name.Length == 0)
+				control.Name = "txt" + Controls.Count;
 			Controls.Add(control);
 			m_y += height + 26;
 			return control;
@@ -109,8 +111,8 @@ namespace ESRI.ArcGIS.PublishToArcGISOnline.Forms
 
 		public ItemDetailsControl() : base(Resources.ItemDescription)
 		{
-			m_summary = AddRow(Resources.ItemSummary, new TextBox());
-			m_tags = AddRow(Resources.ItemTags, new TextBox());
+			m_summary = AddRow(Resources.ItemSummary, new TextBox { Name = "txtSummary" });
+			m_tags = AddRow(Resources.ItemTags, new TextBox { Name = "txtTags" });
 			m_description = AddRow(Resources.ItemDescription, new TextBox { Multiline = true }, 60);
 			m_credits = AddRow(Resources.ItemCredits, new TextBox());
 			m_constraints = AddRow(Resources.ItemConstraints, new TextBox());
