@@ -16,6 +16,7 @@ namespace ESRI.ArcGIS.JTXUI
 
         public frmGetReportValues()
         {
+            ClientSize = new System.Drawing.Size(400, 217);
             grid_values.SetBounds(8, 8, 384, 170);
             grid_values.Anchor = AnchorStyles.Top | AnchorStyles.Bottom | AnchorStyles.Left | AnchorStyles.Right;
             grid_values.AllowUserToAddRows = false;
@@ -35,7 +36,6 @@ namespace ESRI.ArcGIS.JTXUI
             Controls.AddRange(new Control[] { grid_values, button_ok, button_cancel });
             AcceptButton = button_ok;
             CancelButton = button_cancel;
-            ClientSize = new System.Drawing.Size(400, 217);
             FormBorderStyle = FormBorderStyle.SizableToolWindow;
             ShowInTaskbar = false;
             Text = "Report Variables";

@@ -18,7 +18,6 @@ Imports Esri.Dorvito.Common.Logging
 '          current workflow file.
 '</summary>
 <ComClass("166CBE5B-A80E-435E-88EB-F50EBD3F1E1C", "7E5BFF16-BFF5-40A8-8C47-983C1343181F", "C2AD1841-986F-4DCD-9597-C48EE8BD15F2")> _
-<Guid("166CBE5B-A80E-435E-88EB-F50EBD3F1E1C")> _
 Public Class TaskAssistantDocWinValidateCMD
     Inherits DorvitoBaseCommand
 

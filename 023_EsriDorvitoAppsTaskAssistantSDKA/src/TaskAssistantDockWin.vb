@@ -424,7 +424,7 @@ Public Class TaskAssistantDockWinHelper
 
 End Class
 
-<System.Runtime.InteropServices.Guid("A9B14990-7D97-4fd6-9717-7017700F386E"), ClassInterface(ClassInterfaceType.None), _
+< _
  ComClass("A9B14990-7D97-4fd6-9717-7017700F386E", "03C0A7B5-7B1B-4777-968C-56FC1B151622", "024224D4-3D14-49fc-88D8-16DFEC747D53")> _
 Partial Public Class TaskAssistExtension
     Implements ESRI.ArcGIS.esriSystem.IExtension
@@ -457,6 +457,18 @@ Partial Public Class TaskAssistExtension
             Name = "TaskManagerExtension"
         End Get
     End Property
+
+    ''' <summary>
+    ''' Called by the application when it loads the extension: keeps the application and its document,
+    ''' makes the helper that reaches the dockable window, and hooks the document events.
+    ''' </summary>
+    Public Sub Startup(ByRef initializationData As Object) Implements ESRI.ArcGIS.esriSystem.IExtension.Startup
+        m_App = CType(initializationData, ESRI.ArcGIS.Framework.IApplication)
+        If m_App Is Nothing Then Return
+        m_MxDoc = TryCast(m_App.Document, ESRI.ArcGIS.ArcMapUI.IMxDocument)
+        m_hlpr = New TaskAssistantDockWinHelper(m_App)
+        SetupDocEvents()
+    End Sub
 
     ''' <summary>
     ''' Drops the references so the application and document are no longer held by the

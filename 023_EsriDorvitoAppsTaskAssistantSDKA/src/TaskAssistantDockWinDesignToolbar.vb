@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
 Imports ESRI.ArcGIS.ADF.CATIDs
-Imports ESRI.ArcGIS.SystemUI
+Imports ESRI.ArcGIS.esriSystem
 Imports Microsoft.VisualBasic
 
 ''' <summary>
@@ -41,7 +41,7 @@ Public Class TaskAssistantDockWinDesignToolbar
         mbChecked = False
     End Sub
 
-    Public ReadOnly Property Caption() As String Implements ESRI.ArcGIS.SystemUI.IToolBarDef.Caption
+    Public ReadOnly Property Caption() As String Implements ESRI.ArcGIS.esriSystem.IToolBarDef.Caption
         Get
             Return My.Resources.Resources.sToolbarTaskManager
         End Get
@@ -50,7 +50,7 @@ Public Class TaskAssistantDockWinDesignToolbar
     ''' Group = True starts a new group, so a separator comes before that item. Position 4 is only
     ''' asked for when ItemCount is 5.
     ''' </summary>
-    Public Sub GetItemInfo(ByVal pos As Integer, ByVal itemDef As ESRI.ArcGIS.SystemUI.IItemDef) Implements ESRI.ArcGIS.SystemUI.IToolBarDef.GetItemInfo
+    Public Sub GetItemInfo(ByVal pos As Integer, ByVal itemDef As ESRI.ArcGIS.esriSystem.IItemDef) Implements ESRI.ArcGIS.esriSystem.IToolBarDef.GetItemInfo
         Select Case pos
             Case 0
                 itemDef.ID = "Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.TaskAssistantShowDockWinCMD"
@@ -75,7 +75,7 @@ Public Class TaskAssistantDockWinDesignToolbar
     ''' A count of 5 includes the step builder at position 4. A count of 4 ends with the properties
     ''' command.
     ''' </summary>
-    Public ReadOnly Property ItemCount() As Integer Implements ESRI.ArcGIS.SystemUI.IToolBarDef.ItemCount
+    Public ReadOnly Property ItemCount() As Integer Implements ESRI.ArcGIS.esriSystem.IToolBarDef.ItemCount
         Get
             'only show the designer commands if the designer is installed
             If DesignerMode() = True Then
@@ -87,7 +87,7 @@ Public Class TaskAssistantDockWinDesignToolbar
         End Get
     End Property
 
-    Public ReadOnly Property Name() As String Implements ESRI.ArcGIS.SystemUI.IToolBarDef.Name
+    Public ReadOnly Property Name() As String Implements ESRI.ArcGIS.esriSystem.IToolBarDef.Name
         Get
             Return "TaskAssistantDockWinDesignToolbar"
         End Get

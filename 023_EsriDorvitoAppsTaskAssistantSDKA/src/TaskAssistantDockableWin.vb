@@ -8,7 +8,6 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
 '	''' <SUMMARY>
 '    ''' Dockable window(s) need to be registered with the ESRI Dockable Windows Component Category </SUMMARY>
-<Guid("15669ab1-f027-43cf-b2bf-462f12871551")> _
 <ComClass("15669ab1-f027-43cf-b2bf-462f12871551", "fcd84e4b-1fe9-486c-a92a-f975f17547db", "407b0019-0bbc-4384-b11c-fa852ad7ad21")> _
 Public Class TaskAssistantDockableWin
     Inherits BaseFrameworkObject

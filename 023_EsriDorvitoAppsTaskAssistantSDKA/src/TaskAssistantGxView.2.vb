@@ -13,8 +13,6 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK.Common
 ''' here, the Guid attribute and the ClassID value must all stay the same.
 ''' </summary>
 <ComClass("0e7bf4e4-e2ce-4833-8e34-90efbdd7f2e9", "647a1164-e2b4-4f7f-820d-4994d3f0c3ce", "5b565512-e6be-4436-8620-ee256b0b76f2")> _
-<ClassInterface(ClassInterfaceType.None)> _
-<Guid("0e7bf4e4-e2ce-4833-8e34-90efbdd7f2e9")> _
 Public Class TaskAssistantGxView
     Implements Esri.ArcGIS.CatalogUI.IGxView
 
@@ -171,7 +169,7 @@ Public Class TaskAssistantGxView
             Try
                 mTAControl = New TaskAssistant
                 mTAControl.Init()
-                mTAControl.Mode = TaskAssistant.enumTAMode.Advanced
+                mTAControl.Mode = TaskAssistant.enumTAMode.modeViewOnly
                 mTAControl.ShowTooltips = True
                 mTAControl.LogEvents = False
                 mTAControl.SupressEvents = False

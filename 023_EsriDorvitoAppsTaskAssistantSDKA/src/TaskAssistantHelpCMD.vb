@@ -19,7 +19,6 @@ Imports Esri.Dorvito.Common.IO
 '<summary>Command to invoke the Task Assistant help system</summary>
 '
 <ComClass("5eaaa5fb-a40e-4fc0-8a7a-010c8ff676e7", "c007c86a-15e6-4dc9-804a-c80738c16a84", "c101a813-3116-4ba8-81da-0389b32a4b9b")> _
-<Guid("5eaaa5fb-a40e-4fc0-8a7a-010c8ff676e7")> _
 Public Class TaskAssistantHelpCMD
     Inherits DorvitoBaseCommand
 

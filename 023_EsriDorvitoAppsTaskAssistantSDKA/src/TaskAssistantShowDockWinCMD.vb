@@ -12,7 +12,6 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK.ArcGIS
 '    <summary>Toggle command used to show/hide the Task Manager dockable window</summary>
 '
 <ComClass("b48e21c1-4920-4d89-89cd-adf07b78e940", "584de99f-d522-4c28-8b7a-7f862214f464", "db32b18b-87d2-4265-b964-a2d43db5f5e8")> _
-<Guid("b48e21c1-4920-4d89-89cd-adf07b78e940")> _
 Public Class TaskAssistantShowDockWinCMD
     Inherits DorvitoBaseCommand
 

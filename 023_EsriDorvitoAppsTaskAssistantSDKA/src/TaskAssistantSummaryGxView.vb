@@ -202,7 +202,7 @@ Public Class TaskAssistantSummaryGxView
             Try
                 mTAControl = New TaskAssistant
                 mTAControl.Init()
-                mTAControl.Mode = TaskAssistant.enumTAMode.Viewer
+                mTAControl.Mode = TaskAssistant.enumTAMode.modeViewOnly
                 mTAControl.LogEvents = False
                 mTAControl.SupressEvents = False
                 mTAControl.ShowCheckBoxes = False

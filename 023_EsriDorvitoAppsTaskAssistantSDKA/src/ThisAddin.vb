@@ -17,7 +17,7 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK
 ''' <summary>
 ''' Command that opens the workflow properties of the task assistant docked in ArcMap.
 ''' </summary>
-<Guid("3D6DA7AA-8680-4188-8EB1-BA125FF7B080"), ClassInterface(ClassInterfaceType.None), ComClass(TaskAssistantDockWinPropertiesCMD.ClassId, TaskAssistantDockWinPropertiesCMD.InterfaceId, TaskAssistantDockWinPropertiesCMD.EventsId)> _
+<ComClass(TaskAssistantDockWinPropertiesCMD.ClassId, TaskAssistantDockWinPropertiesCMD.InterfaceId, TaskAssistantDockWinPropertiesCMD.EventsId)> _
 Public Class TaskAssistantDockWinPropertiesCMD
     Inherits DorvitoBaseCommand
 
@@ -71,7 +71,7 @@ Public Class TaskAssistantDockWinPropertiesCMD
                 ' Enabled only after the assistant is initialized, while it has workflow nodes and
                 ' its extension is enabled. Plain And evaluates every operand, even when an
                 ' earlier one is False.
-                Return m_hlpr.IsTAInitialized And m_hlpr.HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False
             End If
@@ -127,7 +127,7 @@ Public Class TaskAssistantDockWinConfigFileCMD
     Public Overrides ReadOnly Property Enabled() As Boolean
         Get
             If Not m_Hlpr Is Nothing Then
-                If m_Hlpr.IsTAInitialized Then
+                If CType(m_Hlpr, ITaskAssistantHelper).IsTAInitialized Then
 
                     ' Checked only once the assistant is initialized. It needs Mode 0 and the
                     ' extension enabled, but not any workflow nodes.
@@ -135,7 +135,7 @@ Public Class TaskAssistantDockWinConfigFileCMD
 
                 Else
                     ' Reached only when IsTAInitialized is False, so this always returns False.
-                    Return m_Hlpr.IsTAInitialized
+                    Return CType(m_Hlpr, ITaskAssistantHelper).IsTAInitialized
                 End If
 
 
@@ -161,7 +161,7 @@ End Class
 ''' <summary>
 ''' Command that adds a step built from the open map document to the task assistant.
 ''' </summary>
-<Guid("5c2ea8c2-3dd5-4fc4-9fcc-ed661ca8360b"), ClassInterface(ClassInterfaceType.None), ComClass(TaskAssistantDockWinStepBuilderCMD.ClassId, TaskAssistantDockWinStepBuilderCMD.InterfaceId, TaskAssistantDockWinStepBuilderCMD.EventsId)> _
+<ComClass(TaskAssistantDockWinStepBuilderCMD.ClassId, TaskAssistantDockWinStepBuilderCMD.InterfaceId, TaskAssistantDockWinStepBuilderCMD.EventsId)> _
 Public Class TaskAssistantDockWinStepBuilderCMD
     Inherits DorvitoBaseCommand
 
@@ -203,14 +203,14 @@ Public Class TaskAssistantDockWinStepBuilderCMD
         Get
 
             If Not m_hlpr Is Nothing Then
-                If m_hlpr.IsTAInitialized Then
+                If CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized Then
 
                     ' Stricter than the config file command: it also needs workflow nodes, along
                     ' with Mode 0 and the extension enabled.
-                    Return m_hlpr.TAFormInternal.TaskAssistantControl.Mode = 0 And m_hlpr.HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                    Return m_hlpr.TAFormInternal.TaskAssistantControl.Mode = 0 And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
                 Else
                     ' Reached only when IsTAInitialized is False, so this always returns False.
-                    Return m_hlpr.IsTAInitialized
+                    Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized
                 End If
             Else
                 Return False
@@ -236,7 +236,7 @@ End Class
 ''' <summary>
 ''' Command that resets the workflows loaded in the task assistant.
 ''' </summary>
-<Guid("37C7B5AB-596C-4758-95FF-AD88F31FCE5E"), ClassInterface(ClassInterfaceType.None), ComClass(TaskAssistantDocWinResetCMD.ClassId, TaskAssistantDocWinResetCMD.InterfaceId, TaskAssistantDocWinResetCMD.EventsId)> _
+<ComClass(TaskAssistantDocWinResetCMD.ClassId, TaskAssistantDocWinResetCMD.InterfaceId, TaskAssistantDocWinResetCMD.EventsId)> _
  Public Class TaskAssistantDocWinResetCMD
     Inherits DorvitoBaseCommand
 
@@ -277,7 +277,7 @@ End Class
             If Not m_hlpr Is Nothing Then
                 ' Same condition as the properties command: initialized, with workflow nodes and
                 ' the extension enabled. Plain And evaluates every operand.
-                Return m_hlpr.IsTAInitialized And m_hlpr.HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False
             End If

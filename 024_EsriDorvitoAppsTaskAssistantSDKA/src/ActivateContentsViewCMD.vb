@@ -63,8 +63,8 @@ Public Class ActivateContentsViewCMD
     End Sub
 
     ''' <Remarks>Documentation inherited but must also be inherited explicitly in VB.NET, see Microsoft KB 307631</Remarks>
-    Public Overloads Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.PARAMS_AS_CSV
+    Public Overloads Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.PARAMS_AS_CSV
     End Function
 
     ''' <Remarks>Documentation inherited but must also be inherited explicitly in VB.NET, see Microsoft KB 307631</Remarks>

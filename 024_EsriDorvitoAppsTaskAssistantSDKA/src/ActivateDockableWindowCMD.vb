@@ -12,8 +12,6 @@ Imports Esri.Dorvito.Common
 ''' Shows or hides the docked panel named in the parameter string. The setup dialog uses DOCWN style
 ''' and lists the entries built by GetParameterDialogValues.
 ''' </summary>
-<Guid("9ffbb299-fe1e-4003-b401-3599e654a316")>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass("9ffbb299-fe1e-4003-b401-3599e654a316", "303ca630-0b5a-4929-b078-e749b5407875", "3d802486-e1c1-4986-bf1b-700b6798ff47")>
 Public Class ActivateDockableWindowCMD
     Inherits DorvitoBaseCommand
@@ -70,9 +68,9 @@ Public Class ActivateDockableWindowCMD
         m_toolTip = My.Resources.Resources.sCmdActivateDockableWindowTooltip
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements _
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements _
          ICommandParams2.GetParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.DOCWN
+        Return ArcGIS.enumParameterDialogEditStyle.DOCWN
     End Function
 
     Public Function GetParameterDialogText() As String Implements ICommandParams2.GetParameterDialogText

@@ -7,8 +7,6 @@ Imports Esri.Dorvito.ArcGIS.Framework
 ''' Switches on the extensions chosen in the parameter string, using the same MUILTY dialog and
 ''' extension list as DeActivateExtensionCMD.
 ''' </summary>
-<Guid("73B92987-FB75-4E82-985D-AF497BEBA3AB")>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass("73B92987-FB75-4E82-985D-AF497BEBA3AB", "C3BE85F2-E08F-4BB2-A1EB-74A0EDA04283", "4D52E69D-7C98-4242-B498-9DC94CF044E5")>
 Public NotInheritable Class ActivateExtensionCMD
     Inherits DorvitoBaseCommand
@@ -57,9 +55,9 @@ Public NotInheritable Class ActivateExtensionCMD
         m_toolTip = My.Resources.Resources.sCmdActivateExtensionTooltip
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements _
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements _
          ICommandParams2.GetParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.MUILTY
+        Return ArcGIS.enumParameterDialogEditStyle.MUILTY
     End Function
 
     Public Function GetParameterDialogText() As String Implements ICommandParams2.GetParameterDialogText

@@ -7,8 +7,6 @@ Imports Esri.Dorvito.ArcGIS.Framework
 ''' Switches off the extensions chosen in the parameter string. The dialog uses MUILTY style and
 ''' lists what Utils.Instance.GetExtensionConfiguration returns.
 ''' </summary>
-<Guid("508420BD-44ED-44FC-9F39-1DEBA54EC101")>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass("508420BD-44ED-44FC-9F39-1DEBA54EC101", "9E258E7F-2B35-4D5B-A78D-FD444E58C479", "A3919312-BBB5-44D9-86FD-C2DDA5D8DBD1")>
 Public NotInheritable Class DeActivateExtensionCMD
     Inherits DorvitoBaseCommand
@@ -56,9 +54,9 @@ Public NotInheritable Class DeActivateExtensionCMD
         m_toolTip = My.Resources.Resources.sCmdDeActivateExtensionTooltip
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements _
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements _
          ICommandParams2.GetParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.MUILTY
+        Return ArcGIS.enumParameterDialogEditStyle.MUILTY
     End Function
 
     Public Function GetParameterDialogText() As String Implements ICommandParams2.GetParameterDialogText

@@ -8,8 +8,6 @@ Imports Esri.Dorvito.ArcGIS.Framework
 ''' Opens the saved workflow named in the parameter string through the task guide helper. The dialog
 ''' uses SWFL style.
 ''' </summary>
-<Guid("775540D7-BC66-4D4B-B9C2-63171800DEDE")>
-<ClassInterface(ClassInterfaceType.None)>
 <ComClass("775540D7-BC66-4D4B-B9C2-63171800DEDE", "8EE87C44-506E-40F9-BD23-936007110775", "76FE0C33-FCF7-45DC-8BAD-B173F5BBAFC8")>
 Public Class OpenWorkflowCMD
     Inherits DorvitoBaseCommand
@@ -62,9 +60,9 @@ Public Class OpenWorkflowCMD
         m_toolTip = My.Resources.Resources.sCmdOpenWorkflowTooltip
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements _
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements _
          ICommandParams2.GetParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.SWFL
+        Return ArcGIS.enumParameterDialogEditStyle.SWFL
     End Function
 
     Public Function GetParameterDialogText() As String Implements ICommandParams2.GetParameterDialogText

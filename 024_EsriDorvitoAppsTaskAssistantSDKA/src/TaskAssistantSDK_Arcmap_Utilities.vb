@@ -54,7 +54,7 @@ Public NotInheritable Class HideToolbarCMD
         msParams = ""
     End Sub
 
-    Public Function GetParameters() As String
+    Public Function GetParameters() As String Implements ICommandParams2.GetParameters
         Return msParams
     End Function
 
@@ -62,11 +62,11 @@ Public NotInheritable Class HideToolbarCMD
     ''' Stored without checks. Callers must pass a non-null string, since OnClick reads its
     ''' Length.
     ''' </summary>
-    Public Sub SetParameters(ByVal sParams As String)
+    Public Sub SetParameters(ByVal sParams As String) Implements ICommandParams2.SetParameters
         msParams = sParams
     End Sub
 
-    Public Sub ClearParameters()
+    Public Sub ClearParameters() Implements ICommandParams2.ClearParameters
         msParams = ""
     End Sub
 
@@ -74,15 +74,15 @@ Public NotInheritable Class HideToolbarCMD
     ''' The custom editor is filled from the toolbar configuration returned by
     ''' GetParameterDialogValues.
     ''' </summary>
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.modeCustomEditor
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.modeCustomEditor
     End Function
 
     ''' <summary>
     ''' Explicit interface implementation that delegates to the public method, so COM callers
     ''' and direct callers get the same result.
     ''' </summary>
-    Private Function ICommandParams2_GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+    Private Function ICommandParams2_GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
         Return GetParameterDialogEditStyle()
     End Function
 
@@ -157,23 +157,23 @@ Public NotInheritable Class ShowToolbarCMD
         msParams = ""
     End Sub
 
-    Public Function GetParameters() As String
+    Public Function GetParameters() As String Implements ICommandParams2.GetParameters
         Return msParams
     End Function
 
-    Public Sub SetParameters(ByVal sParams As String)
+    Public Sub SetParameters(ByVal sParams As String) Implements ICommandParams2.SetParameters
         msParams = sParams
     End Sub
 
-    Public Sub ClearParameters()
+    Public Sub ClearParameters() Implements ICommandParams2.ClearParameters
         msParams = ""
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.modeCustomEditor
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.modeCustomEditor
     End Function
 
-    Private Function ICommandParams2_GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+    Private Function ICommandParams2_GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
         Return GetParameterDialogEditStyle()
     End Function
 
@@ -238,23 +238,23 @@ Public NotInheritable Class ToggleToolbarCMD
         msParams = ""
     End Sub
 
-    Public Function GetParameters() As String
+    Public Function GetParameters() As String Implements ICommandParams2.GetParameters
         Return msParams
     End Function
 
-    Public Sub SetParameters(ByVal sParams As String)
+    Public Sub SetParameters(ByVal sParams As String) Implements ICommandParams2.SetParameters
         msParams = sParams
     End Sub
 
-    Public Sub ClearParameters()
+    Public Sub ClearParameters() Implements ICommandParams2.ClearParameters
         msParams = ""
     End Sub
 
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.modeCustomEditor
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.modeCustomEditor
     End Function
 
-    Private Function ICommandParams2_GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+    Private Function ICommandParams2_GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
         Return GetParameterDialogEditStyle()
     End Function
 
@@ -321,15 +321,15 @@ Public Class ExecuteApplicationCMD
         msParams = ""
     End Sub
 
-    Public Function GetParameters() As String
+    Public Function GetParameters() As String Implements ICommandParams2.GetParameters
         Return msParams
     End Function
 
-    Public Sub SetParameters(ByVal sParams As String)
+    Public Sub SetParameters(ByVal sParams As String) Implements ICommandParams2.SetParameters
         msParams = sParams
     End Sub
 
-    Public Sub ClearParameters()
+    Public Sub ClearParameters() Implements ICommandParams2.ClearParameters
         msParams = ""
     End Sub
 
@@ -337,11 +337,11 @@ Public Class ExecuteApplicationCMD
     ''' A file picker is used to choose the program. Arguments, if any, are added after a
     ''' semicolon in the stored string.
     ''' </summary>
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.modeFileSelect
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.modeFileSelect
     End Function
 
-    Private Function ICommandParams2_GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+    Private Function ICommandParams2_GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
         Return GetParameterDialogEditStyle()
     End Function
 
@@ -444,26 +444,26 @@ Public Class ExecuteHyperlinkCMD
         msParams = ""
     End Sub
 
-    Public Function GetParameters() As String
+    Public Function GetParameters() As String Implements ICommandParams2.GetParameters
         Return msParams
     End Function
 
-    Public Sub SetParameters(ByVal sParams As String)
+    Public Sub SetParameters(ByVal sParams As String) Implements ICommandParams2.SetParameters
         msParams = sParams
     End Sub
 
-    Public Sub ClearParameters()
+    Public Sub ClearParameters() Implements ICommandParams2.ClearParameters
         msParams = ""
     End Sub
 
     ''' <summary>
     ''' A free-text input box, since an address has no file to browse to.
     ''' </summary>
-    Public Function GetParameterDialogEditStyle() As enumParameterDialogEditStyle
-        Return enumParameterDialogEditStyle.modeInputBox
+    Public Function GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle
+        Return ArcGIS.enumParameterDialogEditStyle.modeInputBox
     End Function
 
-    Private Function ICommandParams2_GetParameterDialogEditStyle() As enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
+    Private Function ICommandParams2_GetParameterDialogEditStyle() As ArcGIS.enumParameterDialogEditStyle Implements ICommandParams2.GetParameterDialogEditStyle
         Return GetParameterDialogEditStyle()
     End Function
 

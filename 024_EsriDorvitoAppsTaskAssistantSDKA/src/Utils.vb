@@ -128,8 +128,8 @@ Public Class Utils
       ' The second pass lists each toolbar by its Name rather than by CLSID.
       Do Until oToolbar Is Nothing
         If (oToolbar IsNot Nothing) Then
-          If TypeOf oToolbar Is ESRI.ArcGIS.SystemUI.IToolBarDef Then
-            pToolbarDef = CType(oToolbar, ESRI.ArcGIS.SystemUI.IToolBarDef)
+          If TypeOf oToolbar Is ESRI.ArcGIS.esriSystem.IToolBarDef Then
+            pToolbarDef = CType(oToolbar, ESRI.ArcGIS.esriSystem.IToolBarDef)
             If (pToolbarDef IsNot Nothing) Then
 
               Dim pUid As UID = Nothing

@@ -18,8 +18,8 @@ Public Class CreateStepFromMxd
         [step].Name = My.Resources.sNewMXDStep
         [step].Description.Description = My.Resources.sNewMXDStepDesc
 
-        Dim editor As New ArcGIS.Editing.BaseEditor(mpApp.Application)
-        Dim snap As New ArcGIS.Editing.Snapping(mpApp.Application)
+        Dim editor As New Esri.Dorvito.ArcGIS.Editing.BaseEditor(mpApp.Application)
+        Dim snap As New Esri.Dorvito.ArcGIS.Editing.Snapping(mpApp.Application)
         Dim manipulator As New ManipulateCommandItems(mpApp.Application)
 
         Dim list As IList
@@ -73,15 +73,15 @@ Public Class CreateStepFromMxd
                 End If
 
                 If bUsingClassicSnapping = True Then
-                    Dim snapFactory As New ArcGIS.Editing.MakeSnapAgent
+                    Dim snapFactory As New Esri.Dorvito.ArcGIS.Editing.MakeSnapAgent
                     Dim snapAgents As IDictionary = snapFactory.SnapAgents
                     ' Every known snap agent is written, with absent ones as TRI_FALSE, so the
                     ' step states the whole snap setup rather than only what is on.
-                    For Each sw As ArcGIS.Editing.SnapAgentWrapper In snapAgents.Values
+                    For Each sw As Esri.Dorvito.ArcGIS.Editing.SnapAgentWrapper In snapAgents.Values
                         If snap.SnapAgent(sw.Name) Is Nothing Then
-                            [step].SnapAgents.SetSnapping(sw.Name, StepInfo.enumChangeState.TRI_FALSE)
+                            [step].SnapAgents.SetSnapping(sw.Name, StepInfo.enumChangeState.Off)
                         Else
-                            [step].SnapAgents.SetSnapping(sw.Name, StepInfo.enumChangeState.TRI_TRUE)
+                            [step].SnapAgents.SetSnapping(sw.Name, StepInfo.enumChangeState.[On])
                         End If
                     Next
                 End If
@@ -171,9 +171,9 @@ Public Class CreateStepFromMxd
                     Dim cmditem As ESRI.ArcGIS.Framework.ICommandItem = manipulator.GetCommandItem(items.msGuid)
                     If cmditem Is Nothing = False Then
                         If cmditem.Command.Checked = True Then
-                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.TRI_TRUE)
+                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.[On])
                         Else
-                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.TRI_FALSE)
+                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.Off)
                         End If
                     End If
                     cmditem = Nothing
@@ -193,16 +193,16 @@ Public Class CreateStepFromMxd
     ''' Walks a layer and its sublayers depth first, with each parent ahead of its children. A
     ''' layer whose name is already listed is skipped together with all of its sublayers.
     ''' </summary>
-    Private Sub AddLayer(ByVal ipLayer As ESRI.ArcGIS.Carto.ILayer, ByVal layerList As ArrayList, ByVal layerNames As Specialized.StringCollection, ByVal bIsEditing As Boolean, ByVal snap As ArcGIS.Editing.Snapping, ByVal bUsingClassicSnapping As Boolean)
+    Private Sub AddLayer(ByVal ipLayer As ESRI.ArcGIS.Carto.ILayer, ByVal layerList As ArrayList, ByVal layerNames As Specialized.StringCollection, ByVal bIsEditing As Boolean, ByVal snap As Esri.Dorvito.ArcGIS.Editing.Snapping, ByVal bUsingClassicSnapping As Boolean)
         If layerNames.Contains(ipLayer.Name) = False Then
             Dim layerinfo As New LayerInfo(ipLayer.Name)
 
             If ipLayer.Visible = True Then
-                layerinfo.Visibility = StepInfo.enumChangeState.TRI_TRUE
+                layerinfo.Visibility = StepInfo.enumChangeState.[On]
             Else
-                layerinfo.Visibility = StepInfo.enumChangeState.TRI_FALSE
+                layerinfo.Visibility = StepInfo.enumChangeState.Off
             End If
-            layerinfo.TOCHighlight = StepInfo.enumChangeState.TRI_FALSE
+            layerinfo.TOCHighlight = StepInfo.enumChangeState.Off
 
             ' Layers that are not feature layers fail this cast. They are still added, with
             ' only visibility and TOC highlight set.
@@ -210,9 +210,9 @@ Public Class CreateStepFromMxd
                 Dim ipFeatLayer As ESRI.ArcGIS.Carto.IFeatureLayer = CType(ipLayer, ESRI.ArcGIS.Carto.IFeatureLayer)
 
                 If ipFeatLayer.Selectable = True Then
-                    layerinfo.Selectable = StepInfo.enumChangeState.TRI_TRUE
+                    layerinfo.Selectable = StepInfo.enumChangeState.[On]
                 Else
-                    layerinfo.Selectable = StepInfo.enumChangeState.TRI_FALSE
+                    layerinfo.Selectable = StepInfo.enumChangeState.Off
                 End If
 
                 If bIsEditing And bUsingClassicSnapping Then
@@ -221,25 +221,25 @@ Public Class CreateStepFromMxd
                     ' are all recorded as off.
                     If snap.FeatureSnapAgentProperties(ipFeatLayer, bVertex, bEdge, bEnd) = True Then
                         If bVertex = True Then
-                            layerinfo.Vertex = StepInfo.enumChangeState.TRI_TRUE
+                            layerinfo.Vertex = StepInfo.enumChangeState.[On]
                         Else
-                            layerinfo.Vertex = StepInfo.enumChangeState.TRI_FALSE
+                            layerinfo.Vertex = StepInfo.enumChangeState.Off
                         End If
                         If bEdge = True Then
-                            layerinfo.Edge = StepInfo.enumChangeState.TRI_TRUE
+                            layerinfo.Edge = StepInfo.enumChangeState.[On]
                         Else
-                            layerinfo.Edge = StepInfo.enumChangeState.TRI_FALSE
+                            layerinfo.Edge = StepInfo.enumChangeState.Off
                         End If
                         If bEnd = True Then
-                            layerinfo.End = StepInfo.enumChangeState.TRI_TRUE
+                            layerinfo.End = StepInfo.enumChangeState.[On]
                         Else
-                            layerinfo.End = StepInfo.enumChangeState.TRI_FALSE
+                            layerinfo.End = StepInfo.enumChangeState.Off
                         End If
 
                     Else
-                        layerinfo.Vertex = StepInfo.enumChangeState.TRI_FALSE
-                        layerinfo.Edge = StepInfo.enumChangeState.TRI_FALSE
-                        layerinfo.End = StepInfo.enumChangeState.TRI_FALSE
+                        layerinfo.Vertex = StepInfo.enumChangeState.Off
+                        layerinfo.Edge = StepInfo.enumChangeState.Off
+                        layerinfo.End = StepInfo.enumChangeState.Off
                         Log("No feature snapagent found for layer " & ipLayer.Name)
                     End If
                 End If
@@ -272,7 +272,7 @@ Public Class CreateStepFromMxd
         For i = 0 To layerlist.Count - 1
             Dim [single] As LayerInfo = CType(layerlist(i), LayerInfo)
             If [single].Name.ToLower.CompareTo(strLayerName.ToLower) = 0 Then
-                [single].TOCHighlight = StepInfo.enumChangeState.TRI_TRUE
+                [single].TOCHighlight = StepInfo.enumChangeState.[On]
             End If
         Next
     End Sub

@@ -852,7 +852,7 @@ Public Class TaskAssistantStepConfiguration
 
                                 If Not iCommandItem Is Nothing Then
                                     GetCmdItemData(iCommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
-                                    Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                    Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                     Dim sParameterDialogValues As String = ""
                                     Dim sParameterDialogText As String = ""
                                     ' Parameter dialog settings are read only when Type is 0.
@@ -896,7 +896,7 @@ Public Class TaskAssistantStepConfiguration
 
                             If Not iCommandItem Is Nothing Then
                                 GetCmdItemData(iCommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
-                                Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                 Dim sParameterDialogValues As String = ""
                                 Dim sParameterDialogText As String = ""
                                 If (iCommandItem.Type = 0) Then
@@ -1003,7 +1003,7 @@ Public Class TaskAssistantStepConfiguration
                                 Dim clsidArcObjectsControlsCategoryID As New UID()
                                 clsidArcObjectsControlsCategoryID.Value = sProgID
                                 Dim clsid As System.Guid = New System.Guid(clsidArcObjectsControlsCategoryID.Value.ToString)
-                                Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                 Dim sParameterDialogValues As String = ""
                                 Dim sParameterDialogText As String = ""
                                 ArcCommandItemConfig = New ArcCommandItemConfig(sProgID, sCategory, sCaption, clsid.ToString, sName, sMessage, "", Nothing, oParameterDialogEditStyle, sParameterDialogValues, sParameterDialogText)
@@ -1023,7 +1023,7 @@ Public Class TaskAssistantStepConfiguration
                                     sProgID = "PythonAddin_addin." & oICommand.Name
                                     clsidArcObjectsControlsCategoryID.Value = sProgID
                                     Dim clsid As System.Guid = New System.Guid(clsidArcObjectsControlsCategoryID.Value.ToString)
-                                    Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                    Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                     Dim sParameterDialogValues As String = ""
                                     Dim sParameterDialogText As String = ""
                                     ArcCommandItemConfig = New ArcCommandItemConfig(sProgID, sCategory, sCaption, clsid.ToString, sName, sMessage, "", Nothing, oParameterDialogEditStyle, sParameterDialogValues, sParameterDialogText)
@@ -1491,7 +1491,7 @@ Public Class TaskAssistantStepConfiguration
 
                                 If Not aICommandItem Is Nothing Then
                                     GetCmdItemData(aICommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
-                                    Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                    Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                     Dim sParameterDialogValues As String = ""
                                     Dim sParameterDialogText As String = ""
                                     If (aICommandItem.Type = 0) Then
@@ -1526,7 +1526,7 @@ Public Class TaskAssistantStepConfiguration
 
                             If Not aICommandItem Is Nothing Then
                                 GetCmdItemData(aICommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
-                                Dim oParameterDialogEditStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.WIDE_TEXT_BOX
+                                Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                 Dim sParameterDialogValues As String = ""
                                 Dim sParameterDialogText As String = ""
                                 If (aICommandItem.Type = 0) Then

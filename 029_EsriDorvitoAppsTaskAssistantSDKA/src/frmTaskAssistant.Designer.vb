@@ -559,7 +559,7 @@ Partial Class frmTaskAssistant
         Me.TaskAssistant1.LockSteps = False
         Me.TaskAssistant1.LogEvents = False
         Me.TaskAssistant1.LogSteps = True
-        Me.TaskAssistant1.Mode = Esri.Dorvito.Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.Designer
+        Me.TaskAssistant1.Mode = Esri.Dorvito.Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeCustomize
         Me.TaskAssistant1.Name = "TaskAssistant1"
         Me.TaskAssistant1.NodeStyles = "(Collection)"
         Me.TaskAssistant1.RunningInArcmap = False

@@ -296,11 +296,11 @@ Public Class frmTaskAssistant
                 bIsDesigner = (New Dorvito.Apps.TaskAssistantSDK.TAMRegistryHelper).IsDesignerInstall
                 If bIsDesigner Then
                     ' Default mode, can change to exec only
-                    TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.Designer
+                    TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeCustomize
                     TaskAssistant1.CanChangeMode = True
                 Else
                     ' Exec only mode.
-                    TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.ExecuteOnly
+                    TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeExecuteOnly
                     TaskAssistant1.CanChangeMode = False
                 End If
             Catch ex As Exception
@@ -404,7 +404,7 @@ Public Class frmTaskAssistant
 
                 ' Execute-only mode forces execution on, disables the checkbox and switches
                 ' the designer off in the config.
-                If TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.ExecuteOnly Then
+                If TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeExecuteOnly Then
                     Try
                         TAFormConfig.Instance.ShowDesigner = False
                     Catch ex As Exception
@@ -1151,7 +1151,7 @@ Public Class frmTaskAssistant
         If Not frmHelp Is Nothing Then
             SetFloatingHelpText("")
         End If
-        If Me.TaskAssistant1.Mode = TaskAssistant.enumTAMode.Designer Then
+        If Me.TaskAssistant1.Mode = TaskAssistant.enumTAMode.modeCustomize Then
             iSteps = Me.TaskAssistant1.TreeView.GetNodeCount(False)
             ' History is cleared only in designer mode, and only when the tree has no
             ' top-level steps.
@@ -1204,7 +1204,7 @@ Public Class frmTaskAssistant
             iPage = tabTaskAssistant.TabPages.IndexOf(tabTaskAssistant.SelectedTab)
         End If
 
-        If TaskAssistant1.Mode = TaskAssistant.enumTAMode.Designer Then
+        If TaskAssistant1.Mode = TaskAssistant.enumTAMode.modeCustomize Then
             bInDesignerMode = True
         Else
             bInDesignerMode = False
@@ -1267,7 +1267,7 @@ Public Class frmTaskAssistant
             Log("TAForm: StepPropertyGrid2_NewStep")
         End If
         ' Steps created in the grid are added to the tree only in designer mode.
-        If Me.TaskAssistant1.Mode = TaskAssistant.enumTAMode.Designer Then
+        If Me.TaskAssistant1.Mode = TaskAssistant.enumTAMode.modeCustomize Then
             Me.TaskAssistant1.AddNewStep(e.StepInfo)
         End If
     End Sub
@@ -1330,7 +1330,7 @@ Public Class frmTaskAssistant
         ' Restores the choice saved before validation turned execution off. Only designer mode
         ' re-enables the checkbox; in execute-only mode it stays disabled.
         Me.chkExecuteStep.Checked = mbSaveExecutionState
-        If (TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.Designer) Then
+        If (TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeCustomize) Then
             ' If we are in designer mode, we can allow 'turning off' of execution
             Me.chkExecuteStep.Enabled = True
             ' Otherwise, we can't, so leave it disabled with execution on.
@@ -1357,7 +1357,7 @@ Public Class frmTaskAssistant
         End If
         ' IMPORTANT: ANYTHING DECLARED AS TA in a calling program is as a TaskAssistant component you reference in code
         ' and will have the full namespace.  Internally the namespace can be omitted.
-        If Me.TaskAssistant1.Mode = Dorvito.Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.Designer Then
+        If Me.TaskAssistant1.Mode = Dorvito.Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeCustomize Then
             ' Works in designer mode only. A step from the map is added only to a non-empty
             ' workflow that has a selected step; otherwise a message explains why.
             Dim pStep As StepInfo = Me.StepInfoFromMXD()
@@ -1938,7 +1938,7 @@ Public Class frmTaskAssistant
 
         Me.lvwHistory.Sorting = SortOrder.None
 
-        If (TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.Designer) Then
+        If (TaskAssistant1.Mode = Apps.TaskAssistantSDK.TaskAssistant.enumTAMode.modeCustomize) Then
             ' When Load runs from Initialize, Mode still holds its InitializeComponent value,
             ' Designer, so the config value is used. Initialize applies execute-only mode
             ' afterwards.

@@ -96,7 +96,7 @@ Public Class StepInfoExecuteHandler
                 If step1 Is followingSteps(0) Then 'first step after the step just executed (if exists)
                     step1.Evaluation = StepInfo.enumStepEvaluation.PROCEED ' step can always be executed, when its preceding step is done
                 Else
-                    step1.Evaluation = StepInfo.enumStepEvaluation.UNAVAILABLE ' step cannot be done, until the preceding step is done
+                    step1.Evaluation = StepInfo.enumStepEvaluation.mMissingLayer ' step cannot be done, until the preceding step is done
                 End If
                 Me.OnStepEvaluated(New StepEventArgs(step1))
             Next
@@ -108,7 +108,7 @@ Public Class StepInfoExecuteHandler
                     If DoEvaluateStep(step1) Then
                         step1.Evaluation = StepInfo.enumStepEvaluation.PROCEED
                     Else
-                        step1.Evaluation = StepInfo.enumStepEvaluation.SKIP
+                        step1.Evaluation = StepInfo.enumStepEvaluation.mInvalid
                     End If
                     Me.OnStepEvaluated(New StepEventArgs(step1))
                 Next
@@ -251,11 +251,11 @@ Public Class StepInfoExecuteHandler
             bCannotExecute = True
         ElseIf ipStep.TreeNode Is Nothing Then
             bCannotExecute = True
-        ElseIf ipStep.Status = StepInfo.enumStepStatus.DONE Then
+        ElseIf ipStep.Status = StepInfo.enumStepStatus.Executed Then
             bCannotExecute = True
-        ElseIf ipStep.Evaluation = StepInfo.enumStepEvaluation.SKIP Then
+        ElseIf ipStep.Evaluation = StepInfo.enumStepEvaluation.mInvalid Then
             bCannotExecute = True
-        ElseIf ipStep.Evaluation = StepInfo.enumStepEvaluation.UNAVAILABLE Then
+        ElseIf ipStep.Evaluation = StepInfo.enumStepEvaluation.mMissingLayer Then
             bCannotExecute = True
         End If
 
@@ -333,7 +333,7 @@ Public Class StepInfoExecuteHandler
 
 
             If mhtInvalidLayers.Count > 0 Then
-                Dim sMsg As New Text.StringBuilder
+                Dim sMsg As New System.Text.StringBuilder
                 Dim de_Inv As IDictionaryEnumerator = mhtInvalidLayers.GetEnumerator()
                 While de_Inv.MoveNext()
                     sMsg.Append(CType(de_Inv.Key, String) & ": " & vbTab & "'" & CType(de_Inv.Value, String) & "'" & vbNewLine)
@@ -402,7 +402,7 @@ Public Class StepInfoExecuteHandler
                         If DoEvaluateStep(step1) Then
                             step1.Evaluation = StepInfo.enumStepEvaluation.PROCEED
                         Else
-                            step1.Evaluation = StepInfo.enumStepEvaluation.SKIP
+                            step1.Evaluation = StepInfo.enumStepEvaluation.mInvalid
                         End If
                         Me.OnStepEvaluated(New StepEventArgs(step1))
                     Next
@@ -1268,7 +1268,7 @@ Public Class StepInfoExecuteHandler
                 ' Only agents being switched off are checked against the known agent list.
                 ' SETON entries always pass this check.
                 If pSnapInfo.Snap <> StepInfo.enumChangeState.UNCHANGED Then
-                    If pSnapInfo.Snap = StepInfo.enumChangeState.SETOFF Then
+                    If pSnapInfo.Snap = StepInfo.enumChangeState.Off Then
                         If Not pSnapAgentMaker.SnapAgents.Contains(pSnapInfo.SnapAgent) Then
                             sMsg = String.Format(My.Resources.sSnapping, pSnapInfo.SnapAgent)
                             Return False
@@ -1296,10 +1296,10 @@ Public Class StepInfoExecuteHandler
                     If Not IsEditing(sMsg) Then
                         Return False
                     End If
-                    If pSnapInfo.Snap = StepInfo.enumChangeState.SETOFF Then
+                    If pSnapInfo.Snap = StepInfo.enumChangeState.Off Then
                         mpSnapping.RemoveSnapAgent(pSnapInfo.SnapAgent)
                         mbUpdateSnap = True
-                    ElseIf pSnapInfo.Snap = StepInfo.enumChangeState.SETON Then
+                    ElseIf pSnapInfo.Snap = StepInfo.enumChangeState.[On] Then
                         mpSnapping.AddSnapAgent(pSnapInfo.SnapAgent)
                         mbUpdateSnap = True
                     End If
@@ -1345,7 +1345,7 @@ Public Class StepInfoExecuteHandler
             ' snapping command in the list and switched off after all of them. UNCHANGED
             ' leaves it untouched in both places.
             If Not (snapVertexCmd Is Nothing) Then
-                If snapVertexCmd.Snap = StepInfo.enumChangeState.SETON Then
+                If snapVertexCmd.Snap = StepInfo.enumChangeState.[On] Then
                     If Not ExecuteSnapCommand(snapVertexCmd, manipulateCmdItem) Then
                         Return False
                     End If
@@ -1361,7 +1361,7 @@ Public Class StepInfoExecuteHandler
                 End If
             Next
             If Not (snapVertexCmd Is Nothing) Then
-                If snapVertexCmd.Snap = StepInfo.enumChangeState.SETOFF Then
+                If snapVertexCmd.Snap = StepInfo.enumChangeState.Off Then
                     If Not ExecuteSnapCommand(snapVertexCmd, manipulateCmdItem) Then
                         Return False
                     End If
@@ -1390,9 +1390,9 @@ Public Class StepInfoExecuteHandler
                 ' The command is executed only when its Checked state differs from the wanted
                 ' state, so applying the same step twice leaves the state as it is. A missing
                 ' command, or an exception, leaves bRet True and the step goes on.
-                If pSnapCmd.Snap = StepInfo.enumChangeState.SETOFF And theICmdItem.Command.Checked Then
+                If pSnapCmd.Snap = StepInfo.enumChangeState.Off And theICmdItem.Command.Checked Then
                     bExecute = True
-                ElseIf pSnapCmd.Snap = StepInfo.enumChangeState.SETON And (Not theICmdItem.Command.Checked) Then
+                ElseIf pSnapCmd.Snap = StepInfo.enumChangeState.[On] And (Not theICmdItem.Command.Checked) Then
                     bExecute = True
                 End If
             End If
@@ -1612,8 +1612,8 @@ Public Class StepInfoExecuteHandler
             If Not pCmd Is Nothing Then
                 Dim bmpTooltip As Bitmap = Nothing
                 Try
-                    If TypeOf pCmd Is ESRI.ArcGIS.SystemUI.ICommand Then
-                        bmpTooltip = Esri.Dorvito.Common.BitmapConverter.CreateGdiplusBitmapFromHBITMAP(CType(pCmd, ESRI.ArcGIS.SystemUI.ICommand).Bitmap)
+                    If TypeOf pCmd Is ESRI.ArcGIS.esriSystem.ICommand Then
+                        bmpTooltip = Esri.Dorvito.Common.BitmapConverter.CreateGdiplusBitmapFromHBITMAP(CType(pCmd, ESRI.ArcGIS.esriSystem.ICommand).Bitmap)
                     Else
                         bmpTooltip = Nothing
                     End If
@@ -1706,13 +1706,13 @@ Public Class StepInfoExecuteHandler
                                               ByVal colLayerOn As ArrayList,
                                               ByVal colLayerOff As ArrayList) As Boolean
         'Turn on or off the layer's visibility depending upon the LayerInfo settings
-        If playerInfo.Visibility = StepInfo.enumChangeState.SETOFF Then
+        If playerInfo.Visibility = StepInfo.enumChangeState.Off Then
             If iplayer.Visible = True Then
                 iplayer.Visible = False
                 colLayerOff.Add(iplayer)
                 mbRefreshMap = True
             End If
-        ElseIf playerInfo.Visibility = StepInfo.enumChangeState.SETON Then
+        ElseIf playerInfo.Visibility = StepInfo.enumChangeState.[On] Then
             If iplayer.Visible = False Then
                 iplayer.Visible = True
                 colLayerOn.Add(iplayer)
@@ -1720,10 +1720,10 @@ Public Class StepInfoExecuteHandler
             End If
         End If
         'Check TOC Highlight, if changed add it to list of layers to change
-        If playerInfo.TOCHighlight = StepInfo.enumChangeState.SETOFF Then
+        If playerInfo.TOCHighlight = StepInfo.enumChangeState.Off Then
             colTOCOff.Add(iplayer)
 
-        ElseIf playerInfo.TOCHighlight = StepInfo.enumChangeState.SETON Then
+        ElseIf playerInfo.TOCHighlight = StepInfo.enumChangeState.[On] Then
             colTOCOn.Add(iplayer)
         End If
 
@@ -1740,12 +1740,12 @@ Public Class StepInfoExecuteHandler
                 Log("ApplyStepSettingsTolayer: " & playerInfo.Name & " has a null feature class")
 
             Else
-                If playerInfo.Selectable = StepInfo.enumChangeState.SETOFF Then
+                If playerInfo.Selectable = StepInfo.enumChangeState.Off Then
                     If theFLayer.Selectable Then
                         theFLayer.Selectable = False
                         mbUpdateSelect = True
                     End If
-                ElseIf playerInfo.Selectable = StepInfo.enumChangeState.SETON Then
+                ElseIf playerInfo.Selectable = StepInfo.enumChangeState.[On] Then
                     If Not theFLayer.Selectable Then
                         theFLayer.Selectable = True
                         mbUpdateSelect = True
@@ -1826,33 +1826,33 @@ Public Class StepInfoExecuteHandler
 
         'Vertex = 1
         If CBool(ModifyHitType And esriGeometryHitPartType.esriGeometryPartVertex) Then 'VB: And op
-            If tsVertex = StepInfo.enumChangeState.SETOFF Then
+            If tsVertex = StepInfo.enumChangeState.Off Then
                 ModifyHitType = CType(ModifyHitType - esriGeometryHitPartType.esriGeometryPartVertex, esriGeometryHitPartType)
             End If
         Else
-            If tsVertex = StepInfo.enumChangeState.SETON Then
+            If tsVertex = StepInfo.enumChangeState.[On] Then
                 ModifyHitType = CType(ModifyHitType + esriGeometryHitPartType.esriGeometryPartVertex, esriGeometryHitPartType)
             End If
         End If
 
         'Edge = 4
         If CBool(ModifyHitType And esriGeometryHitPartType.esriGeometryPartBoundary) Then 'VB:And op
-            If tsEdge = StepInfo.enumChangeState.SETOFF Then
+            If tsEdge = StepInfo.enumChangeState.Off Then
                 ModifyHitType = CType(ModifyHitType - esriGeometryHitPartType.esriGeometryPartBoundary, esriGeometryHitPartType)
             End If
         Else
-            If tsEdge = StepInfo.enumChangeState.SETON Then
+            If tsEdge = StepInfo.enumChangeState.[On] Then
                 ModifyHitType = CType(ModifyHitType + esriGeometryHitPartType.esriGeometryPartBoundary, esriGeometryHitPartType)
             End If
         End If
 
         'End Vertex = 16
         If CBool(ModifyHitType And esriGeometryHitPartType.esriGeometryPartEndpoint) Then 'VB:And op
-            If tsEnd = StepInfo.enumChangeState.SETOFF Then
+            If tsEnd = StepInfo.enumChangeState.Off Then
                 ModifyHitType = CType(ModifyHitType - esriGeometryHitPartType.esriGeometryPartEndpoint, esriGeometryHitPartType)
             End If
         Else
-            If tsEnd = StepInfo.enumChangeState.SETON Then
+            If tsEnd = StepInfo.enumChangeState.[On] Then
                 ModifyHitType = CType(ModifyHitType + esriGeometryHitPartType.esriGeometryPartEndpoint, esriGeometryHitPartType)
             End If
         End If

@@ -1,8 +1,8 @@
 ''' <summary>
-''' Unset variables default to byFeatureClassName, which holds value 0, not None.
+''' Unset variables default to byFeatureClass, which holds value 0, not None.
 ''' </summary>
 Public Enum enumLayerSearchOption
-    byFeatureClassName
+    byFeatureClass
     byLayerName
     None
 End Enum

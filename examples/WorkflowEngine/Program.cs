@@ -54,7 +54,10 @@ namespace WorkflowEngine
                     case "edit":
                         object editor = Activator.CreateInstance(type, type.GetConstructors()[0].GetParameters().Length == 0 ? new object[0] : new object[] { db });
                         if (editor is IJTXCustomStep)
+                        {
+                            ((IJTXCustomStep)editor).OnCreate(db);
                             argv = ((IJTXCustomStep)editor).InvokeEditor(0, argv);
+                        }
                         else
                         {
                             object[] call = { argv, null };

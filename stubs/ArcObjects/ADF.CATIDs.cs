@@ -30,6 +30,16 @@ namespace ESRI.ArcGIS.ADF.CATIDs
         public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx CommandBars"); }
         public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx CommandBars"); }
     }
+    public static class MxExtension
+    {
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx Extensions"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx Extensions"); }
+    }
+    public static class GxPreviews
+    {
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Gx Previews"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Gx Previews"); }
+    }
     public static class LayerPropertyPages
     {
         public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Layer Property Pages"); }

@@ -29,7 +29,8 @@ namespace ESRI.ArcGIS.ArcMapUI
 
     [System.Runtime.InteropServices.CoClass(typeof(MxDocumentClass))] public interface MxDocument : IMxDocument, IDocumentEvents_Event { }
     public interface IMxApplication { ISelectionEnvironment SelectionEnvironment { get; } }
-    public interface IContentsView { string Name { get; } object SelectedItem { get; set; } void Refresh(object Item); void AddToSelectedItems(object Item); void RemoveFromSelectedItems(object Item); }
+    public interface IContentsView { string Name { get; } bool Visible { get; } object SelectedItem { get; set; } void Refresh(object Item); void AddToSelectedItems(object Item); void RemoveFromSelectedItems(object Item); }
+    public interface IContentsView3 { string Tooltip { get; } }
     public delegate void IDocumentEvents_NewDocumentEventHandler();
     public delegate void IDocumentEvents_OpenDocumentEventHandler();
     public delegate void IDocumentEvents_CloseDocumentEventHandler();
@@ -39,10 +40,10 @@ namespace ESRI.ArcGIS.ArcMapUI
     /// The open map document: its maps (a new document has one, the focus map), its contents views (the
     /// table of contents, current), the item a context menu acts on, and the events it sends.
     /// </summary>
-    public class MxDocumentClass : MxDocument
+    public class MxDocumentClass : MxDocument, IDocumentInfo2
     {
         private IMap m_focusMap = new MapClass();
-        private readonly List<IContentsView> m_views = new List<IContentsView> { new TOCDisplayViewClass() };
+        private readonly List<IContentsView> m_views = new List<IContentsView> { new TOCDisplayViewClass(), new TOCCatalogViewClass(), new TOCLegendDisplayViewClass(), new TOCLegendSelectionViewClass() };
         public MxDocumentClass() { Maps.Add(m_focusMap); CurrentContentsView = m_views[0]; }
         private readonly MapsClass m_maps = new MapsClass();
         public IMaps Maps => m_maps;
@@ -81,13 +82,19 @@ namespace ESRI.ArcGIS.ArcMapUI
             if (path == null) NewDocument?.Invoke(); else OpenDocument?.Invoke();
         }
         public string Path { get; internal set; }
+        /// <summary>The document file's name; a new document is Untitled.</summary>
+        public string Title => Path == null ? "Untitled" : System.IO.Path.GetFileName(Path);
+        /// <summary>The folder of the document file; empty for a new document.</summary>
+        public string Folder => Path == null ? "" : System.IO.Path.GetDirectoryName(Path);
     }
 
     /// <summary>The table of contents by drawing order: the items selected in it.</summary>
-    public class TOCDisplayViewClass : IContentsView
+    public class TOCDisplayViewClass : IContentsView, IContentsView3
     {
         private readonly List<object> m_selected = new List<object>();
-        public string Name => "Display";
+        public virtual string Name => "Display";
+        public virtual string Tooltip => "List By Drawing Order";
+        public bool Visible => true;
         /// <summary>Nothing, the one item selected, or a set of them.</summary>
         public object SelectedItem
         {
@@ -98,6 +105,11 @@ namespace ESRI.ArcGIS.ArcMapUI
         public void RemoveFromSelectedItems(object Item) { m_selected.Remove(Item); }
         public void Refresh(object Item) { }
     }
+
+    /// <summary>The other views of the table of contents: by source, by visibility and by selection.</summary>
+    public class TOCCatalogViewClass : TOCDisplayViewClass { public override string Name => "Source"; public override string Tooltip => "List By Source"; }
+    public class TOCLegendDisplayViewClass : TOCDisplayViewClass { public override string Name => "Visible"; public override string Tooltip => "List By Visibility"; }
+    public class TOCLegendSelectionViewClass : TOCDisplayViewClass { public override string Name => "Selection"; public override string Tooltip => "List By Selection"; }
 
     internal class ItemSet : ISet
     {
@@ -117,7 +129,7 @@ namespace ESRI.ArcGIS.ArcMapUI
     /// The host application: one document, the extensions it has loaded, the current tool and the
     /// selection settings.
     /// </summary>
-    public class MxApplicationClass : IApplication, IMxApplication
+    public class MxApplicationClass : IApplication, IMxApplication, IExtensionManager, IDockableWindowManager
     {
         public string Name => "ArcMap";
         public string Caption { get; set; } = "ArcMap";
@@ -134,7 +146,15 @@ namespace ESRI.ArcGIS.ArcMapUI
             return Extensions.FirstOrDefault(e => e.GetType().GUID.ToString("B").Equals(id, StringComparison.OrdinalIgnoreCase) || e.GetType().FullName == id);
         }
         public IExtension FindExtensionByName(string extensionName) { return Extensions.FirstOrDefault(e => e.Name == extensionName); }
+        /// <summary>An extension by its name, or by its CLSID or ProgID given as a UID.</summary>
+        public IExtension FindExtension(object nameOrID) { return nameOrID is string name ? FindExtensionByName(name) : FindExtensionByCLSID((UID)nameOrID); }
+        public UID get_ExtensionCLSID(int Index) { return new UIDClass { Value = Extensions[Index].GetType().GUID.ToString("B") }; }
+        /// <summary>The dockable windows that the host shows, by the ProgID or CLSID of their class.</summary>
+        public Dictionary<string, IDockableWindow> DockableWindows { get; } = new Dictionary<string, IDockableWindow>(StringComparer.OrdinalIgnoreCase);
+        public IDockableWindow GetDockableWindow(UID dockWindowCLSID) { return DockableWindows.TryGetValue(Convert.ToString(dockWindowCLSID.Value), out IDockableWindow w) ? w : null; }
         public ICommandItem CurrentTool { get; set; }
+        public int hWnd { get; set; }
+        public IStatusBar StatusBar { get; } = new StatusBarClass();
         public ISelectionEnvironment SelectionEnvironment { get; } = new SelectionEnvironmentClass();
     }
 }

@@ -25,6 +25,36 @@ namespace ESRI.ArcGIS.Carto
     public interface IItemInfo { }
     public interface IMap { int LayerCount { get; } ILayer get_Layer(int Index); Carto.IEnumLayer get_Layers(esriSystem.UID pUID, bool p1); string Name { get; set; } ISpatialReference SpatialReference { get; set; } void AddLayer(ILayer Layer); ILayer Layer(int Index); IEnumLayer Layers(UID uid, bool recursive); void DeleteLayer(ILayer Layer); void MoveLayer(ILayer Layer, int toIndex); IAnnotateMap AnnotationEngine { get; } }
     public interface ILayer { string Name { get; set; } bool Visible { get; set; } void Draw(esriDrawPhase DrawPhase, IDisplay Display, ITrackCancel TrackCancel); }
+    /// <summary>A layer is valid when its data is there: a feature layer needs its feature class.</summary>
+    public static class LayerValidity { public static bool Valid(this ILayer layer) { return !(layer is IFeatureLayer f) || f.FeatureClass != null; } }
+    // Renderers, and the other kinds of layers that a map may hold.
+    public interface IFeatureRenderer { }
+    public interface ISimpleRenderer { }
+    public interface IUniqueValueRenderer { int ValueCount { get; } string Value(int index); string Label(string value); }
+    public interface IRepresentationRenderer { Geodatabase.IRepresentationClass RepresentationClass { get; } }
+    public interface IFeatureLayer2 { Geometry.esriGeometryType ShapeType { get; } }
+    public interface IDimensionLayer { }
+    public interface IDimensionClassExtension { IDimensionStyles DimensionStyles { get; } }
+    public interface IDimensionStyles { IEnumDimensionStyle GetStyles(); }
+    public interface IDimensionStyle { string Name { get; } }
+    public interface IEnumDimensionStyle { IDimensionStyle Next(); }
+    public interface IAnnoClass { ISymbolCollection SymbolCollection { get; } }
+    public interface ISymbolCollection { void Reset(); object Next(); }
+    public interface ISymbolIdentifier2 { string Name { get; } }
+    public interface IFDOGraphicsLayer { }
+    public interface ICadDrawingLayers { }
+    public interface IBasemapLayer { }
+    public interface ICadastralFabricLayer { }
+    public interface ICadastralFabricSubLayer { }
+    public interface ICoverageAnnotationLayer { }
+    public interface ITopologyLayer { }
+    public interface ICadLayer { }
+    public interface IRasterLayer { }
+    public interface INetworkLayer { }
+    public interface ITinLayer { }
+    public interface IWMSLayer { }
+    public interface IIMSMapLayer { }
+    public interface IMapServerLayer { }
     public interface IDataLayer2 { esriSystem.IName DataSourceName { get; set; } }
     public interface IMapDocument { string DocumentFilename { get; } IPageLayout PageLayout { get; } }
     public interface IPageLayout { }
@@ -35,7 +65,7 @@ namespace ESRI.ArcGIS.Carto
     public enum esriSelectionResultEnum { esriSelectionResultNew }
     public interface IFeatureLayer : ILayer { bool Selectable { get; set; } Geodatabase.IFeatureClass FeatureClass { get; set; } bool Visible { get; } string Name { get; set; } Geodatabase.IFeatureCursor Search(Geodatabase.IQueryFilter pQI, bool p1);  }
     public interface IAnnotateLayerPropertiesCollection { void QueryItem(int index, out IAnnotateLayerProperties properties, out IElementCollection placedElements, out IElementCollection unplacedElements); int Count { get; } void Add(IAnnotateLayerProperties Item); }
-    public interface IGeoFeatureLayer { IAnnotateLayerPropertiesCollection AnnotationProperties { get; } bool DisplayAnnotation { set; } Geodatabase.IFeatureCursor SearchDisplayFeatures(Geodatabase.IQueryFilter pQI, bool p1); }
+    public interface IGeoFeatureLayer { IFeatureRenderer Renderer { get; set; } IAnnotateLayerPropertiesCollection AnnotationProperties { get; } bool DisplayAnnotation { set; } Geodatabase.IFeatureCursor SearchDisplayFeatures(Geodatabase.IQueryFilter pQI, bool p1); }
     public interface IFeatureLayerDefinition { string DefinitionExpression { get; set; } }
     public interface IFeatureSelection { void Clear(); void SelectFeatures(Geodatabase.IQueryFilter ipQueryFilter, Carto.esriSelectionResultEnum esriSelectionResultNew, bool p2); Geodatabase.ISelectionSet SelectionSet { get; } }
     public interface IAnnotateLayerProperties { string Class { get; set; } string WhereClause { get; set; } double AnnotationMinimumScale { get; set; } double AnnotationMaximumScale { get; set; } IFeatureLayer FeatureLayer { get; set; } bool DisplayAnnotation { get; set; } esriLabelWhichFeatures LabelWhichFeatures { get; set; } }
@@ -174,6 +204,7 @@ namespace ESRI.ArcGIS.Carto
         public string Name { get; set; }
         public bool Visible { get; set; } = true;
         public IFeatureClass FeatureClass { get; set; }
+        public IFeatureRenderer Renderer { get; set; }
         public bool Selectable { get; set; } = true;
         public IFeatureCursor Search(IQueryFilter pQI, bool p1) { return FeatureClass.Search(pQI, p1); }
         public void Draw(esriDrawPhase DrawPhase, IDisplay Display, ITrackCancel TrackCancel)
@@ -299,9 +330,9 @@ namespace ESRI.ArcGIS.Carto
     public interface IOverposterProperties { }
     public enum esriLabelWhichFeatures { esriAllFeatures, esriVisibleFeatures, esriSelectedFeatures }
     public interface ILayerExtensions { int ExtensionCount { get; } object Extension(int Index); void AddExtension(object ext); }
-    public interface IEditTemplate { string Name { get; } ILayer Layer { get; } }
+    public interface IEditTemplate { string Name { get; } ILayer Layer { get; } string Tags { get; } Guid Tool { get; } }
     public interface IEditTemplateManager { int Count { get; } IEditTemplate EditTemplate(int Index); }
-    public interface IMaps { int Count { get; } IMap Item(int Index); void Add(IMap Map); void Reset(); }
+    public interface IMaps { int Count { get; } [System.Runtime.CompilerServices.IndexerName("Item")] IMap this[int Index] { get; } void Add(IMap Map); void Reset(); }
     public interface ISelectionEnvironment { int SearchTolerance { get; set; } }
     public delegate void IActiveViewEvents_ItemAddedEventHandler(object Item);
     public delegate void IActiveViewEvents_ItemDeletedEventHandler(object Item);
@@ -348,7 +379,7 @@ namespace ESRI.ArcGIS.Carto
     {
         private readonly List<IMap> m_maps = new List<IMap>();
         public int Count => m_maps.Count;
-        public IMap Item(int Index) { return m_maps[Index]; }
+        public IMap this[int Index] => m_maps[Index];
         public void Add(IMap Map) { m_maps.Add(Map); }
         public void Reset() { }
         public void Clear() { m_maps.Clear(); }

@@ -13,6 +13,7 @@ namespace ESRI.ArcGIS.Catalog
     public interface IGxLayer { Carto.ILayer Layer { get; set; } }
     public interface IGxAGSConnection { GISClient.IAGSServerConnectionName AGSServerConnectionName { get; } }
     public interface IGxGISServersFolder { }
+    public interface IGxCatalog { }
     public interface IGxObjectWizard { void Invoke(int hParent); }
     public class GxGISServersFolderClass : IGxGISServersFolder { }
     public class GxAddAGSConnection : IGxObjectWizard { public void Invoke(int hParent) { } }

@@ -16,6 +16,20 @@ namespace ESRI.ArcGIS.CatalogUI
         object InternalCatalog { get; }
     }
     public interface GxDialog : IGxDialog { }
+    public interface IGxApplication { }
+    public interface IGxView
+    {
+        void Activate(IGxApplication Application, IGxCatalog Catalog);
+        bool Applies(IGxObject Selection);
+        void Deactivate();
+        int hWnd { get; }
+        string Name { get; }
+        void Refresh();
+        bool SupportsTools { get; }
+        void SystemSettingChanged(int flag, string section);
+        esriSystem.UID ClassID { get; }
+        esriSystem.UID DefaultToolbarCLSID { get; }
+    }
     public class GxDialogClass : GxDialog
     {
         private readonly OpenFileDialog m_dialog = new OpenFileDialog();

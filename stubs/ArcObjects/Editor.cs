@@ -11,12 +11,14 @@ namespace ESRI.ArcGIS.Editor
         esriEditState EditState { get; }
         void StartEditing(IWorkspace workspace);
         void StopEditing(bool saveChanges);
+        Carto.IMap Map { get; }
         IExtension FindExtension(UID extensionID); IEditTask CurrentTask { get; set; } int TaskCount { get; } IEditTask Task(int Index);
     }
 
     /// <summary>The host's editor extension: one edit session, on one workspace, at a time.</summary>
-    public class EditorClass : IEditLayers, ISnapEnvironment, IEditor, IExtension
+    public class EditorClass : IEditLayers, ISnapEnvironment, IEditor, IExtension, IEditProperties4
     {
+        public bool ClassicSnapping { get; set; }
         public string Name => "ESRI Object Editor";
         public IWorkspace EditWorkspace { get; private set; }
         public esriEditState EditState => EditWorkspace == null ? esriEditState.esriStateNotEditing : esriEditState.esriStateEditing;
@@ -30,7 +32,12 @@ namespace ESRI.ArcGIS.Editor
             ((IWorkspaceEdit)EditWorkspace).StopEditing(saveChanges);
             EditWorkspace = null;
         }
-        public void Startup(ref object initializationData) { }
+        private Framework.IApplication m_app;
+        public void Startup(ref object initializationData) { m_app = initializationData as Framework.IApplication; }
+        /// <summary>The map the editor works on: the focus map of its application.</summary>
+        public Carto.IMap Map => (m_app?.Document as ArcMapUI.IMxDocument)?.FocusMap;
+        /// <summary>A layer is editable while its feature class is in the workspace being edited.</summary>
+        public bool IsEditable(Carto.IFeatureLayer Layer) { return EditWorkspace != null && (Layer?.FeatureClass as IDataset)?.Workspace == EditWorkspace; }
         public void Shutdown() { }
         /// <summary>The editor's own extensions, such as its snapping window, by class GUID or ProgID (the class's full name).</summary>
         public System.Collections.Generic.List<IExtension> Extensions { get; } = new System.Collections.Generic.List<IExtension>();
@@ -56,9 +63,11 @@ namespace ESRI.ArcGIS.Editor
 
     public interface IEditor3 { Carto.IEditTemplate CurrentTemplate { get; set; } }
     public interface IEditTask { string Name { get; } }
-    public interface IEditLayers { Carto.IFeatureLayer CurrentLayer { get; } int CurrentSubtype { get; } void SetCurrentLayer(Carto.IFeatureLayer Layer, int Subtype); }
+    public interface IEditLayers { bool IsEditable(Carto.IFeatureLayer Layer); Carto.IFeatureLayer CurrentLayer { get; } int CurrentSubtype { get; } void SetCurrentLayer(Carto.IFeatureLayer Layer, int Subtype); }
     public interface ISnapEnvironment { int SnapAgentCount { get; } ISnapAgent SnapAgent(int Index); void AddSnapAgent(ISnapAgent SnapAgent); void RemoveSnapAgent(int Index); }
     public interface ISnapAgent { string Name { get; } }
+    public interface ISnapAgentCategory { string Category { get; } }
+    public interface IEditProperties4 { bool ClassicSnapping { get; set; } }
     public interface IFeatureSnapAgent : ISnapAgent { IFeatureClass FeatureClass { get; set; } Geometry.esriGeometryHitPartType HitType { get; set; } }
     public interface ISnappingWindow { void RefreshContents(); }
     [System.Runtime.InteropServices.CoClass(typeof(FeatureSnapClass))] public interface FeatureSnap : IFeatureSnapAgent { }

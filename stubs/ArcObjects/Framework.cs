@@ -12,9 +12,18 @@ namespace ESRI.ArcGIS.Framework
         ICommandItem CurrentTool { get; set; }
         string Caption { get; set; }
         void OpenDocument(string path);
+        int hWnd { get; }
+        esriSystem.IStatusBar StatusBar { get; }
     }
-    public interface IDocument { ICommandBars CommandBars { get; } }
+    /// <summary>The application's status bar: the text of each pane.</summary>
+    public class StatusBarClass : esriSystem.IStatusBar
+    {
+        private readonly System.Collections.Generic.Dictionary<int, string> m_panes = new System.Collections.Generic.Dictionary<int, string>();
+        public string this[int pane] { get { return m_panes.TryGetValue(pane, out string s) ? s : ""; } set { m_panes[pane] = value; } }
+    }
+    public interface IDocument { ICommandBars CommandBars { get; } string Title { get; } }
     public interface IDocumentDirty2 { void SetClean(); }
+    public interface IDocumentInfo2 { string Folder { get; } string Path { get; } }
     public interface ITemplates
     {
         int Count { get; }
@@ -30,6 +39,17 @@ namespace ESRI.ArcGIS.Framework
         object UserData { get; }
     }
     public interface IDockableWindowImageDef { int Bitmap { get; } }
+    public interface IDockableWindow { string Caption { get; set; } bool IsVisible(); void Show(bool Show); object UserData { get; } }
+    public interface IDockableWindowManager { IDockableWindow GetDockableWindow(esriSystem.UID dockWindowCLSID); }
+    public interface ICommandBar { bool IsVisible(); void Dock(esriDockFlags dockFlags, ICommandBar referenceBar); }
+    public enum esriDockFlags { esriDockHide, esriDockShow, esriDockToggle }
+    public interface IMouseCursor { void SetCursor(object cursorID); }
+    /// <summary>The application's mouse cursor: 0 the arrow, 2 the hourglass.</summary>
+    [System.Runtime.InteropServices.CoClass(typeof(MouseCursorClass))] public interface MouseCursor : IMouseCursor { }
+    public class MouseCursorClass : MouseCursor
+    {
+        public void SetCursor(object cursorID) { System.Windows.Forms.Cursor.Current = System.Convert.ToInt32(cursorID) == 2 ? System.Windows.Forms.Cursors.WaitCursor : System.Windows.Forms.Cursors.Default; }
+    }
     public interface IComPropertyPageSite { void PageChanged(); }
     public interface IComPropertyPage
     {
@@ -53,7 +73,7 @@ namespace ESRI.ArcGIS.Framework
 
 
     public interface ICommandBars { ICommandItem Find(object identifier, bool noRecurse, bool noCreate); }
-    public interface ICommandItem { string Name { get; } esriSystem.ICommand Command { get; } void Execute(); }
+    public interface ICommandItem { string Name { get; } esriSystem.UID ID { get; } int Type { get; } string Caption { get; } string Category { get; } string Tooltip { get; } string Message { get; } esriSystem.ICommand Command { get; } void Execute(); }
     public interface IProgressDialogFactory { esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND); }
     public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } int Animation { get; set; } void ShowDialog(); void HideDialog(); }
     [System.Runtime.InteropServices.CoClass(typeof(ProgressDialogFactoryClass))] public interface ProgressDialogFactory : IProgressDialogFactory { }

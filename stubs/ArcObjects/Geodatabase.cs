@@ -34,8 +34,12 @@ namespace ESRI.ArcGIS.Geodatabase
         Geodatabase.IField AreaField { get; }
         Geodatabase.IField LengthField { get; }
         esriFeatureType FeatureType { get; }
+        object Extension { get; }
     }
     public interface IFeatureCursor { IFeature NextFeature(); }
+    public interface IRepresentationClass { IRepresentationRules RepresentationRules { get; } }
+    public interface IRepresentationRules { void Reset(); void Next(out int ruleID, out IRepresentationRule rule); string Name(int ruleID); }
+    public interface IRepresentationRule { }
     public interface IField { string Name { get; } esriFieldType Type { get; } int Length { get; } bool Editable { get; } IDomain Domain { get; } string AliasName { get; } }
     public interface IFields { int FieldCount { get; } IField get_Field(int Index); int FindField(string Name); IField Field(int Index); }
     public interface IGPChoiceList { }
@@ -369,6 +373,7 @@ namespace ESRI.ArcGIS.Geodatabase
         internal override GdbRow NewRow(XElement row) { return new GdbFeature(this, row); }
         IFeatureCursor IFeatureClass.Search(IQueryFilter QueryFilter, bool Recycling) { return Query(QueryFilter); }
         public esriFeatureType FeatureType => esriFeatureType.esriFTSimple;
+        public object Extension => null;
     }
 
     internal class GdbRow : IRow, IRowSubtypes
@@ -673,6 +678,7 @@ namespace ESRI.ArcGIS.Geodatabase
         public string ShapeFieldName => "SHAPE";
         public esriGeometryType ShapeType => esriGeometryType.esriGeometryPoint;
         public esriFeatureType FeatureType => esriFeatureType.esriFTSimple;
+        public object Extension => null;
         public IField AreaField => null;
         public IField LengthField => null;
         public IFeatureCursor Search(IQueryFilter filter, bool Recycling) { return new XYEventCursor(this, Table.Search(filter, Recycling)); }

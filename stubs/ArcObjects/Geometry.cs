@@ -86,7 +86,13 @@ namespace ESRI.ArcGIS.Geometry
         public IGeometry Buffer(double distance) { throw new NotSupportedException("Buffer"); }
         public bool Within(IEnvelope env) { return Vertices.All(v => v.X >= env.XMin && v.X <= env.XMax && v.Y >= env.YMin && v.Y <= env.YMax); }
         public void Simplify() { }
-        public void ConstructUnion(IEnumGeometry geometries) { throw new NotSupportedException("ConstructUnion"); }
+        /// <summary>The areas of the bag's geometries, one ring each (overlapping areas are not merged).</summary>
+        public void ConstructUnion(IEnumGeometry geometries)
+        {
+            foreach (GeometryStandIn g in ((GeometryCollectionStandIn)geometries).Members)
+                foreach (Part p in g.Parts().Where(p => p.Area))
+                    ((GeometryCollectionStandIn)this).Members.Add(new RingClass(p.P.Select(q => (PointClass)q.Copy())));
+        }
         internal struct Part { public List<PointClass> P; public bool Area; }
         internal abstract IEnumerable<Part> Parts();
         internal abstract GeometryStandIn Copy();
@@ -332,7 +338,7 @@ namespace ESRI.ArcGIS.Geometry
         }
     }
 
-    public class GeometryBagClass : GeometryCollectionStandIn, IGeometryBag
+    public class GeometryBagClass : GeometryCollectionStandIn, IGeometryBag, IEnumGeometry
     {
         public override esriGeometryType GeometryType => esriGeometryType.esriGeometryBag;
         internal override GeometryStandIn Copy() { return CopyTo(new GeometryBagClass()); }

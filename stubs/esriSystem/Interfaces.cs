@@ -71,7 +71,7 @@ namespace ESRI.ArcGIS.esriSystem
     public interface IRequestHandler { }
     public interface IRESTRequestHandler { }
     public interface IWebRequestHandler { }
-    public interface IStatusBar { }
+    public interface IStatusBar { [System.Runtime.CompilerServices.IndexerName("Message")] string this[int pane] { get; set; } }
     public interface IXMLSerializeData { }
     public interface IJSONObject { }
     public interface IXMLNamespaces { }

@@ -57,6 +57,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static Bitmap save { get { return (Bitmap)ResourceManager.GetObject("save", resourceCulture); } }
         internal static Bitmap saveall { get { return (Bitmap)ResourceManager.GetObject("saveall", resourceCulture); } }
         internal static Bitmap undo { get { return (Bitmap)ResourceManager.GetObject("undo", resourceCulture); } }
+        internal static string Cancel { get { return ResourceManager.GetString("Cancel", resourceCulture); } }
         internal static string CannotFindDBAlias { get { return ResourceManager.GetString("CannotFindDBAlias", resourceCulture); } }
         internal static string CaptionAbout { get { return ResourceManager.GetString("CaptionAbout", resourceCulture); } }
         internal static string CaptionAssignSelectedJobs { get { return ResourceManager.GetString("CaptionAssignSelectedJobs", resourceCulture); } }
@@ -65,6 +66,8 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string CaptionCheckOffCurrentStep { get { return ResourceManager.GetString("CaptionCheckOffCurrentStep", resourceCulture); } }
         internal static string CaptionCloneJob { get { return ResourceManager.GetString("CaptionCloneJob", resourceCulture); } }
         internal static string CaptionCloseJob { get { return ResourceManager.GetString("CaptionCloseJob", resourceCulture); } }
+        internal static string CaptionCreateChildJobs { get { return ResourceManager.GetString("CaptionCreateChildJobs", resourceCulture); } }
+        internal static string CaptionCreateJobs { get { return ResourceManager.GetString("CaptionCreateJobs", resourceCulture); } }
         internal static string CaptionExit { get { return ResourceManager.GetString("CaptionExit", resourceCulture); } }
         internal static string CaptionExportJobToFile { get { return ResourceManager.GetString("CaptionExportJobToFile", resourceCulture); } }
         internal static string CaptionExportTransactions { get { return ResourceManager.GetString("CaptionExportTransactions", resourceCulture); } }
@@ -73,6 +76,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string CaptionHelp { get { return ResourceManager.GetString("CaptionHelp", resourceCulture); } }
         internal static string CaptionNewChildJob { get { return ResourceManager.GetString("CaptionNewChildJob", resourceCulture); } }
         internal static string CaptionNewJob { get { return ResourceManager.GetString("CaptionNewJob", resourceCulture); } }
+        internal static string CaptionQueryExpression { get { return ResourceManager.GetString("CaptionQueryExpression", resourceCulture); } }
         internal static string CaptionRecreateWorkflow { get { return ResourceManager.GetString("CaptionRecreateWorkflow", resourceCulture); } }
         internal static string CaptionRedo { get { return ResourceManager.GetString("CaptionRedo", resourceCulture); } }
         internal static string CaptionRefreshJobs { get { return ResourceManager.GetString("CaptionRefreshJobs", resourceCulture); } }
@@ -87,11 +91,13 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string CaptionSubscribe { get { return ResourceManager.GetString("CaptionSubscribe", resourceCulture); } }
         internal static string CaptionUndo { get { return ResourceManager.GetString("CaptionUndo", resourceCulture); } }
         internal static string CaptionUpdateUserInfo { get { return ResourceManager.GetString("CaptionUpdateUserInfo", resourceCulture); } }
+        internal static string CaptionUser { get { return ResourceManager.GetString("CaptionUser", resourceCulture); } }
         internal static string CaptionViewRelationships { get { return ResourceManager.GetString("CaptionViewRelationships", resourceCulture); } }
         internal static string ChangeDatabaseCaption { get { return ResourceManager.GetString("ChangeDatabaseCaption", resourceCulture); } }
         internal static string ChangeDatabaseDesc { get { return ResourceManager.GetString("ChangeDatabaseDesc", resourceCulture); } }
         internal static string ChangeDatabaseTo { get { return ResourceManager.GetString("ChangeDatabaseTo", resourceCulture); } }
         internal static string ChildJobs { get { return ResourceManager.GetString("ChildJobs", resourceCulture); } }
+        internal static string Close { get { return ResourceManager.GetString("Close", resourceCulture); } }
         internal static string CloseJobCaption { get { return ResourceManager.GetString("CloseJobCaption", resourceCulture); } }
         internal static string CloseJobSaveWarning { get { return ResourceManager.GetString("CloseJobSaveWarning", resourceCulture); } }
         internal static string CloseJobWarning { get { return ResourceManager.GetString("CloseJobWarning", resourceCulture); } }
@@ -114,10 +120,19 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string JobAlreadyClosed { get { return ResourceManager.GetString("JobAlreadyClosed", resourceCulture); } }
         internal static string JobClosed { get { return ResourceManager.GetString("JobClosed", resourceCulture); } }
         internal static string JobCreated { get { return ResourceManager.GetString("JobCreated", resourceCulture); } }
+        internal static string LabelAssignTo { get { return ResourceManager.GetString("LabelAssignTo", resourceCulture); } }
+        internal static string LabelEmail { get { return ResourceManager.GetString("LabelEmail", resourceCulture); } }
+        internal static string LabelFields { get { return ResourceManager.GetString("LabelFields", resourceCulture); } }
+        internal static string LabelFullName { get { return ResourceManager.GetString("LabelFullName", resourceCulture); } }
+        internal static string LabelJobType { get { return ResourceManager.GetString("LabelJobType", resourceCulture); } }
+        internal static string LabelNumberOfJobs { get { return ResourceManager.GetString("LabelNumberOfJobs", resourceCulture); } }
+        internal static string LabelUserName { get { return ResourceManager.GetString("LabelUserName", resourceCulture); } }
+        internal static string LabelWhereClause { get { return ResourceManager.GetString("LabelWhereClause", resourceCulture); } }
         internal static string Multiple { get { return ResourceManager.GetString("Multiple", resourceCulture); } }
         internal static string NoChildJobs { get { return ResourceManager.GetString("NoChildJobs", resourceCulture); } }
         internal static string NumJobsCreated { get { return ResourceManager.GetString("NumJobsCreated", resourceCulture); } }
         internal static string NumJobsFound { get { return ResourceManager.GetString("NumJobsFound", resourceCulture); } }
+        internal static string OK { get { return ResourceManager.GetString("OK", resourceCulture); } }
         internal static string PromptSetEmail { get { return ResourceManager.GetString("PromptSetEmail", resourceCulture); } }
         internal static string RecreateWorkflowComment { get { return ResourceManager.GetString("RecreateWorkflowComment", resourceCulture); } }
         internal static string RecreateWorkflowConfirm { get { return ResourceManager.GetString("RecreateWorkflowConfirm", resourceCulture); } }
@@ -127,6 +142,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string RecreateWorkflowUnavailableJobs { get { return ResourceManager.GetString("RecreateWorkflowUnavailableJobs", resourceCulture); } }
         internal static string Run { get { return ResourceManager.GetString("Run", resourceCulture); } }
         internal static string Run2 { get { return ResourceManager.GetString("Run2", resourceCulture); } }
+        internal static string SelectJobType { get { return ResourceManager.GetString("SelectJobType", resourceCulture); } }
         internal static string SystemTablesVersioned { get { return ResourceManager.GetString("SystemTablesVersioned", resourceCulture); } }
         internal static string TipAutoFitWorkflow { get { return ResourceManager.GetString("TipAutoFitWorkflow", resourceCulture); } }
         internal static string TipAutoSelectCurrentStep { get { return ResourceManager.GetString("TipAutoSelectCurrentStep", resourceCulture); } }

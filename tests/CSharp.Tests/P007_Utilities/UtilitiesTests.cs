@@ -116,6 +116,9 @@ public class UtilitiesTests
         {
             key.SetValue("InstallDir", install);
             key.SetValue("ProductType", "2");
+            // Another test may have left the process-wide answers of an earlier install behind.
+            foreach (string cached in new[] { "m_tamExists", "m_isDesigner" })
+                typeof(TAMInstanceManager).GetField(cached, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).SetValue(null, null);
             Assert.Equal(Path.Combine(install, "bin"), TAMUtilities.GetTAMBinPath());
             Assert.True(TAMInstanceManager.IsTaskAssistantInstalled);
             Assert.True(TAMInstanceManager.IsDesigner);

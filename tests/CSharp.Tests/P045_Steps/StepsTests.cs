@@ -201,13 +201,6 @@ public class StepsTests : IDisposable
     }
 
     [Fact]
-    public void TheButtonQuestionFormStopsAtItsScreenScalingCall()
-    {
-        // It reads the screen's pixel density from gdi32, which has no such function here.
-        Assert.Throws<EntryPointNotFoundException>(() => new AskQuestionForm());
-    }
-
-    [Fact]
     public void DeleteVersionAsksForTheLoginAndDeletesTheJobsVersion()
     {
         IJTXJob job = Job(2);
