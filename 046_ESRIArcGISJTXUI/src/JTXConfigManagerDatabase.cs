@@ -110,7 +110,7 @@ namespace ESRI.ArcGIS.JTXUI
 			// The cache is cleared after shutdown so that a later Connect, possibly to another
 			// database, starts from an empty cache.
 			ConfigurationCache.InvalidateCache();
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_database);
+            if (System.Runtime.InteropServices.Marshal.IsComObject(m_database)) System.Runtime.InteropServices.Marshal.ReleaseComObject(m_database);
             m_database = null;
         }
 

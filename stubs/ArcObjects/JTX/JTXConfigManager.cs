@@ -212,12 +212,13 @@ namespace ESRI.ArcGIS.JTX
     {
         private readonly XElement m_root = new XElement("JTX");
         public bool PackageMode { get; set; }
+        /// <summary>A set of objects (a job set) is written as one element holding the row of each.</summary>
         public void AddJTXObject(string objectType, object obj)
         {
-            XElement row = (obj as JTXRow)?.Row ?? (obj as JTXRecord)?.Row;
-            if (row == null)
+            IEnumerable<XElement> rows = (obj is JTXJobSet set ? set.Cast<object>() : new[] { obj }).Select(o => (o as JTXRow)?.Row ?? (o as JTXRecord)?.Row).ToList();
+            if (rows.Contains(null))
                 throw new ArgumentException("Not a configuration object of this database", "obj");
-            m_root.Add(new XElement(objectType, new XElement(row)));
+            m_root.Add(new XElement(objectType, rows.Select(r => new XElement(r))));
         }
         public string XML => m_root.ToString();
     }

@@ -104,7 +104,7 @@ Public Class MapTests
         Assert.Null(mDoc.ContextItem)
         ' Lists of items are gathered in a set of the host, a COM class.
         Assert.Throws(Of DllNotFoundException)(Sub() pToc.SetSelection(New ArrayList From {ipLayer}, True))
-        Dim ex As ArgumentException = Assert.Throws(Of ArgumentException)(Function() New DorvitoContentsView(mDoc, "Source"))
-        Assert.Equal("The table of contents has no view named 'Source'.", ex.Message)
+        Dim ex As ArgumentException = Assert.Throws(Of ArgumentException)(Function() New DorvitoContentsView(mDoc, "Nowhere"))
+        Assert.Equal("The table of contents has no view named 'Nowhere'.", ex.Message)
     End Sub
 End Class
