@@ -6,7 +6,7 @@ namespace ESRI.ArcGIS.JTXUI
 	/// <summary>
 	/// Names a query folder: a new one under a parent folder (InitializeQueryContainer), or an existing one.
 	/// </summary>
-	internal class promptQueryContainer : Form
+	public class promptQueryContainer : Form
 	{
 		private readonly TextBox m_name;
 		private IJTXJobQueryContainer m_parent;

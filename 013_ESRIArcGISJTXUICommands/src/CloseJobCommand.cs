@@ -51,8 +51,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
           MessageBox.Show(Resources.UnableCloseUnavailableJob);
           return;
         }
-        // When CanClose is false, the error is shown but control still falls through. The loop
-        // then skips the job because it re-checks CanClose.
+        // A job that cannot close is reported and left as it is, like the closed and unavailable ones.
         if (job.CanClose())
         {
           if (m_pApplication.CurrentView.ViewPanel.IsDirty)
@@ -73,6 +72,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
         else
         {
           MessageBox.Show(Resources.UnableCloseJob, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+          return;
         }
       }
       else if (jobs.Count > 1)

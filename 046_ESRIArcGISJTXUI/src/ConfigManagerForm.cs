@@ -103,6 +103,77 @@ namespace ESRI.ArcGIS.JTXUI
         }
 
         /// <summary>
+        /// Imports the package given by /importpackage into the active database, for an administrator who confirms it;
+        /// always false, so that the program ends.
+        /// </summary>
+        private bool ImportPackage(string package)
+        {
+            JTX.IJTXDatabase db = null;
+
+            try
+            {
+                string extension = System.IO.Path.GetExtension(package);
+
+                // The extension is checked before existence, so a wrong file type reports a
+                // type error even if the file is missing.
+                if (!extension.Equals(Constants.WORKFLOW_MGR_PKG_EXT, StringComparison.OrdinalIgnoreCase))
+                {
+                    MessageBox.Show(Resources.InputMustBePackage, Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    return false;
+                }
+                else if (!System.IO.File.Exists(package))
+                {
+                    MessageBox.Show(string.Format(Resources.PackageNotFound, package), Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    return false;
+                }
+
+                // Ensure that the user is an admin.
+                JTX.IJTXDatabaseManager pDbMgr = new JTX.JTXDatabaseManagerClass();
+                // Imports use the active database, not one chosen in the tree.
+                db = pDbMgr.GetActiveDatabase(false);
+
+                // Initialize config cache. Cache will be needed later when exporting the package
+                ConfigurationCache.InitializeCache(db);
+
+                JTX.IJTXUser3 user = ConfigurationCache.GetCurrentJTXUser() as JTX.IJTXUser3;
+                if (user == null || !user.IsAdministrator)
+                {
+                    MessageBox.Show(Resources.UserIsNotAdmin, Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                    return false;
+                }
+
+                DialogResult dlgResult = MessageBox.Show(string.Format(Resources.ConfirmPackageImport, package, db.Alias), Resources.JTXConfigMan, MessageBoxButtons.YesNo);
+                if (dlgResult == DialogResult.No)
+                {
+                    return false;
+                }
+
+                WorkflowManagerPackage pkg = new WorkflowManagerPackage();
+                pkg.ImportToDatabase(package, db);
+
+                // The import log path comes from the local settings, so the message can tell
+                // the user where the log is.
+                string logPath = ((JTX.IJTXLocalSettings)db.ConfigurationManager).LogPath;
+
+                MessageBox.Show(string.Format(Resources.ImportCompleted, logPath), Resources.JTXConfigMan);
+                // Returns false even when the import succeeds. Main then skips
+                // Application.Run, and the process ends after the import without opening the
+                // window.
+                return false;
+            }
+            catch (Exception e)
+            {
+                MessageBox.Show(Resources.ImportPkgError, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                if (db != null)
+                {
+                    db.LogMessage(3, 500, "Could not import package " + package + " due to " + e.Message);
+                }
+
+                return false;
+            }
+        }
+
+        /// <summary>
         /// Second-phase of constructor used during package imports
         /// Checks for command line arguments and no argument perform the login checks and display the splash screen
         /// </summary>
@@ -128,69 +199,7 @@ namespace ESRI.ArcGIS.JTXUI
             // config manager.
             if (StepUtilities.GetArgument(ref arguments, "importpackage", true, out package))
             {
-                JTX.IJTXDatabase db = null;
-
-                try
-                {
-                    string extension = System.IO.Path.GetExtension(package);
-
-                    // The extension is checked before existence, so a wrong file type reports a
-                    // type error even if the file is missing.
-                    if (!extension.Equals(Constants.WORKFLOW_MGR_PKG_EXT, StringComparison.OrdinalIgnoreCase))
-                    {
-                        MessageBox.Show(Resources.InputMustBePackage, Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
-                        return false;
-                    }
-                    else if (!System.IO.File.Exists(package))
-                    {
-                        MessageBox.Show(string.Format(Resources.PackageNotFound, package), Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
-                        return false;
-                    }
-
-                    // Ensure that the user is an admin.
-                    JTX.IJTXDatabaseManager pDbMgr = new JTX.JTXDatabaseManagerClass();
-                    // Imports use the active database, not one chosen in the tree.
-                    db = pDbMgr.GetActiveDatabase(false);
-
-                    // Initialize config cache. Cache will be needed later when exporting the package
-                    ConfigurationCache.InitializeCache(db);
-
-                    JTX.IJTXUser3 user = ConfigurationCache.GetCurrentJTXUser() as JTX.IJTXUser3;
-                    if (user == null || !user.IsAdministrator)
-                    {
-                        MessageBox.Show(Resources.UserIsNotAdmin, Resources.JTXConfigMan, MessageBoxButtons.OK, MessageBoxIcon.Error);
-                        return false;
-                    }
-
-                    DialogResult dlgResult = MessageBox.Show(string.Format(Resources.ConfirmPackageImport, package, db.Alias), Resources.JTXConfigMan, MessageBoxButtons.YesNo);
-                    if (dlgResult == DialogResult.No)
-                    {
-                        return false;
-                    }
-
-                    WorkflowManagerPackage pkg = new WorkflowManagerPackage();
-                    pkg.ImportToDatabase(package, db);
-
-                    // The import log path comes from the local settings, so the message can tell
-                    // the user where the log is.
-                    string logPath = ((JTX.IJTXLocalSettings)db.ConfigurationManager).LogPath;
-
-                    MessageBox.Show(string.Format(Resources.ImportCompleted, logPath), Resources.JTXConfigMan);
-                    // Returns false even when the import succeeds. Main then skips
-                    // Application.Run, and the process ends after the import without opening the
-                    // window.
-                    return false;
-                }
-                catch (Exception e)
-                {
-                    MessageBox.Show(Resources.ImportPkgError, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Error);
-                    if (db != null)
-                    {
-                        db.LogMessage(3, 500, "Could not import package " + package + " due to " + e.Message);
-                    }
-
-                    return false;
-                }
+                return ImportPackage(package);
             }
             else
             {

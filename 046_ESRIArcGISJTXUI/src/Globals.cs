@@ -466,7 +466,7 @@ namespace ESRI.ArcGIS.JTXUI
                             pDB.LogMessage(4, 1000, "Cancelled resolving conflicts - unable to import");
                             // The reader is released before returning, so it does not hold its COM
                             // reference until finalization.
-                            Marshal.ReleaseComObject(xmlReader);
+                            if (Marshal.IsComObject(xmlReader)) Marshal.ReleaseComObject(xmlReader);
                             xmlReader = null;
                             return false;
                         }
@@ -552,7 +552,7 @@ namespace ESRI.ArcGIS.JTXUI
                         pTransactions.CommitTransaction();
                     }
                     //Cleanup
-                    Marshal.ReleaseComObject(xmlReader);
+                    if (Marshal.IsComObject(xmlReader)) Marshal.ReleaseComObject(xmlReader);
                     xmlReader = null;
                    
                     InvokeGC();
@@ -772,7 +772,7 @@ namespace ESRI.ArcGIS.JTXUI
                     }
                     else
                     {
-                        Marshal.ReleaseComObject(xmlStreamReader);
+                        if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                         xmlStreamReader = null;
                         xml = "";
                         xml = null;
@@ -787,7 +787,7 @@ namespace ESRI.ArcGIS.JTXUI
                     pTransfer.ImportXML(null, out bCancel, xmlStreamReader);
                     pTransaction.CommitTransaction();
                     //Cleanup
-                    Marshal.ReleaseComObject(xmlStreamReader);
+                    if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                     xmlStreamReader = null;
 
                 }
@@ -847,7 +847,7 @@ namespace ESRI.ArcGIS.JTXUI
                     }
                     else
                     {
-                        Marshal.ReleaseComObject(xmlStreamReader);
+                        if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                         xmlStreamReader = null;
                         return false;
                     }
@@ -857,7 +857,7 @@ namespace ESRI.ArcGIS.JTXUI
                     pTransfer.ImportXML(null, out bCancel, xmlStreamReader);
                     pTransaction.CommitTransaction();
                     //Cleanup
-                    Marshal.ReleaseComObject(xmlStreamReader);
+                    if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                     xmlStreamReader = null;
                 }
                 else
@@ -938,7 +938,7 @@ namespace ESRI.ArcGIS.JTXUI
                         }
                         else
                         {
-                            Marshal.ReleaseComObject(xmlStreamReader);
+                            if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                             xmlStreamReader = null;
                             xml = "";
                             xml = null;
@@ -954,7 +954,7 @@ namespace ESRI.ArcGIS.JTXUI
                         pTransfer.ImportXML(null, out bCancel, xmlStreamReader);
                         pTransaction.CommitTransaction();
                         //Cleanup
-                        Marshal.ReleaseComObject(xmlStreamReader);
+                        if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                         xmlStreamReader = null;
                     }
                     else

@@ -166,7 +166,9 @@ namespace Infragistics.Win.UltraWinToolbars
             if (m_item == null)
                 return;
             Image image = Appearance.ImageOf(SharedProps.AppearancesSmall.Appearance);
-            m_item.Text = SharedProps.Caption;
+            // A text box keeps what the user typed; its caption is no content.
+            if (!(m_item is ToolStripTextBox))
+                m_item.Text = SharedProps.Caption;
             m_item.ToolTipText = SharedProps.ToolTipText;
             m_item.Enabled = SharedProps.Enabled;
             m_item.Visible = SharedProps.Visible;

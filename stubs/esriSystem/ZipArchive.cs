@@ -26,7 +26,8 @@ namespace ESRI.ArcGIS.esriSystem
         /// <summary>The file is stored under its name, without its folder.</summary>
         public void AddFile(string fileName) { m_zip.CreateEntryFromFile(fileName, Path.GetFileName(fileName)); }
         public IEnumBSTR GetFileNames() { return new Names(m_zip.Entries.Select(e => e.FullName)); }
-        public void ExtractFile(string fileName, string destinationFolder) { m_zip.GetEntry(fileName).ExtractToFile(Path.Combine(destinationFolder, fileName), true); }
+        /// <summary>The destination folder is created when it is missing.</summary>
+        public void ExtractFile(string fileName, string destinationFolder) { Directory.CreateDirectory(destinationFolder); m_zip.GetEntry(fileName).ExtractToFile(Path.Combine(destinationFolder, fileName), true); }
         public void CloseArchive() { m_zip.Dispose(); m_zip = null; }
 
         private class Names : IEnumBSTR

@@ -66,7 +66,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
             {
                 ESRI.ArcGIS.JTX.IJTXJobQueryContainer container =
                     ((ESRI.ArcGIS.JTXUI.ConfigObjects.QueriesFolder)selectedObjects[0]).Container;
-                frmQueryContainer frm = new ESRI.ArcGIS.JTXUI.Forms.frmQueryContainer();
+                promptQueryContainer frm = new promptQueryContainer();
                 frm.InitializeQueryContainer(container);
                 // The dialog result is not consulted. Success is judged by whether the form
                 // produced a container, and only then is the folder refreshed.

@@ -6,7 +6,7 @@ using ESRI.ArcGIS.JTXUI.Properties;
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 {
     /// <summary>
-    /// Configuration-tree node for one hold type. Supports delete, copy and export.
+    /// Configuration-tree node for one hold type. Invoke renames it; it can be deleted, copied and exported.
     /// </summary>
     internal class HoldTypeObject : BaseObject
     {
@@ -33,9 +33,12 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
             get { return m_HoldType.Name; }
         }
 
-        public override bool CanEdit
+        public override void Invoke()
         {
-            get { return false; }
+            if (new Dialogs.frmHoldType(m_db.Database).EditHoldType(m_HoldType) == System.Windows.Forms.DialogResult.OK)
+            {
+                m_configApp.RefreshObject(this);
+            }
         }
 
         public override void Delete()

@@ -255,7 +255,7 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
         {
             if (m_topLevel)
                 return;
-            frmQueryContainer dlg = new frmQueryContainer();
+            promptQueryContainer dlg = new promptQueryContainer();
             dlg.QueryContainer = m_container;
             dlg.ShowDialog();
             if (dlg.DialogResult == System.Windows.Forms.DialogResult.OK)

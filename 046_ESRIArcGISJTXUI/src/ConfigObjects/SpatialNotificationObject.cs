@@ -6,7 +6,7 @@ using ESRI.ArcGIS.JTXUI.Properties;
 namespace ESRI.ArcGIS.JTXUI.ConfigObjects
 {
     /// <summary>
-    /// Configuration-tree node for one spatial notification rule. Supports delete.
+    /// Configuration-tree node for one spatial notification rule. Invoke edits it; it can be deleted.
     /// </summary>
     internal class SpatialNotificationObject : BaseObject
     {
@@ -19,7 +19,7 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
         {
             m_Rule = rule;
             m_db = configManDB;
-            m_contextMenu = new BasicToolbar("", new IJTXToolbarItem[] { new DeleteCommand() });
+            m_contextMenu = new BasicToolbar("", new IJTXToolbarItem[] { new EditCommand(), new DeleteCommand() });
             m_canDelete = true;
             m_icon = Resources.SpatialNotification16;
         }
@@ -29,9 +29,12 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
             get { return m_Rule.Name; }
         }
 
-        public override bool CanEdit
+        public override void Invoke()
         {
-            get { return false; }
+            if (new Dialogs.frmSpatialNotifRule(m_db.Database).EditSpatialNotifRule(m_Rule) == System.Windows.Forms.DialogResult.OK)
+            {
+                m_configApp.RefreshObject(this);
+            }
         }
 
         public override void Delete()

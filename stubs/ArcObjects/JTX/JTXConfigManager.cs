@@ -74,7 +74,7 @@ namespace ESRI.ArcGIS.JTX
         void DeleteStepType(int id);
         void DeleteHoldType(int id);
     }
-    public interface IJTXConfigurationEdit2 : IJTXConfigurationEdit { void RemoveTableRelationship(string tableName); }
+    public partial interface IJTXConfigurationEdit2 : IJTXConfigurationEdit { void RemoveTableRelationship(string tableName); }
     public partial interface IJTXNotificationConfiguration { void DeleteNotificationType(string type); }
     public partial interface IJTXLocalSettings { string LogPath { get; } }
 
@@ -109,7 +109,7 @@ namespace ESRI.ArcGIS.JTX
         string Email { set; }
         void Store();
     }
-    public interface IJTXUserGroup2 : IJTXUserGroup { string UID { get; } }
+    public partial interface IJTXUserGroup2 : IJTXUserGroup { string UID { get; } }
     public interface IJTXUserGroupConfig2
     {
         void AssignPrivilegeToGroup2(object privilegeUID);
@@ -127,12 +127,12 @@ namespace ESRI.ArcGIS.JTX
 
     public interface IJTXJobFilter { string UID { get; } string Name { get; } string Description { get; } }
     public interface IJTXJobFilterSet { int Count { get; } IJTXJobFilter this[int index] { get; } void Reset(); IJTXJobFilter Next(); }
-    public interface IJTXJobFilterManager { IJTXJobFilterSet JobFilters { get; } void DeleteJobFilter(object uid); }
+    public partial interface IJTXJobFilterManager { IJTXJobFilterSet JobFilters { get; } void DeleteJobFilter(object uid); }
     public interface IJTXJobFilterManager2 : IJTXJobFilterManager { IJTXJobFilter GetJobFilterByID(object uid); }
 
     public partial interface IJTXReport { int ID { get; } string Description { get; } string Hierarchy { get; } }
     public interface IJTXReportSet { int Count { get; } void Reset(); IJTXReport Next(); }
-    public interface IJTXReportManager { IJTXReportSet GetReports(); void DeleteReport(int id); }
+    public partial interface IJTXReportManager { IJTXReportSet GetReports(); void DeleteReport(int id); }
     public interface IJTXReportManager2 : IJTXReportManager { IJTXReport GetReportByID(int id); }
     public interface IJTXIdentifier { string GUID { get; } }
     public interface IJTXObjectPermission { string ObjectGUID { get; } string GroupName { get; } }
@@ -152,7 +152,7 @@ namespace ESRI.ArcGIS.JTX
 
     public interface IJTXChangeRule { int ID { get; } string Name { get; } string Description { get; } object Notifier { get; } void Store(); }
     public interface IJTXChangeRuleSet { int Count { get; } IJTXChangeRule this[int index] { get; } }
-    public interface IJTXSpatialNotificationManager { IJTXChangeRuleSet ChangeRules { get; } void DeleteChangeRule(int id); }
+    public partial interface IJTXSpatialNotificationManager { IJTXChangeRuleSet ChangeRules { get; } void DeleteChangeRule(int id); }
 
     public partial interface IJTXReplicationNodeEdit
     {
@@ -207,7 +207,7 @@ namespace ESRI.ArcGIS.JTX
 
     [System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.Guid("FD627C6C-72F2-4C35-B80F-4FAB839BB8FC"), System.Runtime.InteropServices.CoClass(typeof(JTXDatabaseConnectionManagerClass))] public interface JTXDatabaseConnectionManager : IJTXDatabaseConnectionManager { }
 
-    /// <summary>Writes configuration objects of the data file as XML: &lt;JTX&gt; with one element per object, its row under the object's type.</summary>
+    /// <summary>Writes configuration objects of the data file as XML: &lt;JTX&gt; with one element per object, its row under the object's type, which names the row's table (JTXTransfer.cs).</summary>
     public class JTXXMLStreamWriterClass : IJTXXMLStreamWriter2
     {
         private readonly XElement m_root = new XElement("JTX");
@@ -218,7 +218,8 @@ namespace ESRI.ArcGIS.JTX
             IEnumerable<XElement> rows = (obj is JTXJobSet set ? set.Cast<object>() : new[] { obj }).Select(o => (o as JTXRow)?.Row ?? (o as JTXRecord)?.Row).ToList();
             if (rows.Contains(null))
                 throw new ArgumentException("Not a configuration object of this database", "obj");
-            m_root.Add(new XElement(objectType, rows.Select(r => new XElement(r))));
+            string table = rows.Select(r => r.Parent?.Name.LocalName).FirstOrDefault();
+            m_root.Add(new XElement(objectType, table == null ? null : new XAttribute("table", table), rows.Select(r => new XElement(r))));
         }
         public string XML => m_root.ToString();
     }
@@ -252,8 +253,8 @@ namespace ESRI.ArcGIS.JTX
         public bool CanManageGroupPrivilegeXREF => true;
         public bool CanManageGroupFilterXREF => true;
 
-        public IJTXTableRelationship GetTableRelationship(string tableName) { return Named<IJTXTableRelationship>("JTX_PROP_RELATIONSHIPS", "TABLE_NAME", tableName, r => new JTXTableRelationship(m_store, r)); }
-        public void RemoveTableRelationship(string tableName) { Delete("JTX_PROP_RELATIONSHIPS", "TABLE_NAME", tableName); }
+        public IJTXTableRelationship GetTableRelationship(string tableName) { return Named<IJTXTableRelationship>("JTX_AUX_PROPS", "TABLE_NAME", tableName, r => new JTXTableRelationship(m_store, r)); }
+        public void RemoveTableRelationship(string tableName) { Delete("JTX_AUX_PROPS", "TABLE_NAME", tableName); }
         public IJTXUserGroup GetUserGroupByUID(object uid) { return GetUserGroup(Convert.ToString(uid, CultureInfo.InvariantCulture)); }
         public IJTXJobFilterManager JobFilterManager => this;
         public IJTXReportManager ReportManager => this;
@@ -349,7 +350,7 @@ namespace ESRI.ArcGIS.JTX
         public void DeleteUserGroup(string groupName)
         {
             m_store.Find("Groups", "name", groupName)?.Remove();
-            m_store.Rows("GroupMembers").Concat(m_store.Rows("GroupPrivileges")).Where(m => string.Equals((string)m.Attribute("group"), groupName, StringComparison.OrdinalIgnoreCase)).Remove();
+            m_store.Rows("GroupMembers").Concat(m_store.Rows("GroupPrivileges")).Concat(m_store.Rows("GroupFilters")).Where(m => string.Equals((string)m.Attribute("group"), groupName, StringComparison.OrdinalIgnoreCase)).Remove();
         }
         public IJTXPrivilege CreatePrivilege() { return new JTXPrivilege(m_store, m_store.AddRow("Privileges", new XElement("Privilege"))); }
         public void DeletePrivilege(string name)
@@ -416,7 +417,7 @@ namespace ESRI.ArcGIS.JTX
         {
             int n = Store.Rows("DataWorkspaces").Count() + 1;
             while (Store.Find("DataWorkspaces", "id", "data" + n) != null) n++;
-            return new JTXWorkspaceConfiguration(Store, Store.AddRow("DataWorkspaces", new XElement("DataWorkspace", new XAttribute("id", "data" + n), new XAttribute("name", "data" + n))));
+            return new JTXWorkspaceConfiguration(Store, new XElement("DataWorkspace", new XAttribute("id", "data" + n), new XAttribute("name", "data" + n)));
         }
     }
 
@@ -470,7 +471,12 @@ namespace ESRI.ArcGIS.JTX
                 }
             }
         }
-        void IJTXWorkspaceConfiguration.Store() { }
+        /// <summary>A workspace added to the connection is written to DataWorkspaces when it is first stored (the system workspace never is).</summary>
+        void IJTXWorkspaceConfiguration.Store()
+        {
+            if (Row.Parent == null && DatabaseID != "system")
+                Store.AddRow("DataWorkspaces", Row);
+        }
     }
 
     internal partial class JTXUser : IJTXUserConfig
@@ -531,7 +537,6 @@ namespace ESRI.ArcGIS.JTX
     internal partial class JTXTableRelationship
     {
         public string Name => Get("NAME") ?? TableName;
-        public esriRelCardinality Cardinality => (esriRelCardinality)GetInt("CARDINALITY");
     }
 
     internal partial class JTXJobQueryContainer : IJTXJobQueryContainer2
@@ -571,7 +576,7 @@ namespace ESRI.ArcGIS.JTX
     }
 
     /// <summary>A job filter: a row of JTX_JOB_FILTERS (UID, NAME, DESCRIPTION).</summary>
-    internal class JTXJobFilter : JTXRow, IJTXJobFilter
+    internal partial class JTXJobFilter : JTXRow, IJTXJobFilter
     {
         public JTXJobFilter(JTXDataStore s, XElement r) : base(s, r) { }
         public string UID => Get("UID");
@@ -583,7 +588,7 @@ namespace ESRI.ArcGIS.JTX
     /// A report: a row of JTX_REPORTS (REPORT_ID, GUID, NAME, TITLE, DESCRIPTION, HIERARCHY, VARIABLES); its text is the
     /// report's name and description, where each [variable] of VARIABLES (names split by ';') stands for the value given to it.
     /// </summary>
-    internal class JTXReport : JTXRow, IJTXReport, IJTXIdentifier, IJTXReportVariables
+    internal partial class JTXReport : JTXRow, IJTXReport, IJTXIdentifier, IJTXReportVariables
     {
         private esriSystem.IPropertySet m_values = new JTXPropertySet();
         public JTXReport(JTXDataStore s, XElement r) : base(s, r) { }
@@ -619,7 +624,7 @@ namespace ESRI.ArcGIS.JTX
     }
 
     /// <summary>A workflow: a row of JTX_WORKFLOWS (WORKFLOW_ID, NAME, CATEGORY, DESCRIPTION).</summary>
-    internal class JTXWorkflow : JTXRow, IJTXWorkflow2
+    internal partial class JTXWorkflow : JTXRow, IJTXWorkflow2
     {
         public JTXWorkflow(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("WORKFLOW_ID");

@@ -111,7 +111,7 @@ namespace ESRI.ArcGIS.JTX
         public string Message => Text("message");
     }
 
-    internal class JTXStatus : JTXRecord, IJTXStatus
+    internal partial class JTXStatus : JTXRecord, IJTXStatus
     {
         public JTXStatus(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => Int("id");
@@ -119,7 +119,7 @@ namespace ESRI.ArcGIS.JTX
         public string Description => Text("description");
     }
 
-    internal class JTXPriority : JTXRecord, IJTXPriority
+    internal partial class JTXPriority : JTXRecord, IJTXPriority
     {
         public JTXPriority(JTXDataStore s, XElement r) : base(s, r) { }
         public int Value => Int("value");

@@ -74,8 +74,10 @@ namespace ESRI.ArcGIS.JTX
         public IJTXDatabase GetActiveDatabase(bool bForceNew)
         {
             string alias = ActiveDatabaseName;
-            if (bForceNew || s_active == null || s_active.Alias != alias)
-                s_active = GetDatabase(alias);
+            JTXDatabase db = (JTXDatabase)GetDatabase(alias);
+            // Another connection folder or a data file changed on disk makes another database of the alias.
+            if (bForceNew || s_active == null || s_active.Alias != alias || ((JTXDatabase)s_active).Store != db.Store)
+                s_active = db;
             return s_active;
         }
 

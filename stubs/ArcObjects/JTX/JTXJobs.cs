@@ -1,7 +1,7 @@
 // Stand-in for the workflow core (ESRI.ArcGIS.JTX): jobs, job types, job queries and their containers, step types,
 // attachments, tokens and notifications, kept in tables of the database's data file (JTX_JOBS, JTX_JOB_TYPES,
 // JTX_JOB_QUERIES, JTX_QUERY_CONTAINERS, JTX_STEP_TYPES, JTX_JOB_ATTACHMENTS, JTX_HISTORY, JTX_NOTIFICATIONS,
-// JTX_PROP_RELATIONSHIPS): one element per row, whose attributes are the columns. Queries are worked out by the
+// JTX_AUX_PROPS): one element per row, whose attributes are the columns. Queries are worked out by the
 // geodatabase stand-in's where clauses over those tables.
 using System;
 using System.Collections.Generic;
@@ -130,7 +130,7 @@ namespace ESRI.ArcGIS.JTX
         /// <summary>The base map is drawn by the map control, which is not here.</summary>
         public Carto.IMap BaseMap => null;
 
-        public IJTXTableRelationshipSet TableRelationships => new JTXTableRelationshipSet(JTXTables.Rows(m_store, "JTX_PROP_RELATIONSHIPS").Select(r => (IJTXTableRelationship)new JTXTableRelationship(m_store, r)));
+        public IJTXTableRelationshipSet TableRelationships => new JTXTableRelationshipSet(JTXTables.Rows(m_store, "JTX_AUX_PROPS").Select(r => (IJTXTableRelationship)new JTXTableRelationship(m_store, r)));
 
         public IJTXStepTypeEdit CreateStepType() { return new JTXStepType(m_store, JTXTables.NewRow(m_store, "JTX_STEP_TYPES", "STEP_TYPE_ID")); }
 
@@ -148,11 +148,11 @@ namespace ESRI.ArcGIS.JTX
 
     }
 
-    internal partial class JTXTableRelationship : JTXRow, IJTXTableRelationship
+    /// <summary>A table relationship is an extended property table of JTX_AUX_PROPS; its link field is the table's FOREIGN_KEY.</summary>
+    internal partial class JTXTableRelationship : JTXAuxContainerConfig, IJTXTableRelationship
     {
         public JTXTableRelationship(JTXDataStore s, XElement r) : base(s, r) { }
-        public string TableName => Get("TABLE_NAME");
-        public string LinkField => Get("LINK_FIELD");
+        public string LinkField => ForeignKeyField;
     }
 
     internal partial class JTXJobManager : IJTXJobManager
@@ -600,7 +600,7 @@ namespace ESRI.ArcGIS.JTX
         public IJTXHoldTypeSet HoldTypes => new JTXHoldTypeSet(JTXTables.Rows(m_store, "JTX_HOLD_TYPES").Select(r => (IJTXHoldType)new JTXHoldType(m_store, r)));
     }
 
-    internal class JTXHoldType : JTXRow, IJTXHoldType
+    internal partial class JTXHoldType : JTXRow, IJTXHoldType
     {
         public JTXHoldType(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("HOLD_TYPE_ID");
