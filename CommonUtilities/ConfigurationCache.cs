@@ -246,12 +246,16 @@ namespace ESRI.ArcGIS.JTXUI
         {
             if (s_selector == null || bRefresh)
             {
+                // The setting names a selector of the site's own; without one, the workflow core's selector is used.
                 string strClass = GetProperty(Constants.JTX_PROPERTY_DATA_WORKSPACE_SELECTOR);
-                if (string.IsNullOrEmpty(strClass))
-                    return null;
                 Guid clsid;
-                Type type = Guid.TryParse(strClass, out clsid) ? Type.GetTypeFromCLSID(clsid) : Type.GetTypeFromProgID(strClass);
-                s_selector = Activator.CreateInstance(type) as IJTXDatabaseSelector;
+                if (string.IsNullOrEmpty(strClass))
+                    s_selector = new JTXDataWorkspaceSelectorClass();
+                else
+                {
+                    Type type = Guid.TryParse(strClass, out clsid) ? Type.GetTypeFromCLSID(clsid) : Type.GetTypeFromProgID(strClass);
+                    s_selector = Activator.CreateInstance(type) as IJTXDatabaseSelector;
+                }
             }
             return s_selector;
         }

@@ -462,6 +462,17 @@ public class CommandTests : IDisposable
     }
 
     [Fact]
+    public void ADataWorkspaceLoginIsSetForTheCurrentUser()
+    {
+        Db.Store.Find("DataWorkspaces", "id", "data1").SetAttributeValue("individualLogins", "true");
+        Answer(f => { Find<ListBox>(f, "lstWorkspaces").SelectedIndex = 0; f.DialogResult = DialogResult.OK; });
+        Answer(f => { Find<TextBox>(f, "txtUsername").Text = "gisuser"; Find<TextBox>(f, "txtPassword").Text = "secret"; Find<Button>(f, "cmdOK").PerformClick(); });
+        Click("&File", "Set Data Workspace &Login...");
+        IJTXWorkspaceConfiguration workspace = new JTXDatabaseConnectionManagerClass().GetConnection("P013").get_DataWorkspace(0);
+        Assert.Equal("gisuser", Enumerable.Range(0, workspace.LoginCount).Select(workspace.get_Login).Single(l => l.JTXUserName == Environment.UserName).UserName);
+    }
+
+    [Fact]
     public void ActionsThatNeedAPrivilegeAreDisabledWithoutIt()
     {
         Open("Tech");
