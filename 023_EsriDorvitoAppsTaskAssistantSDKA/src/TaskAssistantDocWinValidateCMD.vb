@@ -70,10 +70,9 @@ Public Class TaskAssistantDocWinValidateCMD
     Public Overrides ReadOnly Property Enabled() As Boolean
         Get
             If (m_hlpr IsNot Nothing) Then
-                ' All three conditions must hold. And evaluates every operand, so TAFormInternal
-                ' is read even when the first two are False.
-                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And _
-                       CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And _
+                ' All three conditions must hold.
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized AndAlso _
+                       CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes AndAlso _
                        m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False

@@ -71,7 +71,7 @@ Public Class TaskAssistantHelpCMD
     Public Overrides ReadOnly Property Enabled() As Boolean
         Get
             If (m_hlpr IsNot Nothing) Then
-                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And _
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized AndAlso _
                        m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False

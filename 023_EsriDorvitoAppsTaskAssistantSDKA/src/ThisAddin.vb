@@ -69,9 +69,8 @@ Public Class TaskAssistantDockWinPropertiesCMD
             If Not m_hlpr Is Nothing Then
 
                 ' Enabled only after the assistant is initialized, while it has workflow nodes and
-                ' its extension is enabled. Plain And evaluates every operand, even when an
-                ' earlier one is False.
-                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                ' its extension is enabled.
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized AndAlso CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes AndAlso m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False
             End If
@@ -276,8 +275,8 @@ End Class
         Get
             If Not m_hlpr Is Nothing Then
                 ' Same condition as the properties command: initialized, with workflow nodes and
-                ' the extension enabled. Plain And evaluates every operand.
-                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                ' the extension enabled.
+                Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized AndAlso CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes AndAlso m_hlpr.TAFormInternal.IsExtensionEnabled
             Else
                 Return False
             End If

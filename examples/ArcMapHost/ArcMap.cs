@@ -102,6 +102,8 @@ namespace ArcMapHost
         {
             window.OnCreate(App);
             Control control = Control.FromHandle((IntPtr)window.ChildHWND);
+            // A form's window is made a child window, as ArcMap's SetParent does.
+            if (control is Form form) { form.TopLevel = false; form.FormBorderStyle = FormBorderStyle.None; form.Visible = true; }
             control.Dock = DockStyle.Fill;
             m_dock.Controls.Add(control);
             m_dock.Controls.Add(new Label { Text = window.Caption, Dock = DockStyle.Top, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText });

@@ -16,6 +16,7 @@ namespace ArcMapHost
         {
             { "history", HistoryTools.Load },
             { "admin", AdminToolbar.Load },
+            { "taskassistant", TaskAssistant.Load },
         };
 
         [STAThread]

@@ -186,8 +186,16 @@ namespace ESRI.ArcGIS.Geodatabase
     /// versions, with GDB_FROM_DATE and GDB_TO_DATE), aliasName, and domains="FIELD:1=Name|2=Name;...".
     /// Where clauses are worked out by WhereClause.
     /// </summary>
-    internal partial class GdbWorkspace : IWorkspace, IFeatureWorkspace, IWorkspaceEdit, IDatabaseConnectionInfo2
+    internal partial class GdbWorkspace : IWorkspace, IFeatureWorkspace, IWorkspaceEdit, IDatabaseConnectionInfo2, ISQLSyntax
     {
+        /// <summary>A qualified name is [database.][owner.]table.</summary>
+        public void ParseTableName(string name, out string owner, out string db, out string table)
+        {
+            string[] parts = name.Split('.');
+            table = parts[parts.Length - 1];
+            owner = parts.Length > 1 ? parts[parts.Length - 2] : "";
+            db = parts.Length > 2 ? parts[parts.Length - 3] : "";
+        }
         public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements("Table").Select(t => (IDataset)new GdbTable(this, t))); }
         internal readonly XElement Root;
         private XElement m_saved;
@@ -270,6 +278,17 @@ namespace ESRI.ArcGIS.Geodatabase
             return i >= 0 || Name.IndexOf('.') < 0 ? i : FindField(Name.Substring(Name.LastIndexOf('.') + 1));
         }
         public IField Field(int Index) { return List[Index]; }
+    }
+
+    internal partial class GdbWorkspace : IWorkspaceDomains
+    {
+        /// <summary>A coded value domain is named after the field that a table's "domains" attribute gives it to.</summary>
+        public IDomain get_DomainByName(object name)
+        {
+            string codes = Root.Elements().SelectMany(t => ((string)t.Attribute("domains") ?? "").Split(';'))
+                .Select(d => d.Split(new[] { ':' }, 2)).Where(d => d.Length == 2 && d[0] == (string)name).Select(d => d[1]).FirstOrDefault();
+            return codes == null ? null : new GdbCodedDomain((string)name, codes);
+        }
     }
 
     internal class GdbCodedDomain : ICodedValueDomain

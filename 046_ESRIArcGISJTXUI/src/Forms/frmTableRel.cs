@@ -66,6 +66,8 @@ namespace ESRI.ArcGIS.JTX.Forms
                 cboCardinality.SelectedIndex = tableRelationship.Cardinality == esriRelCardinality.esriRelCardinalityOneToOne ? 0 : 1;
                 for (int i = 0; i < config.Count; i++)
                     lstFields.Items.Add(config.get_FieldName(i));
+                if (lstFields.Items.Count > 0)
+                    lstFields.SelectedIndex = 0;
             }
             return ShowDialog();
         }
@@ -112,9 +114,11 @@ namespace ESRI.ArcGIS.JTX.Forms
         /// <summary>Puts the extended property control of the field's display type (none for text) in the panel.</summary>
         private void ShowProperty()
         {
-            foreach (Control old in pnlProperty.Controls)
-                old.Dispose();
+            Control[] shown = new Control[pnlProperty.Controls.Count];
+            pnlProperty.Controls.CopyTo(shown, 0);
             pnlProperty.Controls.Clear();
+            foreach (Control old in shown)
+                old.Dispose();
             Control control;
             switch (((DisplayItem<jtxExtendedPropertiesDisplayType>)cboDisplayType.SelectedItem).Value)
             {

@@ -1,6 +1,8 @@
 // Stand-in for the workflow core (ESRI.ArcGIS.JTX): a job's extended properties. Each extended property table of
 // JTX_AUX_PROPS (its FIELDS) is a table of the data file; a job's records are its rows whose FOREIGN_KEY column holds
-// the job's ID, one attribute per field.
+// the job's ID, one attribute per field. Field i is described by the columns <name>_i of its JTX_AUX_PROPS row: TYPE
+// (esriFieldType, text when absent), ALIAS, REQUIRED (true/false), DISPLAY_TYPE, DOMAIN, LIST_TABLE, LIST_DISPLAY,
+// LIST_STORE, FILTER.
 using System.Linq;
 using System.Xml.Linq;
 using ESRI.ArcGIS.Geodatabase;
@@ -27,7 +29,14 @@ namespace ESRI.ArcGIS.JTX
         }
     }
 
-    internal class JTXAuxRecordContainer : IJTXAuxRecordContainer
+    internal partial class JTXAuxContainerConfig
+    {
+        internal string Alias(int index) { string a = Column("ALIAS", index); return a.Length > 0 ? a : get_FieldName(index); }
+        internal bool Required(int index) { return Column("REQUIRED", index) == "true"; }
+        internal esriFieldType Type(int index) { return int.TryParse(Column("TYPE", index), out int t) ? (esriFieldType)t : get_DataType(index); }
+    }
+
+    internal class JTXAuxRecordContainer : IJTXAuxRecordContainer, IJTXAuxRecordContainerSchema2
     {
         private readonly JTXDataStore m_store;
         private readonly IJTXAuxContainerConfig2 m_config;
@@ -51,31 +60,51 @@ namespace ESRI.ArcGIS.JTX
         }
 
         public void DeleteRecord(IJTXAuxRecord record) { ((JTXAuxRecord)record).Row.Remove(); }
+
+        private JTXAuxContainerConfig Config => (JTXAuxContainerConfig)m_config;
+        public int Count => m_config.Count;
+        public int get_DisplayOrder(int index) { return index + 1; }
+        public jtxExtendedPropertiesDisplayType get_DisplayType(int index) { return m_config.get_DisplayType(index); }
+        public string get_PropAlias(int index) { return Config.Alias(index); }
+        public bool get_Required(int index) { return Config.Required(index); }
+        public int get_Length(int index) { return 50; }
+        public esriFieldType get_DataType(int index) { return Config.Type(index); }
+        public string get_Domain(int index) { return m_config.get_FieldDomainName(index); }
+        public string get_TableListClass(int index) { return m_config.get_TableListClass(index); }
+        public string get_TableListDisplayField(int index) { return m_config.get_TableListDisplayField(index); }
+        public string get_TableListStoreField(int index) { return m_config.get_TableListStoreField(index); }
+        public bool get_CanUpdate(int index) { return true; }
+        public bool get_UserVisible(int index) { return true; }
     }
 
     internal class JTXAuxRecordSet : JTXSet<IJTXAuxRecord>, IJTXAuxRecordSet { public JTXAuxRecordSet(System.Collections.Generic.IEnumerable<IJTXAuxRecord> i) : base(i) { } }
 
-    /// <summary>A record: its fields are the container's, shown as text boxes in their order, all editable.</summary>
+    /// <summary>A record: its fields are the container's, in their order, all editable; a field without a value is DBNull.</summary>
     internal class JTXAuxRecord : JTXRow, IJTXAuxRecord3
     {
-        private readonly IJTXAuxContainerConfig2 m_config;
-        public JTXAuxRecord(JTXDataStore s, XElement r, IJTXAuxContainerConfig2 config) : base(s, r) { m_config = config; }
+        private readonly JTXAuxContainerConfig m_config;
+        public JTXAuxRecord(JTXDataStore s, XElement r, IJTXAuxContainerConfig2 config) : base(s, r) { m_config = (JTXAuxContainerConfig)config; }
         public int Count => m_config.Count;
-        public object get_Data(int index) { return Get(m_config.get_FieldName(index)); }
-        public void set_Data(int index, object value) { Set(m_config.get_FieldName(index), value); }
+        public object get_Data(int index)
+        {
+            string v = Get(m_config.get_FieldName(index));
+            if (v == null) return System.DBNull.Value;
+            return get_DataType(index) == esriFieldType.esriFieldTypeDate ? (object)JTXTables.Date(Row, m_config.get_FieldName(index)) : v;
+        }
+        public void set_Data(int index, object value) { Set(m_config.get_FieldName(index), value == System.DBNull.Value ? null : value); }
         public bool get_CanUpdate(int index) { return true; }
-        public bool get_Required(int index) { return false; }
+        public bool get_Required(int index) { return m_config.Required(index); }
         public string get_PropName(int index) { return m_config.get_FieldName(index); }
-        public string get_PropAlias(int index) { return m_config.get_FieldName(index); }
-        public string get_Domain(int index) { return ""; }
-        public esriFieldType get_DataType(int index) { return m_config.get_DataType(index); }
+        public string get_PropAlias(int index) { return m_config.Alias(index); }
+        public string get_Domain(int index) { return m_config.get_FieldDomainName(index); }
+        public esriFieldType get_DataType(int index) { return m_config.Type(index); }
         public int get_Length(int index) { return 50; }
-        public string get_TableListClass(int index) { return ""; }
-        public string get_TableListDisplayField(int index) { return ""; }
-        public string get_TableListStoreField(int index) { return ""; }
-        public jtxExtendedPropertiesDisplayType get_DisplayType(int index) { return jtxExtendedPropertiesDisplayType.jtxExtendedPropTypeAuto; }
-        public string get_Filter(int index) { return ""; }
-        public int get_DisplayOrder(int index) { return index; }
+        public string get_TableListClass(int index) { return m_config.get_TableListClass(index); }
+        public string get_TableListDisplayField(int index) { return m_config.get_TableListDisplayField(index); }
+        public string get_TableListStoreField(int index) { return m_config.get_TableListStoreField(index); }
+        public jtxExtendedPropertiesDisplayType get_DisplayType(int index) { return m_config.get_DisplayType(index); }
+        public string get_Filter(int index) { return m_config.get_Filter(index); }
+        public int get_DisplayOrder(int index) { return index + 1; }
         public object DisplayProperty => m_config.get_FieldName(0);
         public bool get_UserVisible(int index) { return true; }
         public void Store() { }

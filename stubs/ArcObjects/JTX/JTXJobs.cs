@@ -228,7 +228,24 @@ namespace ESRI.ArcGIS.JTX
         public int[] ChildJobs => JTXTables.Rows(Data, "JTX_JOBS").Where(r => (int?)r.Attribute("PARENT_JOB") == ID).Select(r => (int)r.Attribute("JOB_ID")).ToArray();
         public double PercentageComplete => (double?)Row.Attribute("PERCENT_COMPLETE") ?? 0;
         public string UnavailableBy => Get("UNAVAILABLE_BY") ?? "";
-        public IGeometry LOIExtent { get; set; }
+        /// <summary>The job's area (a row of JTX_JOBS_AOI) or point (JTX_JOBS_POI) of interest, its shape in column SHAPE.</summary>
+        public IGeometry LOIExtent
+        {
+            get
+            {
+                XElement row = new[] { "JTX_JOBS_AOI", "JTX_JOBS_POI" }.Select(t => JTXTables.Find(Data, t, "JOB_ID", ID)).FirstOrDefault(r => r != null);
+                return row == null ? null : GeometryText.Parse((string)row.Attribute("SHAPE"), null);
+            }
+            set
+            {
+                foreach (string t in new[] { "JTX_JOBS_AOI", "JTX_JOBS_POI" })
+                    JTXTables.Find(Data, t, "JOB_ID", ID)?.Remove();
+                if (value == null || value.IsEmpty) return;
+                XElement row = JTXTables.NewRow(Data, value is IPoint ? "JTX_JOBS_POI" : "JTX_JOBS_AOI", "OBJECTID");
+                row.SetAttributeValue("JOB_ID", ID);
+                row.SetAttributeValue("SHAPE", GeometryText.Write(value));
+            }
+        }
         public IJTXDataWorkspaceName ActiveDatabase => Get("DATA_WORKSPACE_ID") == null ? null : m_db.GetDataWorkspaceName(Get("DATA_WORKSPACE_ID"));
         public void SetActiveDatabase(string databaseID) { Set("DATA_WORKSPACE_ID", databaseID); }
 

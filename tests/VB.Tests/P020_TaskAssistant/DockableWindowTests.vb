@@ -1,0 +1,98 @@
+Imports System.Windows.Forms
+Imports ESRI.ArcGIS.ArcMapUI
+Imports ESRI.ArcGIS.esriSystem
+Imports Esri.Dorvito.Apps.TaskAssistantSDK
+Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
+Imports Esri.Dorvito.Apps.TaskAssistantSDK.ArcGIS
+
+Namespace P020
+    <Collection("WinForms")>
+    Public Class DockableWindowTests
+        <Fact>
+        Public Sub TurningTheExtensionOnGoesAsFarAsTheComClasses()
+            Dim app As New MxApplicationClass
+            Dim ext As New TaskAssistExtension
+            Dim hook As Object = app
+            ext.Startup(hook)
+            app.Extensions.Add(ext)
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = Window(app, win)
+            Try
+                ext.State = esriExtensionState.esriESEnabled
+                Assert.Equal(esriExtensionState.esriESEnabled, ext.State)
+                ' The helper reaches the window through the window manager with a UID (COM): not here.
+                Dim hlpr As ITaskAssistantHelper = New TaskAssistantDockWinHelper(app)
+                Assert.False(hlpr.IsTAInitialized)
+                Assert.Null(hlpr.TAForm)
+                Dim show As New TaskAssistantShowDockWinCMD
+                show.OnCreate(app)
+                Assert.False(show.Enabled)
+                ' The form reads its settings and builds its history list, then checks the extension with a UID.
+                Assert.Throws(Of DllNotFoundException)(Sub() frm.Initialize(app))
+                Assert.Equal(4, Find(Of ListView)(frm, "lvwHistory").Columns.Count)
+                Assert.False(Find(Of TabControl)(frm, "tabTaskAssistant").TabPages.ContainsKey("tabOther"))
+                Assert.False(frm.IsInitialized)
+            Finally
+                Close(win)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub WorkflowsAreResetPropertiesShownAndTheDesignerConfigSaved()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win)
+            Dim seen As New List(Of String)
+            Dim tmr As Timer = CloseWhenShown("Workflow Properties", seen)
+            Try
+                Dim ta As TaskAssistant = frm.TaskAssistantControl
+                Dim stepInfo As StepInfo = CType(ta.TreeView.Nodes(0).Nodes(1).Tag, StepInfo)
+                stepInfo.Status = StepInfo.enumStepStatus.Executed
+                frm.ResetWorkflows()
+                Assert.Equal(StepInfo.enumStepStatus.stepNone, stepInfo.Status)
+                frm.WorkflowProperties()
+                Assert.Contains("tester", seen.Single())
+                ' The validation list opens with the steps whose settings the map cannot meet.
+                frm.ValidateWorkflows()
+                Assert.Contains(Application.OpenForms.OfType(Of frmValidate)(), Function(f) f.Visible)
+                ' The designer's configuration: the commands of the config file loaded at start (the registry scan
+                ' stops at a UID), and the data frames and layers of the map as Initialize reads them.
+                StepConfiguration.Instance.ClearAllContent()
+                StepConfiguration.Instance.AddArcCommandItem("", New ArcCommandItemConfig("Zoom.Tool", "Tools", "Zoom In", "{1}", "Zoom", "", "", Nothing))
+                CType(app.Document, IMxDocument).FocusMap.AddLayer(New ESRI.ArcGIS.Carto.FeatureLayerClass With {.Name = "Parcels"})
+                Dim scan As New TaskAssistantStepConfiguration(app)
+                scan.InitFromMxd(False)
+                Dim sConfig As String = P038.TAHost.TempFile("ta020config.xml")
+                frm.SaveConfigFile(sConfig)
+                Assert.Contains("Zoom.Tool", File.ReadAllText(sConfig))
+                Assert.Contains("Parcels", File.ReadAllText(sConfig))
+                ' A step from the map needs the initialized form (past the extension check): none is added.
+                ta.SelectedStep = stepInfo
+                frm.AddStepFromMXDToTaskAssistant()
+                Assert.Equal(2, ta.TreeView.Nodes(0).Nodes.Count)
+            Finally
+                tmr.Dispose()
+                For Each f As frmValidate In Application.OpenForms.OfType(Of frmValidate)().ToList()
+                    f.Close()
+                Next
+                Close(win)
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub HelpSaysWhereTheHelpFileIsMissing()
+            Dim app As New MxApplicationClass
+            Dim cmd As New TaskAssistantHelpCMD
+            cmd.OnCreate(app)
+            Assert.False(cmd.Enabled)
+            Dim seen As New List(Of String)
+            Dim tmr As Timer = CloseWhenShown("Task Assistant Help", seen)
+            Try
+                cmd.OnClick()
+            Finally
+                tmr.Dispose()
+            End Try
+            Assert.Contains("Task_Assistant_Manager.chm' was not found", seen.Single())
+        End Sub
+    End Class
+End Namespace
