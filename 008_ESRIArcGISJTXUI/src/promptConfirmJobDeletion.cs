@@ -65,8 +65,14 @@ namespace ESRI.ArcGIS.JTXUI
 				{
 					if (m_type == DeletionType.All)
 						ipJobManager.DeleteJob(id, true);
+					else if (m_type == DeletionType.Version)
+					{
+						IJTXJob2 ipJob = (IJTXJob2)ipJobManager.GetJob(id);
+						string strDatabaseID = ipJob.ActiveDatabase?.DatabaseID;
+						ipJob.DeleteVersionEx(((IJTXDatabase2)m_ipApplication.CurrentDatabase).GetDataWorkspace(strDatabaseID, ""), strDatabaseID, ipJob.VersionName);
+					}
 					else
-						throw new NotSupportedException(m_type == DeletionType.Map ? Properties.Resources.DelMapsTitle : Properties.Resources.DelVerTitle);
+						throw new NotSupportedException(Properties.Resources.DelMapsTitle);
 					processed.Add(id);
 				}
 				catch (Exception ex)

@@ -199,8 +199,16 @@ namespace ESRI.ArcGIS.Carto
     }
 
     /// <summary>Draws its features with a plain grey symbol.</summary>
-    public class FeatureLayerClass : FeatureLayer, IGeoFeatureLayer, IFeatureLayerDefinition, ILayerExtensions, IFeatureLayer
+    public class FeatureLayerClass : FeatureLayer, IGeoFeatureLayer, IFeatureLayerDefinition, ILayerExtensions, IFeatureLayer, ILayerEffects, IFeatureSelection, ISelectionSet
     {
+        public int Transparency { get; set; }
+        // The selection: the features that the last SelectFeatures filter finds; the layer is its own selection set.
+        private IQueryFilter m_selection;
+        public void Clear() { m_selection = null; }
+        public void SelectFeatures(IQueryFilter filter, esriSelectionResultEnum method, bool justOne) { m_selection = filter; }
+        public ISelectionSet SelectionSet => this;
+        public int Count { get { int n = 0; if (m_selection != null) for (IFeatureCursor c = Search(m_selection, false); c.NextFeature() != null;) n++; return n; } }
+        public void Search(IQueryFilter filter, bool recycling, out ICursor cursor) { cursor = ((ITable)FeatureClass).Search(m_selection ?? new QueryFilterClass { WhereClause = "1 = 0" }, recycling); }
         public string Name { get; set; }
         public bool Visible { get; set; } = true;
         public IFeatureClass FeatureClass { get; set; }

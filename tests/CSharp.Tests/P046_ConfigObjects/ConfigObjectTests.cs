@@ -1,0 +1,328 @@
+extern alias P046;
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using ESRI.ArcGIS.JTX;
+using ESRI.ArcGIS.JTX.CommonUtilities;
+using ESRI.ArcGIS.JTXUI;
+using Infragistics.Win.UltraWinListView;
+using Infragistics.Win.UltraWinTree;
+using Microsoft.Win32;
+using P046::ESRI.ArcGIS.JTXUI.Commands;
+using P046::ESRI.ArcGIS.JTXUI.ConfigObjects;
+using Xunit;
+using ConfigManagerForm = P046::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
+using IJTXConfigObject = P046::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
+using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
+
+/// <summary>
+/// The configuration objects of the configuration manager (046): each kind is added (AddCommand on its folder), edited
+/// (the node's Invoke, as a double click or Edit runs it) and deleted (DeleteCommand) in the tree of ConfigManagerForm,
+/// joined as Initialize joins it behind its licence check, on a copy of the sample database; the list shows the change.
+/// </summary>
+[Collection("WinForms")]
+public partial class ConfigObjectTests : IDisposable
+{
+    const BindingFlags F = BindingFlags.NonPublic | BindingFlags.Instance;
+    readonly string m_dir = Path.Combine(Path.GetTempPath(), "P046O_" + Guid.NewGuid().ToString("N"));
+    readonly List<Action> m_restore = new List<Action>();
+    readonly ConfigManagerForm f;
+    readonly Form[] m_open = Application.OpenForms.Cast<Form>().ToArray();
+
+    public ConfigObjectTests()
+    {
+        Directory.CreateDirectory(m_dir);
+        string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
+        // A table of survey results per job, not an extended property table yet.
+        data = data.Replace("</JTXData>", "<SURVEY_INFO><Row OBJECTID=\"1\" JOB_ID=\"2\" HYDRANTS=\"12\" CHECKED=\"2026-01-15\"/></SURVEY_INFO></JTXData>");
+        File.WriteAllText(Path.Combine(m_dir, "P046.xml"), data);
+        File.WriteAllText(Path.Combine(m_dir, "P046.jtc"), "<JTXConnection dataFile=\"P046.xml\"/>");
+        SetValue(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
+        SetValue(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P046");
+        ConfigurationCache.InvalidateCache();
+        f = new ConfigManagerForm();
+        foreach (string step in new[] { "SetupMenusToolbars", "InitializeDatabaseObjects" })
+            f.GetType().GetMethod(step, F).Invoke(f, null);
+        Tree.AfterSelect += (AfterNodeSelectEventHandler)Delegate.CreateDelegate(typeof(AfterNodeSelectEventHandler), f, f.GetType().GetMethod("trvObjects_AfterSelect", F));
+        f.Show();
+        ((IDatabaseObject)Tree.Nodes[0].Tag).Connect();
+    }
+
+    public void Dispose()
+    {
+        foreach (Form open in Application.OpenForms.Cast<Form>().Except(m_open).ToList())
+            open.Dispose();
+        m_restore.ForEach(a => a());
+        ConfigurationCache.InvalidateCache();
+        Directory.Delete(m_dir, true);
+    }
+
+    /// <summary>Sets a registry value for this test; Dispose puts the old one back.</summary>
+    void SetValue(RegistryKey root, string path, string name, object value)
+    {
+        using (RegistryKey key = root.CreateSubKey(path))
+        {
+            object old = key.GetValue(name);
+            m_restore.Add(() => { using (RegistryKey k = root.CreateSubKey(path)) if (old == null) k.DeleteValue(name, false); else k.SetValue(name, old); });
+            key.SetValue(name, value);
+        }
+    }
+
+    static T Get<T>(object o, string field) => (T)(o.GetType().GetField(field, F) ?? throw new MissingFieldException(o.GetType().Name + " " + Message(o), field)).GetValue(o);
+    UltraTree Tree => Get<UltraTree>(f, "trvObjects");
+    UltraListView List => Get<UltraListView>(f, "lvwProperties");
+    IJTXDatabase Db => new JTXDatabaseManagerClass().GetDatabase("P046");
+    static string In(params string[] folders) => string.Join("\\", new[] { "P046" }.Concat(folders));
+    static IEnumerable<UltraTreeNode> All(TreeNodesCollection nodes) => nodes.Cast<UltraTreeNode>().SelectMany(n => new[] { n }.Concat(All(n.Nodes)));
+    UltraTreeNode At(string fullName) => All(Tree.Nodes).First(n => ((IJTXConfigObject)n.Tag).FullName == fullName);
+    IJTXConfigObject Select(string fullName)
+    {
+        UltraTreeNode node = At(fullName);
+        node.Selected = true;
+        return (IJTXConfigObject)node.Tag;
+    }
+
+    /// <summary>The rows of the list that the folder's selection shows, columns joined by '|'.</summary>
+    string[] Rows(string folder)
+    {
+        Select(folder);
+        return List.Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Take(List.Columns.Count).Select(s => s.Text))).ToArray();
+    }
+
+    /// <summary>
+    /// Runs the action; the modal dialogs it shows are answered in turn (None: the answer closes the dialog itself). A
+    /// dialog that an answer leaves open, whose answer fails or that no answer expects is cancelled, failing the test.
+    /// </summary>
+    static void Answering(Action action, params Func<Form, DialogResult>[] answers)
+    {
+        var queue = new Queue<Func<Form, DialogResult>>(answers);
+        var shown = new HashSet<Form>();
+        Exception failure = null;
+        EventHandler idle = (s, e) =>
+        {
+            Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && x.Modal && !shown.Contains(x));
+            if (dialog == null) return;
+            shown.Add(dialog);
+            if (queue.Count == 0)
+            {
+                failure = failure ?? new Exception("Unexpected dialog " + dialog.Text + ": " + (Message(dialog) ?? dialog.GetType().Name));
+                dialog.DialogResult = DialogResult.Cancel;
+                return;
+            }
+            DialogResult result = DialogResult.Cancel;
+            try { result = queue.Dequeue()(dialog); }
+            catch (Exception ex) { failure = failure ?? ex; }
+            if (result != DialogResult.None) dialog.DialogResult = result;
+            else if (dialog.DialogResult == DialogResult.None) dialog.DialogResult = DialogResult.Cancel;
+        };
+        Application.Idle += idle;
+        try { action(); }
+        finally { Application.Idle -= idle; }
+        if (failure != null) throw new Exception("An answer failed", failure);
+        Assert.Empty(queue);
+    }
+
+    /// <summary>Adds through the Add command of the folder (attached while it is selected).</summary>
+    void Add(string folder, params Func<Form, DialogResult>[] answers) => Click<AddCommand>(folder, answers);
+
+    void Edit(string fullName, params Func<Form, DialogResult>[] answers) => Answering(Select(fullName).Invoke, answers);
+
+    void Delete(string fullName) => Click<DeleteCommand>(fullName, box => { Get<Button>(box, "cmdOK").PerformClick(); return DialogResult.None; });
+
+    /// <summary>Fills text boxes, checks the items of checked lists, then presses OK.</summary>
+    static Func<Form, DialogResult> Fill(params (string control, object value)[] fields) => form =>
+    {
+        Set(form, fields);
+        Get<Button>(form, "cmdOK").PerformClick();
+        return DialogResult.None;
+    };
+
+    static void Set(Form form, params (string control, object value)[] fields)
+    {
+        foreach (var (name, value) in fields)
+        {
+            object control = form.GetType().GetField(name, F | BindingFlags.Public).GetValue(form);
+            if (control is CheckedListBox list)
+                for (int i = 0; i < list.Items.Count; i++) list.SetItemChecked(i, ((string[])value).Contains(list.Items[i].ToString()));
+            else if (control is ListBox items) items.SelectedItem = value;
+            else if (control is ComboBox combo) combo.SelectedIndex = combo.FindStringExact((string)value);
+            else if (control is CheckBox check) check.Checked = (bool)value;
+            else if (control is NumericUpDown number) number.Value = (int)value;
+            else ((Control)control).Text = (string)value;
+        }
+    }
+
+    static string Message(object box) => (string)box.GetType().GetField("msgbox_text", F)?.GetValue(box);
+
+    /// <summary>Answers the window that stays open beside the manager (not modal), closing it if the answer did not.</summary>
+    static void Modeless(string name, Func<Form, DialogResult> answer)
+    {
+        Form form = Application.OpenForms.Cast<Form>().Last(x => x.Name == name && x.Visible);
+        answer(form);
+        if (form.Visible) form.Close();
+    }
+
+    /// <summary>Clicks a command attached while the object is selected, answering its dialogs.</summary>
+    void Click<T>(string fullName, params Func<Form, DialogResult>[] answers) where T : IJTXToolbarButton, new()
+    {
+        Select(fullName);
+        T command = new T();
+        command.Attach(f);
+        Assert.True(command.Enabled);
+        Answering(command.OnClick, answers);
+    }
+
+    static string[] Names<T>(int count, Func<int, T> item, Func<T, string> name) => Enumerable.Range(0, count).Select(i => name(item(i))).OrderBy(n => n).ToArray();
+
+    /// <summary>Runs the action with answers that press OK with the values given, take the refusal and cancel. Returns the refusal.</summary>
+    static string Refused(Action<Func<Form, DialogResult>[]> action, params (string control, object value)[] fields)
+    {
+        string said = null;
+        action(new Func<Form, DialogResult>[] { form => { Set(form, fields); Get<Button>(form, "cmdOK").PerformClick(); return DialogResult.Cancel; },
+            box => { said = Message(box); return DialogResult.OK; } });
+        return said;
+    }
+
+    static readonly string Users = In(Res.SecurityFolder, Res.UsersFolder), Groups = In(Res.SecurityFolder, Res.GroupsFolder);
+
+    [Fact]
+    public void UsersAreAddedEditedWithTheirGroupsAndDeletedAndATakenUserNameIsRefused()
+    {
+        Add(Users, Fill(("txtUserName", "carol"), ("txtFullName", "Carol King"), ("txtEmail", "carol@example.com"), ("lstGroups", new[] { "Technicians" })));
+        Assert.Contains("Carol King|carol|False", Rows(Users));
+        Assert.Contains("carol", Members("Technicians"));
+        Edit(Users + "\\Carol King", Fill(("txtFullName", "Carol Kingsley"), ("chkAdministrator", true), ("lstGroups", new[] { "Administrators" })));
+        Assert.Contains("Carol Kingsley|carol|True", Rows(Users));
+        Assert.Contains("carol", Members("Administrators"));
+        Assert.DoesNotContain("carol", Members("Technicians"));
+        Assert.Equal(Res.ErrorOtherName, Refused(a => Add(Users, a), ("txtUserName", "ALICE")));
+        Delete(Users + "\\Carol Kingsley");
+        Assert.DoesNotContain(Rows(Users), r => r.Contains("|carol|"));
+        Assert.DoesNotContain("carol", Members("Administrators"));
+    }
+
+    string[] Members(string group)
+    {
+        IJTXUserSet users = Db.ConfigurationManager.GetUserGroup(group).Users;
+        return Names(users.Count, i => users[i], u => u.UserName);
+    }
+
+    [Fact]
+    public void GroupsAreAddedEditedWithTheirUsersPrivilegesAndJobFiltersAndDeleted()
+    {
+        Add(Groups, Fill(("txtName", "Surveyors"), ("txtDescription", "Field crews"), ("lstUsers", new[] { "bob" }),
+            ("lstPrivileges", new[] { "CloseJob", "CreateJob" }), ("lstFilters", new[] { "Open jobs only" })));
+        Assert.Contains("Surveyors|Field crews", Rows(Groups));
+        var group = (IJTXUserGroup2)Db.ConfigurationManager.GetUserGroup("Surveyors");
+        Assert.Equal(new[] { "bob" }, Members("Surveyors"));
+        Assert.Equal(new[] { "CloseJob", "CreateJob" }, Names(group.Privileges.Count, i => group.Privileges[i], p => p.Name));
+        Assert.Equal("Open jobs only", group.JobFilters[0].Name);
+        Edit(Groups + "\\Surveyors", Fill(("txtDescription", "Survey crews"), ("lstUsers", new[] { "alice", "bob" }), ("lstPrivileges", new[] { "CreateJob" })));
+        Assert.Contains("Surveyors|Survey crews", Rows(Groups));
+        Assert.Equal(new[] { "alice", "bob" }, Members("Surveyors"));
+        Assert.Equal(new[] { "CreateJob" }, Names(group.Privileges.Count, i => group.Privileges[i], p => p.Name));
+        Assert.Equal(Res.SpecifyName, Refused(a => Add(Groups, a), ("txtName", "")));
+        Delete(Groups + "\\Surveyors");
+        Assert.DoesNotContain(Rows(Groups), r => r.StartsWith("Surveyors"));
+        Assert.Null(Db.ConfigurationManager.GetUserGroup("Surveyors"));
+    }
+
+    [Fact]
+    public void PrivilegesAreAddedWithTheGroupsChosenEditedAndDeletedAndAnEmptyNameIsRefused()
+    {
+        string privileges = In(Res.SecurityFolder, Res.PrivilegesFolder);
+        Add(privileges, form =>
+        {
+            Set(form, ("txtName", "ApproveJobs"), ("txtDescription", "May approve jobs"));
+            Get<TabControl>(form, "tabControl1").SelectedIndex = 1;
+            Get<Button>(form, "cmdAdd").PerformClick();
+            Get<Button>(form, "cmdOK").PerformClick();
+            return DialogResult.None;
+        }, Fill(("lstItems", new[] { "Technicians" })));
+        Assert.Contains("ApproveJobs|May approve jobs", Rows(privileges));
+        Assert.Contains("Technicians", Names(((IJTXPrivilege2)Db.ConfigurationManager.GetPrivilege("ApproveJobs")).UserGroups.Count,
+            i => ((IJTXPrivilege2)Db.ConfigurationManager.GetPrivilege("ApproveJobs")).UserGroups[i], g => g.Name));
+        Edit(privileges + "\\ApproveJobs", Fill(("txtDescription", "Approves jobs")));
+        Assert.Contains("ApproveJobs|Approves jobs", Rows(privileges));
+        Assert.Equal(Res.SpecifyName, Refused(a => Add(privileges, a), ("txtName", " ")));
+        Delete(privileges + "\\ApproveJobs");
+        Assert.Null(Db.ConfigurationManager.GetPrivilege("ApproveJobs"));
+    }
+
+    [Fact]
+    public void JobFiltersAreAddedEditedAndDeleted()
+    {
+        string filters = In(Res.SecurityFolder, Res.JobFiltersFolder);
+        Add(filters, Fill(("txtName", "My jobs"), ("txtDescription", "Jobs assigned to me")));
+        Edit(filters + "\\My jobs", Fill(("txtDescription", "Only my jobs")));
+        Assert.Contains("My jobs|Only my jobs", Rows(filters));
+        Delete(filters + "\\My jobs");
+        Assert.Equal(new[] { "Open jobs only|Hides closed jobs" }, Rows(filters));
+    }
+
+    [Fact]
+    public void DataWorkspacesAreAddedEditedAndDeletedAndAFeatureServiceOneStopsAtTheCOMPropertySet()
+    {
+        string workspaces = In(Res.GeodatabaseFolder, Res.DataWorkspaceFolder);
+        Add(workspaces, Fill(("txtName", "Roads"), ("txtDatabase", "Roads.xml")));
+        Assert.Contains("Roads|" + Path.Combine(m_dir, "Roads.xml"), Rows(workspaces));
+        Edit(workspaces + "\\Roads", Fill(("txtName", "Road network")));
+        Assert.Contains("Road network|" + Path.Combine(m_dir, "Roads.xml"), Rows(workspaces));
+        Delete(workspaces + "\\Road network");
+        Assert.Equal(new[] { "City data" }, Rows(workspaces).Select(r => r.Split('|')[0]));
+        // The feature-service dialog stores its URL in a new PropertySetClass, a COM class that Mono cannot create.
+        string said = null;
+        Click<AddFSDWCommand>(workspaces, form =>
+        {
+            Set(form, ("txtName", "Service"), ("txtURL", "https://example.com/arcgis/rest/services/Roads/FeatureServer"));
+            Get<Button>(form, "cmdOK").PerformClick();
+            Get<Button>(form, "cmdCancel").PerformClick();
+            return DialogResult.None;
+        }, box => { said = Message(box); return DialogResult.OK; });
+        Assert.NotNull(said);
+        Assert.Equal(new[] { "City data" }, Rows(workspaces).Select(r => r.Split('|')[0]));
+    }
+
+    [Fact]
+    public void ExtendedPropertyTablesAreAddedEditedWithTheDisplayOfTheirFieldsAndDeleted()
+    {
+        string tables = In(Res.GeodatabaseFolder, Res.ExtendedPropertiesFolder);
+        Assert.Equal(new[] { "PARCEL_INFO|PARCEL_INFO|" + Res.CardinalityLabelOneToOne }, Rows(tables));
+        Assert.Equal(Res.ErrorRelationshipExists, Refused(a => Add(tables, a), ("txtName", "Parcels"), ("cboTable", "PARCEL_INFO")));
+        Add(tables, Fill(("txtName", "Survey"), ("cboTable", "SURVEY_INFO"), ("cboCardinality", Res.CardinalityLabelOneToMany)));
+        Assert.Contains("Survey|SURVEY_INFO|" + Res.CardinalityLabelOneToMany, Rows(tables));
+        IJTXTableRelationship table = ((IJTXConfiguration2)Db.ConfigurationManager).GetTableRelationship("SURVEY_INFO");
+        Assert.Equal("JOB_ID", table.LinkField);
+        Assert.Contains("SURVEY_INFO", ((IJTXAuxProperties)Db.JobManager.GetJob(2)).ContainerNames);
+        Edit(tables + "\\Survey", form =>
+        {
+            Set(form, ("txtName", "Hydrant survey"), ("lstFields", "CHECKED"), ("cboDisplayType", Res.DisplayTypeDate));
+            Assert.IsType<P046::ESRI.ArcGIS.JTXUI.ExtendedPropControls.DateControl>(Get<Panel>(form, "pnlProperty").Controls[0]);
+            return Fill()(form);
+        });
+        Assert.Contains("Hydrant survey|SURVEY_INFO|" + Res.CardinalityLabelOneToMany, Rows(tables));
+        var fields = (IJTXAuxContainerConfig2)table;
+        Assert.Equal(jtxExtendedPropertiesDisplayType.jtxExtendedPropTypeDate, fields.get_DisplayType(Enumerable.Range(0, fields.Count).Single(i => fields.get_FieldName(i) == "CHECKED")));
+        Delete(tables + "\\Hydrant survey");
+        Assert.Null(((IJTXConfiguration2)Db.ConfigurationManager).GetTableRelationship("SURVEY_INFO"));
+    }
+
+    [Fact]
+    public void MapsAreAddedEditedLinkedAndDeletedAndAMissingDocumentIsRefused()
+    {
+        string maps = In(Res.MapsFolder), document = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CityBase.mxd");
+        Add(maps, Fill(("txtName", "Roads"), ("txtCategory", "Streets"), ("txtFile", document)));
+        Assert.Contains("Roads|Streets||" + Res.No, Rows(maps));
+        Assert.Equal(Res.MapDocNotPresent, Refused(a => Add(maps, a), ("txtName", "Rivers"), ("txtFile", Path.Combine(m_dir, "Rivers.mxd"))));
+        Edit(maps + "\\Roads", Fill(("txtDescription", "Road network")));
+        Assert.Contains("Roads|Streets|Road network|" + Res.No, Rows(maps));
+        string[] listed = null;
+        Click<LinkMapsCommand>(maps, form => { listed = Get<ListView>(form, "lvMaps").Items.Cast<ListViewItem>().Select(i => i.Text).ToArray(); return DialogResult.Cancel; });
+        Assert.Contains("Roads", listed);
+        Delete(maps + "\\Roads");
+        Assert.Null(((IJTXConfiguration3)Db.ConfigurationManager).GetJTXMap("Roads"));
+    }
+}
