@@ -54,6 +54,12 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
             }
         }
 
+        internal static string AboutCaption {
+            get {
+                return ResourceManager.GetString("AboutCaption", resourceCulture);
+            }
+        }
+
         internal static string AddAttachment {
             get {
                 return ResourceManager.GetString("AddAttachment", resourceCulture);
@@ -490,6 +496,12 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
         internal static string Error {
             get {
                 return ResourceManager.GetString("Error", resourceCulture);
+            }
+        }
+
+        internal static string ErrorOtherName {
+            get {
+                return ResourceManager.GetString("ErrorOtherName", resourceCulture);
             }
         }
 

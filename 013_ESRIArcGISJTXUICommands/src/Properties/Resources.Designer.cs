@@ -91,13 +91,11 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string CaptionSubscribe { get { return ResourceManager.GetString("CaptionSubscribe", resourceCulture); } }
         internal static string CaptionUndo { get { return ResourceManager.GetString("CaptionUndo", resourceCulture); } }
         internal static string CaptionUpdateUserInfo { get { return ResourceManager.GetString("CaptionUpdateUserInfo", resourceCulture); } }
-        internal static string CaptionUser { get { return ResourceManager.GetString("CaptionUser", resourceCulture); } }
         internal static string CaptionViewRelationships { get { return ResourceManager.GetString("CaptionViewRelationships", resourceCulture); } }
         internal static string ChangeDatabaseCaption { get { return ResourceManager.GetString("ChangeDatabaseCaption", resourceCulture); } }
         internal static string ChangeDatabaseDesc { get { return ResourceManager.GetString("ChangeDatabaseDesc", resourceCulture); } }
         internal static string ChangeDatabaseTo { get { return ResourceManager.GetString("ChangeDatabaseTo", resourceCulture); } }
         internal static string ChildJobs { get { return ResourceManager.GetString("ChildJobs", resourceCulture); } }
-        internal static string Close { get { return ResourceManager.GetString("Close", resourceCulture); } }
         internal static string CloseJobCaption { get { return ResourceManager.GetString("CloseJobCaption", resourceCulture); } }
         internal static string CloseJobSaveWarning { get { return ResourceManager.GetString("CloseJobSaveWarning", resourceCulture); } }
         internal static string CloseJobWarning { get { return ResourceManager.GetString("CloseJobWarning", resourceCulture); } }
@@ -121,12 +119,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Properties
         internal static string JobClosed { get { return ResourceManager.GetString("JobClosed", resourceCulture); } }
         internal static string JobCreated { get { return ResourceManager.GetString("JobCreated", resourceCulture); } }
         internal static string LabelAssignTo { get { return ResourceManager.GetString("LabelAssignTo", resourceCulture); } }
-        internal static string LabelEmail { get { return ResourceManager.GetString("LabelEmail", resourceCulture); } }
         internal static string LabelFields { get { return ResourceManager.GetString("LabelFields", resourceCulture); } }
-        internal static string LabelFullName { get { return ResourceManager.GetString("LabelFullName", resourceCulture); } }
         internal static string LabelJobType { get { return ResourceManager.GetString("LabelJobType", resourceCulture); } }
         internal static string LabelNumberOfJobs { get { return ResourceManager.GetString("LabelNumberOfJobs", resourceCulture); } }
-        internal static string LabelUserName { get { return ResourceManager.GetString("LabelUserName", resourceCulture); } }
         internal static string LabelWhereClause { get { return ResourceManager.GetString("LabelWhereClause", resourceCulture); } }
         internal static string Multiple { get { return ResourceManager.GetString("Multiple", resourceCulture); } }
         internal static string NoChildJobs { get { return ResourceManager.GetString("NoChildJobs", resourceCulture); } }

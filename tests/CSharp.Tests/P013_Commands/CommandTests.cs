@@ -389,7 +389,7 @@ public class CommandTests : IDisposable
         Answer(f =>
         {
             Find<TextBox>(f, "txtEmail").Text = "me@example.com";
-            Find<Button>(f, "ok").PerformClick();
+            Find<Button>(f, "cmdOK").PerformClick();
         });
         Click("&Tools", "Update &User Information...");
         Assert.Equal("me@example.com", ConfigurationCache.GetCurrentJTXUser().Email);
@@ -511,7 +511,7 @@ public class CommandTests : IDisposable
         Answer(DialogResult.Cancel);
         Answer(DialogResult.OK);
         Click("&Job", "&Subscribe to Notifications...");
-        Assert.Equal(new[] { ": " + Text("PromptSetEmail"), Text("CaptionUser") + ": ", Text("Error") + ": " + Text("EmailNotSet") }, m_dialogs.Skip(m_dialogs.Count - 3));
+        Assert.Equal(new[] { ": " + Text("PromptSetEmail"), "User: ", Text("Error") + ": " + Text("EmailNotSet") }, m_dialogs.Skip(m_dialogs.Count - 3));
     }
 
     [Fact]

@@ -1,10 +1,8 @@
 extern alias P046;
 using System;
-using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
@@ -28,54 +26,25 @@ using Settings = P046::ESRI.ArcGIS.JTXUI.Properties.Settings;
 /// (whose job table is registered as versioned).
 /// </summary>
 [Collection("WinForms")]
-public class ConfigManagerTests : IDisposable
+public class ConfigManagerTests : P046Fixture
 {
-    const BindingFlags F = BindingFlags.NonPublic | BindingFlags.Instance;
-    readonly string m_dir = Path.Combine(Path.GetTempPath(), "P046_" + Guid.NewGuid().ToString("N"));
-    readonly List<Action> m_restore = new List<Action>();
-
-    public ConfigManagerTests()
+    public ConfigManagerTests() : base(("P046", d => d), ("Other", d => d.Replace("\"" + Environment.UserName + "\"", "\"nobody\"")), ("Versioned", d => d.Replace("<JTX_JOBS ", "<JTX_JOBS versioned=\"true\" ")))
     {
-        Directory.CreateDirectory(m_dir);
-        string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
-        File.WriteAllText(Path.Combine(m_dir, "P046.xml"), data);
-        File.WriteAllText(Path.Combine(m_dir, "Other.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\""));
-        File.WriteAllText(Path.Combine(m_dir, "Versioned.xml"), data.Replace("<JTX_JOBS ", "<JTX_JOBS versioned=\"true\" "));
-        foreach (string alias in new[] { "P046", "Other", "Versioned" })
-            File.WriteAllText(Path.Combine(m_dir, alias + ".jtc"), "<JTXConnection dataFile=\"" + alias + ".xml\"/>");
-        Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
-        Set(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P046");
         Set(Registry.CurrentUser, Constants.CURRENT_USER_JTX_KEY, "ConnectByDefault", null);
-        ConfigurationCache.InvalidateCache();
     }
 
-    public void Dispose()
+    public override void Dispose()
     {
-        m_restore.ForEach(a => a());
-        ConfigurationCache.InvalidateCache();
+        base.Dispose();
         Settings.Default.Reset();
-        Directory.Delete(m_dir, true);
-    }
-
-    /// <summary>Sets (or, for null, removes) a registry value for this test; Dispose puts the old one back.</summary>
-    void Set(RegistryKey root, string path, string name, object value)
-    {
-        using (RegistryKey key = root.CreateSubKey(path))
-        {
-            object old = key.GetValue(name);
-            m_restore.Add(() => { using (RegistryKey k = root.CreateSubKey(path)) if (old == null) k.DeleteValue(name, false); else k.SetValue(name, old); });
-            if (value == null) key.DeleteValue(name, false); else key.SetValue(name, value);
-        }
     }
 
     static object Call(object o, string method, params object[] args) => o.GetType().GetMethod(method, F).Invoke(o, args);
-    static T Get<T>(object o, string field) => (T)o.GetType().GetField(field, F).GetValue(o);
     static UltraTree Tree(ConfigManagerForm f) => Get<UltraTree>(f, "trvObjects");
     static UltraListView List(ConfigManagerForm f) => Get<UltraListView>(f, "lvwProperties");
     static UltraTreeNode Node(ConfigManagerForm f, string text) => Tree(f).Nodes.Cast<UltraTreeNode>().First(n => n.Text == text);
     static UltraTreeNode At(ConfigManagerForm f, string fullName) => All(Tree(f).Nodes).First(n => ((IJTXConfigObject)n.Tag).FullName == fullName);
     static readonly string Users = string.Join("\\", "P046", Res.SecurityFolder, Res.UsersFolder);
-    static IEnumerable<UltraTreeNode> All(TreeNodesCollection nodes) => nodes.Cast<UltraTreeNode>().SelectMany(n => new[] { n }.Concat(All(n.Nodes)));
     static string[] Roots(ConfigManagerForm f)
     {
         Application.DoEvents();
@@ -83,7 +52,6 @@ public class ConfigManagerTests : IDisposable
     }
     static string Db(string alias) => Res.DatabasePrefix + " " + alias;
     static string[] Rows(ConfigManagerForm f) => List(f).Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Take(List(f).Columns.Count).Select(s => s.Text))).ToArray();
-    static IEnumerable<Control> Controls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(Controls(x)));
 
     /// <summary>What Initialize does once the licence is held: menus, shortcuts, the database tree and its events, and the connection to the default database when asked.</summary>
     static ConfigManagerForm Open()
@@ -106,25 +74,6 @@ public class ConfigManagerTests : IDisposable
         return command;
     }
 
-    /// <summary>Runs the action; the modal dialogs it shows are answered in turn (None: the answer closes the dialog itself).</summary>
-    static void Answering(Action action, params Func<Form, DialogResult>[] answers)
-    {
-        var queue = new Queue<Func<Form, DialogResult>>(answers);
-        var shown = new HashSet<Form>();
-        EventHandler idle = (s, e) =>
-        {
-            Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && x.Modal && !shown.Contains(x));
-            if (dialog == null || queue.Count == 0) return;
-            shown.Add(dialog);
-            DialogResult result = queue.Dequeue()(dialog);
-            if (result != DialogResult.None) dialog.DialogResult = result;
-        };
-        Application.Idle += idle;
-        try { action(); }
-        finally { Application.Idle -= idle; }
-        Assert.Empty(queue);
-    }
-
     static void Click(IJTXToolbarButton command, params Func<Form, DialogResult>[] answers)
     {
         Assert.True(command.Enabled);
@@ -138,8 +87,6 @@ public class ConfigManagerTests : IDisposable
         Get<Button>(form, "cmdOK").PerformClick();
         return DialogResult.None;
     };
-
-    static string Message(Form box) => Get<string>(box, "msgbox_text");
 
     [Fact]
     public void StartShowsTheLicenceMessageAndStops()

@@ -1,6 +1,5 @@
 extern alias P046;
 using System;
-using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -10,7 +9,6 @@ using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI;
 using Infragistics.Win.UltraWinListView;
 using Infragistics.Win.UltraWinTree;
-using Microsoft.Win32;
 using P046::ESRI.ArcGIS.JTXUI.Commands;
 using P046::ESRI.ArcGIS.JTXUI.ConfigObjects;
 using Xunit;
@@ -24,25 +22,14 @@ using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
 /// joined as Initialize joins it behind its licence check, on a copy of the sample database; the list shows the change.
 /// </summary>
 [Collection("WinForms")]
-public partial class ConfigObjectTests : IDisposable
+public partial class ConfigObjectTests : P046Fixture
 {
-    const BindingFlags F = BindingFlags.NonPublic | BindingFlags.Instance;
-    readonly string m_dir = Path.Combine(Path.GetTempPath(), "P046O_" + Guid.NewGuid().ToString("N"));
-    readonly List<Action> m_restore = new List<Action>();
     readonly ConfigManagerForm f;
     readonly Form[] m_open = Application.OpenForms.Cast<Form>().ToArray();
 
-    public ConfigObjectTests()
+    // P046 has a table of survey results per job, not an extended property table yet.
+    public ConfigObjectTests() : base(("P046", d => d.Replace("</JTXData>", "<SURVEY_INFO><Row OBJECTID=\"1\" JOB_ID=\"2\" HYDRANTS=\"12\" CHECKED=\"2026-01-15\"/></SURVEY_INFO></JTXData>")))
     {
-        Directory.CreateDirectory(m_dir);
-        string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
-        // A table of survey results per job, not an extended property table yet.
-        data = data.Replace("</JTXData>", "<SURVEY_INFO><Row OBJECTID=\"1\" JOB_ID=\"2\" HYDRANTS=\"12\" CHECKED=\"2026-01-15\"/></SURVEY_INFO></JTXData>");
-        File.WriteAllText(Path.Combine(m_dir, "P046.xml"), data);
-        File.WriteAllText(Path.Combine(m_dir, "P046.jtc"), "<JTXConnection dataFile=\"P046.xml\"/>");
-        SetValue(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
-        SetValue(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P046");
-        ConfigurationCache.InvalidateCache();
         f = new ConfigManagerForm();
         foreach (string step in new[] { "SetupMenusToolbars", "InitializeDatabaseObjects" })
             f.GetType().GetMethod(step, F).Invoke(f, null);
@@ -51,32 +38,17 @@ public partial class ConfigObjectTests : IDisposable
         ((IDatabaseObject)Tree.Nodes[0].Tag).Connect();
     }
 
-    public void Dispose()
+    public override void Dispose()
     {
         foreach (Form open in Application.OpenForms.Cast<Form>().Except(m_open).ToList())
             open.Dispose();
-        m_restore.ForEach(a => a());
-        ConfigurationCache.InvalidateCache();
-        Directory.Delete(m_dir, true);
+        base.Dispose();
     }
 
-    /// <summary>Sets a registry value for this test; Dispose puts the old one back.</summary>
-    void SetValue(RegistryKey root, string path, string name, object value)
-    {
-        using (RegistryKey key = root.CreateSubKey(path))
-        {
-            object old = key.GetValue(name);
-            m_restore.Add(() => { using (RegistryKey k = root.CreateSubKey(path)) if (old == null) k.DeleteValue(name, false); else k.SetValue(name, old); });
-            key.SetValue(name, value);
-        }
-    }
-
-    static T Get<T>(object o, string field) => (T)(o.GetType().GetField(field, F) ?? throw new MissingFieldException(o.GetType().Name + " " + Message(o), field)).GetValue(o);
     UltraTree Tree => Get<UltraTree>(f, "trvObjects");
     UltraListView List => Get<UltraListView>(f, "lvwProperties");
     IJTXDatabase Db => new JTXDatabaseManagerClass().GetDatabase("P046");
     static string In(params string[] folders) => string.Join("\\", new[] { "P046" }.Concat(folders));
-    static IEnumerable<UltraTreeNode> All(TreeNodesCollection nodes) => nodes.Cast<UltraTreeNode>().SelectMany(n => new[] { n }.Concat(All(n.Nodes)));
     UltraTreeNode At(string fullName) => All(Tree.Nodes).First(n => ((IJTXConfigObject)n.Tag).FullName == fullName);
     IJTXConfigObject Select(string fullName)
     {
@@ -90,39 +62,6 @@ public partial class ConfigObjectTests : IDisposable
     {
         Select(folder);
         return List.Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Take(List.Columns.Count).Select(s => s.Text))).ToArray();
-    }
-
-    /// <summary>
-    /// Runs the action; the modal dialogs it shows are answered in turn (None: the answer closes the dialog itself). A
-    /// dialog that an answer leaves open, whose answer fails or that no answer expects is cancelled, failing the test.
-    /// </summary>
-    static void Answering(Action action, params Func<Form, DialogResult>[] answers)
-    {
-        var queue = new Queue<Func<Form, DialogResult>>(answers);
-        var shown = new HashSet<Form>();
-        Exception failure = null;
-        EventHandler idle = (s, e) =>
-        {
-            Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && x.Modal && !shown.Contains(x));
-            if (dialog == null) return;
-            shown.Add(dialog);
-            if (queue.Count == 0)
-            {
-                failure = failure ?? new Exception("Unexpected dialog " + dialog.Text + ": " + (Message(dialog) ?? dialog.GetType().Name));
-                dialog.DialogResult = DialogResult.Cancel;
-                return;
-            }
-            DialogResult result = DialogResult.Cancel;
-            try { result = queue.Dequeue()(dialog); }
-            catch (Exception ex) { failure = failure ?? ex; }
-            if (result != DialogResult.None) dialog.DialogResult = result;
-            else if (dialog.DialogResult == DialogResult.None) dialog.DialogResult = DialogResult.Cancel;
-        };
-        Application.Idle += idle;
-        try { action(); }
-        finally { Application.Idle -= idle; }
-        if (failure != null) throw new Exception("An answer failed", failure);
-        Assert.Empty(queue);
     }
 
     /// <summary>Adds through the Add command of the folder (attached while it is selected).</summary>
@@ -154,8 +93,6 @@ public partial class ConfigObjectTests : IDisposable
             else ((Control)control).Text = (string)value;
         }
     }
-
-    static string Message(object box) => (string)box.GetType().GetField("msgbox_text", F)?.GetValue(box);
 
     /// <summary>Answers the window that stays open beside the manager (not modal), closing it if the answer did not.</summary>
     static void Modeless(string name, Func<Form, DialogResult> answer)

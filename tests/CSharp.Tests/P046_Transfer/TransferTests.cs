@@ -3,7 +3,6 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
@@ -25,25 +24,13 @@ using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
 /// table PARCEL_INFO, no hold type, a status Extra), both administered by the user running the tests.
 /// </summary>
 [Collection("WinForms")]
-public class TransferTests : IDisposable
+public class TransferTests : P046Fixture
 {
-    const BindingFlags F = BindingFlags.NonPublic | BindingFlags.Instance;
-    readonly string m_dir = Path.Combine(Path.GetTempPath(), "P046T_" + Guid.NewGuid().ToString("N"));
-    readonly List<Action> m_restore = new List<Action>();
     readonly ConfigManagerForm f = new ConfigManagerForm();
 
-    public TransferTests()
+    public TransferTests() : base(("P046", d => d), ("Other", d => Regex.Replace(d, "<PARCEL_INFO>.*?</PARCEL_INFO>|<HoldType [^>]*>", "", RegexOptions.Singleline)
+        .Replace("<Status id=\"5\" name=\"Closed\"/>", "<Status id=\"5\" name=\"Closed\"/><Status id=\"6\" name=\"Extra\"/>")))
     {
-        Directory.CreateDirectory(m_dir);
-        string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
-        File.WriteAllText(Path.Combine(m_dir, "P046.xml"), data);
-        File.WriteAllText(Path.Combine(m_dir, "Other.xml"), Regex.Replace(data, "<PARCEL_INFO>.*?</PARCEL_INFO>|<HoldType [^>]*>", "", RegexOptions.Singleline)
-            .Replace("<Status id=\"5\" name=\"Closed\"/>", "<Status id=\"5\" name=\"Closed\"/><Status id=\"6\" name=\"Extra\"/>"));
-        foreach (string alias in new[] { "P046", "Other" })
-            File.WriteAllText(Path.Combine(m_dir, alias + ".jtc"), "<JTXConnection dataFile=\"" + alias + ".xml\"/>");
-        Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
-        Set(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P046");
-        ConfigurationCache.InvalidateCache();
         foreach (string step in new[] { "SetupMenusToolbars", "InitializeDatabaseObjects" })
             f.GetType().GetMethod(step, F).Invoke(f, null);
         f.Show();
@@ -51,35 +38,15 @@ public class TransferTests : IDisposable
             ((IDatabaseObject)root.Tag).Connect();
     }
 
-    public void Dispose()
+    public override void Dispose()
     {
         foreach (Form open in Application.OpenForms.Cast<Form>().ToList())
             open.Dispose();
-        m_restore.ForEach(a => a());
-        ConfigurationCache.InvalidateCache();
-        Directory.Delete(m_dir, true);
+        base.Dispose();
     }
 
-    void Set(RegistryKey root, string path, string name, object value)
-    {
-        using (RegistryKey key = root.CreateSubKey(path))
-        {
-            object old = key.GetValue(name);
-            m_restore.Add(() => { using (RegistryKey k = root.CreateSubKey(path)) if (old == null) k.DeleteValue(name, false); else k.SetValue(name, old); });
-            key.SetValue(name, value);
-        }
-    }
-
-    static T Get<T>(object o, string field)
-    {
-        Type t = o.GetType();
-        while (t.GetField(field, F) == null) t = t.BaseType;
-        return (T)t.GetField(field, F).GetValue(o);
-    }
     static JTXDataStore Store(string alias) => ((JTXDatabase)Db(alias)).Store;
-    static IEnumerable<Control> Controls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(Controls(x)));
     UltraTree Tree => Get<UltraTree>(f, "trvObjects");
-    static IEnumerable<UltraTreeNode> All(TreeNodesCollection nodes) => nodes.Cast<UltraTreeNode>().SelectMany(n => new[] { n }.Concat(All(n.Nodes)));
     static IJTXDatabase Db(string alias) => new JTXDatabaseManagerClass().GetDatabase(alias);
     static string In(string alias, params string[] path) => string.Join("\\", new[] { alias }.Concat(path));
     static readonly string[] HoldTypes = { Res.JobComponentsFolder, Res.HoldTypesFolder };
@@ -94,29 +61,6 @@ public class TransferTests : IDisposable
         command.Attach(f);
         Assert.True(command.Enabled);
         Answering(command.OnClick, answers);
-    }
-
-    static void Answering(Action action, params Func<Form, DialogResult>[] answers)
-    {
-        var queue = new Queue<Func<Form, DialogResult>>(answers);
-        var shown = new HashSet<Form>();
-        Exception failed = null;
-        EventHandler idle = (s, e) =>
-        {
-            Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && x.Modal && !shown.Contains(x));
-            if (dialog == null) return;
-            shown.Add(dialog);
-            DialogResult result = DialogResult.Cancel;
-            try { result = queue.Count == 0 ? DialogResult.Cancel : queue.Dequeue()(dialog); }
-            catch (Exception ex) { failed = failed ?? ex; }
-            if (result != DialogResult.None) dialog.DialogResult = result;
-            else if (dialog.Visible && dialog.DialogResult == DialogResult.None) dialog.DialogResult = DialogResult.Cancel;
-        };
-        Application.Idle += idle;
-        try { action(); }
-        finally { Application.Idle -= idle; }
-        if (failed != null) throw failed;
-        Assert.Empty(queue);
     }
 
     /// <summary>Types the file name into the open or save dialog and clicks its button.</summary>

@@ -13,7 +13,7 @@ namespace ESRI.ArcGIS.JTXUI
     /// as the rights given allow, and leaves the answer in DialogResult. The user name cannot change once stored; an
     /// empty or taken user name is refused.
     /// </summary>
-    internal class frmUser : Form
+    public class frmUser : Form
     {
         private IJTXDatabase m_db;
         private bool m_canUpdateUsers = true;
@@ -46,7 +46,7 @@ namespace ESRI.ArcGIS.JTXUI
             txtEmail.Text = User.Email;
             chkAdministrator.Checked = ((IJTXUser3)User).IsAdministrator;
             txtFullName.ReadOnly = txtEmail.ReadOnly = !canUpdateUsers;
-            chkAdministrator.Enabled = canUpdateUsers;
+            chkAdministrator.Enabled = canManageUserGroups;
             LoadGroups(canManageUserGroups);
             ShowDialog();
         }
