@@ -98,7 +98,7 @@ namespace ESRI.ArcGIS.ArcMapUI
         /// <summary>Nothing, the one item selected, or a set of them.</summary>
         public object SelectedItem
         {
-            get { return m_selected.Count == 0 ? null : m_selected.Count == 1 ? m_selected[0] : new ItemSet(m_selected); }
+            get { return m_selected.Count == 0 ? null : m_selected.Count == 1 ? m_selected[0] : new SetObject(m_selected); }
             set { m_selected.Clear(); if (value != null) m_selected.Add(value); }
         }
         public void AddToSelectedItems(object Item) { if (!m_selected.Contains(Item)) m_selected.Add(Item); }
@@ -110,20 +110,6 @@ namespace ESRI.ArcGIS.ArcMapUI
     public class TOCCatalogViewClass : TOCDisplayViewClass { public override string Name => "Source"; public override string Tooltip => "List By Source"; }
     public class TOCLegendDisplayViewClass : TOCDisplayViewClass { public override string Name => "Visible"; public override string Tooltip => "List By Visibility"; }
     public class TOCLegendSelectionViewClass : TOCDisplayViewClass { public override string Name => "Selection"; public override string Tooltip => "List By Selection"; }
-
-    internal class ItemSet : ISet
-    {
-        private readonly List<object> m_items;
-        private int m_next;
-        public ItemSet(IEnumerable<object> items) { m_items = items.ToList(); }
-        public int Count => m_items.Count;
-        public void Add(object unk) { m_items.Add(unk); }
-        public void Remove(object unk) { m_items.Remove(unk); }
-        public void RemoveAll() { m_items.Clear(); }
-        public bool Find(object unk) { return m_items.Contains(unk); }
-        public object Next() { return m_next < m_items.Count ? m_items[m_next++] : null; }
-        public void Reset() { m_next = 0; }
-    }
 
     /// <summary>
     /// The host application: one document, the extensions it has loaded, the current tool and the

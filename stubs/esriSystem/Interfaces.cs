@@ -2,12 +2,15 @@
 namespace ESRI.ArcGIS.esriSystem
 {
     using System;
+    using System.Runtime.InteropServices;
 
+    [ComImport, Guid("0000010C-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IPersist
     {
         void GetClassID(out Guid pClassID);
     }
 
+    [ComImport, Guid("4C2B3A51-6F0E-4E7B-9D1A-3E8C5B20A101"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IPropertySet
     {
         int Count { get; }
@@ -20,14 +23,15 @@ namespace ESRI.ArcGIS.esriSystem
         void RemoveProperty(string Name);
     }
 
+    [ComImport, Guid("4C2B3A51-6F0E-4E7B-9D1A-3E8C5B20A102"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface ISet
     {
         int Count { get; }
-        void Add(object unk);
-        void Remove(object unk);
+        void Add([MarshalAs(UnmanagedType.IUnknown)] object unk);
+        void Remove([MarshalAs(UnmanagedType.IUnknown)] object unk);
         void RemoveAll();
-        bool Find(object unk);
-        object Next();
+        bool Find([MarshalAs(UnmanagedType.IUnknown)] object unk);
+        [return: MarshalAs(UnmanagedType.IUnknown)] object Next();
         void Reset();
     }
 

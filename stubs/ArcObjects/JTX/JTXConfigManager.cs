@@ -426,7 +426,7 @@ namespace ESRI.ArcGIS.JTX
         /// <summary>The connection's properties: DATABASE, the data file that its connection file names.</summary>
         public IPropertySet GetBasicConnectionProps(string alias)
         {
-            JTXPropertySet props = new JTXPropertySet();
+            esriSystem.PropertySetObject props = new esriSystem.PropertySetObject();
             props.SetProperty("DATABASE", (string)XDocument.Load(ConnectionFile(alias)).Root.Attribute("dataFile"));
             return props;
         }
@@ -590,7 +590,7 @@ namespace ESRI.ArcGIS.JTX
     /// </summary>
     internal partial class JTXReport : JTXRow, IJTXReport, IJTXIdentifier, IJTXReportVariables
     {
-        private esriSystem.IPropertySet m_values = new JTXPropertySet();
+        private esriSystem.IPropertySet m_values = new esriSystem.PropertySetObject();
         public JTXReport(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("REPORT_ID");
         public string GUID => Get("GUID");
@@ -603,7 +603,7 @@ namespace ESRI.ArcGIS.JTX
         {
             get
             {
-                JTXPropertySet set = new JTXPropertySet();
+                esriSystem.PropertySetObject set = new esriSystem.PropertySetObject();
                 foreach (string v in Variables) set.SetProperty(v, m_values.GetProperty(v) ?? "");
                 return set;
             }

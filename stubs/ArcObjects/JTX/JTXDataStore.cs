@@ -146,7 +146,7 @@ namespace ESRI.ArcGIS.JTX
         {
             get
             {
-                JTXPropertySet props = new JTXPropertySet();
+                esriSystem.PropertySetObject props = new esriSystem.PropertySetObject();
                 foreach (XAttribute a in Row.Attributes().Where(a => a.Name != "id" && a.Name != "name"))
                     props.SetProperty(a.Name.LocalName, a.Value);
                 // The workspace factories open the stand-in geodatabase that DATABASE names.
@@ -155,19 +155,5 @@ namespace ESRI.ArcGIS.JTX
                 return props;
             }
         }
-    }
-
-    /// <summary>A property set that keeps its properties by name (case ignored).</summary>
-    internal class JTXPropertySet : esriSystem.IPropertySet
-    {
-        private readonly Dictionary<string, object> m_props = new Dictionary<string, object>(System.StringComparer.OrdinalIgnoreCase);
-        public object GetProperty(string Name) { object v; return m_props.TryGetValue(Name, out v) ? v : null; }
-        public void SetProperty(string Name, object Value) { m_props[Name] = Value; }
-        public void RemoveProperty(string Name) { m_props.Remove(Name); }
-        public void GetAllProperties(out object names, out object values) { names = m_props.Keys.ToArray<object>(); values = m_props.Values.ToArray(); }
-        public void GetProperties(object names, out object values) { values = ((object[])names).Select(n => GetProperty((string)n)).ToArray(); }
-        public void SetProperties(object names, object values) { object[] n = (object[])names, v = (object[])values; for (int i = 0; i < n.Length; i++) SetProperty((string)n[i], v[i]); }
-        public bool IsEqual(esriSystem.IPropertySet PropertySet) { object n, v; PropertySet.GetAllProperties(out n, out v); return ((object[])n).Length == m_props.Count && ((object[])n).All(k => Equals(GetProperty((string)k), PropertySet.GetProperty((string)k))); }
-        public int Count => m_props.Count;
     }
 }

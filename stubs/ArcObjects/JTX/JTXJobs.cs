@@ -276,6 +276,10 @@ namespace ESRI.ArcGIS.JTX
         public void AddAttachmentWithData(string fileName, IMemoryBlobStream data, string fileType, out int attachmentID)
         {
             attachmentID = AddAttachment(fileName, jtxFileStorageType.jtxStoreInDB, "");
+            string temp = Path.GetTempFileName();
+            data.SaveToFile(temp);
+            JTXTables.Find(Data, "JTX_JOB_ATTACHMENTS", "ATTACHMENT_ID", attachmentID).SetAttributeValue("DATA", Convert.ToBase64String(File.ReadAllBytes(temp)));
+            File.Delete(temp);
         }
 
         public void DeleteAttachment(int attachmentID)
@@ -307,7 +311,15 @@ namespace ESRI.ArcGIS.JTX
         public string Type => Path.GetExtension(Get("LINK") ?? "");
         public jtxFileStorageType StoreType => (jtxFileStorageType)GetInt("STORAGE_TYPE");
         public void Extract(string fileName) { File.WriteAllBytes(fileName, Convert.FromBase64String(Get("DATA") ?? "")); }
-        IMemoryBlobStream IJTXAttachment2.Extract() { throw new NotSupportedException("Blob streams are COM objects"); }
+        IMemoryBlobStream IJTXAttachment2.Extract()
+        {
+            string temp = Path.GetTempFileName();
+            Extract(temp);
+            IMemoryBlobStream stream = new MemoryBlobStreamObject();
+            stream.LoadFromFile(temp);
+            File.Delete(temp);
+            return stream;
+        }
     }
 
     /// <summary>A job type: a row of JTX_JOB_TYPES.</summary>
