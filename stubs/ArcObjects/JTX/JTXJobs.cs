@@ -287,13 +287,18 @@ namespace ESRI.ArcGIS.JTX
             JTXTables.Find(Data, "JTX_JOB_ATTACHMENTS", "ATTACHMENT_ID", attachmentID)?.Remove();
         }
 
-        /// <summary>Adds a row to JTX_HISTORY with the activity type's message, its tokens replaced.</summary>
+        /// <summary>Adds a row to JTX_HISTORY with the activity type's message, its tokens replaced (first those that the overrides name).</summary>
         public void LogJobAction(IJTXActivityType activityType, IPropertySet overrides, string comment)
         {
+            string message = activityType.Message ?? "";
+            object names = new object[0], values = null;
+            overrides?.GetAllProperties(out names, out values);
+            for (int i = 0; i < ((object[])names).Length; i++)
+                message = message.Replace((string)((object[])names)[i], Convert.ToString(((object[])values)[i]));
             XElement row = JTXTables.NewRow(Data, "JTX_HISTORY", "HISTORY_ID");
             row.SetAttributeValue("JOB_ID", ID);
             row.SetAttributeValue("ACTIVITY_TYPE_ID", activityType.ID);
-            row.SetAttributeValue("MESSAGE", new JTXTokenManagerClass { Database = m_db, Job = this, SourceText = activityType.Message ?? "" }.Parse());
+            row.SetAttributeValue("MESSAGE", new JTXTokenManagerClass { Database = m_db, Job = this, SourceText = message }.Parse());
             row.SetAttributeValue("COMMENTS", comment);
             row.SetAttributeValue("CREATED_DATE", JTXTables.Date(DateTime.Now));
         }

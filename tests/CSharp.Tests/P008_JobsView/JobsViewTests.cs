@@ -283,7 +283,7 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
-    public void SaveAllSavesEveryDirtyPanelAndAReassignmentStopsAtItsLogEntry()
+    public void SaveAllSavesEveryDirtyPanelAndAReassignmentIsLogged()
     {
         Open(auxProps: ReviewProps, tables: ReviewTables);
         SelectJob(1);
@@ -293,14 +293,13 @@ public class JobsViewTests : IDisposable
         View.SaveAll();
         Assert.Equal(new[] { "Parcel split 2", "Bob Stone" }, new[] { Job(1).Name, (string)AuxRecord("PARCEL_REVIEW").get_Data(0) });
 
-        // Logging the new assignment needs the COM property set: the save stops there, shows why and stays to be done.
         var assignment = Find<ESRI.ArcGIS.JTXUI.Forms.JobAssignmentTreeDropDown>(panel, "assignmentTree");
         assignment.SetAssignment(jtxAssignmentType.jtxAssignmentTypeUser, "bob");
         Find<TextBox>(panel, "textBox_jobName").Text = "Parcel split 3";
-        Answer(f => f.DialogResult = DialogResult.OK);
         View.Save();
-        Assert.Contains("ole32", m_dialogs.Last());
-        Assert.True(View.IsDirty);
+        Assert.Equal(new[] { "bob", "Parcel split 3" }, new[] { Job(1).AssignedTo, Job(1).Name });
+        Assert.Contains("13", History("ACTIVITY_TYPE_ID"));
+        Assert.False(View.IsDirty);
     }
 
     [Fact]
@@ -414,8 +413,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "M. Garcia", "A. Lopez" }, Enumerable.Range(0, owners.Count).Select(i => owners[i].get_Data(0)));
     }
 
-    /// <summary>The action ends at the creation of a COM class (here the property set that logging uses), which Mono cannot create.</summary>
-    static void StopsAtComClass(Action action) => Assert.IsType<DllNotFoundException>(Record.Exception(action));
+    IEnumerable<string> History(string column) => ((JTXDatabase)m_app.CurrentDatabase).Store.Rows("JTX_HISTORY").Select(r => (string)r.Attribute(column));
 
     static object GetBase<T>(object o, string field) => typeof(T).GetField(field, F).GetValue(o);
     /// <summary>Clicks the grid's row (the grid may show it selected already, as the current row).</summary>
@@ -435,8 +433,8 @@ public class JobsViewTests : IDisposable
         var panel = ShowTab<subpanelHolds>();
         var grid = Find<UltraGrid>(panel, "m_holdGrid");
         Answer(f => { f.Controls.OfType<ComboBox>().Single().SelectedIndex = 0; Accept(f, "No parcel data yet"); });
-        // The hold is stored and listed; logging it stops at the COM property set.
-        StopsAtComClass(() => Find<Button>(panel, "button_addHold").PerformClick());
+        // The hold is stored, listed and logged.
+        Find<Button>(panel, "button_addHold").PerformClick();
         Assert.Equal("No parcel data yet", ((IJTXJobHolds)Job(1)).Holds[0].HoldComments);
         Assert.Equal(new[] { "No parcel data yet" }, Rows(grid, "Comment"));
 
@@ -449,8 +447,8 @@ public class JobsViewTests : IDisposable
         Answer(f => { Assert.Contains(f.Controls.OfType<TextBox>(), t => t.Text == "Waiting for data"); f.DialogResult = DialogResult.OK; });
         Find<Button>(panel, "button_viewHold").PerformClick();
         Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });
-        // Released holds leave the list of active ones; logging the release stops at the COM property set.
-        StopsAtComClass(() => Find<Button>(panel, "button_releaseHold").PerformClick());
+        // Released holds leave the list of active ones; the release is logged.
+        Find<Button>(panel, "button_releaseHold").PerformClick();
         Assert.Equal("Data arrived", ((IJTXJobHolds)Job(1)).InactiveHolds[0].ReleaseComments);
         Assert.Equal(0, grid.Rows.Count);
         Find<RadioButton>(panel, "radioButton_filterInactive").Checked = true;
@@ -458,6 +456,8 @@ public class JobsViewTests : IDisposable
         Find<RadioButton>(panel, "radioButton_filterAll").Checked = true;
         Assert.Equal(1, grid.Rows.Count);
         Assert.Equal(new[] { "Create hold", "View hold", "Prompt Release Hold" }, m_dialogs.Select(d => d.Split(':')[0]));
+        int hold = ((IJTXJobHolds)Job(1)).InactiveHolds[0].ID;
+        Assert.Equal(new[] { "Hold " + hold + " added", "Hold " + hold + " released" }, History("MESSAGE").Reverse().Take(2).Reverse());
     }
 
     [Fact]
@@ -470,14 +470,15 @@ public class JobsViewTests : IDisposable
         Assert.Equal(0, grid.Rows.Count);
         // Job 1 waits at status Working (3) until job 3 reaches status Done Working (4).
         Answer(f => Accept(f, "3", "3", "4"));
-        StopsAtComClass(() => Find<Button>(panel, "button_createDep").PerformClick());
+        Find<Button>(panel, "button_createDep").PerformClick();
         IJTXJobDependency dependency = ((IJTXJobDependencies)m_app.CurrentDatabase.JobManager).GetJobDependencies(1)[0];
         Assert.Equal(new object[] { 3, 3, 4 }, new object[] { dependency.DepJobID, dependency.HeldOnValue, dependency.DepOnValue });
         Assert.Equal(1, grid.Rows.Count);
 
         SelectRow(grid, 0);
-        StopsAtComClass(() => Find<Button>(panel, "button_deleteDep").PerformClick());
+        Find<Button>(panel, "button_deleteDep").PerformClick();
         Assert.Equal(0, ((IJTXJobDependencies)m_app.CurrentDatabase.JobManager).GetAllDependencies(1).Count);
+        Assert.Equal(new[] { "Dependency " + dependency.ID + " added", "Dependency " + dependency.ID + " deleted" }, History("MESSAGE").Reverse().Take(2).Reverse());
         Assert.Equal(0, grid.Rows.Count);
     }
 
@@ -493,11 +494,12 @@ public class JobsViewTests : IDisposable
         foreach (int item in new[] { 0, 1 })
         {
             Answer(f => ChooseFile(f, file));
-            // The attachment is stored; logging it stops at the COM property set.
-            StopsAtComClass(() => menu.Items[item].PerformClick());
+            menu.Items[item].PerformClick();
         }
         Answer(f => Accept(f, "http://example.com/parcels"));
-        StopsAtComClass(() => menu.Items[2].PerformClick());
+        menu.Items[2].PerformClick();
+        // Each attachment is stored and logged with the way it is kept.
+        Assert.Equal(new[] { UIText("InDB"), UIText("AsLink"), UIText("AsURL") }.Select(how => "Attachment added " + how), History("MESSAGE").Reverse().Take(3).Reverse());
         IJTXAttachmentSet attachments = Job(1).Attachments;
         Assert.Equal(new[] { jtxFileStorageType.jtxFileStorageTypeBlob, jtxFileStorageType.jtxFileStorageTypeLink, jtxFileStorageType.jtxFileStorageTypeURL },
             Enumerable.Range(0, attachments.Count).Select(i => attachments[i].StoreType).ToArray());
@@ -511,8 +513,9 @@ public class JobsViewTests : IDisposable
         ((Button)GetBase<JobAttachmentsControl>(panel, "button_saveAs")).PerformClick();
         Assert.Equal("Parcel 12-044", File.ReadAllText(copy));
 
+        list.Items.First().Selected = true;
         Answer(f => f.DialogResult = DialogResult.Yes);
-        StopsAtComClass(() => ((Button)GetBase<JobAttachmentsControl>(panel, "button_deleteAttachment")).PerformClick());
+        ((Button)GetBase<JobAttachmentsControl>(panel, "button_deleteAttachment")).PerformClick();
         Assert.Equal(2, Job(1).Attachments.Count);
     }
 

@@ -201,10 +201,17 @@ public class UICoreTests
     }
 
     [Fact]
-    public void PublishWizardStopsAtThePropertySetComClass()
+    public void PublishWizardGoesOnToThePagesOfTheChosenKindOfService()
     {
-        var db = Db();
-        Assert.ThrowsAny<Exception>(() => new PublishAsService(db, null));
+        using (var wizard = new PublishAsService(Db(), null))
+        {
+            wizard.Show();
+            RadioButton[] choices = Find<Control>(wizard, "panel_container").Controls[0].Controls.OfType<RadioButton>().ToArray();
+            choices[1].Checked = true;
+            Find<Button>(wizard, "btnNext").PerformClick();
+            // Saving a service definition file goes on to its definition page.
+            Assert.Equal("SaveServiceDefinitionControl", Find<Control>(wizard, "panel_container").Controls.Cast<Control>().Single(c => c.Visible).GetType().Name);
+        }
     }
 
     [Fact]

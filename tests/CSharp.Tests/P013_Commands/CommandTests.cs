@@ -256,10 +256,9 @@ public class CommandTests : IDisposable
         Click("&Job", "&Assign Jobs...");
         Assert.Equal(new[] { "Technicians", "Technicians", "bob" }, new[] { Job(1), Job(2), Job(3) }.Select(j => j.AssignedTo));
         Assert.Equal(jtxAssignmentType.jtxAssignmentTypeGroup, Job(1).AssignedType);
-        // Logging the change of assignee needs a property set, a COM class that is not here: the job shows that error.
-        // The completed job is not assigned, which the last message says.
-        Assert.StartsWith(string.Format(Text("ErrorAssigningJob"), 1, "Parcel split") + ": ", m_dialogs[1]);
-        Assert.Equal(": " + Text("UnableToUpdate"), m_dialogs[2]);
+        // Each change of assignee is logged; the completed job is not assigned, which the last message says.
+        Assert.Contains(Db.Store.Rows("JTX_HISTORY"), r => (string)r.Attribute("JOB_ID") == "1" && (string)r.Attribute("ACTIVITY_TYPE_ID") == "13");
+        Assert.Equal(": " + Text("UnableToUpdate"), m_dialogs.Last());
     }
 
     [Fact]

@@ -130,15 +130,21 @@ public class ClientTests : IDisposable
     [Fact]
     public void WithoutTheLicenceTheClientStopsAndTheLicenceTimerClosesTheWindowWhenItStaysMissing()
     {
-        // The licence engine cannot be created here, so even /register stops at the licence message.
-        string jtc = Path.Combine(m_dir, "Site.JTC");
+        // Registering a connection file needs no licence: it is copied into the connection folder and made the default.
+        string jtc = Path.Combine(m_dir, "import", "Site.JTC");
+        Directory.CreateDirectory(Path.GetDirectoryName(jtc));
         File.WriteAllText(jtc, "<JTXConnection dataFile=\"P037.xml\"/>");
+        OnModal(box => box.DialogResult = DialogResult.OK);
+        using (var start = new MainForm())
+            Assert.False(start.Initialize(new[] { "/register:" + jtc }));
+        Assert.True(File.Exists(Path.Combine(m_dir, "Site.jtc")));
+        Assert.Equal("Site", Registry.CurrentUser.OpenSubKey("Environment").GetValue("DEFAULT_JTX_DB"));
+        // Any other start stops at the licence check, which the licence engine refuses.
         string said = null;
         OnModal(box => { said = (string)Get(box, "msgbox_text"); box.DialogResult = DialogResult.OK; });
         using (var start = new MainForm())
-            Assert.False(start.Initialize(new[] { "/register:" + jtc }));
-        Assert.Equal(Resources.UnableToInitialize, said);
-        Assert.Equal("P037", Registry.CurrentUser.OpenSubKey("Environment").GetValue("DEFAULT_JTX_DB"));
+            Assert.False(start.Initialize(new string[0]));
+        Assert.Equal(Resources.ErrorNotLicensed, said);
 
         using (MainForm form = Open("P037"))
         {

@@ -100,7 +100,7 @@ public class StepsTests : IDisposable
     }
 
     [Fact]
-    public void AddAttachmentsAddsTheChosenFilesToTheJobAndStopsAtThePropertySetOfTheLog()
+    public void AddAttachmentsAddsTheChosenFilesToTheJobAndLogsThem()
     {
         Answer(f =>
         {
@@ -109,8 +109,8 @@ public class StepsTests : IDisposable
             Button(f, "Add").PerformClick();
             Button(f, "OK").PerformClick();
         });
-        // The log's overrides are a COM property set, which cannot be created here.
-        Assert.Throws<DllNotFoundException>(() => Execute(Step<AddAttachments>(), 1));
+        Assert.Equal(1, Execute(Step<AddAttachments>(), 1));
+        Assert.StartsWith("Attachment added ", (string)m_db.Store.Rows("JTX_HISTORY").Last().Attribute("MESSAGE"));
         IJTXAttachment attachment = Job(1).Attachments[0];
         Assert.Equal("/data/plan.pdf", attachment.Folder);
         Assert.Equal(jtxFileStorageType.jtxFileLink, attachment.StoreType);

@@ -94,7 +94,7 @@ public class ConfigManagerTests : P046Fixture
         string said = null;
         using (var f = new ConfigManagerForm())
             Answering(() => Assert.False((bool)Call(f, "Initialize", (object)new string[0])), box => { said = Message(box); return DialogResult.OK; });
-        Assert.Equal(Res.UnableToInitialize, said);
+        Assert.Equal(Res.ErrorNotLicensed, said);
     }
 
     [Fact]

@@ -201,7 +201,7 @@ public partial class ConfigObjectTests : P046Fixture
     }
 
     [Fact]
-    public void DataWorkspacesAreAddedEditedAndDeletedAndAFeatureServiceOneStopsAtTheCOMPropertySet()
+    public void DataWorkspacesAreAddedEditedAndDeletedAndAFeatureServiceOneKeepsItsURL()
     {
         string workspaces = In(Res.GeodatabaseFolder, Res.DataWorkspaceFolder);
         Add(workspaces, Fill(("txtName", "Roads"), ("txtDatabase", "Roads.xml")));
@@ -210,17 +210,13 @@ public partial class ConfigObjectTests : P046Fixture
         Assert.Contains("Road network|" + Path.Combine(m_dir, "Roads.xml"), Rows(workspaces));
         Delete(workspaces + "\\Road network");
         Assert.Equal(new[] { "City data" }, Rows(workspaces).Select(r => r.Split('|')[0]));
-        // The feature-service dialog stores its URL in a new PropertySetClass, a COM class that Mono cannot create.
-        string said = null;
         Click<AddFSDWCommand>(workspaces, form =>
         {
             Set(form, ("txtName", "Service"), ("txtURL", "https://example.com/arcgis/rest/services/Roads/FeatureServer"));
             Get<Button>(form, "cmdOK").PerformClick();
-            Get<Button>(form, "cmdCancel").PerformClick();
             return DialogResult.None;
-        }, box => { said = Message(box); return DialogResult.OK; });
-        Assert.NotNull(said);
-        Assert.Equal(new[] { "City data" }, Rows(workspaces).Select(r => r.Split('|')[0]));
+        });
+        Assert.Contains("Service|https://example.com/arcgis/rest/services/Roads/FeatureServer", Rows(workspaces));
     }
 
     [Fact]
