@@ -486,6 +486,7 @@ namespace ESRI.ArcGIS.JTXUI
                 {
                     m_pPath.Default = true;
                     Cancelled = false;
+                    this.DialogResult = DialogResult.Cancel;
                     this.Hide();
                     return;
                 }
@@ -506,6 +507,7 @@ namespace ESRI.ArcGIS.JTXUI
                 }
 
                 Cancelled = false;
+                this.DialogResult = DialogResult.Cancel;
                 this.Hide();
             }
             catch (System.Exception e1)

@@ -30,6 +30,7 @@ namespace ESRI.ArcGIS.JTXExt
         private void btnAddNew_Click(object sender, EventArgs e)
         {
             // Show the StoreNewTAWorkflowDialog
+            this.DialogResult = DialogResult.Cancel;
             this.Hide();
             // This dialog is hidden first so only the name prompt is visible while it is modal.
             StoreNewTAWorkflowDialog pDlg = new StoreNewTAWorkflowDialog();

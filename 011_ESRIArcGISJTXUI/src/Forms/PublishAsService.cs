@@ -277,6 +277,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             // opens modally over the parent window.
             if (btnNext.Text == Resources.LabelContinue)
             {
+                this.DialogResult = DialogResult.Cancel;
                 this.Hide();
                 WorkflowManagerServiceEditor2 wfmse2 = new WorkflowManagerServiceEditor2(m_ipDatabase, m_strServiceName, m_strServiceFolder, m_strPathToSD, m_ipServerName, m_eType, m_parentWindow);
                 wfmse2.StartPosition = FormStartPosition.CenterParent;

@@ -172,6 +172,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands.Forms
                 MessageBox.Show(Properties.Resources.ErrorUpdatingSubscribers, Properties.Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Error);
             }
 
+            this.DialogResult = DialogResult.Cancel;
             this.Hide();
 		}
 

@@ -270,6 +270,7 @@ public class WorkflowPanelTests : IDisposable
         Assert.Equal("QC passed", path.Name);
         Assert.Equal(new[] { 0 }, path.ReturnCodes);
         Assert.Contains(Graph.Edges, e => e.Text == "QC passed");
+        Assert.True(m_form.Enabled, "the window is usable again after OK");
     }
 
     [Fact]
