@@ -41,6 +41,7 @@ namespace ESRI.ArcGIS.JTXUI
 		private readonly PrintDocument m_printDocument = new PrintDocument();
 		private readonly List<WorkflowStep> m_steps = new List<WorkflowStep>();
 		private IJTXApplication m_ipApplication;
+		private IJTXDatabase m_ipDatabase;
 		private IJTXJob m_ipJob;
 		private IJTXJobType m_ipJobType;
 		private IJTXWorkflowConfiguration m_ipWorkflow;
@@ -128,7 +129,12 @@ namespace ESRI.ArcGIS.JTXUI
 		#region What is shown
 
 		public IJTXApplication Application => m_ipApplication;
-		public IJTXDatabase Database => m_ipApplication?.CurrentDatabase;
+		/// <summary>The application's database; a host without an application (the configuration manager) sets it.</summary>
+		public IJTXDatabase Database
+		{
+			get { return m_ipApplication?.CurrentDatabase ?? m_ipDatabase; }
+			set { m_ipDatabase = value; }
+		}
 		public IJTXJob CurrentJob => m_ipJob;
 
 		public IJTXJobType CurrentJobType

@@ -50,6 +50,7 @@ namespace ESRI.ArcGIS.JTX
                 JTXTables.Rows(Data, table).Where(r => (int?)r.Attribute("JOB_ID") == ID).Remove();
             foreach (string column in new[] { "WORKFLOW_LAYOUT", "CURRENT_STEPS", "WORKFLOW_COMMITTED" })
                 Set(column, null);
+            m_model = null;
             if (autoCommitWorkflow)
                 CommitWorkflow();
         }

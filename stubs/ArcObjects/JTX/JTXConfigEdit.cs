@@ -77,19 +77,12 @@ namespace ESRI.ArcGIS.JTX
         public IJTXWorkflow CreateWorkflow() { return new JTXWorkflow(m_store, JTXTables.NewRow(m_store, "JTX_WORKFLOWS", "WORKFLOW_ID")); }
         public IJTXMap CreateJTXMap() { return new JTXMap(m_store, JTXTables.NewRow(m_store, "JTX_MAPS", "MAP_ID")); }
 
-        /// <summary>The copy has the job type's columns and its workflow steps and paths, under a new ID.</summary>
+        /// <summary>The copy has the job type's columns (its workflow among them), under a new ID.</summary>
         public IJTXJobType CopyJobType(IJTXJobType jobType)
         {
             XElement row = JTXTables.NewRow(m_store, "JTX_JOB_TYPES", "JOB_TYPE_ID");
             foreach (XAttribute a in ((JTXJobType)jobType).Row.Attributes().Where(a => a.Name != "JOB_TYPE_ID"))
                 row.SetAttributeValue(a.Name, a.Value);
-            foreach (string table in new[] { "JTX_JOB_TYPE_STEP", "JTX_JOB_TYPE_STEP_XREF" })
-                foreach (XElement step in JTXTables.Rows(m_store, table).Where(r => (int?)r.Attribute("JOB_TYPE_ID") == jobType.ID).ToList())
-                {
-                    XElement copy = new XElement(step);
-                    copy.SetAttributeValue("JOB_TYPE_ID", row.Attribute("JOB_TYPE_ID").Value);
-                    JTXTables.Table(m_store, table).Add(copy);
-                }
             return new JTXJobType(m_store, row);
         }
 

@@ -295,12 +295,19 @@ namespace ESRI.ArcGIS.JTX
             foreach (XAttribute a in source.Attributes().Where(a => a.Name != "WORKFLOW_ID"))
                 row.SetAttributeValue(a.Name, a.Value);
             row.SetAttributeValue("NAME", "Copy of " + workflow.Name);
+            new JTXWorkflow(m_store, row).WorkflowModel.CopyFrom(((JTXWorkflow)workflow).WorkflowModel);
             return new JTXWorkflow(m_store, row);
         }
 
         public IJTXWorkflowSet Workflows => new JTXWorkflowSet(JTXTables.Rows(m_store, "JTX_WORKFLOWS").Select(r => (IJTXWorkflow)new JTXWorkflow(m_store, r)));
         public IJTXWorkflow GetWorkflow(string name) { return Named<IJTXWorkflow>("JTX_WORKFLOWS", "NAME", name, r => new JTXWorkflow(m_store, r)); }
-        public void DeleteWorkflow(int id) { Delete("JTX_WORKFLOWS", "WORKFLOW_ID", id); }
+        /// <summary>The workflow goes with its steps and paths.</summary>
+        public void DeleteWorkflow(int id)
+        {
+            Delete("JTX_WORKFLOWS", "WORKFLOW_ID", id);
+            foreach (string table in new[] { "JTX_JOB_TYPE_STEP", "JTX_JOB_TYPE_STEP_XREF" })
+                JTXTables.Rows(m_store, table).Where(r => (int?)r.Attribute("JOB_TYPE_ID") == id).Remove();
+        }
         public IJTXMap GetJTXMap(string name) { return Named<IJTXMap>("JTX_MAPS", "MAP_NAME", name, r => new JTXMap(m_store, r)); }
         public void DeleteJTXMap(int id) { Delete("JTX_MAPS", "MAP_ID", id); }
 

@@ -1,7 +1,8 @@
-// Stand-in for the workflow core (ESRI.ArcGIS.JTX): workflows and their execution. A job type's workflow is kept in
-// JTX_JOB_TYPE_STEP (its steps) and JTX_JOB_TYPE_STEP_XREF (the paths between them); a job's own copy, made from its
-// job type's when it is first read, in JTX_JOB_STEP and JTX_JOB_STEP_XREF; the diagram's layout in the WORKFLOW_LAYOUT
-// column of the job type or job. A job's progress: its columns CURRENT_STEPS (step IDs) and WORKFLOW_COMMITTED, and
+// Stand-in for the workflow core (ESRI.ArcGIS.JTX): workflows and their execution. A workflow (JTX_WORKFLOWS) keeps
+// its steps in JTX_JOB_TYPE_STEP and its paths in JTX_JOB_TYPE_STEP_XREF (rows whose JOB_TYPE_ID is its ID, as 046's
+// CleanUpWorkflow reads them); a job type's workflow is the one its WORKFLOW_ID names; a job's own copy, made from it
+// when first read, in JTX_JOB_STEP and JTX_JOB_STEP_XREF; the diagram's layout in the WORKFLOW_LAYOUT column of the
+// workflow or job. A job's progress: its columns CURRENT_STEPS (step IDs) and WORKFLOW_COMMITTED, and
 // each step's STARTED, DONE, RETURN_CODE and PERC_COMPLETE.
 using System;
 using System.Collections.Generic;
@@ -11,20 +12,27 @@ using System.Xml.Linq;
 
 namespace ESRI.ArcGIS.JTX
 {
-    /// <summary>The steps and paths of one workflow: the rows of its two tables whose owner column holds the owner's ID.</summary>
+    /// <summary>
+    /// The steps and paths of one workflow: the rows of its two tables whose owner column holds the owner's ID. They are
+    /// read and edited in a copy, made when first read: Save writes the copy back; a step's or path's Store its own row.
+    /// </summary>
     internal class JTXWorkflowModel
     {
         private readonly JTXDataStore m_store;
         private readonly string m_steps, m_paths, m_owner;
         private readonly int m_id;
+        private List<XElement> m_stepRows, m_pathRows;
 
         public JTXWorkflowModel(JTXDataStore store, string steps, string paths, string owner, int id)
         {
             m_store = store; m_steps = steps; m_paths = paths; m_owner = owner; m_id = id;
         }
 
-        public IEnumerable<XElement> StepRows => JTXTables.Rows(m_store, m_steps).Where(r => (int?)r.Attribute(m_owner) == m_id);
-        private IEnumerable<XElement> PathRows => JTXTables.Rows(m_store, m_paths).Where(r => (int?)r.Attribute(m_owner) == m_id);
+        private IEnumerable<XElement> Stored(string table) { return JTXTables.Rows(m_store, table).Where(r => (int?)r.Attribute(m_owner) == m_id); }
+        /// <summary>Each copy keeps (as its annotation) the row it was copied from.</summary>
+        private static List<XElement> Copy(IEnumerable<XElement> rows) { return rows.Select(r => { XElement c = new XElement(r); c.AddAnnotation(r); return c; }).ToList(); }
+        public List<XElement> StepRows => m_stepRows ?? (m_stepRows = Copy(Stored(m_steps)));
+        private List<XElement> PathRows => m_pathRows ?? (m_pathRows = Copy(Stored(m_paths)));
         public XElement StepRow(int stepID) { return StepRows.FirstOrDefault(r => (int?)r.Attribute("STEP_ID") == stepID); }
 
         public IJTXStep GetStep(int stepID) { XElement r = StepRow(stepID); return r == null ? null : new JTXStep(m_store, r); }
@@ -34,18 +42,37 @@ namespace ESRI.ArcGIS.JTX
         public IJTXPath AddPath(int fromStepID, int toStepID)
         {
             XElement row = new XElement("Path", new XAttribute(m_owner, m_id), new XAttribute("FROM_STEP", fromStepID), new XAttribute("TO_STEP", toStepID));
-            JTXTables.Table(m_store, m_paths).Add(row);
+            PathRows.Add(row);
             return new JTXPath(m_store, row);
         }
 
-        public void DeletePath(IJTXPath path) { ((JTXPath)path).Row.Remove(); }
+        public void DeletePath(IJTXPath path) { PathRows.Remove(((JTXPath)path).Row); }
 
         /// <summary>Removes the step and the paths into and out of it.</summary>
         public void DeleteStep(int stepID)
         {
-            StepRows.Where(r => (int?)r.Attribute("STEP_ID") == stepID).Remove();
-            PathRows.Where(r => (int?)r.Attribute("FROM_STEP") == stepID || (int?)r.Attribute("TO_STEP") == stepID).Remove();
+            StepRows.RemoveAll(r => (int?)r.Attribute("STEP_ID") == stepID);
+            PathRows.RemoveAll(r => (int?)r.Attribute("FROM_STEP") == stepID || (int?)r.Attribute("TO_STEP") == stepID);
         }
+
+        /// <summary>The stored steps and paths become those of the copy.</summary>
+        public void Save()
+        {
+            foreach (var (table, rows) in new[] { (m_steps, StepRows), (m_paths, PathRows) })
+            {
+                Stored(table).Remove();
+                foreach (XElement c in rows)
+                {
+                    XElement row = new XElement(c);
+                    JTXTables.Table(m_store, table).Add(row);
+                    c.RemoveAnnotations<XElement>();
+                    c.AddAnnotation(row);
+                }
+            }
+        }
+
+        /// <summary>A step or path of the copy is written to the row it was copied from (a new path waits for Save).</summary>
+        public static void Store(XElement copy) { copy.Annotation<XElement>()?.ReplaceAttributes(copy.Attributes()); }
 
         /// <summary>Gives this workflow a copy of the other's steps and paths.</summary>
         public void CopyFrom(JTXWorkflowModel source)
@@ -77,8 +104,7 @@ namespace ESRI.ArcGIS.JTX
         public int StatusID { get { return (int?)Row.Attribute("STATUS_ID") ?? -1; } set { Set("STATUS_ID", value); } }
         public double DefaultPercComplete { get { return (double?)Row.Attribute("DEFAULT_PERC") ?? -1; } set { Set("DEFAULT_PERC", value); } }
         public string NotificationType { get { return Get("NOTIFICATION") ?? ""; } set { Set("NOTIFICATION", value); } }
-        /// <summary>The changes are already in the data held in memory.</summary>
-        public void Store() { }
+        public void Store() { JTXWorkflowModel.Store(Row); }
 
         private IJTXStepType2 Type => new JTXStepType(Data, JTXTables.Find(Data, "JTX_STEP_TYPES", "STEP_TYPE_ID", StepTypeID) ?? new XElement("Row"));
         int IJTXStepType.ID => StepTypeID;
@@ -111,7 +137,7 @@ namespace ESRI.ArcGIS.JTX
         public jtxAssignmentType AssignedType { get { return (jtxAssignmentType)GetInt("ASSIGNED_TYPE"); } set { Set("ASSIGNED_TYPE", (int)value); } }
         public string AssignedTo { get { return Get("ASSIGNED_TO") ?? ""; } set { Set("ASSIGNED_TO", value); } }
         public int StatusID { get { return (int?)Row.Attribute("STATUS_ID") ?? -1; } set { Set("STATUS_ID", value); } }
-        public void Store() { }
+        public void Store() { JTXWorkflowModel.Store(Row); }
 
         public bool Matches(int returnCode)
         {
@@ -141,9 +167,10 @@ namespace ESRI.ArcGIS.JTX
         public IJTXStepType2 GetStepTypeByID(int stepTypeID) { return (IJTXStepType2)GetStepType(stepTypeID); }
     }
 
-    internal partial class JTXJobType : IJTXWorkflowConfiguration
+    internal partial class JTXWorkflow : IJTXWorkflowConfiguration
     {
-        internal JTXWorkflowModel WorkflowModel => new JTXWorkflowModel(Data, "JTX_JOB_TYPE_STEP", "JTX_JOB_TYPE_STEP_XREF", "JOB_TYPE_ID", ID);
+        private JTXWorkflowModel m_model;
+        internal JTXWorkflowModel WorkflowModel => m_model ?? (m_model = new JTXWorkflowModel(Data, "JTX_JOB_TYPE_STEP", "JTX_JOB_TYPE_STEP_XREF", "JOB_TYPE_ID", ID));
         public IJTXStep GetStep(int stepID) { return WorkflowModel.GetStep(stepID); }
         public int[] GetAllSteps() { return WorkflowModel.GetAllSteps(); }
         public IJTXPath[] GetPaths() { return WorkflowModel.GetPaths(); }
@@ -151,23 +178,35 @@ namespace ESRI.ArcGIS.JTX
         public void DeletePath(IJTXPath path) { WorkflowModel.DeletePath(path); }
         public void DeleteStep(int stepID) { WorkflowModel.DeleteStep(stepID); }
         public string Layout { get { return Get("WORKFLOW_LAYOUT") ?? ""; } set { Set("WORKFLOW_LAYOUT", value); } }
-        public void SaveModel() { }
+        public void SaveModel() { WorkflowModel.Save(); }
+    }
+
+    /// <summary>A job type's workflow is the one it names (none: an empty one); its jobs' workflows are copied from it.</summary>
+    internal partial class JTXJobType
+    {
+        private JTXWorkflow NamedWorkflow => (JTXWorkflow)Workflow ?? new JTXWorkflow(Data, new XElement("Row"));
+        internal JTXWorkflowModel WorkflowModel => NamedWorkflow.WorkflowModel;
+        internal string Layout => NamedWorkflow.Layout;
     }
 
     internal partial class JTXJob : IJTXWorkflowConfiguration, IJTXWorkflowExecution
     {
-        /// <summary>The job's workflow; the first time, a copy of its job type's (WORKFLOW_LAYOUT is set from then on).</summary>
+        private JTXWorkflowModel m_model;
+
+        /// <summary>The job's workflow, read once; the first time, a copy of its job type's (WORKFLOW_LAYOUT is set from then on).</summary>
         private JTXWorkflowModel WorkflowModel
         {
             get
             {
-                JTXWorkflowModel model = new JTXWorkflowModel(Data, "JTX_JOB_STEP", "JTX_JOB_STEP_XREF", "JOB_ID", ID);
+                if (m_model != null)
+                    return m_model;
+                m_model = new JTXWorkflowModel(Data, "JTX_JOB_STEP", "JTX_JOB_STEP_XREF", "JOB_ID", ID);
                 if (Row.Attribute("WORKFLOW_LAYOUT") == null && JobType is JTXJobType type)
                 {
-                    model.CopyFrom(type.WorkflowModel);
+                    m_model.CopyFrom(type.WorkflowModel);
                     Set("WORKFLOW_LAYOUT", type.Layout);
                 }
-                return model;
+                return m_model;
             }
         }
 
@@ -182,7 +221,7 @@ namespace ESRI.ArcGIS.JTX
             get { return Row.Attribute("WORKFLOW_LAYOUT") == null && JobType is JTXJobType type ? type.Layout : Get("WORKFLOW_LAYOUT") ?? ""; }
             set { _ = WorkflowModel; Set("WORKFLOW_LAYOUT", value); } // the job's own copy is made first
         }
-        public void SaveModel() { }
+        public void SaveModel() { WorkflowModel.Save(); }
 
         private List<int> Current
         {
@@ -193,7 +232,10 @@ namespace ESRI.ArcGIS.JTX
         public int[] GetCurrentSteps() { return Current.ToArray(); }
         public bool IsWorkflowCommitted => (bool?)Row.Attribute("WORKFLOW_COMMITTED") ?? false;
 
-        /// <summary>The workflow is ready to work: with no current step yet, its start steps (no path leads to them) become current.</summary>
+        /// <summary>
+        /// The workflow is ready to work, and saved: with no current step yet, its start steps (no path leads to them)
+        /// become current. From then on each step's progress is saved at once.
+        /// </summary>
         public void CommitWorkflow()
         {
             Set("WORKFLOW_COMMITTED", true);
@@ -202,6 +244,7 @@ namespace ESRI.ArcGIS.JTX
                 HashSet<int> targets = new HashSet<int>(GetPaths().Select(p => p.ToStepID));
                 SetCurrent(GetAllSteps().Where(s => !targets.Contains(s)).ToList());
             }
+            SaveModel();
         }
 
         private XElement CurrentStepRow(int stepID)
@@ -212,7 +255,7 @@ namespace ESRI.ArcGIS.JTX
         }
 
         public bool IsStepStarted(int stepID) { return (bool?)WorkflowModel.StepRow(stepID)?.Attribute("STARTED") ?? false; }
-        public void MarkStepAsStarted(int stepID) { CurrentStepRow(stepID).SetAttributeValue("STARTED", true); }
+        public void MarkStepAsStarted(int stepID) { CurrentStepRow(stepID).SetAttributeValue("STARTED", true); SaveModel(); }
 
         /// <summary>
         /// Runs the step's program (waiting for its exit code unless the step is asynchronous), custom step or URL, its
@@ -253,6 +296,7 @@ namespace ESRI.ArcGIS.JTX
             }
             row.SetAttributeValue("STARTED", true);
             row.SetAttributeValue("RETURN_CODE", returnCode);
+            SaveModel();
             return new JTXExecuteInfo(returnCode);
         }
 
@@ -285,6 +329,7 @@ namespace ESRI.ArcGIS.JTX
             SetCurrent(current.Distinct().ToList());
             List<XElement> steps = WorkflowModel.StepRows.ToList();
             Set("PERCENT_COMPLETE", steps.Count == 0 ? 0 : steps.Average(s => (int?)s.Attribute("PERC_COMPLETE") ?? 0));
+            SaveModel();
             return GetCurrentSteps();
         }
 

@@ -557,6 +557,25 @@ public class JobsViewTests : IDisposable
         Assert.Null(Find<WebBrowser>(panel, "webBrowser").Url);
     }
 
+    /// <summary>An edit of a job's workflow waits for the save; No to the prompt on switching jobs drops it.</summary>
+    [Fact]
+    public void NoToTheSavePromptOnSwitchingJobsDropsTheWorkflowEdit()
+    {
+        Open();
+        Job(3).AssignedTo = Environment.UserName;
+        SelectJob(3);
+        var panel = ShowTab<subpanelWorkflow>();
+        panel.WorkflowControl.Edges.Single(e => e.Text == "Failed").Selected = true;
+        Answer(f => f.DialogResult = DialogResult.Yes);
+        Find<ToolStrip>(panel, "toolStrip").Items["ESRI.ArcGIS.JTXUI.WorkflowCommands.DeleteCommand"].PerformClick();
+        Assert.Equal(3, panel.WorkflowControl.Edges.Count);
+        Answer(f => f.DialogResult = DialogResult.No);
+        SelectJob(1);
+        SelectJob(3);
+        Assert.Equal(UIText("SaveJobCaption") + ": " + UIText("SaveJobPrompt"), m_dialogs.Last());
+        Assert.Equal(4, panel.WorkflowControl.Edges.Count);
+    }
+
     [Fact]
     public void AQueryFolderAndAQueryAreCreatedEditedAndDeleted()
     {

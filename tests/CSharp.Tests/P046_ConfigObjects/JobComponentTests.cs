@@ -5,6 +5,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
+using ESRI.ArcGIS.JTXUI;
 using P046::ESRI.ArcGIS.JTXUI.Commands;
 using Xunit;
 using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
@@ -113,5 +114,31 @@ public partial class ConfigObjectTests
         Assert.Contains("Copy of Road survey|Streets|Survey the roads", Rows(folder));
         Delete(folder + "\\Road survey");
         Assert.Null(((IJTXConfiguration3)Db.ConfigurationManager).GetWorkflow("Road survey"));
+    }
+
+    /// <summary>The editor shows the workflow's diagram in the workflow panel; an edit there waits for OK, which saves it.</summary>
+    [Fact]
+    public void AWorkflowsDiagramIsEditedInItsEditorAndSavedWithOK()
+    {
+        Edit(Component(Res.WorkflowFolder) + "\\Parcel editing");
+        subpanelWorkflow panel = Controls(Application.OpenForms.Cast<Form>().Last(x => x.Name == "frmWorkflow")).OfType<subpanelWorkflow>().Single();
+        panel.WorkflowControl.Edges.Single(e => e.Text == "Failed").Selected = true;
+        ToolStrip toolbar = Controls(panel).OfType<ToolStrip>().Single();
+        Answering(toolbar.Items["ESRI.ArcGIS.JTXUI.WorkflowCommands.DeleteCommand"].PerformClick, box => DialogResult.Yes);
+        IJTXWorkflowConfiguration Stored() => (IJTXWorkflowConfiguration)((IJTXConfiguration3)Db.ConfigurationManager).GetWorkflow("Parcel editing");
+        Assert.Equal(4, Stored().GetPaths().Length);
+        Modeless("frmWorkflow", Fill());
+        Assert.Equal(3, Stored().GetPaths().Length);
+        Assert.NotEmpty(Stored().Layout);
+    }
+
+    [Fact]
+    public void AJobTypeGivenAWorkflowMakesJobsWithItsSteps()
+    {
+        Edit(Component(Res.JobTypesFolder) + "\\Field Survey", Fill(("cboWorkflow", "Parcel editing")));
+        IJTXJob job = ((IJTXJobManager2)Db.JobManager).CreateJob(Db.ConfigurationManager.GetJobType("Field Survey"), 0, true);
+        IJTXWorkflowConfiguration workflow = (IJTXWorkflowConfiguration)job;
+        Assert.Equal(new[] { "Define AOI", "Edit Parcels", "Run QC", "Close Job" }, workflow.GetAllSteps().Select(id => ((IJTXStep3)workflow.GetStep(id)).StepName));
+        Assert.Equal(new[] { 1 }, ((IJTXWorkflowExecution)job).GetCurrentSteps());
     }
 }

@@ -32,6 +32,7 @@ public abstract class P046Fixture : IDisposable
             File.WriteAllText(Path.Combine(m_dir, alias + ".jtc"), "<JTXConnection dataFile=\"" + alias + ".xml\"/>");
         }
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
+        Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", null);
         Set(Registry.CurrentUser, "Environment", "DEFAULT_JTX_DB", "P046");
         ConfigurationCache.InvalidateCache();
     }
