@@ -4,7 +4,7 @@ using ESRI.ArcGIS.esriSystem;
 
 namespace ESRI.ArcGIS.JTX
 {
-    public enum jtxFileStorageType { jtxStoreInDB, jtxFileLink, jtxURL, jtxFileStorageTypeBlob = jtxStoreInDB, jtxFileStorageTypeLink = jtxFileLink, jtxFileStorageTypeURL = jtxURL }
+    public enum jtxFileStorageType { jtxStoreInDB, jtxFileLink, jtxURL = 3, jtxFileStorageTypeBlob = jtxStoreInDB, jtxFileStorageTypeLink = jtxFileLink, jtxFileStorageTypeURL = jtxURL }
     public enum jtxJobTypeState { jtxJobTypeStateDraft, jtxJobTypeStateActive, jtxJobTypeStateRetired }
     public enum jtxExecutionType { jtxExecProgram, jtxExecCustomStep, jtxExecLaunchURL, jtxExecProcedure, jtxExecAskQuestion, jtxEmbeddedFile, jtxExecutionTypeExecutable = jtxExecProgram }
     public enum jtxStepTypePlatform { jtxPlatformDesktop, jtxPlatformServer, jtxPlatformDesktopAndServer }

@@ -135,11 +135,15 @@ public class UICoreTests
         }
     }
 
-    /// <summary>The copies are made; the activity logged for them then needs the property set COM class, which stops the job.</summary>
+    /// <summary>The copies are made with the base job's attachments, and each is logged.</summary>
     [Fact]
     public void CloneJobsMakesTheNumberOfCopiesAsked()
     {
         var db = Db();
+        string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt");
+        File.WriteAllText(file, "Parcel 12-044");
+        db.JobManager.GetJob(1).AddAttachment(file, jtxFileStorageType.jtxStoreInDB, "");
+        db.JobManager.GetJob(1).AddAttachment("http://example.com/parcels", jtxFileStorageType.jtxURL, "");
         OnDialog<frmCloneJobs>(f =>
         {
             Find<TextBox>(f, "textNumCopies").Text = "2";
@@ -147,7 +151,14 @@ public class UICoreTests
             Find<Button>(f, "CmdOK").PerformClick();
         });
         new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
-        Assert.Equal(2, db.Store.Rows("JTX_JOBS").Count(r => (string)r.Attribute("JOB_NAME") == "Parcel split" && (int)r.Attribute("JOB_ID") > 3));
+        int[] copies = db.Store.Rows("JTX_JOBS").Where(r => (string)r.Attribute("JOB_NAME") == "Parcel split" && (int)r.Attribute("JOB_ID") > 3).Select(r => (int)r.Attribute("JOB_ID")).ToArray();
+        Assert.Equal(2, copies.Length);
+        IJTXAttachmentSet attachments = db.JobManager.GetJob(copies[1]).Attachments;
+        string copy = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt");
+        attachments[0].Extract(copy);
+        Assert.Equal("Parcel 12-044", File.ReadAllText(copy));
+        Assert.Equal(new object[] { jtxFileStorageType.jtxURL, "http://example.com/parcels" }, new object[] { attachments[1].StoreType, attachments[1].Folder });
+        Assert.Equal(2, db.Store.Rows("JTX_HISTORY").Count(r => (string)r.Attribute("MESSAGE") == "Cloned from job 1"));
     }
 
     [Fact]

@@ -104,14 +104,14 @@ public class TransferTests : P046Fixture
             Get<Button>(form, "cmdOK").PerformClick();
             return DialogResult.None;
         },
-            Press("cmdResolve", form => Get<CheckBox>(form, "chkSkipTable").Checked = true),
+            Press("cmdResolve", form => Get<CheckBox>(form, "chkCreateTable").Checked = true),
             Press("cmdApplyToAllSelected"),
             Said(said, DialogResult.No), Said(said));
         Assert.Equal(new[] { Res.ConflictTypeMapDocument + "|" + Res.ConflictStatusConflict, Res.ConflictTypeMapDocument + "|" + Res.ConflictStatusConflict, Res.ConflictTypeMissingTable + "|" + Res.ConflictStatusConflict }, conflicts);
         IJTXDatabase other = Db("Other");
         Assert.NotNull(((JTXDatabase)other).Store.Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
         Assert.NotNull(other.ConfigurationManager.GetStatus("Extra"));
-        Assert.Null(((JTXDatabase)other).Store.Document.Root.Element("PARCEL_INFO"));
+        Assert.NotNull(((JTXDatabase)other).Store.Document.Root.Element("PARCEL_INFO"));
         Assert.Equal(new[] { Res.ExportCompleted, Res.ImportConfigWarning, string.Format(Res.ImportCompleted, ((IJTXLocalSettings)other.ConfigurationManager).LogPath) }, said);
     }
 
