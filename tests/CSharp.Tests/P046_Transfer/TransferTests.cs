@@ -231,13 +231,24 @@ public class TransferTests : P046Fixture
         Assert.Equal(new[] { "P046", "Child" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
     }
 
+    /// <summary>The directory is the one .ci/run loads into slapd on this machine (.ci/directory.ldif).</summary>
     [Fact]
-    public void ImportingDomainUsersStopsAtTheDirectory()
+    public void DomainUsersAreListedAndTheCheckedOnesTheDatabaseLacksAreAdded()
     {
-        var said = new List<string>();
+        IEnumerable<string> listed = null;
         Select("P046");
-        Click<ImportADCommand>(Press("cmdSearch", form => Get<TextBox>(form, "txtDomain").Text = "localhost"), Said(said));
-        Assert.Single(said);
+        Click<ImportADCommand>(Press("cmdOK", form =>
+        {
+            Get<TextBox>(form, "txtDomain").Text = "localhost/dc=example,dc=local";
+            Get<Button>(form, "cmdSearch").PerformClick();
+            var items = Get<ListView>(form, "lvwUsers").Items.Cast<ListViewItem>().ToList();
+            listed = items.Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(s => s.Text))).OrderBy(x => x).ToList();
+            items.Where(i => i.Text != "dan").ToList().ForEach(i => i.Checked = true);
+        }));
+        Assert.Equal(new[] { "alice|Alice Martin|alice@example.local", "carol|Carol Reyes|carol@example.local", "dan|Dan Okafor|dan@example.local" }, listed);
+        Assert.Equal(new[] { Environment.UserName, "alice", "bob", "carol" }, Store("P046").Rows("Users").Select(u => (string)u.Attribute("name")));
+        Assert.Equal("<User name=\"carol\" firstName=\"Carol\" lastName=\"Reyes\" fullName=\"Carol Reyes\" email=\"carol@example.local\" />", Store("P046").Find("Users", "name", "carol").ToString());
+        Assert.Null(Store("P046").Find("Users", "name", "alice").Attribute("email"));
     }
 
     [Fact]
