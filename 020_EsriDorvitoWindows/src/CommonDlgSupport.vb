@@ -70,9 +70,8 @@ Public Class CommonDlgSupport
         Else
 
             msPickedFile = oOpenFileDialog.FileName
-            ' The folder is everything before the last backslash, e.g. "C:\data\roads.shp" gives
-            ' "C:\data".
-            msInitialFolder = oOpenFileDialog.FileName.Substring(0, oOpenFileDialog.FileName.LastIndexOf("\"))
+            ' The folder of the picked file, e.g. "C:\data\roads.shp" gives "C:\data".
+            msInitialFolder = System.IO.Path.GetDirectoryName(oOpenFileDialog.FileName)
             oOpenFileDialog = Nothing
             OpenFile = msPickedFile
         End If
@@ -113,7 +112,7 @@ Public Class CommonDlgSupport
             SaveFileAs = ""
         Else
             msPickedFile = oSaveFileDialog.FileName
-            msInitialFolder = oSaveFileDialog.FileName.Substring(0, oSaveFileDialog.FileName.LastIndexOf("\"))
+            msInitialFolder = System.IO.Path.GetDirectoryName(oSaveFileDialog.FileName)
             oSaveFileDialog = Nothing
             SaveFileAs = msPickedFile
         End If

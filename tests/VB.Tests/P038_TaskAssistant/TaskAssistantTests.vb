@@ -81,5 +81,44 @@ Namespace P038
                 frm.Dispose()
             End Using
         End Sub
+
+        ''' <summary>Types each file in turn into the file dialogs as they show; a message box (the save confirmation) is closed.</summary>
+        Private Shared Function PickFiles(ByVal ParamArray sFiles() As String) As Timer
+            Dim files As New Queue(Of String)(sFiles), seen As New HashSet(Of Form)
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not seen.Contains(f))
+                                     If dlg Is Nothing Then Return
+                                     seen.Add(dlg)
+                                     Dim owner As FileDialog = TryCast(dlg.GetType().GetField("owner", flags)?.GetValue(dlg), FileDialog)
+                                     If owner Is Nothing Then
+                                         dlg.DialogResult = DialogResult.OK
+                                         Return
+                                     End If
+                                     CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(owner), ComboBox).Text = files.Dequeue()
+                                     CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(owner), Button).PerformClick()
+                                 End Sub
+            tmr.Start()
+            Return tmr
+        End Function
+
+        <Fact>
+        Public Sub WorkflowOpenedAndSavedThroughTheFileDialogsRoundTrips()
+            Dim frm As Form = Nothing
+            Dim sFile As String = TAHost.TempFile("dialog.xml", TAHost.Workflow), sCopy As String = TAHost.TempFile("dialogcopy.xml")
+            File.Delete(sCopy)
+            Using ta As TaskAssistant = TAHost.Open(frm), tmr As Timer = PickFiles(sFile, sCopy, sCopy)
+                TAHost.Tool(ta, "tbtnOpen")
+                TAHost.MenuItem(ta, "Save Workflow As...").PerformClick()
+                ta.CloseWorkflow(True)
+                TAHost.MenuItem(ta, "Open Workflow...").PerformClick()
+                Assert.Equal(sCopy, ta.WorkflowFile)
+                Assert.Equal(Path.GetDirectoryName(sCopy), Esri.Dorvito.Windows.CommonDlgSupport.msInitialFolder)
+                Assert.Equal("Edit parcels(Select parcels,Split parcel(Draw the line))", TAHost.Names(ta.TreeView.Nodes))
+                Assert.Equal("Layers", CType(ta.TreeView.Nodes(0).Nodes(1).Tag, StepInfo).DataFrame)
+                frm.Dispose()
+            End Using
+        End Sub
     End Class
 End Namespace
