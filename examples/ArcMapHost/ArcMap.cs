@@ -4,6 +4,8 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
+using System.Reflection;
+using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using ESRI.ArcGIS.ArcMapUI;
 using ESRI.ArcGIS.Carto;
@@ -72,8 +74,11 @@ namespace ArcMapHost
             App.Extensions.Add(extension);
         }
 
-        /// <summary>Creates a command or tool on the toolbar: OnCreate with the application; a click runs it or makes the tool current.</summary>
-        public void AddCommand(ICommand command)
+        /// <summary>
+        /// Creates a command or tool on the toolbar: OnCreate with the application; a click runs it or makes the tool
+        /// current. The document's command bars hold it too.
+        /// </summary>
+        public ToolStripButton AddCommand(ICommand command)
         {
             command.OnCreate(App);
             ToolStripButton button = new ToolStripButton(command.Caption) { ToolTipText = command.Tooltip };
@@ -84,10 +89,28 @@ namespace ArcMapHost
             };
             m_commands.Add(button, command);
             m_toolbar.Items.Add(button);
+            ((CommandBarsClass)App.Document.CommandBars).Items.Add(new CommandItemClass(command));
             if (command is ITool first && CurrentTool == null) SelectTool(first);
+            return button;
         }
 
-        public void AddButton(string caption, Action click) { m_toolbar.Items.Add(new ToolStripButton(caption, null, (s, e) => click())); }
+        public ToolStripButton AddButton(string caption, Action click)
+        {
+            ToolStripButton button = new ToolStripButton(caption, null, (s, e) => click());
+            m_toolbar.Items.Add(button);
+            return button;
+        }
+
+        /// <summary>
+        /// Registers an add-in's classes as its setup (regasm) does: each class's COM registration function is called
+        /// with its key, HKEY_CLASSES_ROOT\CLSID\{clsid} (or with its type), and records the class's component categories.
+        /// </summary>
+        public static void Register(Assembly addIn)
+        {
+            foreach (Type type in addIn.GetTypes())
+                foreach (MethodInfo register in type.GetMethods(BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic).Where(m => m.IsDefined(typeof(ComRegisterFunctionAttribute), false)))
+                    register.Invoke(null, new object[] { register.GetParameters()[0].ParameterType == typeof(Type) ? (object)type : @"HKEY_CLASSES_ROOT\CLSID\" + type.GUID.ToString("B").ToUpperInvariant() });
+        }
 
         private void SelectTool(ITool tool)
         {
@@ -97,7 +120,10 @@ namespace ArcMapHost
             m_status.Items[0].Text = ((ICommand)tool).Message;
         }
 
-        /// <summary>Creates a dockable window: OnCreate with the application, then its window docked at the right.</summary>
+        /// <summary>
+        /// Creates a dockable window: OnCreate with the application, then its window docked at the right, where the
+        /// application's window manager finds it (its caption shows while its window does).
+        /// </summary>
         public void AddDockableWindow(IDockableWindowDef window)
         {
             window.OnCreate(App);
@@ -106,7 +132,10 @@ namespace ArcMapHost
             if (control is Form form) { form.TopLevel = false; form.FormBorderStyle = FormBorderStyle.None; form.Visible = true; }
             control.Dock = DockStyle.Fill;
             m_dock.Controls.Add(control);
-            m_dock.Controls.Add(new Label { Text = window.Caption, Dock = DockStyle.Top, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText });
+            Label caption = new Label { Text = window.Caption, Dock = DockStyle.Top, BackColor = SystemColors.ActiveCaption, ForeColor = SystemColors.ActiveCaptionText };
+            control.VisibleChanged += (s, e) => caption.Visible = control.Visible;
+            m_dock.Controls.Add(caption);
+            App.DockableWindows.Add(new DockableWindowClass(window));
         }
 
         /// <summary>Clicks the current tool at a map point.</summary>

@@ -1,11 +1,14 @@
-// The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its extension, the commands of its design
-// toolbar (found by the ProgIDs the toolbar definition lists) and the help command, the step commands of 024, and its
-// dockable window. Extension on/off stands for ArcMap's Extensions dialog; Initialize asks the window's form to
-// initialize as the extension's helper would (it stops at the form's extension check, a UID, under Mono).
+// The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its classes registered as its setup does, the
+// editor and its extension, its design toolbar (commands found by the ProgIDs the toolbar definition lists) and the
+// help command, step commands of 024 with the parameters a workflow step gives them, and its dockable window.
+// Extension on/off stands for ArcMap's Extensions dialog: turning it on initializes the window's form.
 using System;
-using System.Linq;
+using System.Collections.Generic;
+using System.IO;
 using System.Windows.Forms;
+using ESRI.ArcGIS.Editor;
 using ESRI.ArcGIS.esriSystem;
+using ESRI.ArcGIS.Framework;
 using Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap;
 
 namespace ArcMapHost
@@ -21,29 +24,45 @@ namespace ArcMapHost
 
         public static void Load(ArcMapWindow window)
         {
+            ArcMapWindow.Register(typeof(TaskAssistExtension).Assembly);
+            ArcMapWindow.Register(typeof(ShowToolbarCMD).Assembly);
             TaskAssistExtension extension = new TaskAssistExtension();
+            window.AddExtension(new EditorClass());
             window.AddExtension(extension);
 
             IToolBarDef toolbar = new TaskAssistantDockWinDesignToolbar();
-            window.AddButton(toolbar.Caption + ":", () => { });
+            CommandBarClass bar = new CommandBarClass(toolbar);
+            List<ToolStripButton> buttons = new List<ToolStripButton> { window.AddButton(toolbar.Caption + ":", () => { }) };
             for (int pos = 0; pos < toolbar.ItemCount; pos++)
             {
                 ItemDef item = new ItemDef();
                 toolbar.GetItemInfo(pos, item);
-                window.AddCommand((ICommand)Activator.CreateInstance(typeof(TaskAssistExtension).Assembly.GetType(item.ID)));
+                buttons.Add(window.AddCommand((ICommand)Activator.CreateInstance(typeof(TaskAssistExtension).Assembly.GetType(item.ID))));
             }
-            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD(), new ShowToolbarCMD(), new ActivateContentsViewCMD(), new ExecuteApplicationCMD() })
+            bar.VisibleChanged += () => buttons.ForEach(b => b.Visible = bar.IsVisible());
+            ((CommandBarsClass)window.App.Document.CommandBars).Items.Add(bar);
+            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD(), new ActivateContentsViewCMD(), new ExecuteApplicationCMD() })
                 window.AddCommand(command);
 
             TaskAssistantDockableWin dockableWindow = new TaskAssistantDockableWin();
             window.AddDockableWindow(dockableWindow);
             window.FormClosing += (s, e) => dockableWindow.OnDestroy();
             window.AddButton("Extension on/off", () => extension.State = extension.State == esriExtensionState.esriESEnabled ? esriExtensionState.esriESDisabled : esriExtensionState.esriESEnabled);
-            window.AddButton("Initialize", () =>
-            {
-                try { dockableWindow.TaskAssistantForm.Initialize(window.App); }
-                catch (Exception ex) { MessageBox.Show(window, ex.GetType().Name + ": " + ex.Message, "Task Assistant"); }
-            });
+
+            OpenWorkflowCMD open = new OpenWorkflowCMD();
+            HideToolbarCMD hide = new HideToolbarCMD();
+            ShowToolbarCMD show = new ShowToolbarCMD();
+            ActivateDockableWindowCMD dock = new ActivateDockableWindowCMD();
+            foreach (ICommand command in new ICommand[] { open, hide, show, dock })
+                window.AddCommand(command);
+            // The sample workflow is opened from the temp folder: the tree's recent-files list shortens longer paths
+            // with shlwapi (Windows only).
+            string sample = Path.Combine(Path.GetTempPath(), "TaskAssistantSample.xml");
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TaskAssistantSample.xml"), sample, true);
+            open.SetParameters(sample);
+            hide.SetParameters(hide.GetParameterDialogValues());
+            show.SetParameters(show.GetParameterDialogValues());
+            dock.SetParameters(dockableWindow.Caption + "," + TaskAssistantDockableWin.PROGID);
         }
     }
 }

@@ -1,4 +1,5 @@
-// Stand-in for the host's component categories: registering a class records the category under the class's key.
+// Stand-in for the host's component categories: registering a class records the category under the class's key, by
+// the CATID that the component category manager and the category factory are asked for (by name where no caller asks).
 using Microsoft.Win32;
 
 namespace ESRI.ArcGIS.ADF.CATIDs
@@ -17,23 +18,23 @@ namespace ESRI.ArcGIS.ADF.CATIDs
     }
     public static class MxDockableWindows
     {
-        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx Dockable Windows"); }
-        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx Dockable Windows"); }
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "{117623B5-F9D1-11D3-A67F-0008C7DF97B9}"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "{117623B5-F9D1-11D3-A67F-0008C7DF97B9}"); }
     }
     public static class MxCommands
     {
-        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx Commands"); }
-        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx Commands"); }
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "{B56A7C42-83D4-11D2-A2E9-080009B6F22B}"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "{B56A7C42-83D4-11D2-A2E9-080009B6F22B}"); }
     }
     public static class MxCommandBars
     {
-        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx CommandBars"); }
-        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx CommandBars"); }
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "{B56A7C4A-83D4-11D2-A2E9-080009B6F22B}"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "{B56A7C4A-83D4-11D2-A2E9-080009B6F22B}"); }
     }
     public static class MxExtension
     {
-        public static void Register(string regKey) { ComponentCategory.Register(regKey, "ESRI Mx Extensions"); }
-        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "ESRI Mx Extensions"); }
+        public static void Register(string regKey) { ComponentCategory.Register(regKey, "{B56A7C45-83D4-11D2-A2E9-080009B6F22B}"); }
+        public static void Unregister(string regKey) { ComponentCategory.Unregister(regKey, "{B56A7C45-83D4-11D2-A2E9-080009B6F22B}"); }
     }
     public static class GxPreviews
     {

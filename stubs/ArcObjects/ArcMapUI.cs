@@ -125,19 +125,15 @@ namespace ESRI.ArcGIS.ArcMapUI
         public void NewDocument(bool selectTemplate, string templatePath) { ((MxDocumentClass)Document).Replace(null); }
         public void OpenDocument(string path) { ((MxDocumentClass)Document).Replace(path); Caption = System.IO.Path.GetFileName(path) + " - ArcMap"; }
         public List<IExtension> Extensions { get; } = new List<IExtension>();
-        /// <summary>An extension by its class GUID or its ProgID, the class's full name.</summary>
-        public IExtension FindExtensionByCLSID(UID extensionCLSID)
-        {
-            string id = Convert.ToString(extensionCLSID.Value);
-            return Extensions.FirstOrDefault(e => e.GetType().GUID.ToString("B").Equals(id, StringComparison.OrdinalIgnoreCase) || e.GetType().FullName == id);
-        }
+        /// <summary>An extension by its class GUID or its ProgID.</summary>
+        public IExtension FindExtensionByCLSID(UID extensionCLSID) { return Extensions.FirstOrDefault(e => ComClass.Is(e, extensionCLSID.Value)); }
         public IExtension FindExtensionByName(string extensionName) { return Extensions.FirstOrDefault(e => e.Name == extensionName); }
         /// <summary>An extension by its name, or by its CLSID or ProgID given as a UID.</summary>
         public IExtension FindExtension(object nameOrID) { return nameOrID is string name ? FindExtensionByName(name) : FindExtensionByCLSID((UID)nameOrID); }
         public UID get_ExtensionCLSID(int Index) { return new UIDClass { Value = Extensions[Index].GetType().GUID.ToString("B") }; }
-        /// <summary>The dockable windows that the host shows, by the ProgID or CLSID of their class.</summary>
-        public Dictionary<string, IDockableWindow> DockableWindows { get; } = new Dictionary<string, IDockableWindow>(StringComparer.OrdinalIgnoreCase);
-        public IDockableWindow GetDockableWindow(UID dockWindowCLSID) { return DockableWindows.TryGetValue(Convert.ToString(dockWindowCLSID.Value), out IDockableWindow w) ? w : null; }
+        /// <summary>The dockable windows that the host shows, found by the ProgID or CLSID of their definition's class.</summary>
+        public List<DockableWindowClass> DockableWindows { get; } = new List<DockableWindowClass>();
+        public IDockableWindow GetDockableWindow(UID dockWindowCLSID) { return DockableWindows.FirstOrDefault(w => ComClass.Is(w.Definition, dockWindowCLSID.Value)); }
         public ICommandItem CurrentTool { get; set; }
         public int hWnd { get; set; }
         public IStatusBar StatusBar { get; } = new StatusBarClass();

@@ -16,6 +16,7 @@ namespace ESRI.ArcGIS.Editor
     }
 
     /// <summary>The host's editor extension: one edit session, on one workspace, at a time.</summary>
+    [System.Runtime.InteropServices.ProgId("esriEditor.Editor")]
     public class EditorClass : IEditLayers, ISnapEnvironment, IEditor, IExtension, IEditProperties4
     {
         public bool ClassicSnapping { get; set; }

@@ -41,7 +41,50 @@ namespace ESRI.ArcGIS.Framework
     public interface IDockableWindowImageDef { int Bitmap { get; } }
     public interface IDockableWindow { string Caption { get; set; } bool IsVisible(); void Show(bool Show); object UserData { get; } }
     public interface IDockableWindowManager { IDockableWindow GetDockableWindow(esriSystem.UID dockWindowCLSID); }
+    internal static class ComClass
+    {
+        /// <summary>Whether the object's class is the one an identifier names: its "{CLSID}" or its ProgID (ProgId attribute, else the class's full name).</summary>
+        internal static bool Is(object o, object id)
+        {
+            string s = System.Convert.ToString(id);
+            return o != null && (o.GetType().GUID.ToString("B").Equals(s, System.StringComparison.OrdinalIgnoreCase) || System.Runtime.InteropServices.Marshal.GenerateProgIdForType(o.GetType()) == s);
+        }
+    }
+    /// <summary>The host's frame of a dockable window: its definition's caption and user data, its window shown or hidden.</summary>
+    public class DockableWindowClass : IDockableWindow
+    {
+        public DockableWindowClass(IDockableWindowDef definition) { Definition = definition; Caption = definition.Caption; }
+        public IDockableWindowDef Definition { get; }
+        public string Caption { get; set; }
+        public object UserData => Definition.UserData;
+        private System.Windows.Forms.Control Window => System.Windows.Forms.Control.FromHandle((System.IntPtr)Definition.ChildHWND);
+        public bool IsVisible() { return Window?.Visible == true; }
+        public void Show(bool Show) { if (Window != null) Window.Visible = Show; }
+    }
     public interface ICommandBar { bool IsVisible(); void Dock(esriDockFlags dockFlags, ICommandBar referenceBar); }
+    /// <summary>A toolbar of the host, made from its definition: shown, hidden or toggled by docking.</summary>
+    public class CommandBarClass : ICommandBar, ICommandItem
+    {
+        public CommandBarClass(esriSystem.IToolBarDef definition) { Definition = definition; }
+        public esriSystem.IToolBarDef Definition { get; }
+        public event System.Action VisibleChanged;
+        private bool m_visible = true;
+        public bool IsVisible() { return m_visible; }
+        public void Dock(esriDockFlags dockFlags, ICommandBar referenceBar)
+        {
+            m_visible = dockFlags == esriDockFlags.esriDockToggle ? !m_visible : dockFlags == esriDockFlags.esriDockShow;
+            VisibleChanged?.Invoke();
+        }
+        public string Name => Definition.Name;
+        public string Caption => Definition.Caption;
+        public esriSystem.UID ID => null;
+        public int Type => 1;
+        public string Category => "";
+        public string Tooltip => Caption;
+        public string Message => Caption;
+        public esriSystem.ICommand Command => null;
+        public void Execute() { }
+    }
     public enum esriDockFlags { esriDockHide, esriDockShow, esriDockToggle }
     public interface IMouseCursor { void SetCursor(object cursorID); }
     /// <summary>The application's mouse cursor: 0 the arrow, 2 the hourglass.</summary>
@@ -74,6 +117,20 @@ namespace ESRI.ArcGIS.Framework
 
     public interface ICommandBars { ICommandItem Find(object identifier, bool noRecurse, bool noCreate); }
     public interface ICommandItem { string Name { get; } esriSystem.UID ID { get; } int Type { get; } string Caption { get; } string Category { get; } string Tooltip { get; } string Message { get; } esriSystem.ICommand Command { get; } void Execute(); }
+    /// <summary>A command of the host: the command's own texts; executing it clicks it.</summary>
+    public class CommandItemClass : ICommandItem
+    {
+        public CommandItemClass(esriSystem.ICommand command) { Command = command; }
+        public esriSystem.ICommand Command { get; }
+        public string Name => Command.Name;
+        public esriSystem.UID ID => null;
+        public int Type => 0;
+        public string Caption => Command.Caption;
+        public string Category => Command.Category;
+        public string Tooltip => Command.Tooltip;
+        public string Message => Command.Message;
+        public void Execute() { Command.OnClick(); }
+    }
     public interface IProgressDialogFactory { esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND); }
     public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } int Animation { get; set; } void ShowDialog(); void HideDialog(); }
     [System.Runtime.InteropServices.CoClass(typeof(ProgressDialogFactoryClass))] public interface ProgressDialogFactory : IProgressDialogFactory { }
@@ -99,14 +156,14 @@ namespace ESRI.ArcGIS.Framework
         public void HideDialog() { Visible = false; }
         public void Step() { Position = System.Math.Min(MaxRange, Position + StepValue); }
     }
-    /// <summary>The host's commands, found by the ProgID or the GUID they are registered under.</summary>
+    /// <summary>The host's commands and toolbars, found by their name or by the ProgID or CLSID of their command's or definition's class.</summary>
     public class CommandBarsClass : ICommandBars
     {
         public System.Collections.Generic.List<ICommandItem> Items { get; } = new System.Collections.Generic.List<ICommandItem>();
         public ICommandItem Find(object identifier, bool noRecurse, bool noCreate)
         {
             string id = System.Convert.ToString((identifier as esriSystem.IUID)?.Value ?? identifier);
-            return Items.Find(i => string.Equals(i.Name, id, System.StringComparison.OrdinalIgnoreCase));
+            return Items.Find(i => string.Equals(i.Name, id, System.StringComparison.OrdinalIgnoreCase) || ComClass.Is((object)(i as CommandBarClass)?.Definition ?? i.Command, id));
         }
     }
     public class TemplatesClass : ITemplates
