@@ -98,10 +98,19 @@ public class UtilitiesTests
     }
 
     [Fact]
-    public void SetExtensionStateRunsUpToTheHostsUIDClass()
+    public void SetExtensionStateTurnsTheExtensionOnAndKeepsItForTheUser()
     {
-        // 007 looks the extension up by a UID it creates as the host's COM class, which has no COM here.
-        Assert.Throws<DllNotFoundException>(() => JTXUtilities.SetExtensionState(ArcMap(), "{A9B14990-7D97-4fd6-9717-7017700F386E}", esriExtensionState.esriESEnabled));
+        var app = new ESRI.ArcGIS.ArcMapUI.MxApplicationClass();
+        var extension = new ESRI.ArcGIS.JTX.JTXExtensionClass { State = esriExtensionState.esriESDisabled };
+        app.Extensions.Add(extension);
+        string clsid = typeof(ESRI.ArcGIS.JTX.JTXExtensionClass).GUID.ToString("B");
+        const string Key = @"HKEY_CURRENT_USER\Software\ESRI\Desktop10.8\ArcMap\Extensions";
+        Registry.SetValue(Key, clsid, 2);
+        Assert.True(JTXUtilities.SetExtensionState(app, clsid, esriExtensionState.esriESEnabled));
+        Assert.Equal(esriExtensionState.esriESEnabled, extension.State);
+        Assert.Equal(1, Registry.GetValue(Key, clsid, null));
+        Assert.False(JTXUtilities.SetExtensionState(app, clsid, esriExtensionState.esriESEnabled));
+        Assert.ThrowsAny<Exception>(() => JTXUtilities.SetExtensionState(app, "{A9B14990-7D97-4fd6-9717-7017700F386E}", esriExtensionState.esriESEnabled));
     }
 
     [Fact]

@@ -9,36 +9,37 @@ Namespace P020
     <Collection("WinForms")>
     Public Class DockableWindowTests
         <Fact>
-        Public Sub TurningTheExtensionOnGoesAsFarAsTheComClasses()
+        Public Sub TurningTheExtensionOnInitializesTheFormAndEnablesTheDesignCommands()
             Dim app As New MxApplicationClass
-            Dim ext As New TaskAssistExtension
-            Dim hook As Object = app
-            ext.Startup(hook)
-            app.Extensions.Add(ext)
             Dim win As TaskAssistantDockableWin = Nothing
-            Dim frm As frmTaskAssistant = Window(app, win)
+            Dim ext As TaskAssistExtension = Nothing
+            Dim frm As frmTaskAssistant = Window(app, win, ext)
             Try
-                ext.State = esriExtensionState.esriESEnabled
-                Assert.Equal(esriExtensionState.esriESEnabled, ext.State)
-                ' The helper reaches the window through the window manager with a UID (COM): not here.
-                Dim hlpr As ITaskAssistantHelper = New TaskAssistantDockWinHelper(app)
-                Assert.False(hlpr.IsTAInitialized)
-                Assert.Null(hlpr.TAForm)
                 Dim show As New TaskAssistantShowDockWinCMD
+                Dim validate As New TaskAssistantDocWinValidateCMD
                 show.OnCreate(app)
-                Assert.False(show.Enabled)
-                ' The form reads its settings and builds its history list, then checks the extension with a UID.
-                Assert.Throws(Of DllNotFoundException)(Sub() frm.Initialize(app))
-                Assert.Equal(4, Find(Of ListView)(frm, "lvwHistory").Columns.Count)
+                validate.OnCreate(app)
+                Assert.False(validate.Enabled)
+                ' The extension's helper finds the window through the window manager and initializes its form.
+                ext.State = esriExtensionState.esriESEnabled
+                Assert.True(frm.IsInitialized)
                 Assert.False(Find(Of TabControl)(frm, "tabTaskAssistant").TabPages.ContainsKey("tabOther"))
-                Assert.False(frm.IsInitialized)
+                Assert.Equal(TaskAssistant.enumTAMode.modeCustomize, frm.TaskAssistantControl.Mode)
+                Assert.True(show.Enabled)
+                show.OnClick()
+                Assert.True(frm.Visible)
+                frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", P038.TAHost.Workflow))
+                Assert.True(validate.Enabled)
+                ext.State = esriExtensionState.esriESDisabled
+                Assert.False(frm.Enabled)
+                Assert.False(validate.Enabled)
             Finally
                 Close(win)
             End Try
         End Sub
 
         <Fact>
-        Public Sub WorkflowsAreResetPropertiesShownAndTheDesignerConfigSaved()
+        Public Sub WorkflowsAreResetPropertiesShownStepsTakenFromTheMapAndTheDesignerConfigSaved()
             Dim app As New MxApplicationClass
             Dim win As TaskAssistantDockableWin = Nothing
             Dim frm As frmTaskAssistant = WithWorkflow(app, win)
@@ -56,7 +57,7 @@ Namespace P020
                 frm.ValidateWorkflows()
                 Assert.Contains(Application.OpenForms.OfType(Of frmValidate)(), Function(f) f.Visible)
                 ' The designer's configuration: the commands of the config file loaded at start (the registry scan
-                ' stops at a UID), and the data frames and layers of the map as Initialize reads them.
+                ' stops at ole32), and the data frames and layers of the map as Initialize reads them.
                 StepConfiguration.Instance.ClearAllContent()
                 StepConfiguration.Instance.AddArcCommandItem("", New ArcCommandItemConfig("Zoom.Tool", "Tools", "Zoom In", "{1}", "Zoom", "", "", Nothing))
                 CType(app.Document, IMxDocument).FocusMap.AddLayer(New ESRI.ArcGIS.Carto.FeatureLayerClass With {.Name = "Parcels"})
@@ -66,10 +67,11 @@ Namespace P020
                 frm.SaveConfigFile(sConfig)
                 Assert.Contains("Zoom.Tool", File.ReadAllText(sConfig))
                 Assert.Contains("Parcels", File.ReadAllText(sConfig))
-                ' A step from the map needs the initialized form (past the extension check): none is added.
+                ' A step from the map: its data frame and layers as the map has them now.
                 ta.SelectedStep = stepInfo
                 frm.AddStepFromMXDToTaskAssistant()
-                Assert.Equal(2, ta.TreeView.Nodes(0).Nodes.Count)
+                Dim fromMap As StepInfo = CType(ta.TreeView.Nodes(0).Nodes(2).Tag, StepInfo)
+                Assert.Equal({"Layers", "1"}, {fromMap.DataFrame, fromMap.LayerInfo.Count.ToString()})
             Finally
                 tmr.Dispose()
                 For Each f As frmValidate In Application.OpenForms.OfType(Of frmValidate)().ToList()

@@ -1,6 +1,7 @@
 Imports System.Data.Odbc
 Imports System.Windows.Forms
 Imports ESRI.ArcGIS.ArcMapUI
+Imports ESRI.ArcGIS.JTX.Utilities
 Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
@@ -8,7 +9,7 @@ Namespace P020
     <Collection("WinForms")>
     Public Class HistoryTests
         <Fact>
-        Public Sub TheStepHistoryIsLoggedNotedAndClearedAndTheBridgeStopsAtTheWindowLookup()
+        Public Sub TheStepHistoryIsLoggedNotedReadByTheBridgeAndCleared()
             Dim app As New MxApplicationClass
             Dim win As TaskAssistantDockableWin = Nothing
             Dim frm As frmTaskAssistant = WithWorkflow(app, win)
@@ -27,13 +28,14 @@ Namespace P020
                 End Using
                 Assert.Equal("Select parcels;alice;1/2/2024;checked twice" & vbCrLf & "Split parcel;bob;1/3/2024;two lots" & vbCrLf, frm.GetHistoryAsString())
                 Assert.Equal(2, frm.GetHistory().Count)
-                ' 007's bridge makes the window's helper by reflection; it reaches the window with a UID (COM): not here.
+                ' 007's bridge makes the window's helper by reflection: it reads the history and opens a workflow.
                 Dim sInstall As String = P038.TAHost.TempFile("tam")
                 Directory.CreateDirectory(sInstall)
                 Process.Start("ln", "-sfn """ & P038.TAHost.BaseDir & """ """ & Path.Combine(sInstall, "bin") & """").WaitForExit()
                 Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\TaskAssistantManager\10.8", "InstallDir", sInstall)
-                Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Function() ESRI.ArcGIS.JTX.Utilities.TAMUtilities.GetTAHistory(app))
-                Assert.Contains("not initialized", ex.Message)
+                Assert.Equal(frm.GetHistoryAsString(), TAMUtilities.GetTAHistory(app))
+                TAMUtilities.LoadTAWorkflow(app, P038.TAHost.TempFile("ta020b.xml", P038.TAHost.Workflow.Replace("Edit parcels", "Check parcels")))
+                Assert.Equal("Check parcels", frm.TaskAssistantControl.TreeView.Nodes(1).Text)
                 frm.ClearHistory()
                 Assert.Equal("", frm.GetHistoryAsString())
             Finally

@@ -1,26 +1,43 @@
 Imports ESRI.ArcGIS.ArcMapUI
+Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
+Imports Esri.Dorvito.Apps.TaskAssistantSDK.ArcGIS
 
 Namespace P020
     <Collection("WinForms")>
     Public Class StepExecutionTests
         <Fact>
-        Public Sub ExecutingAndEvaluatingStepsStopWhereTheHandlerLooksUpTheEditor()
+        Public Sub SelectingAStepRunsItLogsItAndEvaluatesTheStepsThatFollow()
             Dim app As New MxApplicationClass
+            Dim doc As IMxDocument = CType(app.Document, IMxDocument)
             Dim win As TaskAssistantDockableWin = Nothing
             Dim frm As frmTaskAssistant = WithWorkflow(app, win)
             Try
                 Dim ta As TaskAssistant = frm.TaskAssistantControl
-                ' The handler finds the editor extension with a UID (COM) when it is made: ArcMapHasStarted logs that.
-                Assert.Throws(Of DllNotFoundException)(Function() New StepInfoExecuteHandler(app, ta, frm))
-                Dim exec As New StepInfoExecute With {.TaskAssistant = ta, .Host = frm}
-                exec.ArcMapHasStarted(app)
                 ta.EvaluateSteps = True
-                ta.SelectedStep = CType(ta.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
-                exec.PerformEvaluateSteps()
+                ta.LogSteps = True
+                ' The step after it wants the data frame Layers, which the map (renamed) does not have.
+                doc.FocusMap.Name = "Overview"
+                Dim first As StepInfo = CType(ta.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
                 Dim following As StepInfo = CType(ta.TreeView.Nodes(0).Nodes(1).Tag, StepInfo)
-                Assert.Equal(StepInfo.enumStepEvaluation.NotEvaluated, following.Evaluation)
+                ta.SelectedStep = first
+                Assert.Equal(StepInfo.enumStepStatus.Executed, first.Status)
+                Assert.StartsWith("Select parcels;" & Environment.UserName & ";", frm.GetHistoryAsString())
+                Assert.Equal(StepInfo.enumStepEvaluation.mInvalid, following.Evaluation)
+                Assert.Equal("The data frame 'Layers' could not be found in the map document.", following.EvaluationMessage)
+                ' The window's helper saves the workflow, as 007's bridge and the workflow records do.
+                Dim sSaved As String = P038.TAHost.TempFile("ta020saved.xml")
+                CType(New TaskAssistantDockWinHelper(app), ITaskAssistantControl).SaveWorkflow(sSaved)
+                Assert.Contains("Split parcel", File.ReadAllText(sSaved))
+                ' A step's command, found among the host's commands, goes on the palette, whose redraw in ArcMap
+                ' posts user32 messages (Windows only).
+                Dim view As New ActivateContentsViewCMD
+                view.OnCreate(app)
+                CType(doc.CommandBars, CommandBarsClass).Items.Add(New CommandItemClass(view))
+                following.CommandItems.Add(New ArcCommandItemConfig(GetType(ActivateContentsViewCMD).FullName))
+                following.Evaluation = StepInfo.enumStepEvaluation.PROCEED
+                Assert.Throws(Of EntryPointNotFoundException)(Sub() ta.SelectedStep = following)
             Finally
                 Close(win)
             End Try

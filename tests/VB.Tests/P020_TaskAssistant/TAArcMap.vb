@@ -1,34 +1,55 @@
 Imports System.Windows.Forms
 Imports ESRI.ArcGIS.ArcMapUI
+Imports ESRI.ArcGIS.Editor
+Imports ESRI.ArcGIS.esriSystem
+Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
 Namespace P020
     ''' <summary>
-    ''' ArcMap's part, as the example host plays it: the stand-in application and the task assistant's dockable
-    ''' window made by OnCreate, whose form Initialize leaves stopped at the extension check (a UID, COM).
+    ''' ArcMap's part, as the example host plays it: the stand-in application with the editor and the task
+    ''' assistant's extension loaded (Startup, off), and the dockable window made by OnCreate, where the
+    ''' application's window manager finds it.
     ''' </summary>
     Friend Module TAArcMap
-        Friend Function Window(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin) As frmTaskAssistant
+        Friend Function Window(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin, Optional ByRef ext As TaskAssistExtension = Nothing) As frmTaskAssistant
             P038.TAHost.Install()
+            Dim hook As Object = app
+            Dim editor As New EditorClass
+            editor.Startup(hook)
+            app.Extensions.Add(editor)
+            ext = New TaskAssistExtension
+            ext.Startup(hook)
+            app.Extensions.Add(ext)
             win = New TaskAssistantDockableWin
             win.OnCreate(app)
+            app.DockableWindows.Add(New DockableWindowClass(win))
             Return CType(win.UserData, frmTaskAssistant)
         End Function
 
-        ''' <summary>
-        ''' The shown form past Initialize's stop, its workflow tree set up as Initialize goes on to do (but
-        ''' without the host, whose snapping check is COM too), with the sample workflow open.
-        ''' </summary>
+        ''' <summary>The shown form, initialized by turning the extension on, with the sample workflow open.</summary>
         Friend Function WithWorkflow(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin) As frmTaskAssistant
-            Dim frm As frmTaskAssistant = Window(app, win)
-            Assert.Throws(Of DllNotFoundException)(Sub() frm.Initialize(app))
+            Dim ext As TaskAssistExtension = Nothing
+            Dim frm As frmTaskAssistant = Window(app, win, ext)
             frm.Show()
-            frm.TaskAssistantControl.Init()
-            frm.TaskAssistantControl.Mode = TaskAssistant.enumTAMode.modeCustomize
+            ext.State = esriExtensionState.esriESEnabled
             frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", P038.TAHost.Workflow))
             Return frm
         End Function
+
+        ''' <summary>
+        ''' Registers the add-in's classes as its setup (regasm) does, or unregisters them: each class's COM
+        ''' (un)registration function is called with its key (or its type) and records its component categories.
+        ''' </summary>
+        Friend Sub Register(ByVal addIn As Reflection.Assembly, Optional ByVal bRegister As Boolean = True)
+            Dim attr As Type = If(bRegister, GetType(Runtime.InteropServices.ComRegisterFunctionAttribute), GetType(Runtime.InteropServices.ComUnregisterFunctionAttribute))
+            For Each t As Type In addIn.GetTypes()
+                For Each m As Reflection.MethodInfo In t.GetMethods(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Where(Function(mi) mi.IsDefined(attr, False))
+                    m.Invoke(Nothing, {If(m.GetParameters()(0).ParameterType Is GetType(Type), CObj(t), "HKEY_CLASSES_ROOT\CLSID\" & t.GUID.ToString("B").ToUpperInvariant())})
+                Next
+            Next
+        End Sub
 
         ''' <summary>
         ''' Closes the window as ArcMap does at its end (OnDestroy), after the form's CleanUp: closing the form with the

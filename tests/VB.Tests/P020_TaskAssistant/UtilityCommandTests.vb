@@ -1,13 +1,14 @@
 Imports System.Windows.Forms
 Imports ESRI.ArcGIS.ArcMapUI
 Imports ESRI.ArcGIS.esriSystem
+Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
 Namespace P020
     <Collection("WinForms")>
     Public Class UtilityCommandTests
         <Fact>
-        Public Sub StepCommandsRunProgramsAndSwitchViewsAndStopWhereTheyNeedAUid()
+        Public Sub StepCommandsRunProgramsAndSwitchViews()
             Dim app As New MxApplicationClass
             Dim doc As IMxDocument = CType(app.Document, IMxDocument)
             Dim view As New ActivateContentsViewCMD
@@ -27,35 +28,58 @@ Namespace P020
                 Threading.Thread.Sleep(50) : waited += 1
             End While
             Assert.True(File.Exists(sOut))
+        End Sub
 
-            ' Toolbars, extensions, workflows and dockable windows are found with a UID (COM): nothing changes.
-            Dim ext As New TaskAssistExtension
-            Dim hook As Object = app
-            ext.Startup(hook)
-            app.Extensions.Add(ext)
-            Dim before As esriExtensionState = ext.State
-            Dim turnOn As New ActivateExtensionCMD
-            turnOn.OnCreate(app)
-            turnOn.SetParameters("Task Assistant,TaskManagerExtension")
-            turnOn.OnClick()
-            Assert.Equal(before, ext.State)
-            Assert.Equal("", Utils.Instance.GetToolbarConfiguration())
-            Dim hide As New HideToolbarCMD
-            hide.OnCreate(app)
-            hide.SetParameters("Task Assistant Manager,{0d1f77ee-7563-468d-94d3-ac427860a244};")
-            hide.OnClick()
-            Dim seen As New List(Of String)
-            Dim tmr As Timer = CloseWhenShown("Activate Dockable Window", seen)
+        <Fact>
+        Public Sub StepCommandsShowToolbarsExtensionsAndWindowsThatTheirListsOffer()
+            Dim app As New MxApplicationClass, win As TaskAssistantDockableWin = Nothing, ext As TaskAssistExtension = Nothing
+            Dim frm As frmTaskAssistant = Window(app, win, ext)
+            Dim bar As New CommandBarClass(New TaskAssistantDockWinDesignToolbar)
+            CType(app.Document.CommandBars, CommandBarsClass).Items.Add(bar)
+            Register(GetType(TaskAssistExtension).Assembly)
+            Register(GetType(Utils).Assembly)
             Try
+                ' The lists come from the component categories (by the names of the classes found there).
+                Utils.Instance.ClearToolbarConfig()
+                Utils.Instance.ClearExtensionConfig()
+                Dim hide As New HideToolbarCMD
+                hide.OnCreate(app)
+                Dim sToolbar As String = "Task Assistant Manager,TaskAssistantDockWinDesignToolbar;"
+                Assert.Contains(sToolbar, hide.GetParameterDialogValues())
+                hide.SetParameters(sToolbar)
+                hide.OnClick()
+                Assert.False(bar.IsVisible())
+                Dim toggle As New ToggleToolbarCMD
+                toggle.OnCreate(app)
+                toggle.SetParameters("Task Assistant Manager,{0D1F77EE-7563-468D-94D3-AC427860A244};")
+                toggle.OnClick()
+                Assert.True(bar.IsVisible())
+
+                Dim turnOn As New ActivateExtensionCMD
+                turnOn.OnCreate(app)
+                Assert.Contains("Task Assistant,TaskManagerExtension;", turnOn.GetParameterDialogValues())
+                turnOn.SetParameters("Task Assistant,{A9B14990-7D97-4fd6-9717-7017700F386E}")
+                turnOn.OnClick()
+                Assert.Equal(esriExtensionState.esriESEnabled, ext.State)
+                Dim turnOff As New DeActivateExtensionCMD
+                turnOff.OnCreate(app)
+                turnOff.SetParameters("Task Assistant,{A9B14990-7D97-4fd6-9717-7017700F386E}")
+                turnOff.OnClick()
+                Assert.Equal(esriExtensionState.esriESDisabled, ext.State)
+
                 Dim dock As New ActivateDockableWindowCMD
                 dock.OnCreate(app)
-                dock.SetParameters("Task Assistant,Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.TaskAssistantDockableWin")
+                Assert.Contains("Task Assistant,TaskAssistantDockableWin;", dock.GetParameterDialogValues())
+                dock.SetParameters("Task Assistant," & TaskAssistantDockableWin.PROGID)
                 dock.OnClick()
+                Assert.True(frm.Visible)
+                dock.OnClick()
+                Assert.False(frm.Visible)
             Finally
-                tmr.Dispose()
+                Register(GetType(TaskAssistExtension).Assembly, False)
+                Register(GetType(Utils).Assembly, False)
+                Close(win)
             End Try
-            ' The UID is made before the parameters are read, so the message names no window.
-            Assert.StartsWith("The dockable window '' was not found.", seen.Single())
         End Sub
     End Class
 End Namespace
