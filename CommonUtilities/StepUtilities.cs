@@ -32,7 +32,7 @@ namespace ESRI.ArcGIS.JTX.CommonUtilities
             return found;
         }
 
-        /// <summary>Every argument of that name, in order; false when there is none.</summary>
+        /// <summary>Every argument of that name, in order; false and null when there is none.</summary>
         public static bool GetArguments(ref object[] args, string strArgName, bool bStripQuotes, out string[] strArgValues)
         {
             List<string> values = new List<string>();
@@ -42,8 +42,8 @@ namespace ESRI.ArcGIS.JTX.CommonUtilities
                 if (ParseArgument(arg as string, out name, out value) && name.Equals(strArgName, StringComparison.OrdinalIgnoreCase))
                     values.Add(bStripQuotes ? TextUtilities.StripQuotes(value) : value);
             }
-            strArgValues = values.ToArray();
-            return strArgValues.Length > 0;
+            strArgValues = values.Count > 0 ? values.ToArray() : null;
+            return strArgValues != null;
         }
 
         /// <summary>Every "/name:param=value" argument of that name, its params and values side by side.</summary>
@@ -51,6 +51,7 @@ namespace ESRI.ArcGIS.JTX.CommonUtilities
         {
             string[] values;
             bool found = GetArguments(ref ArgList, strArgName, bStripQuotes, out values);
+            values = values ?? new string[0];
             strArgValueNames = values.Select(v => v.Split(new[] { '=' }, 2)[0]).ToArray();
             strArgValueValues = values.Select(v => v.Contains("=") ? v.Split(new[] { '=' }, 2)[1] : "").ToArray();
             return found;

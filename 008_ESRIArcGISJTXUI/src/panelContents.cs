@@ -1194,7 +1194,7 @@ namespace ESRI.ArcGIS.JTXUI
         /// Transforms the query result XML using the CSV XSLT and writes the result
         /// to the given file
         /// </summary>
-        private bool ExportToCSV(string xml, string strFilename)
+        public bool ExportToCSV(string xml, string strFilename)
         {
             try
             {

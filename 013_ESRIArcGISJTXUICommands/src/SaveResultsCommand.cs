@@ -19,15 +19,15 @@ namespace ESRI.ArcGIS.JTXUI.Commands
         }
 
         /// <summary>
-        /// Event triggered when the command is clicked.  
+        /// Event triggered when the command is clicked: the current results list is written to the chosen file, as
+        /// the Jobs view's own export writes it.
         /// </summary>
         public override void OnClick()
         {
-            // The dialog only picks a path. Its result is never read and nothing is written to
-            // disk.
             SaveFileDialog dlg = new SaveFileDialog();
             dlg.RestoreDirectory = true;
-            dlg.ShowDialog();
+            if (dlg.ShowDialog() == DialogResult.OK && m_pApplication.CurrentView.ContentsPanel is panelContents contents)
+                contents.ExportToCSV(((IJTXJobViewPanel)m_pApplication.CurrentView.ViewPanel).CurrentResults?.XML, dlg.FileName);
 
 
         }

@@ -1061,7 +1061,7 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools.Forms
                         geomClone2 = SetCorrectSpatRef(afterGeom, afterGeom.SpatialReference);
                         if (!m_hideAfter)
                         {
-                            index = 1;
+                            index = m_geomCol.GeometryCount;
                             m_geomCol.AddGeometry(geomClone2, ref index, ref value);
                             m_drawSymCol.Add(GetDrawSym(geomClone2.GeometryType, pChange.ChangeType, false));
                         }

@@ -22,7 +22,6 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 		private JobAssignmentTreeDropDown(JobAssignmentTree tree) : base(tree)
 		{
 			m_assignmentTree = tree;
-			CanSelectParentNodes = true;
 			tree.AfterSelect += (s, e) =>
 			{
 				if (!m_bSetting)

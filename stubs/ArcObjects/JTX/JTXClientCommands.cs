@@ -71,6 +71,7 @@ namespace ESRI.ArcGIS.JTX
             foreach (var value in new (string, object)[] { ("JOB_TYPE_ID", jobType.ID), ("CREATED_BY", Environment.UserName), ("CREATED_DATE", JTXTables.Date(DateTime.Now)),
                 ("ASSIGNED_TYPE", (int)jtxAssignmentType.jtxAssignmentTypeUnassigned), ("STAGE", (int)jtxJobStage.jtxJobStageDefining) })
                 row.SetAttributeValue(value.Item1, value.Item2);
+            job.Store();
             if (autoCommitWorkflow)
                 job.CommitWorkflow();
             return job;

@@ -89,9 +89,9 @@ namespace ESRI.ArcGIS.JTX
         {
             string v = Get(m_config.get_FieldName(index));
             if (v == null) return System.DBNull.Value;
-            return get_DataType(index) == esriFieldType.esriFieldTypeDate ? (object)JTXTables.Date(Row, m_config.get_FieldName(index)) : v;
+            return get_DataType(index) == esriFieldType.esriFieldTypeDate ? (object)GetDate(m_config.get_FieldName(index)) : v;
         }
-        public void set_Data(int index, object value) { Set(m_config.get_FieldName(index), value == System.DBNull.Value ? null : value); }
+        public void set_Data(int index, object value) { Keep(m_config.get_FieldName(index), value == System.DBNull.Value ? null : value); }
         public bool get_CanUpdate(int index) { return true; }
         public bool get_Required(int index) { return m_config.Required(index); }
         public string get_PropName(int index) { return m_config.get_FieldName(index); }
@@ -107,6 +107,6 @@ namespace ESRI.ArcGIS.JTX
         public int get_DisplayOrder(int index) { return index + 1; }
         public object DisplayProperty => m_config.get_FieldName(0);
         public bool get_UserVisible(int index) { return true; }
-        public void Store() { }
+        public void Store() { StoreKept(); }
     }
 }

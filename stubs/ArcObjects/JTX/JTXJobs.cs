@@ -45,10 +45,12 @@ namespace ESRI.ArcGIS.JTX
 
         public static string Date(DateTime d) { return d == DateTime.MinValue ? null : d.ToString("s", CultureInfo.InvariantCulture); }
 
-        public static DateTime Date(XElement row, string column)
+        public static DateTime Date(XElement row, string column) { return ParseDate((string)row.Attribute(column)); }
+
+        public static DateTime ParseDate(string text)
         {
             DateTime d;
-            return DateTime.TryParse((string)row.Attribute(column), CultureInfo.InvariantCulture, DateTimeStyles.None, out d) ? d : DateTime.MinValue;
+            return DateTime.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) ? d : DateTime.MinValue;
         }
     }
 
@@ -57,10 +59,15 @@ namespace ESRI.ArcGIS.JTX
     {
         protected readonly JTXDataStore Data;
         internal readonly XElement Row;
+        /// <summary>The values set on a job or an extended property record (null: emptied), kept until its Store() writes them.</summary>
+        private readonly Dictionary<string, string> m_kept = new Dictionary<string, string>();
         public JTXRow(JTXDataStore store, XElement row) { Data = store; Row = row; }
-        protected string Get(string column) { return (string)Row.Attribute(column); }
-        protected int GetInt(string column) { return (int?)Row.Attribute(column) ?? 0; }
-        protected void Set(string column, object value) { Row.SetAttributeValue(column, value is DateTime d ? JTXTables.Date(d) : value); }
+        protected string Get(string column) { return m_kept.TryGetValue(column, out string v) ? v : (string)Row.Attribute(column); }
+        protected int GetInt(string column) { return Get(column) == null ? 0 : System.Xml.XmlConvert.ToInt32(Get(column)); }
+        protected DateTime GetDate(string column) { return JTXTables.ParseDate(Get(column)); }
+        protected void Set(string column, object value) { m_kept.Remove(column); Row.SetAttributeValue(column, value is DateTime d ? JTXTables.Date(d) : value); }
+        protected void Keep(string column, object value) { m_kept[column] = value is DateTime d ? JTXTables.Date(d) : value == null ? null : new XAttribute(column, value).Value; }
+        protected void StoreKept() { foreach (KeyValuePair<string, string> v in m_kept) Row.SetAttributeValue(v.Key, v.Value); m_kept.Clear(); }
     }
 
     internal class JTXSet<T> : List<T>
@@ -195,34 +202,34 @@ namespace ESRI.ArcGIS.JTX
         public JTXJob(JTXDatabase db, XElement row) : base(db.Store, row) { m_db = db; }
 
         public int ID => GetInt("JOB_ID");
-        public string Name { get { return Get("JOB_NAME"); } set { Set("JOB_NAME", value); } }
+        public string Name { get { return Get("JOB_NAME"); } set { Keep("JOB_NAME", value); } }
         public IJTXJobType JobType => ((JTXConfiguration)m_db.ConfigurationManager).GetJobTypeByID(GetInt("JOB_TYPE_ID"));
         public jtxAssignmentType AssignedType
         {
             get { return (jtxAssignmentType)GetInt("ASSIGNED_TYPE"); }
-            set { Set("ASSIGNED_TYPE", (int)value); }
+            set { Keep("ASSIGNED_TYPE", (int)value); }
         }
-        public string AssignedTo { get { return Get("ASSIGNED_TO") ?? ""; } set { Set("ASSIGNED_TO", value); } }
-        public string Description { get { return Get("DESCRIPTION") ?? ""; } set { Set("DESCRIPTION", value); } }
-        public string OwnedBy { get { return Get("OWNED_BY") ?? ""; } set { Set("OWNED_BY", value); } }
+        public string AssignedTo { get { return Get("ASSIGNED_TO") ?? ""; } set { Keep("ASSIGNED_TO", value); } }
+        public string Description { get { return Get("DESCRIPTION") ?? ""; } set { Keep("DESCRIPTION", value); } }
+        public string OwnedBy { get { return Get("OWNED_BY") ?? ""; } set { Keep("OWNED_BY", value); } }
         public string CreatedBy => Get("CREATED_BY") ?? "";
         public DateTime CreatedDate => JTXTables.Date(Row, "CREATED_DATE");
-        public int ParentJob { get { return GetInt("PARENT_JOB"); } set { Set("PARENT_JOB", value); } }
-        public string VersionName { get { return Get("VERSION") ?? ""; } set { Set("VERSION", value); } }
-        public string ParentVersion { get { return Get("PARENT_VERSION") ?? ""; } set { Set("PARENT_VERSION", value); } }
-        public DateTime StartDate { get { return JTXTables.Date(Row, "START_DATE"); } set { Set("START_DATE", value); } }
-        public DateTime DueDate { get { return JTXTables.Date(Row, "DUE_DATE"); } set { Set("DUE_DATE", value); } }
+        public int ParentJob { get { return GetInt("PARENT_JOB"); } set { Keep("PARENT_JOB", value); } }
+        public string VersionName { get { return Get("VERSION") ?? ""; } set { Keep("VERSION", value); } }
+        public string ParentVersion { get { return Get("PARENT_VERSION") ?? ""; } set { Keep("PARENT_VERSION", value); } }
+        public DateTime StartDate { get { return GetDate("START_DATE"); } set { Keep("START_DATE", value); } }
+        public DateTime DueDate { get { return GetDate("DUE_DATE"); } set { Keep("DUE_DATE", value); } }
         public DateTime StartedDate => JTXTables.Date(Row, "STARTED_DATE");
         public DateTime EndDate => JTXTables.Date(Row, "END_DATE");
         public IJTXPriority Priority
         {
             get { XElement p = Data.Find("Priorities", "value", Get("PRIORITY") ?? "0"); return p == null ? null : new JTXPriority(Data, p); }
-            set { Set("PRIORITY", value?.Value); }
+            set { Keep("PRIORITY", value?.Value); }
         }
         public IJTXStatus Status
         {
             get { return ((JTXConfiguration)m_db.ConfigurationManager).GetStatusByID(GetInt("STATUS")); }
-            set { Set("STATUS", value?.ID); }
+            set { Keep("STATUS", value?.ID); }
         }
         public jtxJobStage Stage => (jtxJobStage)GetInt("STAGE");
         public int[] ChildJobs => JTXTables.Rows(Data, "JTX_JOBS").Where(r => (int?)r.Attribute("PARENT_JOB") == ID).Select(r => (int)r.Attribute("JOB_ID")).ToArray();
@@ -247,7 +254,7 @@ namespace ESRI.ArcGIS.JTX
             }
         }
         public IJTXDataWorkspaceName ActiveDatabase => Get("DATA_WORKSPACE_ID") == null ? null : m_db.GetDataWorkspaceName(Get("DATA_WORKSPACE_ID"));
-        public void SetActiveDatabase(string databaseID) { Set("DATA_WORKSPACE_ID", databaseID); }
+        public void SetActiveDatabase(string databaseID) { Keep("DATA_WORKSPACE_ID", databaseID); }
 
         public int GetPendingDays(bool bUseHolds)
         {
@@ -294,8 +301,7 @@ namespace ESRI.ArcGIS.JTX
             row.SetAttributeValue("CREATED_DATE", JTXTables.Date(DateTime.Now));
         }
 
-        /// <summary>The changes are already in the data held in memory.</summary>
-        public void Store() { }
+        public void Store() { StoreKept(); }
     }
 
     internal class JTXAttachment : JTXRow, IJTXAttachment2
@@ -580,11 +586,11 @@ namespace ESRI.ArcGIS.JTX
                 Write(row, userName, password, encrypted);
         }
 
-        /// <summary>A stored password is kept encoded; one given already encoded is kept as it is.</summary>
+        /// <summary>A stored password is kept encoded and followed by the 19 characters of the time it was stored; one given already encoded is kept as it is.</summary>
         private static void Write(XElement row, string userName, string password, bool encrypted)
         {
             row.SetAttributeValue("USER_NAME", userName);
-            row.SetAttributeValue("PASSWORD", encrypted ? password : Convert.ToBase64String(Encoding.UTF8.GetBytes(password ?? "")));
+            row.SetAttributeValue("PASSWORD", encrypted ? password : Convert.ToBase64String(Encoding.UTF8.GetBytes(password ?? "")) + JTXTables.Date(DateTime.Now));
         }
 
         /// <summary>The stand-in's data workspaces take any login: the connection succeeds when the workspace's data file opens.</summary>

@@ -275,8 +275,8 @@ namespace ESRI.ArcGIS.JTX
             {
                 if (path.AssignedType != jtxAssignmentType.jtxAssignmentTypeUnassigned)
                 {
-                    AssignedType = path.AssignedType;
-                    AssignedTo = path.AssignedTo;
+                    Set("ASSIGNED_TYPE", (int)path.AssignedType);
+                    Set("ASSIGNED_TO", path.AssignedTo);
                 }
                 if (path.StatusID > 0)
                     Set("STATUS", path.StatusID);

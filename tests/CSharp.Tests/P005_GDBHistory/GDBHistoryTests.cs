@@ -114,6 +114,20 @@ public class GDBHistoryTests
     }
 
     [Fact]
+    public void WithBeforeUntickedAnUpdatedFeatureShowsItsAfterShapeOnly()
+    {
+        HistoryInspectorForm inspector = Inspector();
+        Find<CheckBox>(inspector, "chkShowBeforeGeometry").Checked = false;
+        Find<CheckBox>(inspector, "chkHighlight").Checked = false;
+        using (var timer = new Timer { Interval = 100, Enabled = true })
+        {
+            timer.Tick += (s, e) => Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Modal)?.Close();
+            Click(30, 65);
+        }
+        Assert.Equal(1, ((IGeometryCollection)typeof(HistoryInspectorForm).GetField("m_geomCol", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(inspector)).GeometryCount);
+    }
+
+    [Fact]
     public void ChangesLoadedForAJobAreListedByTransaction()
     {
         HistoryLoader loader = Loader(l =>

@@ -301,6 +301,7 @@ public class JobsViewTests : IDisposable
         View.Save();
         Assert.Contains("ole32", m_dialogs.Last());
         Assert.True(View.IsDirty);
+        Assert.Equal("Parcel split 2", Job(1).Name);
     }
 
     [Fact]
@@ -382,12 +383,21 @@ public class JobsViewTests : IDisposable
         View.Save();
         Assert.Equal(UIText("ExtPropFieldsRequiredError"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);
         Assert.True(View.IsDirty);
+        Assert.Equal(DBNull.Value, AuxRecord("PARCEL_REVIEW").get_Data(4));
 
         Find<TextBox>(Editor(panel, "CtrlTextProperty", "REVIEWER"), "txtBoxValue").Text = "Bob Stone";
         View.Save();
         Assert.Equal(new object[] { "Bob Stone", new DateTime(2026, 2, 3), "C", "4", "/plans/12-044.pdf" },
             Enumerable.Range(0, 5).Select(i => AuxRecord("PARCEL_REVIEW").get_Data(i)).Select(v => v is DateTime d ? d.Date : v));
         Assert.False(View.IsDirty);
+    }
+
+    [Fact]
+    public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
+    {
+        Open("alice");
+        SelectJob(2);
+        Assert.True(((ESRI.ArcGIS.JTXUI.Controls.CtrlExtendedPropertyPanel)Get(ShowTab("subpanelExProperties"), "exPropertyPanel")).CanUpdate);
     }
 
     [Fact]

@@ -164,7 +164,7 @@ public class UICoreTests
     }
 
     [Fact]
-    public void IndividualLoginIsAddedForTheDataWorkspace()
+    public void IndividualLoginIsAddedForTheDataWorkspaceAndEdited()
     {
         var db = Db();
         IJTXWorkspaceConfiguration workspace = db.get_DataWorkspace(0);
@@ -178,6 +178,21 @@ public class UICoreTests
         Assert.True(new IndividualLoginProperties(db).AddLogin(workspace, out IJTXWorkspaceLogin login));
         Assert.Equal("alice", login.JTXUserName);
         Assert.Equal("gisuser", login.UserName);
+        OnDialog<IndividualLoginProperties>(f => Find<Button>(f, "cmdOK").PerformClick());
+        Assert.True(new IndividualLoginProperties(db).EditLogin(workspace, login));
+    }
+
+    [Fact]
+    public void TheAssignmentDropDownTakesNoFolderAsAssignee()
+    {
+        Db();
+        var control = new AssignmentControl();
+        control.AttachAsOmnipotent(null);
+        control.AssignedType = jtxAssignmentType.jtxAssignmentTypeUser;
+        control.AssignedTo = "bob";
+        JobAssignmentTree tree = control.Controls[0].Controls.OfType<JobAssignmentTree>().Single();
+        tree.SelectedNode = tree.Nodes[nameof(jtxAssignmentType.jtxAssignmentTypeGroup)];
+        Assert.Equal(new object[] { jtxAssignmentType.jtxAssignmentTypeUser, "bob" }, new object[] { control.AssignedType, control.AssignedTo });
     }
 
     [Fact]

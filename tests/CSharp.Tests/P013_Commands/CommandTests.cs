@@ -233,7 +233,7 @@ public class CommandTests : IDisposable
         Click("&Job", "Re&open Closed Job");
         Assert.Equal(jtxJobStage.jtxJobStageWorking, Job(2).Stage);
 
-        Job(1).AssignedTo = Environment.UserName;
+        Db.Store.Rows("JTX_JOBS").First().SetAttributeValue("ASSIGNED_TO", Environment.UserName);
         Select(1);
         Answer(DialogResult.Yes);
         Click("&Job", "Recreate &Workflow");
@@ -254,9 +254,9 @@ public class CommandTests : IDisposable
             Find<Button>(f, "button_okay").PerformClick();
         });
         Click("&Job", "&Assign Jobs...");
-        Assert.Equal(new[] { "Technicians", "Technicians", "bob" }, new[] { Job(1), Job(2), Job(3) }.Select(j => j.AssignedTo));
-        Assert.Equal(jtxAssignmentType.jtxAssignmentTypeGroup, Job(1).AssignedType);
-        // Logging the change of assignee needs a property set, a COM class that is not here: the job shows that error.
+        Assert.Equal(new[] { "alice", "Technicians", "bob" }, new[] { Job(1), Job(2), Job(3) }.Select(j => j.AssignedTo));
+        Assert.Equal(jtxAssignmentType.jtxAssignmentTypeUser, Job(1).AssignedType);
+        // Logging the change of assignee needs a property set, a COM class that is not here: the job shows that error and is not stored.
         // The completed job is not assigned, which the last message says.
         Assert.StartsWith(string.Format(Text("ErrorAssigningJob"), 1, "Parcel split") + ": ", m_dialogs[1]);
         Assert.Equal(": " + Text("UnableToUpdate"), m_dialogs[2]);
@@ -275,6 +275,16 @@ public class CommandTests : IDisposable
     }
 
     [Fact]
+    public void SaveResultsWritesTheResultsList()
+    {
+        Select(1, 3);
+        string file = Path.Combine(m_dir, "results.csv");
+        Answer(f => SaveAs(f, file));
+        Click("&File", "Save &Results...");
+        Assert.Contains("Parcel split (review)", File.ReadAllText(file));
+    }
+
+    [Fact]
     public void FindJobsAndRefreshTheResults()
     {
         Answer(f =>
@@ -286,7 +296,7 @@ public class CommandTests : IDisposable
         Assert.Equal(new[] { 1 }, Listed);
         Assert.Equal(string.Format(Text("NumJobsFound"), 1), Status);
 
-        Job(3).AssignedTo = "alice";
+        Db.Store.Rows("JTX_JOBS").Last().SetAttributeValue("ASSIGNED_TO", "alice");
         Select(2);
         Click("&Job", "&Refresh");
         Assert.Equal(new[] { 1, 3 }, Listed);
@@ -309,10 +319,9 @@ public class CommandTests : IDisposable
         Click("&Job", "Show C&hild Jobs");
         Assert.Equal(new[] { 3 }, Listed);
 
-        ((IJTXJobDependencies)Db.JobManager).AddDependency(2, jtxDependencyType.jtxDepTypeStage, 0, 1, jtxDependencyType.jtxDepTypeStage, 0);
-        Select(1);
+        Select(2);
         Click("&Job", "Find &Dependent Jobs");
-        Assert.Equal(new[] { 2 }, Listed);
+        Assert.Equal(new[] { 3 }, Listed);
     }
 
     [Fact]
@@ -338,7 +347,7 @@ public class CommandTests : IDisposable
     [Fact]
     public void CheckAndRunTheCurrentStepFromTheWorkflowToolbar()
     {
-        Job(1).AssignedTo = Environment.UserName;
+        Db.Store.Rows("JTX_JOBS").First().SetAttributeValue("ASSIGNED_TO", Environment.UserName);
         Select(1);
         ToolStrip workflow = Strips().Single(s => s.Items.Count == 2 && s.Items[0].Text == Text("CaptionCheckOffCurrentStep"));
         Tick();

@@ -174,6 +174,19 @@ public class StepsTests : IDisposable
     }
 
     [Fact]
+    public void EditExtendedPropertiesWithoutAPropertyArgumentShowsEveryProperty() => WithInstallDir(() =>
+    {
+        string[] shown = null;
+        Answer(f =>
+        {
+            shown = All(f).OfType<TextBox>().Where(t => t.Visible).Select(t => t.Text).ToArray();
+            All(f).OfType<Button>().First(b => b.DialogResult == DialogResult.Cancel).PerformClick();
+        });
+        Execute(Step<EditExtendedProperties>(), 1);
+        Assert.Equal(new[] { "12-044", "M. Garcia", "1250" }, shown);
+    });
+
+    [Fact]
     public void OpenMapAndOpenTaskSayTheyCannotRunHereAndFail()
     {
         foreach (IJTXCustomStep step in new IJTXCustomStep[] { Step<OpenMap>(), Step<OpenTask>() })
