@@ -457,7 +457,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "No parcel data yet" }, Rows(grid, "Comment"));
         Find<RadioButton>(panel, "radioButton_filterAll").Checked = true;
         Assert.Equal(1, grid.Rows.Count);
-        Assert.Equal(new[] { "Create hold", "View hold", "Prompt Release Hold" }, m_dialogs.Select(d => d.Split(':')[0]));
+        Assert.Equal(new[] { "Create hold", "View hold", "Release Hold" }, m_dialogs.Select(d => d.Split(':')[0]));
     }
 
     [Fact]
