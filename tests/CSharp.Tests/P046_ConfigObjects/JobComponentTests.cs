@@ -114,4 +114,23 @@ public partial class ConfigObjectTests
         Delete(folder + "\\Road survey");
         Assert.Null(((IJTXConfiguration3)Db.ConfigurationManager).GetWorkflow("Road survey"));
     }
+
+    [Fact]
+    public void TheActivityTypeListAsksBeforeDeletingTheActivityTypeItNames()
+    {
+        var list = new P046::ESRI.ArcGIS.JTXUI.ActivityTypeList();
+        using (var form = new Form())
+        {
+            form.Controls.Add(list);
+            list.InitializeActivityTypes(Db);
+            form.Show();
+            Get<ListView>(list, "lvwActivityTypes").Items[0].Selected = true;
+            string said = null;
+            Answering(Get<Button>(list, "cmdDelete").PerformClick, box => { said = Message(box); return DialogResult.No; });
+            Assert.Contains("CreateVersion", said);
+            Assert.NotNull(Db.ConfigurationManager.GetActivityType("CreateVersion"));
+            // The list releases its database as a COM object when disposed, which the stand-in database is not.
+            form.Controls.Remove(list);
+        }
+    }
 }
