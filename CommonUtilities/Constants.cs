@@ -185,7 +185,7 @@ namespace ESRI.ArcGIS.JTX.CommonUtilities
         public static string SHOW_INFRACUSTOMIZE_KEY = "ShowInfragisticsCustomize";
         public static string WMX_CONN_FACTORY_KEY = "ConnectionFactory";
         public static string ARCGIS_TOOLBOXES_FOLDER = @"ArcToolbox\Toolboxes";
-        public static string JTX_TOOLBOX = "Workflow Manager Tools.tbx";
+        public static string JTX_TOOLBOX = "Workflow Manager Tools";
         public static string JTX_CREATEJOBDATAREAPLICA = "CreateJobDataReplica";
         public static string JTX_SYNCHRONIZEJOBDATA = "SynchronizeJobData";
         public static string JTX_CLEARREPLICATIONINFO = "ClearReplicationInfo";

@@ -11,9 +11,9 @@ namespace ESRI.ArcGIS.Geoprocessing {
     [ComImport()]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class GPEnvironmentManagerClass : GPEnvironmentManager, IGPEnvironmentManager, IGPDefaultNameList, IGeoProcessorSettings, ESRI.ArcGIS.esriSystem.IClone, ESRI.ArcGIS.esriSystem.IPersist, ESRI.ArcGIS.esriSystem.IPersistStream, ESRI.ArcGIS.esriSystem.IXMLSerialize, IGPVariableManager {
-        public virtual extern bool TemporaryMapLayers { get; set; }
-        public virtual extern bool AddOutputsToMap { get; set; }
-        public virtual extern bool OverwriteOutput { get; set; }
+        public virtual extern bool TemporaryMapLayers { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
+        public virtual extern bool AddOutputsToMap { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
+        public virtual extern bool OverwriteOutput { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
         
         /// <summary>
         /// Environments are matched by the object passed in, so removal needs the same instance

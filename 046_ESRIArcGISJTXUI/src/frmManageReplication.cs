@@ -457,6 +457,7 @@ namespace ESRI.ArcGIS.JTXUI
                     }
                     dlg.Messages = sMessages;
                 }
+                dlg.ShowDialog(this);
                 return;
             }
             // Output 0 is a long status, where 0 means success. Output 1 is a table with the
@@ -513,6 +514,7 @@ namespace ESRI.ArcGIS.JTXUI
                             }
                         }
                     }
+                    dlg.ShowDialog(this);
                     return;
                 }
             }
@@ -533,6 +535,7 @@ namespace ESRI.ArcGIS.JTXUI
                 }
                 dlg.Messages = sMessages;
             }
+            dlg.ShowDialog(this);
         }
 
         /// <summary>
@@ -757,6 +760,7 @@ namespace ESRI.ArcGIS.JTXUI
                     }
                     dlg.Messages = sMessages;
                 }
+                dlg.ShowDialog(this);
                 return;
             }
 
@@ -803,6 +807,7 @@ namespace ESRI.ArcGIS.JTXUI
                             }
                         }
                     }
+                    dlg.ShowDialog(this);
                     return;
                 }
             }
@@ -822,6 +827,7 @@ namespace ESRI.ArcGIS.JTXUI
                 }
                 dlg.Messages = sMessages;
             }
+            dlg.ShowDialog(this);
         }
 
         /// <summary>

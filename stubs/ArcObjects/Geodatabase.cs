@@ -113,6 +113,7 @@ namespace ESRI.ArcGIS.Geodatabase
     public interface IWorkspaceEditEvents { }
     public interface IWorkspaceExtension { }
     public interface IWorkspaceExtensionControl { }
+    [ComImport, Guid("5C4D2C3D-6C1E-4F0B-9C7E-1D2B3A4F5E70"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IWorkspaceFactory { IWorkspace OpenFromFile(string fileName, int hWnd); IWorkspace Open(esriSystem.IPropertySet ConnectionProperties, int hWnd); }
     public interface IWorkspaceFactory2
     {

@@ -567,6 +567,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         Geodatabase.IGPValue GetInput(int Index);
         void Cancel();
     }
+    [ComImport, Guid("6A1F0C52-3B7D-4E29-9C41-2D8E5F7A0B01"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IGeoProcessorSettings
     {
         bool TemporaryMapLayers { get; set; }

@@ -1,5 +1,5 @@
 // Stand-in for the host's GeoprocessingUI library, built with 025 because it names 025's tool types: the ArcToolbox
-// extension's interfaces and the helper that opens a tool; no tool can run here.
+// extension's interfaces and the helper that takes a tool by its toolbox and name; the tool's dialog is not shown here.
 namespace ESRI.ArcGIS.GeoprocessingUI
 {
     using ESRI.ArcGIS.Geoprocessing;
@@ -25,14 +25,9 @@ namespace ESRI.ArcGIS.GeoprocessingUI
         private IGPTool m_tool;
         public void SetTool(IGPTool Tool) { m_tool = Tool; }
         public IGPTool Tool => m_tool;
-        /// <summary>No toolbox can be opened here, so no tool is found.</summary>
-        public void SetToolByName(string toolboxPath, string toolName)
-        {
-            throw new System.Runtime.InteropServices.COMException("The tool " + toolName + " was not found in " + toolboxPath + ".");
-        }
-        public void Invoke(object pEnvironment)
-        {
-            throw new System.Runtime.InteropServices.COMException("No geoprocessing engine is available to run " + m_tool.Name + ".");
-        }
+        /// <summary>Opens the toolbox file and takes its tool of that name; throws when there is none.</summary>
+        public void SetToolByName(string toolboxPath, string toolName) { m_tool = new GPToolboxObject(toolboxPath).OpenTool(toolName); }
+        /// <summary>The tool's dialog belongs to the host, which is not here: nothing is shown.</summary>
+        public void Invoke(object pEnvironment) { }
     }
 }

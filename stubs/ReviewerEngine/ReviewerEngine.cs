@@ -128,6 +128,7 @@ namespace ESRI.ArcGIS.ReviewerEngine
     }
     public interface IRevSelectionSetEvents_Event { }
     public interface IRevSession { }
+    [ComImport, Guid("7E3C1B20-5D4A-4F6E-8B19-2A0C9D3E4F51"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IRevSessionManager
     {
         IRevSessionNameEnum GetRevSessionNames(Geodatabase.IWorkspace ipRevSessionWorkspace);
@@ -160,6 +161,7 @@ namespace ESRI.ArcGIS.ReviewerEngine
     public interface IRevWorkspaceFields { }
     public interface IRevXPathExpression { }
     public interface IRevXPathExpressionCollection { }
+    [ComImport, Guid("7E3C1B20-5D4A-4F6E-8B19-2A0C9D3E4F52"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IReviewerBatchJobHelper
     {
         IRevBatchJob OpenBatchJob(string bstrBatchJobLocation, IPLTSProcessingErrorCollection ipProcessErrors);

@@ -531,7 +531,12 @@ namespace ESRI.ArcGIS.JTX
             return t == null ? null : Activator.CreateInstance(t);
         }
 
-        public string GetToolboxPath() { return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Toolboxes"); }
+        /// <summary>The system toolboxes' folder: ArcToolbox\Toolboxes of the ArcGIS install (InstallDir of HKLM\SOFTWARE\ESRI\ArcGIS), "" without one.</summary>
+        public string GetToolboxPath()
+        {
+            string install = Microsoft.Win32.Registry.GetValue(@"HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\ArcGIS", "InstallDir", null) as string;
+            return install == null ? "" : Path.Combine(install, @"ArcToolbox\Toolboxes");
+        }
 
         /// <summary>Areas of interest are drawn on the map control, which is not here: no job's area overlaps.</summary>
         public bool DoesLOIOverlap(IJTXDatabase database, IGeometry loi, int jobTypeID, int jobID, out string overlappingJobs)

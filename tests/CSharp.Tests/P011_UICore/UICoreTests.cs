@@ -109,30 +109,80 @@ public class UICoreTests
         Assert.Contains(args, a => a.ToString().Contains("/data/Tools.tbx"));
     }
 
-    /// <summary>The reviewer editors fill in from the step's arguments, and stop at the reviewer engine's COM classes on OK.</summary>
-    [Fact]
-    public void ReviewerSessionEditorShowsTheSessionNameAndStopsAtTheReviewerEngine()
+    /// <summary>Sets a value of HKLM for the action and puts the old one back.</summary>
+    static void WithValue(string path, string name, string value, Action act)
     {
-        var db = Db();
-        // The editor lists the data workspaces of the database's connection: the sample connection beside the tests.
-        RegistryKey key = Registry.LocalMachine.CreateSubKey(@"Software\ESRI\WMX\10.8");
-        object saved = key.GetValue("ConnPath");
-        key.SetValue("ConnPath", AppDomain.CurrentDomain.BaseDirectory);
-        OnDialog<CreateReviewerSessionArgEditor>(f =>
-        {
-            Assert.Equal("QA [JOB:ID]", Find<TextBox>(f, "txtSessionName").Text);
-            Assert.ThrowsAny<Exception>(() => Find<Button>(f, "btnOk").PerformClick());
-            f.Close();
-        });
-        try
-        {
-            new CreateReviewerSessionArgEditor(db).ShowDialog(new object[] { "/SessionName:QA [JOB:ID]" }, out object[] args);
-        }
+        RegistryKey key = Registry.LocalMachine.CreateSubKey(path);
+        object saved = key.GetValue(name);
+        key.SetValue(name, value);
+        try { act(); }
         finally
         {
-            if (saved == null) key.DeleteValue("ConnPath"); else key.SetValue("ConnPath", saved);
+            if (saved == null) key.DeleteValue(name); else key.SetValue(name, saved);
             key.Close();
         }
+    }
+
+    /// <summary>The system toolboxes are those of the install's toolbox folder: the sample one beside the tests.</summary>
+    [Fact]
+    public void LaunchGPToolEditorOpensTheToolOfASystemToolboxWithTheStepsValues()
+    {
+        var db = Db();
+        object[] args = null;
+        WithValue(@"SOFTWARE\ESRI\ArcGIS", "InstallDir", AppDomain.CurrentDomain.BaseDirectory, () =>
+        {
+            OnDialog<LaunchGPToolArgEditor>(f =>
+            {
+                Assert.Equal("Workflow Manager Tools", Find<ComboBox>(f, "cboSystemToolboxes").Text);
+                Assert.Equal(new[] { "Create Job Data Replica", "Synchronize Job Data", "Clear Replication Info" }, Find<ComboBox>(f, "cboTools").Items.Cast<object>().Select(o => o.ToString()));
+                Assert.Equal("Clear Replication Info", Find<ComboBox>(f, "cboTools").Text);
+                Assert.Equal("http://child", Find<DataGridView>(f, "gridParameters").Rows[0].Cells[1].Value);
+                Find<ComboBox>(f, "cboOutParam").SelectedItem = "Output_Status";
+                Find<Button>(f, "cmdOK").PerformClick();
+            });
+            new LaunchGPToolArgEditor(db).ShowDialog(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child" }, out args);
+        });
+        Assert.Equal(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child", "/outParam:Output_Status" }, args);
+    }
+
+    /// <summary>The reviewer editors list the data workspaces of the database's connection: the sample connection beside the tests.</summary>
+    static object[] Edit<T>(Func<IJTXDatabase, T> editor, Action<T> act, params object[] argsIn) where T : Form
+    {
+        object[] args = null;
+        WithValue(@"Software\ESRI\WMX\10.8", "ConnPath", AppDomain.CurrentDomain.BaseDirectory, () =>
+        {
+            OnDialog(act);
+            object[] call = { argsIn, null };
+            Assert.Equal(DialogResult.OK, typeof(T).GetMethod("ShowDialog", new[] { typeof(object[]), typeof(object[]).MakeByRefType() }).Invoke(editor(Db()), call));
+            args = (object[])call[1];
+        });
+        return args;
+    }
+
+    [Fact]
+    public void ReviewerSessionEditorGivesItsArgumentsOnOK()
+    {
+        object[] args = Edit(db => new CreateReviewerSessionArgEditor(db), f =>
+        {
+            Assert.Equal("QA [JOB:ID]", Find<TextBox>(f, "txtSessionName").Text);
+            Find<Button>(f, "btnOk").PerformClick();
+        }, "/SessionName:QA [JOB:ID]");
+        Assert.Equal(new object[] { "/SessionName:\"QA [JOB:ID]\"", "/StoreInJobDW", "/RevWSVersion:[JOB:VERSION]", "/SessionUserName:[JOB:ASSIGNED_TO]", "/CheckDuplicateResults:SESSION" }, args);
+    }
+
+    /// <summary>The batch job's checks name no versioned data, so only changed features cannot be asked for.</summary>
+    [Fact]
+    public void ReviewerBatchJobEditorOpensTheBatchJobAndGivesItsArgumentsOnOK()
+    {
+        string rbj = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".rbj");
+        File.WriteAllText(rbj, "<BatchJob><Check/><Check/></BatchJob>");
+        object[] args = Edit(db => new RunReviewerBatchJobArgEditor(db), f =>
+        {
+            Assert.False(Find<CheckBox>(f, "chkChangedOnly").Enabled);
+            Find<Button>(f, "btnOK").PerformClick();
+        }, "/BatchJobPath:" + rbj, "/ChangedFeaturesOnly", "/RevSessionName:QA");
+        File.Delete(rbj);
+        Assert.Equal(new object[] { "/BatchJobPath:" + rbj, "/AreaValidation:AOI", "/RevSessionName:QA", "/RevIsSameAsJobDW", "/RevWSVersion:[JOB:VERSION]", "/ResultsCreatedBy:[JOB:ASSIGNED_TO]" }, args);
     }
 
     /// <summary>The copies are made; the activity logged for them then needs the property set COM class, which stops the job.</summary>

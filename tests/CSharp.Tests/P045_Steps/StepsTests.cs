@@ -265,4 +265,33 @@ public class StepsTests : IDisposable
             Assert.Equal(new[] { "8", "10" }, licenceCodes);
         });
     }
+
+    private class Feedback : IJTXCustomStepFeedback
+    {
+        public readonly List<string> Messages = new List<string>();
+        public void AddMessage(jtxCustomStepMessageType type, string message) { Messages.Add(type + ": " + message); }
+    }
+
+    /// <summary>The tool of the sample system toolbox runs through the geoprocessor stand-in, behind the licences the step names.</summary>
+    [Fact]
+    public void TheToolStepRunsItsToolAndReturnsItsOutputOrOne()
+    {
+        WithValues(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, new Dictionary<string, string> { { Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory } }, () =>
+        {
+            LaunchGPTool step = Step<LaunchGPTool>();
+            var feedback = new Feedback();
+            IJTXCustomStepFeedback ipFeedback = feedback;
+            object[] tool = { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child" };
+            object[] argv = tool.Concat(new object[] { "/outParam:Output_Status", "/attach" }).ToArray();
+            Assert.True(step.ValidateArguments(ref argv));
+            Assert.Equal(0, step.Execute(1, 1, ref argv, ref ipFeedback));
+            Assert.Equal(new[] { "jtxStepMsgInformative: Executing: ClearReplicationInfo http://child 0" + Environment.NewLine + "Succeeded." }, feedback.Messages);
+            Assert.Contains(Enumerable.Range(0, Job(1).Attachments.Count), i => Job(1).Attachments[i].Folder.EndsWith("ClearReplicationInfo_1.log"));
+            Assert.Equal(1, step.Execute(1, 1, ref tool, ref ipFeedback));
+            argv = tool.Concat(new object[] { "/license:10" }).ToArray();
+            Assert.Equal(0, step.Execute(1, 1, ref argv, ref ipFeedback));
+            Assert.StartsWith("jtxStepMsgError: ", feedback.Messages.Last());
+            File.Delete(Path.Combine(Path.GetTempPath(), "ClearReplicationInfo_1.log"));
+        });
+    }
 }

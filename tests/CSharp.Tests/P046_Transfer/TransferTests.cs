@@ -203,11 +203,13 @@ public class TransferTests : P046Fixture
         Assert.Equal(new[] { Res.UserIsNotAdmin }, ImportPackage(wpk, DialogResult.OK));
     }
 
+    /// <summary>The replication tools of the sample toolbox run through the geoprocessor stand-in, which does no tool's work.</summary>
     [Fact]
-    public void ReplicationStoresItsNodesAndStopsAtTheLookupOfItsTools()
+    public void ReplicationStoresItsNodesRunsItsToolsAndClearsTheReplica()
     {
-        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, m_dir);
+        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory);
         var said = new List<string>();
+        Func<Form, DialogResult> status = dialog => { said.Add(dialog.Text + ": " + Get<Label>(dialog, "lblStatus").Text + ": " + Get<TextBox>(dialog, "txtMessages").Text.Trim()); return DialogResult.OK; };
         Select("P046");
         Click<ManageReplicationCommand>(form =>
         {
@@ -219,16 +221,17 @@ public class TransferTests : P046Fixture
             grid.Rows[1].Cells["colServerURL"].Value = "http://child";
             grid.Rows[1].Cells["colReplicaType"].Value = true;
             Get<ToolStripButton>(form, "btnCreateReplica").PerformClick();
+            Assert.Equal(new[] { "P046", "Child" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
             Get<ToolStripButton>(form, "btnSync").PerformClick();
             grid.Rows[1].Selected = true;
             Get<ToolStripButton>(form, "btnDelete").PerformClick();
             return DialogResult.Cancel;
-        }, Said(said), Said(said), Said(said), Said(said, DialogResult.Yes), Said(said));
-        string tbx = Path.Combine(m_dir, Constants.ARCGIS_TOOLBOXES_FOLDER, Constants.JTX_TOOLBOX) + ".tbx";
-        Assert.Equal(new[] { Res.SavePendingChanges, string.Format(Res.ReplicationFailedToFindTool, Constants.JTX_CREATEJOBDATAREAPLICA, tbx),
-            string.Format(Res.ReplicationFailedToFindTool, Constants.JTX_SYNCHRONIZEJOBDATA, tbx), Res.ConfirmDeleteReplicationNodes,
-            string.Format(Res.ReplicationFailedToFindTool, Constants.JTX_CLEARREPLICATIONINFO, tbx) }, said);
-        Assert.Equal(new[] { "P046", "Child" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
+        }, Said(said), status, status, Said(said, DialogResult.Yes));
+        Assert.Equal(new[] { Res.SavePendingChanges,
+            Res.ReplicationCreateReplica + ": " + Res.ReplicationCreateReplicaSuccess + ": Executing: CreateJobDataReplica P046 http://parent Child true http://child" + Environment.NewLine + "Succeeded.",
+            Res.ReplicationSyncReplica + ": " + Res.ReplicationSyncReplicaSuccess + ": Executing: SynchronizeJobData P046 http://parent Child true http://child " + DateTime.MinValue.ToString(System.Globalization.CultureInfo.InvariantCulture) + Environment.NewLine + "Succeeded.",
+            Res.ConfirmDeleteReplicationNodes }, said);
+        Assert.Equal(new[] { "P046" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
     }
 
     [Fact]

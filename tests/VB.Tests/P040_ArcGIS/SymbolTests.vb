@@ -72,13 +72,20 @@ Public Class SymbolTests
         Assert.Same(ipLayer, CType(items(1), IAnnotateLayerProperties).FeatureLayer)
     End Sub
 
+    ''' <summary>The geoprocessor stand-in does no tool's work: each tool succeeds and its messages name it and its values.</summary>
     <Fact>
-    Public Sub TheGeoprocessingHelpersStopAtTheComClassesOfTheGeoprocessor()
-        Dim ex As ApplicationException = Assert.Throws(Of ApplicationException)(Function() New GpManagementHelper())
-        Assert.StartsWith("Unable to start the geoprocessor: ", ex.Message)
-        Assert.Throws(Of ApplicationException)(Function() New GpAnalysisHelper())
-        Assert.Throws(Of DllNotFoundException)(Function() New ManipulateGPItems(New MxApplicationClass).GetGPItem("Buffer_analysis", ""))
-        Assert.Null(New GPToolboxUtils().GetToolboxes(Path.GetTempPath()))
+    Public Sub TheGeoprocessingHelpersRunTheirToolsThroughTheGeoprocessor()
+        Using pManagement As New GpManagementHelper()
+            pManagement.DissolveFeatures("parcels", "/data", "zones", "ZONE", True)
+            Assert.Equal("Executing: Dissolve parcels /data" & Path.DirectorySeparatorChar & "zones ZONE  MULTI_PART" & Environment.NewLine & "Succeeded.", pManagement.GpMessages)
+        End Using
+        Using pAnalysis As New GpAnalysisHelper()
+            pAnalysis.Identity("parcels", "zones", "/data/out", "0.5")
+            Assert.StartsWith("Executing: Identity parcels zones /data/out ALL 0.5 NO_RELATIONSHIPS", pAnalysis.GpMessages)
+        End Using
+        Dim ipToolboxes = New GPToolboxUtils().GetToolboxes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ArcToolbox", "Toolboxes"))
+        Assert.Equal("Workflow Manager Tools", ipToolboxes.Next().DisplayName)
+        Assert.Null(ipToolboxes.Next())
     End Sub
 
     <Fact>
