@@ -104,7 +104,9 @@ namespace Infragistics.Win.UltraWinDock
         public PaneSettings Settings { get; private set; }
         public bool Pinned { get; set; }
         public Size FlyoutSize { get; set; }
-        public string TextTab { get { return m_textTab; } set { m_textTab = value; Relayout(); } }
+        internal TabPage Tab;
+        /// <summary>A new caption shows on the pane's tab; the panes stay as they are.</summary>
+        public string TextTab { get { return m_textTab; } set { m_textTab = value; if (Tab != null) Tab.Text = value; } }
         public bool Closed { get { return m_closed; } set { m_closed = value; Relayout(); } }
 
         public Control Control
@@ -199,6 +201,8 @@ namespace Infragistics.Win.UltraWinDock
             {
                 DockableControlPane controlPane = pane as DockableControlPane;
                 TabPage page = new TabPage(controlPane != null ? controlPane.TextTab ?? controlPane.Text : pane.Text) { Tag = pane };
+                if (controlPane != null)
+                    controlPane.Tab = page;
                 Image image = controlPane != null ? Appearance.ImageOf(controlPane.Settings.TabAppearance) : null;
                 if (image != null)
                 {
@@ -299,7 +303,7 @@ namespace Infragistics.Win.UltraWinDock
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
 
-    /// <summary>Docks panes of controls on the sides of a host control; the last docked area fills the rest.</summary>
+    /// <summary>Docks panes of controls on the sides of a host control; the last area docked at the top or bottom fills the rest, beside those docked left or right.</summary>
     public class UltraDockManager : Component, ISupportInitialize
     {
         private ContainerControl m_host;
@@ -385,7 +389,7 @@ namespace Infragistics.Win.UltraWinDock
             m_host.SuspendLayout();
             DockAreaPane fill = null;
             foreach (DockAreaPane area in DockAreas)
-                if (area.DockedLocation != DockedLocation.Floating && area.IsShown)
+                if ((area.DockedLocation == DockedLocation.DockedTop || area.DockedLocation == DockedLocation.DockedBottom) && area.IsShown)
                     fill = area;
             foreach (Splitter splitter in m_splitters)
                 splitter.Dispose();

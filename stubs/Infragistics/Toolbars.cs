@@ -262,6 +262,8 @@ namespace Infragistics.Win.UltraWinToolbars
         {
             ToolStripTextBox box = new ToolStripTextBox();
             box.MaxLength = MaxLength > 0 ? MaxLength : 32767;
+            // On a toolbar, Mono measures the text box 0 px wide; it keeps its default width.
+            box.Control.MinimumSize = new Size(box.Width, 0);
             box.TextChanged += delegate
             {
                 Text = box.Text;

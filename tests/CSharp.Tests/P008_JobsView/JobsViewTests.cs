@@ -338,6 +338,8 @@ public class JobsViewTests : IDisposable
         string copy = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Constants.APPDATA_FOLDER, "jtxuiconfig.xml");
         var layout = System.Xml.Linq.XDocument.Load(copy);
         Assert.Equal(9, layout.Descendants("JOB_PANEL").Count());
+        // The workflow pane, docked right, is shown beside the job panels.
+        Assert.NotEqual(0, ((Control)View.JobPanels.Last()).Height);
         layout.Descendants("JOB_PANEL").Single(e => (string)e.Attribute("view_class_name") == "ESRI.ArcGIS.JTXUI.subpanelHolds").Remove();
         layout.Save(copy);
 
@@ -446,6 +448,9 @@ public class JobsViewTests : IDisposable
         Assert.Equal(1, grid.Rows.Count);
 
         SelectRow(grid, 0);
+        // The view refreshes its pane's caption every few hundred milliseconds; the hold stays selected.
+        View.GetType().GetMethod("timerRefresh_Tick", F).Invoke(View, new object[] { null, EventArgs.Empty });
+        Application.DoEvents();
         Answer(f => { Assert.Contains(f.Controls.OfType<TextBox>(), t => t.Text == "Waiting for data"); f.DialogResult = DialogResult.OK; });
         Find<Button>(panel, "button_viewHold").PerformClick();
         Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });

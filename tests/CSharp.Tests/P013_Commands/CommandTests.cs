@@ -296,6 +296,7 @@ public class CommandTests : IDisposable
     public void SearchJobsFromTheToolbar()
     {
         ToolStripTextBox box = Strips().SelectMany(t => t.Items.OfType<ToolStripTextBox>()).Single(t => t.ToolTipText == Text("CaptionSearchJobs"));
+        Assert.NotEqual(0, box.Width);
         box.Text = "parcel";
         typeof(ToolStripTextBox).GetMethod("OnKeyDown", F).Invoke(box, new object[] { new KeyEventArgs(Keys.Return) });
         Assert.Equal(new[] { 1, 3 }, Listed);
