@@ -224,12 +224,14 @@ namespace Infragistics.Win.UltraWinDock
             };
             if (Manager != null && Manager.ShowCloseButton)
             {
-                tabs.ContextMenuStrip = new ContextMenuStrip();
-                tabs.ContextMenuStrip.Items.Add("Close", null, delegate
+                // The menu is the tabs' own: a right click in a pane's control is that control's.
+                ContextMenuStrip menu = new ContextMenuStrip();
+                menu.Items.Add("Close", null, delegate
                 {
                     if (tabs.SelectedTab != null)
                         Manager.RaisePaneButtonClick((DockablePaneBase)tabs.SelectedTab.Tag, PaneButton.Close);
                 });
+                tabs.MouseUp += (sender, e) => { if (e.Button == MouseButtons.Right) menu.Show(tabs, e.Location); };
             }
             return tabs;
         }

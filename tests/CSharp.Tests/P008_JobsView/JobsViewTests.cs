@@ -416,6 +416,25 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "M. Garcia", "A. Lopez" }, Enumerable.Range(0, owners.Count).Select(i => owners[i].get_Data(0)));
     }
 
+    [Fact]
+    public void TheFirstRowOfAnEmptyLinkedTableIsShownAndCheckedBeforeItIsSaved()
+    {
+        Open(auxProps: ReviewProps.Substring(ReviewProps.IndexOf("<AuxProps TABLE_NAME='PARCEL_OWNERS'")));
+        SelectJob(1);
+        var panel = ShowTab<subpanelLinkedProperties>();
+        var linked = Editor(panel, "CtrlLinkedPropertyPanel");
+        Raise(All(panel).OfType<UltraGrid>().Single(), "OnMouseUp", new MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0));
+        ((ContextMenuStrip)Get(linked, "rowContextMenu")).Close();
+        RefreshCaption();
+        ((ToolStripMenuItem)Get(linked, "menuItemAdd")).PerformClick();
+        Answer(f => f.DialogResult = DialogResult.OK);
+        View.Save();
+        Assert.Equal(UIText("ExtPropFieldsRequiredError"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);
+        All(panel).OfType<UltraGrid>().Single().Rows[0].Cells["OWNER_NAME*"].Value = "A. Lopez";
+        View.Save();
+        Assert.Equal("A. Lopez", AuxRecord("PARCEL_OWNERS").get_Data(0));
+    }
+
     /// <summary>The action ends at the creation of a COM class (here the property set that logging uses), which Mono cannot create.</summary>
     static void StopsAtComClass(Action action) => Assert.IsType<DllNotFoundException>(Record.Exception(action));
 
@@ -425,6 +444,13 @@ public class JobsViewTests : IDisposable
     {
         grid.Selected.Rows.Clear();
         grid.Rows[row].Selected = true;
+    }
+
+    /// <summary>What the view does every few hundred milliseconds: the active pane's caption shows whether it has changes.</summary>
+    void RefreshCaption()
+    {
+        View.GetType().GetMethod("timerRefresh_Tick", F).Invoke(View, new object[] { null, EventArgs.Empty });
+        Application.DoEvents();
     }
 
     string[] Rows(UltraGrid grid, string column) => grid.Rows.Select(r => r.Cells[column].Value?.ToString()).ToArray();
@@ -448,9 +474,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(1, grid.Rows.Count);
 
         SelectRow(grid, 0);
-        // The view refreshes its pane's caption every few hundred milliseconds; the hold stays selected.
-        View.GetType().GetMethod("timerRefresh_Tick", F).Invoke(View, new object[] { null, EventArgs.Empty });
-        Application.DoEvents();
+        RefreshCaption();
         Answer(f => { Assert.Contains(f.Controls.OfType<TextBox>(), t => t.Text == "Waiting for data"); f.DialogResult = DialogResult.OK; });
         Find<Button>(panel, "button_viewHold").PerformClick();
         Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });
