@@ -511,7 +511,7 @@ namespace ESRI.ArcGIS.Geodatabase
 
     /// <summary>
     /// Works out a where clause as the DBMS would, on the stand-in's rows: comparisons (=, &lt;&gt;, &lt;, &gt;, &lt;=,
-    /// &gt;=), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR and
+    /// &gt;=, LIKE), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR and
     /// parentheses. A quoted value compared with a number or a date column is read as a number or a date.
     /// </summary>
     internal class WhereClause
@@ -603,6 +603,7 @@ namespace ESRI.ArcGIS.Geodatabase
                 case ">": return r => Compare(left(r), right(r)) > 0;
                 case "<=": return r => Compare(left(r), right(r)) <= 0;
                 case ">=": return r => Compare(left(r), right(r)) >= 0;
+                case "LIKE": return r => left(r) is string s && right(r) is string p && Regex.IsMatch(s, "^" + Regex.Escape(p).Replace("%", ".*").Replace("_", ".") + "$", RegexOptions.Singleline);
                 default: m_pos--; throw Error();
             }
         }

@@ -1,6 +1,7 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTXUI;
@@ -8,6 +9,7 @@ using ESRI.ArcGIS.JTXUI.Forms;
 using ESRI.ArcGIS.JTXUI.QueryBuilder;
 using ESRI.ArcGIS.JTXUI.StepEditorForms;
 using ESRI.ArcGIS.PublishToArcGISOnline.Forms;
+using Infragistics.Win.UltraWinGrid;
 using Microsoft.Win32;
 using Xunit;
 
@@ -60,6 +62,26 @@ public class UICoreTests
         Assert.Equal("JTX_JOBS.JOB_ID,JTX_JOBS.JOB_NAME", query.FieldNames);
         Assert.Equal("JTX_JOBS.ASSIGNED_TO = 'alice'", query.WhereClause);
         Assert.Equal(new[] { 1 }, new JTXQueryResults(null, query).JobIDs);
+    }
+
+    [Fact]
+    public void AFilterRowAddedByAClickCountsOnceAValueIsEnteredInIt()
+    {
+        var db = Db();
+        using (var form = new JobQueryForm(db, db.ConfigurationManager.GetPublicQueryContainer()))
+        {
+            form.Show();
+            var filter = Find<QueryFilterControl>(form, "queryFilterControl");
+            ((TabControl)filter.Parent.Parent).SelectedTab = (TabPage)filter.Parent;
+            filter.SQL = "JTX_JOBS.ASSIGNED_TO = 'alice'";
+            var grid = Find<UltraGrid>(filter, "ultraGrid_inputFilter");
+            typeof(UltraGrid).GetMethod("OnMouseDown", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, new object[] { new MouseEventArgs(MouseButtons.Left, 1, 5, grid.Height - 5, 0) });
+            Assert.Equal("JTX_JOBS.ASSIGNED_TO = 'alice'", filter.SQL);
+            grid.ActiveRow.Cells["Field"].Value = "Jobs.Job Name";
+            grid.ActiveRow.Cells["Operator"].Value = "=";
+            grid.ActiveRow.Cells["Value"].Value = "Parcel split";
+            Assert.Equal("JTX_JOBS.ASSIGNED_TO = 'alice' AND JTX_JOBS.JOB_NAME = 'Parcel split'", filter.SQL);
+        }
     }
 
     [Fact]
