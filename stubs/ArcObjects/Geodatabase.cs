@@ -196,7 +196,8 @@ namespace ESRI.ArcGIS.Geodatabase
             owner = parts.Length > 1 ? parts[parts.Length - 2] : "";
             db = parts.Length > 2 ? parts[parts.Length - 3] : "";
         }
-        public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements("Table").Select(t => (IDataset)new GdbTable(this, t))); }
+        /// <summary>Each element of the root is a table (a feature class where it has a shape type), as OpenTable finds it.</summary>
+        public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements().Select(t => (IDataset)OpenTable(t.Name.LocalName)).Where(d => type == esriDatasetType.esriDTAny || d.Type == type)); }
         internal readonly XElement Root;
         private XElement m_saved;
         public GdbWorkspace(XElement root) { Root = root; }

@@ -85,6 +85,22 @@ public class UICoreTests
     }
 
     [Fact]
+    public void TheSqlTabShowsItsControlsWithinThePageAndListsTheTables()
+    {
+        var db = Db();
+        using (var form = new JobQueryForm(db, db.ConfigurationManager.GetPublicQueryContainer()))
+        {
+            form.Show();
+            Find<Button>(form, "button_switchToSQL").PerformClick();
+            var sql = Find<QueryBuilderControl>(form, "querySQLControl");
+            Application.DoEvents();
+            foreach (Control c in sql.Controls.Cast<Control>().Concat(sql.Controls.OfType<GroupBox>().SelectMany(g => g.Controls.Cast<Control>())))
+                Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), c.Name + " lies within " + c.Parent.Name);
+            Assert.Contains("JTX_JOBS", Find<ListBox>(sql, "ltbTables").Items.Cast<string>());
+        }
+    }
+
+    [Fact]
     public void StepTypeEditorAddsAnExecutableStepType()
     {
         var db = Db();
