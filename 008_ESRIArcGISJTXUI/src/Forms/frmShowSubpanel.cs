@@ -24,7 +24,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 			Text = m_pPanel.Title;
 			ClientSize = new System.Drawing.Size(480, 400);
 			StartPosition = FormStartPosition.CenterParent;
-			Panel buttons = new Panel { Dock = DockStyle.Bottom, Height = 36 };
+			Panel buttons = new Panel { Dock = DockStyle.Bottom, Size = new System.Drawing.Size(ClientSize.Width, 36) };
 			Button ok = new Button { Text = Properties.Resources.OK, Anchor = AnchorStyles.Right | AnchorStyles.Top, Location = new System.Drawing.Point(310, 6) };
 			Button cancel = new Button { Text = Properties.Resources.Cancel, Anchor = AnchorStyles.Right | AnchorStyles.Top, Location = new System.Drawing.Point(395, 6), DialogResult = DialogResult.Cancel };
 			ok.Click += cmdOK_Click;

@@ -160,14 +160,18 @@ public class StepsTests : IDisposable
         WithInstallDir(() =>
         {
             string[] shown = null;
+            bool buttonsShown = false;
             Answer(f =>
             {
                 shown = All(f).OfType<TextBox>().Where(t => t.Visible).Select(t => t.Text).ToArray();
+                Control buttons = ((Button)f.CancelButton).Parent;
+                buttonsShown = buttons.Controls.Cast<Control>().All(b => buttons.ClientRectangle.Contains(b.Bounds));
                 All(f).OfType<TextBox>().First(t => t.Text == "M. Garcia").Text = "J. Doe";
                 All(f).OfType<Button>().First(b => b.DialogResult != DialogResult.Cancel).PerformClick();
             });
             Assert.Equal(1, Execute(Step<EditExtendedProperties>(), 1, "/Property:PARCEL_INFO.OWNER"));
             Assert.Equal(new[] { "M. Garcia" }, shown);
+            Assert.True(buttonsShown, "OK and Cancel lie within the dialog");
             IJTXAuxRecord record = ((IJTXAuxProperties)Job(1)).GetRecordContainer("PARCEL_INFO").GetRecords()[0];
             Assert.Equal("J. Doe", record.get_Data(1));
         });
