@@ -197,7 +197,8 @@ namespace ESRI.ArcGIS.Geodatabase
             owner = parts.Length > 1 ? parts[parts.Length - 2] : "";
             db = parts.Length > 2 ? parts[parts.Length - 3] : "";
         }
-        public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements("Table").Select(t => (IDataset)new GdbTable(this, t))); }
+        /// <summary>Each element of the root is a table (a feature class where it has a shape type), as OpenTable finds it.</summary>
+        public IEnumDataset get_Datasets(esriDatasetType type) { return new GdbEnumDataset(Root.Elements().Select(t => (IDataset)OpenTable(t.Name.LocalName)).Where(d => type == esriDatasetType.esriDTAny || d.Type == type)); }
         internal readonly XElement Root;
         private XElement m_saved;
         public GdbWorkspace(XElement root) { Root = root; }
@@ -512,7 +513,7 @@ namespace ESRI.ArcGIS.Geodatabase
 
     /// <summary>
     /// Works out a where clause as the DBMS would, on the stand-in's rows: comparisons (=, &lt;&gt;, &lt;, &gt;, &lt;=,
-    /// &gt;=), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR and
+    /// &gt;=, LIKE), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR and
     /// parentheses. A quoted value compared with a number or a date column is read as a number or a date.
     /// </summary>
     internal class WhereClause
@@ -604,6 +605,7 @@ namespace ESRI.ArcGIS.Geodatabase
                 case ">": return r => Compare(left(r), right(r)) > 0;
                 case "<=": return r => Compare(left(r), right(r)) <= 0;
                 case ">=": return r => Compare(left(r), right(r)) >= 0;
+                case "LIKE": return r => left(r) is string s && right(r) is string p && Regex.IsMatch(s, "^" + Regex.Escape(p).Replace("%", ".*").Replace("_", ".") + "$", RegexOptions.Singleline);
                 default: m_pos--; throw Error();
             }
         }

@@ -337,6 +337,8 @@ public class JobsViewTests : IDisposable
         string copy = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Constants.APPDATA_FOLDER, "jtxuiconfig.xml");
         var layout = System.Xml.Linq.XDocument.Load(copy);
         Assert.Equal(9, layout.Descendants("JOB_PANEL").Count());
+        // The workflow pane, docked right, is shown beside the job panels.
+        Assert.NotEqual(0, ((Control)View.JobPanels.Last()).Height);
         layout.Descendants("JOB_PANEL").Single(e => (string)e.Attribute("view_class_name") == "ESRI.ArcGIS.JTXUI.subpanelHolds").Remove();
         layout.Save(copy);
 
@@ -422,6 +424,25 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "M. Garcia", "A. Lopez" }, Enumerable.Range(0, owners.Count).Select(i => owners[i].get_Data(0)));
     }
 
+    [Fact]
+    public void TheFirstRowOfAnEmptyLinkedTableIsShownAndCheckedBeforeItIsSaved()
+    {
+        Open(auxProps: ReviewProps.Substring(ReviewProps.IndexOf("<AuxProps TABLE_NAME='PARCEL_OWNERS'")));
+        SelectJob(1);
+        var panel = ShowTab<subpanelLinkedProperties>();
+        var linked = Editor(panel, "CtrlLinkedPropertyPanel");
+        Raise(All(panel).OfType<UltraGrid>().Single(), "OnMouseUp", new MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0));
+        ((ContextMenuStrip)Get(linked, "rowContextMenu")).Close();
+        RefreshCaption();
+        ((ToolStripMenuItem)Get(linked, "menuItemAdd")).PerformClick();
+        Answer(f => f.DialogResult = DialogResult.OK);
+        View.Save();
+        Assert.Equal(UIText("ExtPropFieldsRequiredError"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);
+        All(panel).OfType<UltraGrid>().Single().Rows[0].Cells["OWNER_NAME*"].Value = "A. Lopez";
+        View.Save();
+        Assert.Equal("A. Lopez", AuxRecord("PARCEL_OWNERS").get_Data(0));
+    }
+
     IEnumerable<string> History(string column) => ((JTXDatabase)m_app.CurrentDatabase).Store.Rows("JTX_HISTORY").Select(r => (string)r.Attribute(column));
 
     static object GetBase<T>(object o, string field) => typeof(T).GetField(field, F).GetValue(o);
@@ -430,6 +451,13 @@ public class JobsViewTests : IDisposable
     {
         grid.Selected.Rows.Clear();
         grid.Rows[row].Selected = true;
+    }
+
+    /// <summary>What the view does every few hundred milliseconds: the active pane's caption shows whether it has changes.</summary>
+    void RefreshCaption()
+    {
+        View.GetType().GetMethod("timerRefresh_Tick", F).Invoke(View, new object[] { null, EventArgs.Empty });
+        Application.DoEvents();
     }
 
     string[] Rows(UltraGrid grid, string column) => grid.Rows.Select(r => r.Cells[column].Value?.ToString()).ToArray();
@@ -453,6 +481,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(1, grid.Rows.Count);
 
         SelectRow(grid, 0);
+        RefreshCaption();
         Answer(f => { Assert.Contains(f.Controls.OfType<TextBox>(), t => t.Text == "Waiting for data"); f.DialogResult = DialogResult.OK; });
         Find<Button>(panel, "button_viewHold").PerformClick();
         Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });
