@@ -27,7 +27,27 @@ namespace ESRI.ArcGIS.esriSystem
         {
             if (s_callbacks == null) return;
             lock (s_callbacks.SyncRoot)
-                s_callbacks[comClass] = new ObjectCreationDelegate(aggregator => Marshal.GetIUnknownForObject(create()));
+                s_callbacks[comClass] = new ObjectCreationDelegate(aggregator => NewComObject(create));
+        }
+
+        /// <summary>
+        /// The COM object of a new managed object. Mono frees an object's COM wrapper when it finalizes the object, even
+        /// while the runtime-callable wrapper that `new` made still holds it (as when a domain unloads), and the wrapper's
+        /// release would then reach freed memory: the object is left out of finalization. Mono also keeps a handle of
+        /// the new wrapper on the thread that makes it, so it is made on a thread of its own that ends at once.
+        /// </summary>
+        private static IntPtr NewComObject(Func<object> create)
+        {
+            IntPtr unknown = IntPtr.Zero;
+            var thread = new System.Threading.Thread(() =>
+            {
+                object managed = create();
+                unknown = Marshal.GetIUnknownForObject(managed);
+                GC.SuppressFinalize(managed);
+            });
+            thread.Start();
+            thread.Join();
+            return unknown;
         }
 
         /// <summary>The managed object behind a COM object that this factory made (or the object itself).</summary>
