@@ -177,8 +177,8 @@ Public Class MapFeatureLayerCollection : Inherits MapLayerCollection
         Dim lys As IList = MyBase.GetLayers(slayerName)
 
         If Not lys Is Nothing AndAlso lys.Count > 0 Then
-            For Each layerref As BaseLayer In lys
-                layers.Add(CType(layerref.Layer, IFeatureLayer))
+            For Each layerref As ILayer In lys
+                layers.Add(CType(layerref, IFeatureLayer))
             Next
         End If
         Return layers

@@ -125,12 +125,8 @@ namespace ESRI.ArcGIS.ArcMapUI
         public void NewDocument(bool selectTemplate, string templatePath) { ((MxDocumentClass)Document).Replace(null); }
         public void OpenDocument(string path) { ((MxDocumentClass)Document).Replace(path); Caption = System.IO.Path.GetFileName(path) + " - ArcMap"; }
         public List<IExtension> Extensions { get; } = new List<IExtension>();
-        /// <summary>An extension by its class GUID or its ProgID, the class's full name.</summary>
-        public IExtension FindExtensionByCLSID(UID extensionCLSID)
-        {
-            string id = Convert.ToString(extensionCLSID.Value);
-            return Extensions.FirstOrDefault(e => e.GetType().GUID.ToString("B").Equals(id, StringComparison.OrdinalIgnoreCase) || e.GetType().FullName == id);
-        }
+        /// <summary>An extension by its class GUID or its ProgID.</summary>
+        public IExtension FindExtensionByCLSID(UID extensionCLSID) { return Extensions.FirstOrDefault(e => ComClass.Is(e, extensionCLSID.Value)); }
         public IExtension FindExtensionByName(string extensionName) { return Extensions.FirstOrDefault(e => e.Name == extensionName); }
         /// <summary>An extension by its name, or by its CLSID or ProgID given as a UID.</summary>
         public IExtension FindExtension(object nameOrID) { return nameOrID is string name ? FindExtensionByName(name) : FindExtensionByCLSID((UID)nameOrID); }

@@ -175,9 +175,10 @@ namespace ESRI.ArcGIS.Carto
         public IEnumElement LocateElements(IPoint Point, double Tolerance) { return m_graphics.LocateElements(Point, Tolerance); }
         public ILayer Layer(int Index) { return get_Layer(Index); }
         public IEnumLayer Layers(UID uid, bool recursive) { return get_Layers(uid, recursive); }
+        /// <summary>Removes the layer, at the top or in a group layer.</summary>
         public void DeleteLayer(ILayer Layer)
         {
-            if (!m_layers.Remove(Layer)) return;
+            if (!m_layers.Remove(Layer) && !m_layers.OfType<GroupLayerClass>().Any(g => g.Delete(Layer))) return;
             ItemDeleted?.Invoke(Layer);
             ContentsChanged();
         }
@@ -242,6 +243,7 @@ namespace ESRI.ArcGIS.Carto
         public int Count => m_layers.Count;
         public ILayer get_Layer(int Index) { return m_layers[Index]; }
         public void Add(ILayer Layer) { m_layers.Add(Layer); }
+        internal bool Delete(ILayer Layer) { return m_layers.Remove(Layer) || m_layers.OfType<GroupLayerClass>().Any(g => g.Delete(Layer)); }
         public void Draw(esriDrawPhase DrawPhase, IDisplay Display, ITrackCancel TrackCancel)
         {
             if (Visible)

@@ -1,6 +1,7 @@
 // Stand-in for the host's DataSourcesOleDB library: the text-file workspace reads the .csv and .txt files of a
 // folder as tables (the first line names the columns; values are comma-separated); OLE DB providers cannot be
-// had here, so an OLE DB workspace does not open.
+// had here, so an OLE DB workspace opens only where its connection string asks for the text driver
+// (Extended Properties=text) and then reads its Data Source folder as the text-file workspace does.
 using System;
 using System.IO;
 using System.Linq;
@@ -32,7 +33,13 @@ namespace ESRI.ArcGIS.DataSourcesOleDB
 
     public class OLEDBWorkspaceFactoryClass : OLEDBWorkspaceFactory
     {
-        public IWorkspace Open(IPropertySet ConnectionProperties, int hWnd) { throw new COMException("No OLE DB provider is available here.", unchecked((int)0x80004005)); }
+        public IWorkspace Open(IPropertySet ConnectionProperties, int hWnd)
+        {
+            var connection = new System.Data.Common.DbConnectionStringBuilder { ConnectionString = (string)ConnectionProperties.GetProperty("CONNECTSTRING") };
+            if (connection.TryGetValue("Extended Properties", out object driver) && driver.ToString().StartsWith("text", StringComparison.OrdinalIgnoreCase))
+                return new TextFileWorkspaceFactoryClass().OpenFromFile((string)connection["Data Source"], hWnd);
+            throw new COMException("No OLE DB provider is available here.", unchecked((int)0x80004005));
+        }
         public IWorkspace OpenFromFile(string fileName, int hWnd) { throw new COMException("No OLE DB provider is available here.", unchecked((int)0x80004005)); }
     }
 }

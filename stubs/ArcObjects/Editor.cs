@@ -16,7 +16,8 @@ namespace ESRI.ArcGIS.Editor
     }
 
     /// <summary>The host's editor extension: one edit session, on one workspace, at a time.</summary>
-    public class EditorClass : IEditLayers, ISnapEnvironment, IEditor, IExtension, IEditProperties4
+    [System.Runtime.InteropServices.ProgId("esriEditor.Editor")]
+    public class EditorClass : IEditLayers, ISnapEnvironment, IEditor, IExtension, IEditProperties4, IEditEvents_Event, IEditEvents2_Event, IEditEvents5_Event
     {
         public bool ClassicSnapping { get; set; }
         public string Name => "ESRI Object Editor";
@@ -26,12 +27,25 @@ namespace ESRI.ArcGIS.Editor
         {
             ((IWorkspaceEdit)workspace).StartEditing(true);
             EditWorkspace = workspace;
+            OnStartEditing?.Invoke();
         }
+        /// <summary>Saved edits are told before the session's end.</summary>
         public void StopEditing(bool saveChanges)
         {
             ((IWorkspaceEdit)EditWorkspace).StopEditing(saveChanges);
+            if (saveChanges) OnSaveEdits?.Invoke();
             EditWorkspace = null;
+            OnStopEditing?.Invoke(saveChanges);
         }
+        public event IEditEvents_OnStartEditingEventHandler OnStartEditing;
+        public event IEditEvents_OnStopEditingEventHandler OnStopEditing;
+        public event IEditEvents2_OnSaveEditsEventHandler OnSaveEdits;
+        // The stand-in keeps no operations or templates, so these are never raised.
+        public event IEditEvents2_OnStopOperationEventHandler OnStopOperation { add { } remove { } }
+        public event IEditEvents2_OnStartOperationEventHandler OnStartOperation { add { } remove { } }
+        public event IEditEvents5_OnTemplatesAddedEventHandler OnTemplatesAdded { add { } remove { } }
+        public event IEditEvents5_OnTemplatesRemovedEventHandler OnTemplatesRemoved { add { } remove { } }
+        public event IEditEvents5_OnTemplateModifiedEventHandler OnTemplateModified { add { } remove { } }
         private Framework.IApplication m_app;
         public void Startup(ref object initializationData) { m_app = initializationData as Framework.IApplication; }
         /// <summary>The map the editor works on: the focus map of its application.</summary>

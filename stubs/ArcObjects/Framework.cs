@@ -41,6 +41,15 @@ namespace ESRI.ArcGIS.Framework
     public interface IDockableWindowImageDef { int Bitmap { get; } }
     public interface IDockableWindow { string Caption { get; set; } bool IsVisible(); void Show(bool Show); object UserData { get; } }
     public interface IDockableWindowManager { IDockableWindow GetDockableWindow(esriSystem.UID dockWindowCLSID); }
+    internal static class ComClass
+    {
+        /// <summary>Whether the object's class is the one an identifier names: its "{CLSID}" or its ProgID (ProgId attribute, else the class's full name).</summary>
+        internal static bool Is(object o, object id)
+        {
+            string s = System.Convert.ToString(id);
+            return o != null && (o.GetType().GUID.ToString("B").Equals(s, System.StringComparison.OrdinalIgnoreCase) || System.Runtime.InteropServices.Marshal.GenerateProgIdForType(o.GetType()) == s);
+        }
+    }
     public interface ICommandBar { bool IsVisible(); void Dock(esriDockFlags dockFlags, ICommandBar referenceBar); }
     public enum esriDockFlags { esriDockHide, esriDockShow, esriDockToggle }
     public interface IMouseCursor { void SetCursor(object cursorID); }
@@ -74,6 +83,20 @@ namespace ESRI.ArcGIS.Framework
 
     public interface ICommandBars { ICommandItem Find(object identifier, bool noRecurse, bool noCreate); }
     public interface ICommandItem { string Name { get; } esriSystem.UID ID { get; } int Type { get; } string Caption { get; } string Category { get; } string Tooltip { get; } string Message { get; } esriSystem.ICommand Command { get; } void Execute(); }
+    /// <summary>A command of the host: the command's own texts; executing it clicks it.</summary>
+    public class CommandItemClass : ICommandItem
+    {
+        public CommandItemClass(esriSystem.ICommand command) { Command = command; }
+        public esriSystem.ICommand Command { get; }
+        public string Name => Command.Name;
+        public esriSystem.UID ID => null;
+        public int Type => 0;
+        public string Caption => Command.Caption;
+        public string Category => Command.Category;
+        public string Tooltip => Command.Tooltip;
+        public string Message => Command.Message;
+        public void Execute() { Command.OnClick(); }
+    }
     public interface IProgressDialogFactory { esriSystem.IStepProgressor Create(esriSystem.ITrackCancel trackCancel, int parentHWND); }
     public interface IProgressDialog2 { bool CancelEnabled { get; set; } string Title { get; set; } int Animation { get; set; } void ShowDialog(); void HideDialog(); }
     [System.Runtime.InteropServices.CoClass(typeof(ProgressDialogFactoryClass))] public interface ProgressDialogFactory : IProgressDialogFactory { }
@@ -106,7 +129,7 @@ namespace ESRI.ArcGIS.Framework
         public ICommandItem Find(object identifier, bool noRecurse, bool noCreate)
         {
             string id = System.Convert.ToString((identifier as esriSystem.IUID)?.Value ?? identifier);
-            return Items.Find(i => string.Equals(i.Name, id, System.StringComparison.OrdinalIgnoreCase));
+            return Items.Find(i => string.Equals(i.Name, id, System.StringComparison.OrdinalIgnoreCase) || ComClass.Is(i.Command, id));
         }
     }
     public class TemplatesClass : ITemplates

@@ -183,7 +183,8 @@ namespace ESRI.ArcGIS.Geodatabase
     /// out from its values (whole numbers, decimals, dates as yyyy-MM-ddTHH:mm:ss, text). Table attributes:
     /// oid (the object-ID column, default OBJECTID), shapeType and spatialReference (a feature class with the
     /// geometry in column SHAPE, written as GeometryText reads it), archive (the table holding its archived
-    /// versions, with GDB_FROM_DATE and GDB_TO_DATE), aliasName, and domains="FIELD:1=Name|2=Name;...".
+    /// versions, with GDB_FROM_DATE and GDB_TO_DATE), aliasName, domains="FIELD:1=Name|2=Name;...", and
+    /// subtypes="1=Name|2=Name" (the first is the default).
     /// Where clauses are worked out by WhereClause.
     /// </summary>
     internal partial class GdbWorkspace : IWorkspace, IFeatureWorkspace, IWorkspaceEdit, IDatabaseConnectionInfo2, ISQLSyntax
@@ -365,11 +366,26 @@ namespace ESRI.ArcGIS.Geodatabase
         public string FromFieldName => "GDB_FROM_DATE";
         public string ToFieldName => "GDB_TO_DATE";
 
-        public bool HasSubtype => false;
+        public bool HasSubtype => Element.Attribute("subtypes") != null;
         public IDomain get_Domain(int SubtypeCode, string FieldName) { return null; }
         public esriDatasetType Type => this is IFeatureClass ? esriDatasetType.esriDTFeatureClass : esriDatasetType.esriDTTable;
-        public IEnumSubtype Subtypes => null;
-        public int DefaultSubtypeCode => 0;
+        private GdbCodedDomain SubtypeCodes => HasSubtype ? new GdbCodedDomain("", (string)Element.Attribute("subtypes")) : null;
+        public IEnumSubtype Subtypes => HasSubtype ? new GdbEnumSubtype(SubtypeCodes) : null;
+        public int DefaultSubtypeCode => HasSubtype ? Convert.ToInt32(SubtypeCodes.get_Value(0)) : 0;
+    }
+
+    /// <summary>A class's subtypes: their names, with their codes.</summary>
+    internal class GdbEnumSubtype : IEnumSubtype
+    {
+        private readonly GdbCodedDomain m_codes;
+        private int m_next;
+        public GdbEnumSubtype(GdbCodedDomain codes) { m_codes = codes; }
+        public string Next(out int SubtypeCode)
+        {
+            SubtypeCode = m_next < m_codes.CodeCount ? Convert.ToInt32(m_codes.get_Value(m_next)) : 0;
+            return m_next < m_codes.CodeCount ? m_codes.get_Name(m_next++) : null;
+        }
+        public void Reset() { m_next = 0; }
     }
 
     internal class GdbFeatureClass : GdbTable, IFeatureClass, IGeoDataset

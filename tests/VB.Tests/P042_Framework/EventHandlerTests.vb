@@ -1,5 +1,10 @@
 Imports ESRI.ArcGIS.ArcMapUI
 Imports ESRI.ArcGIS.Carto
+Imports ESRI.ArcGIS.DataSourcesGDB
+Imports ESRI.ArcGIS.Editor
+Imports ESRI.ArcGIS.Framework
+Imports ESRI.ArcGIS.Geodatabase
+Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 Imports Esri.Dorvito.ArcGIS.Framework
 
 Public Class EventHandlerTests
@@ -28,7 +33,42 @@ Public Class EventHandlerTests
     End Sub
 
     <Fact>
-    Public Sub EditorEventsStopAtTheComClassThatFindsTheEditor()
-        Assert.Throws(Of DllNotFoundException)(Function() New EditorEventHandler(New MxApplicationClass))
+    Public Sub TheApplicationsEditorsEventsReachTheHandlersEvents()
+        Dim app As New MxApplicationClass
+        Dim editor As New EditorClass
+        app.Extensions.Add(editor)
+        Assert.Same(editor, New AppHelper(app).Editor)
+        Dim seen As New List(Of String)
+        Dim handler As New EditorEventHandler(app)
+        AddHandler handler.EditEvents_StartEditing, Sub(s, e) seen.Add("start" & If(e.Editor Is editor, "", " elsewhere"))
+        AddHandler handler.EditEvents2_SaveEdits, Sub(s, e) seen.Add("save")
+        AddHandler handler.EditEvents_StopEditing, Sub(s, e) seen.Add("stop " & e.SaveEdits)
+        Dim sData As String = Path.GetTempFileName()
+        Call <Data><Wells/></Data>.Save(sData)
+        Dim ipWorkspace As IWorkspace = New FileGDBWorkspaceFactoryClass().OpenFromFile(sData, 0)
+        editor.StartEditing(ipWorkspace)
+        editor.StopEditing(False)
+        editor.StartEditing(ipWorkspace)
+        editor.StopEditing(True)
+        Assert.Equal({"start", "stop False", "start", "save", "stop True"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub CommandsOnTheHostsCommandBarsAreFoundByGuidOrProgIDAndRun()
+        Dim app As New MxApplicationClass
+        Dim ipDoc As IMxDocument = CType(app.Document, IMxDocument)
+        Dim cmd As New ActivateContentsViewCMD
+        cmd.OnCreate(app)
+        cmd.SetParameters("List By Source,Source")
+        CType(ipDoc.CommandBars, CommandBarsClass).Items.Add(New CommandItemClass(cmd))
+        Dim pCommands As New ManipulateCommandItems(app)
+        Dim ipItem As ICommandItem = pCommands.GetCommandItem("0b5bb735-1913-4829-8516-aa345d68923d")
+        Assert.Same(cmd, ipItem.Command)
+        Assert.Same(ipItem, pCommands.GetCommandItem(GetType(ActivateContentsViewCMD).FullName))
+        Assert.True(pCommands.ExecuteCommandItem(ipItem, "", "", ""))
+        Assert.Equal("Source", ipDoc.CurrentContentsView.Name)
+        ' A command that is no tool does not become the current one; one the host lacks is not run.
+        Assert.False(pCommands.SetActiveTool(app, "0b5bb735-1913-4829-8516-aa345d68923d"))
+        Assert.False(pCommands.ExecuteCommandItem("esriArcMapUI.ZoomInTool", "", "", ""))
     End Sub
 End Class
