@@ -235,7 +235,6 @@ public class UICoreTests
         OnDialog<frmCloneJobs>(f =>
         {
             Find<TextBox>(f, "textNumCopies").Text = "2";
-            OnDialog<Form>(m => { m.Close(); f.Close(); }, m => m.GetType().Name.Contains("MessageBox"));
             Find<Button>(f, "CmdOK").PerformClick();
         });
         new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
