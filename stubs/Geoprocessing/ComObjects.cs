@@ -4,12 +4,6 @@
 // <Toolbox alias=".." displayName=".."><Tool name=".." displayName=".." description=".." category="..">
 // <Parameter name=".." type="GPString|GPLong|GPBoolean|GPDate|GPValueTable" direction="Output" value=".."/></Tool></Toolbox>.
 // Tools are found by name; no tool's work is done here.
-namespace System.Runtime.CompilerServices
-{
-    [AttributeUsage(AttributeTargets.Method, Inherited = false)]
-    internal sealed class ModuleInitializerAttribute : Attribute { }
-}
-
 namespace ESRI.ArcGIS.Geoprocessing
 {
     using System;

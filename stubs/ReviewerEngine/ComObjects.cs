@@ -2,12 +2,6 @@
 // through the COM class factory stand-in, the managed objects that `new` of RevSessionManagerClass and
 // ReviewerBatchJobHelperClass gives. No workspace here holds the reviewer's tables; a batch job file is read as XML,
 // each <Check> element one of its checks, whose data is not known here.
-namespace System.Runtime.CompilerServices
-{
-    [AttributeUsage(AttributeTargets.Method, Inherited = false)]
-    internal sealed class ModuleInitializerAttribute : Attribute { }
-}
-
 namespace ESRI.ArcGIS.ReviewerEngine
 {
     using System;

@@ -3,12 +3,6 @@
 // `hashtable`, keyed by the class's Type. Each stand-in assembly registers, from its module initializer, a managed
 // implementation for each COM class that a job creates; calls then reach that object through COM interop.
 // Where the table does not exist (real COM), nothing is registered.
-namespace System.Runtime.CompilerServices
-{
-    [AttributeUsage(AttributeTargets.Method, Inherited = false)]
-    internal sealed class ModuleInitializerAttribute : Attribute { }
-}
-
 namespace ESRI.ArcGIS.esriSystem
 {
     using System;
