@@ -265,4 +265,32 @@ public class StepsTests : IDisposable
             Assert.Equal(new[] { "8", "10" }, licenceCodes);
         });
     }
+
+    [Fact]
+    public void CallJTXServerExportsAndImportsTheConfigurationOfTheConnectionTheUrlNamesAndListsAndDeletesItsNodes()
+    {
+        WithValues(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, new Dictionary<string, string> { { "ConnPath", m_dir } }, () =>
+        {
+            IJTXCallJTXServer server = new CallJTXServer();
+            string url = "http://localhost/P045";
+            string jxl = server.ExportDatabase(url, null);
+            DateTime imported = server.ImportDatabase(url, true, jxl.Replace("\"Parcel Edit\"", "\"Parcel Check\""), null);
+            IJTXDatabase db = new JTXDatabaseManagerClass().GetDatabase("P045");
+            Assert.NotNull(db.ConfigurationManager.GetJobType("Parcel Check"));
+            Assert.NotNull(db.ConfigurationManager.GetJobType("Parcel Edit"));
+            Assert.Equal("<JTX />", server.ExportDatabaseSince(url, imported, null));
+            Assert.Contains("Parcel Check", server.ExportDatabaseSince(url, imported.AddSeconds(-1), null));
+
+            IJTXReplicationNodeEdit node = ((IJTXConfiguration3)db.ConfigurationManager).CreateReplicationNode();
+            node.Name = "Field office";
+            ((JTXReplicationNode)node).Store();
+            Assert.Equal("Field office", server.GetReplicationNodes(url, null)[0].Name);
+            Assert.Equal(0, server.DeleteReplicationInfo(url));
+            Assert.Equal(0, server.GetReplicationNodes(url, null).Count);
+
+            // A URL that names no connection is a server that cannot be reached.
+            Assert.Throws<System.Net.WebException>(() => server.GetReplicationNodes("http://localhost/Nowhere", null));
+            Assert.Equal(-1, server.DeleteReplicationInfo("http://localhost/Nowhere"));
+        });
+    }
 }
