@@ -295,12 +295,19 @@ namespace ESRI.ArcGIS.JTX
             foreach (XAttribute a in source.Attributes().Where(a => a.Name != "WORKFLOW_ID"))
                 row.SetAttributeValue(a.Name, a.Value);
             row.SetAttributeValue("NAME", "Copy of " + workflow.Name);
+            new JTXWorkflow(m_store, row).WorkflowModel.CopyFrom(((JTXWorkflow)workflow).WorkflowModel);
             return new JTXWorkflow(m_store, row);
         }
 
         public IJTXWorkflowSet Workflows => new JTXWorkflowSet(JTXTables.Rows(m_store, "JTX_WORKFLOWS").Select(r => (IJTXWorkflow)new JTXWorkflow(m_store, r)));
         public IJTXWorkflow GetWorkflow(string name) { return Named<IJTXWorkflow>("JTX_WORKFLOWS", "NAME", name, r => new JTXWorkflow(m_store, r)); }
-        public void DeleteWorkflow(int id) { Delete("JTX_WORKFLOWS", "WORKFLOW_ID", id); }
+        /// <summary>The workflow goes with its steps and paths.</summary>
+        public void DeleteWorkflow(int id)
+        {
+            Delete("JTX_WORKFLOWS", "WORKFLOW_ID", id);
+            foreach (string table in new[] { "JTX_JOB_TYPE_STEP", "JTX_JOB_TYPE_STEP_XREF" })
+                JTXTables.Rows(m_store, table).Where(r => (int?)r.Attribute("JOB_TYPE_ID") == id).Remove();
+        }
         public IJTXMap GetJTXMap(string name) { return Named<IJTXMap>("JTX_MAPS", "MAP_NAME", name, r => new JTXMap(m_store, r)); }
         public void DeleteJTXMap(int id) { Delete("JTX_MAPS", "MAP_ID", id); }
 
@@ -426,7 +433,7 @@ namespace ESRI.ArcGIS.JTX
         /// <summary>The connection's properties: DATABASE, the data file that its connection file names.</summary>
         public IPropertySet GetBasicConnectionProps(string alias)
         {
-            JTXPropertySet props = new JTXPropertySet();
+            esriSystem.PropertySetObject props = new esriSystem.PropertySetObject();
             props.SetProperty("DATABASE", (string)XDocument.Load(ConnectionFile(alias)).Root.Attribute("dataFile"));
             return props;
         }
@@ -590,7 +597,7 @@ namespace ESRI.ArcGIS.JTX
     /// </summary>
     internal partial class JTXReport : JTXRow, IJTXReport, IJTXIdentifier, IJTXReportVariables
     {
-        private esriSystem.IPropertySet m_values = new JTXPropertySet();
+        private esriSystem.IPropertySet m_values = new esriSystem.PropertySetObject();
         public JTXReport(JTXDataStore s, XElement r) : base(s, r) { }
         public int ID => GetInt("REPORT_ID");
         public string GUID => Get("GUID");
@@ -603,7 +610,7 @@ namespace ESRI.ArcGIS.JTX
         {
             get
             {
-                JTXPropertySet set = new JTXPropertySet();
+                esriSystem.PropertySetObject set = new esriSystem.PropertySetObject();
                 foreach (string v in Variables) set.SetProperty(v, m_values.GetProperty(v) ?? "");
                 return set;
             }

@@ -276,6 +276,10 @@ namespace ESRI.ArcGIS.JTX
         public void AddAttachmentWithData(string fileName, IMemoryBlobStream data, string fileType, out int attachmentID)
         {
             attachmentID = AddAttachment(fileName, jtxFileStorageType.jtxStoreInDB, "");
+            string temp = Path.GetTempFileName();
+            data.SaveToFile(temp);
+            JTXTables.Find(Data, "JTX_JOB_ATTACHMENTS", "ATTACHMENT_ID", attachmentID).SetAttributeValue("DATA", Convert.ToBase64String(File.ReadAllBytes(temp)));
+            File.Delete(temp);
         }
 
         public void DeleteAttachment(int attachmentID)
@@ -283,13 +287,18 @@ namespace ESRI.ArcGIS.JTX
             JTXTables.Find(Data, "JTX_JOB_ATTACHMENTS", "ATTACHMENT_ID", attachmentID)?.Remove();
         }
 
-        /// <summary>Adds a row to JTX_HISTORY with the activity type's message, its tokens replaced.</summary>
+        /// <summary>Adds a row to JTX_HISTORY with the activity type's message, its tokens replaced (first those that the overrides name).</summary>
         public void LogJobAction(IJTXActivityType activityType, IPropertySet overrides, string comment)
         {
+            string message = activityType.Message ?? "";
+            object names = new object[0], values = null;
+            overrides?.GetAllProperties(out names, out values);
+            for (int i = 0; i < ((object[])names).Length; i++)
+                message = message.Replace((string)((object[])names)[i], Convert.ToString(((object[])values)[i]));
             XElement row = JTXTables.NewRow(Data, "JTX_HISTORY", "HISTORY_ID");
             row.SetAttributeValue("JOB_ID", ID);
             row.SetAttributeValue("ACTIVITY_TYPE_ID", activityType.ID);
-            row.SetAttributeValue("MESSAGE", new JTXTokenManagerClass { Database = m_db, Job = this, SourceText = activityType.Message ?? "" }.Parse());
+            row.SetAttributeValue("MESSAGE", new JTXTokenManagerClass { Database = m_db, Job = this, SourceText = message }.Parse());
             row.SetAttributeValue("COMMENTS", comment);
             row.SetAttributeValue("CREATED_DATE", JTXTables.Date(DateTime.Now));
         }
@@ -307,7 +316,15 @@ namespace ESRI.ArcGIS.JTX
         public string Type => Path.GetExtension(Get("LINK") ?? "");
         public jtxFileStorageType StoreType => (jtxFileStorageType)GetInt("STORAGE_TYPE");
         public void Extract(string fileName) { File.WriteAllBytes(fileName, Convert.FromBase64String(Get("DATA") ?? "")); }
-        IMemoryBlobStream IJTXAttachment2.Extract() { throw new NotSupportedException("Blob streams are COM objects"); }
+        IMemoryBlobStream IJTXAttachment2.Extract()
+        {
+            string temp = Path.GetTempFileName();
+            Extract(temp);
+            IMemoryBlobStream stream = new MemoryBlobStreamObject();
+            stream.LoadFromFile(temp);
+            File.Delete(temp);
+            return stream;
+        }
     }
 
     /// <summary>A job type: a row of JTX_JOB_TYPES.</summary>

@@ -135,11 +135,15 @@ public class UICoreTests
         }
     }
 
-    /// <summary>The copies are made; the activity logged for them then needs the property set COM class, which stops the job.</summary>
+    /// <summary>The copies are made with the base job's attachments, and each is logged.</summary>
     [Fact]
     public void CloneJobsMakesTheNumberOfCopiesAsked()
     {
         var db = Db();
+        string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt");
+        File.WriteAllText(file, "Parcel 12-044");
+        db.JobManager.GetJob(1).AddAttachment(file, jtxFileStorageType.jtxStoreInDB, "");
+        db.JobManager.GetJob(1).AddAttachment("http://example.com/parcels", jtxFileStorageType.jtxURL, "");
         OnDialog<frmCloneJobs>(f =>
         {
             Find<TextBox>(f, "textNumCopies").Text = "2";
@@ -147,7 +151,14 @@ public class UICoreTests
             Find<Button>(f, "CmdOK").PerformClick();
         });
         new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
-        Assert.Equal(2, db.Store.Rows("JTX_JOBS").Count(r => (string)r.Attribute("JOB_NAME") == "Parcel split" && (int)r.Attribute("JOB_ID") > 3));
+        int[] copies = db.Store.Rows("JTX_JOBS").Where(r => (string)r.Attribute("JOB_NAME") == "Parcel split" && (int)r.Attribute("JOB_ID") > 3).Select(r => (int)r.Attribute("JOB_ID")).ToArray();
+        Assert.Equal(2, copies.Length);
+        IJTXAttachmentSet attachments = db.JobManager.GetJob(copies[1]).Attachments;
+        string copy = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".txt");
+        attachments[0].Extract(copy);
+        Assert.Equal("Parcel 12-044", File.ReadAllText(copy));
+        Assert.Equal(new object[] { jtxFileStorageType.jtxURL, "http://example.com/parcels" }, new object[] { attachments[1].StoreType, attachments[1].Folder });
+        Assert.Equal(2, db.Store.Rows("JTX_HISTORY").Count(r => (string)r.Attribute("MESSAGE") == "Cloned from job 1"));
     }
 
     [Fact]
@@ -201,10 +212,17 @@ public class UICoreTests
     }
 
     [Fact]
-    public void PublishWizardStopsAtThePropertySetComClass()
+    public void PublishWizardGoesOnToThePagesOfTheChosenKindOfService()
     {
-        var db = Db();
-        Assert.ThrowsAny<Exception>(() => new PublishAsService(db, null));
+        using (var wizard = new PublishAsService(Db(), null))
+        {
+            wizard.Show();
+            RadioButton[] choices = Find<Control>(wizard, "panel_container").Controls[0].Controls.OfType<RadioButton>().ToArray();
+            choices[1].Checked = true;
+            Find<Button>(wizard, "btnNext").PerformClick();
+            // Saving a service definition file goes on to its definition page.
+            Assert.Equal("SaveServiceDefinitionControl", Find<Control>(wizard, "panel_container").Controls.Cast<Control>().Single(c => c.Visible).GetType().Name);
+        }
     }
 
     [Fact]
