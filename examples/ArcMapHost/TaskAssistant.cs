@@ -1,6 +1,6 @@
 // The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its extension, the commands of its design
-// toolbar (found by the ProgIDs the toolbar definition lists) and the help command, the step commands of 024, and its
-// dockable window. Extension on/off stands for ArcMap's Extensions dialog; Initialize asks the window's form to
+// toolbar (found by the ProgIDs the toolbar definition lists) and the help command, every step command of 024 (as ArcMap
+// creates the classes the add-in registers), and its dockable window. Extension on/off stands for ArcMap's Extensions dialog; Initialize asks the window's form to
 // initialize as the extension's helper would (it stops at the form's extension check, a UID, under Mono).
 using System;
 using System.Linq;
@@ -32,8 +32,10 @@ namespace ArcMapHost
                 toolbar.GetItemInfo(pos, item);
                 window.AddCommand((ICommand)Activator.CreateInstance(typeof(TaskAssistExtension).Assembly.GetType(item.ID)));
             }
-            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD(), new ShowToolbarCMD(), new ActivateContentsViewCMD(), new ExecuteApplicationCMD() })
+            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD() })
                 window.AddCommand(command);
+            foreach (Type type in typeof(ShowToolbarCMD).Assembly.GetExportedTypes().Where(t => typeof(ICommand).IsAssignableFrom(t) && !t.IsAbstract))
+                window.AddCommand((ICommand)Activator.CreateInstance(type));
 
             TaskAssistantDockableWin dockableWindow = new TaskAssistantDockableWin();
             window.AddDockableWindow(dockableWindow);
