@@ -1,6 +1,8 @@
 // Example: ArcMap's part for the program's ArcMap add-ins. It creates an add-in's commands, tools, dockable
 // windows and layer property pages, hands them the ArcMap stand-in (ArcMap.cs) and shows its window.
+// It also stands for ArcCatalog, previewing a file, and for the task assistant's configuration utility.
 // Usage: ArcMapHost.exe <add-in> [--click x,y ...]   (--click: the current tool clicks the map at x,y)
+//        ArcMapHost.exe catalog <file> | taconfig
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -19,12 +21,24 @@ namespace ArcMapHost
             { "taskassistant", TaskAssistant.Load },
         };
 
+        /// <summary>The other programs this example stands for, by the name given on the command line.</summary>
+        private static readonly Dictionary<string, Func<string[], Form>> Programs = new Dictionary<string, Func<string[], Form>>
+        {
+            { "catalog", args => Catalog.Show(args[1]) },
+            { "taconfig", args => new Esri.Dorvito.Apps.TaskAssistantSDK.frmConfigurationManager() },
+        };
+
         [STAThread]
         private static int Main(string[] args)
         {
+            if (args.Length > 0 && Programs.ContainsKey(args[0]))
+            {
+                Application.Run(Programs[args[0]](args));
+                return 0;
+            }
             if (args.Length == 0 || !AddIns.ContainsKey(args[0]))
             {
-                Console.Error.WriteLine("Usage: ArcMapHost.exe <" + string.Join("|", AddIns.Keys) + "> [--click x,y ...]");
+                Console.Error.WriteLine("Usage: ArcMapHost.exe <" + string.Join("|", AddIns.Keys) + "> [--click x,y ...] | catalog <file> | taconfig");
                 return 1;
             }
             ArcMapWindow window = new ArcMapWindow();

@@ -65,8 +65,8 @@ namespace ESRI.ArcGIS.CatalogUI
         }
     }
 
-    /// <summary>A file picked in the dialog.</summary>
-    internal class GxFile : IGxObject
+    /// <summary>A file picked in the dialog or selected in the catalog.</summary>
+    public class GxFile : IGxObject
     {
         public GxFile(string path) { FullName = path; }
         public esriSystem.IName InternalObjectName => null;
