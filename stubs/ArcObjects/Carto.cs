@@ -114,7 +114,8 @@ namespace ESRI.ArcGIS.Carto
     /// </summary>
     public class MapClass : Map, IMapOverposter, IMap, IActiveView, IActiveViewEvents_Event, IGraphicsContainer
     {
-        public IEnvelope Extent { get; set; }
+        /// <summary>What the view shows: the visible bounds of its display.</summary>
+        public IEnvelope Extent { get { return ScreenDisplay.DisplayTransformation.VisibleBounds; } set { ScreenDisplay.DisplayTransformation.VisibleBounds = value; } }
         private readonly List<ILayer> m_layers = new List<ILayer>();
         private readonly CompositeGraphicsLayerClass m_graphics = new CompositeGraphicsLayerClass();
         public string Name { get; set; } = "Layers";

@@ -183,7 +183,7 @@ namespace ESRI.ArcGIS.Display
         {
             return c == null ? otherwise : c.NullColor ? Color.Empty : Color.FromArgb(c.RGB & 255, c.RGB >> 8 & 255, c.RGB >> 16 & 255);
         }
-        private static Pen LinePen(ILineSymbol s)
+        internal static Pen LinePen(ILineSymbol s)
         {
             if (s == null) return new Pen(Color.Black);
             Pen pen = new Pen(ToColor(s.Color, Color.Black), (float)Math.Max(1, s.Width));
@@ -226,8 +226,51 @@ namespace ESRI.ArcGIS.Display
         public short ActiveCache { get; set; }
     }
     public interface IRubberBand { IGeometry TrackNew(IScreenDisplay screenDisplay, ISymbol symbol); }
-    /// <summary>Drawing with the mouse on a map display needs the map control, which is not here: no shape is drawn.</summary>
-    public class RubberPolygonClass : IRubberBand { public IGeometry TrackNew(IScreenDisplay screenDisplay, ISymbol symbol) { return null; } }
+    /// <summary>
+    /// The rubber band on the display's window: from where the mouse is, it follows the drag, drawing the rectangle with
+    /// the symbol, until the button is released, and gives that rectangle as a polygon in map coordinates (null when the
+    /// window is not shown or the rectangle has no area).
+    /// </summary>
+    public class RubberPolygonClass : IRubberBand
+    {
+        public IGeometry TrackNew(IScreenDisplay screenDisplay, ISymbol symbol)
+        {
+            Control window = Control.FromHandle((IntPtr)screenDisplay.hWnd);
+            if (window == null || !window.Visible) return null;
+            Point start = window.PointToClient(Control.MousePosition), end = start;
+            bool released = false;
+            MouseEventHandler move = (s, e) =>
+            {
+                end = e.Location;
+                window.Refresh();
+                using (Graphics g = window.CreateGraphics())
+                using (Pen pen = ScreenDisplayClass.LinePen(symbol as ILineSymbol))
+                    g.DrawRectangle(pen, Rectangle.FromLTRB(Math.Min(start.X, end.X), Math.Min(start.Y, end.Y), Math.Max(start.X, end.X), Math.Max(start.Y, end.Y)));
+            };
+            MouseEventHandler up = (s, e) => { end = e.Location; released = true; };
+            window.MouseMove += move;
+            window.MouseUp += up;
+            try
+            {
+                while (!released && window.Visible)
+                {
+                    Application.DoEvents();
+                    System.Threading.Thread.Sleep(5);
+                }
+            }
+            finally
+            {
+                window.MouseMove -= move;
+                window.MouseUp -= up;
+                window.Refresh();
+            }
+            if (!released || start.X == end.X || start.Y == end.Y) return null;
+            IPoint a = screenDisplay.DisplayTransformation.ToMapPoint(start.X, start.Y), b = screenDisplay.DisplayTransformation.ToMapPoint(end.X, end.Y);
+            PolygonClass polygon = new PolygonClass();
+            polygon.SetRectangle(new EnvelopeClass { XMin = Math.Min(a.X, b.X), YMin = Math.Min(a.Y, b.Y), XMax = Math.Max(a.X, b.X), YMax = Math.Max(a.Y, b.Y) });
+            return polygon;
+        }
+    }
 
 
     [System.Runtime.InteropServices.CoClass(typeof(RgbColorClass))] public interface RgbColor : IRgbColor { }

@@ -149,20 +149,40 @@ public class ViewsTests : IDisposable
     }
 
     [Fact]
-    public void TheAOIToolIsCreatedFromTheAOIPanelsToolListAndHandsWhatIsDrawnToThePanel()
+    public void TheAOIToolIsCreatedFromTheAOIPanelsToolListAndWhatItDrawsOnTheMapIsStoredAsTheJobsAOI()
     {
         var panel = ((panelView)Open("Jobs").ViewPanel).JobPanels.OfType<subpanelAOI>().Single();
         var map = (AxMapControl)Get(panel, "m_mapControl");
-        var tool = (ITool)((List<object>)Get(Get(panel, "m_toolbarControl"), "m_items")).Single();
+        var toolbar = (AxToolbarControl)Get(panel, "m_toolbarControl");
+        var tool = (ITool)((List<object>)Get(toolbar, "m_items")).Single();
         Assert.Equal("ESRI.ArcGIS.JTXUI.DefineAOITool", ((ICommand)tool).Name);
         panel.SetJob(m_app.CurrentDatabase.JobManager.GetJob(1));
-        panel.CurrentAOI = new PolygonClass();
-        map.CustomProperty = "before";
+        Control page = panel;
+        while (!(page is TabPage)) page = page.Parent;
+        ((TabControl)page.Parent).SelectedTab = (TabPage)page;
+        Application.DoEvents();
 
-        // The rubber band of the stand-in draws no shape: what the tool hands on is that empty drawing.
-        tool.OnMouseDown(1, 0, 10, 10);
-        Assert.Null(map.CustomProperty);
-        Assert.Null(panel.CurrentAOI);
+        toolbar.Controls.OfType<ToolStrip>().Single().Items[0].PerformClick();
+        Assert.Same(tool, map.CurrentTool);
+        // The button goes down where the pointer is; the drag and the release come while the rubber band follows it.
+        Cursor.Position = map.PointToScreen(new Point(20, 10));
+        var drag = new Timer { Interval = 50 };
+        drag.Tick += (s, e) =>
+        {
+            drag.Dispose();
+            typeof(Control).GetMethod("OnMouseMove", F).Invoke(map, new object[] { new MouseEventArgs(MouseButtons.Left, 0, 60, 40, 0) });
+            typeof(Control).GetMethod("OnMouseUp", F).Invoke(map, new object[] { new MouseEventArgs(MouseButtons.Left, 1, 60, 40, 0) });
+        };
+        drag.Start();
+        typeof(Control).GetMethod("OnMouseDown", F).Invoke(map, new object[] { new MouseEventArgs(MouseButtons.Left, 1, 20, 10, 0) });
+        var view = map.ActiveView.ScreenDisplay.DisplayTransformation;
+        IEnvelope drawn = panel.CurrentAOI.Envelope;
+        Assert.True(drawn.XMin < drawn.XMax && drawn.YMin < drawn.YMax);
+        Assert.Equal(new[] { view.ToMapPoint(20, 40).X, view.ToMapPoint(20, 40).Y, view.ToMapPoint(60, 10).X, view.ToMapPoint(60, 10).Y }, new[] { drawn.XMin, drawn.YMin, drawn.XMax, drawn.YMax });
+        Assert.Same(panel.CurrentAOI, map.CustomProperty);
+
+        panel.Save();
+        Assert.Equal(drawn.YMax, ((IJTXJob7)m_app.CurrentDatabase.JobManager.GetJob(1)).LOIExtent.Envelope.YMax);
     }
 
     [Fact]
