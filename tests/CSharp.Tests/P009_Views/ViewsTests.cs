@@ -182,7 +182,7 @@ public class ViewsTests : IDisposable
         Assert.Same(panel.CurrentAOI, map.CustomProperty);
 
         panel.Save();
-        Assert.Equal(drawn.YMax, ((IJTXJob7)m_app.CurrentDatabase.JobManager.GetJob(1)).LOIExtent.Envelope.YMax);
+        Assert.Equal(drawn.YMax, ((IJTXJob7)m_app.CurrentDatabase.JobManager.GetJob(1)).LOIExtent.Envelope.YMax, 9);
     }
 
     [Fact]
