@@ -1,7 +1,8 @@
 // The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its extension, the commands of its design
 // toolbar (found by the ProgIDs the toolbar definition lists) and the help command, every step command of 024 (as ArcMap
-// creates the classes the add-in registers), and its dockable window. Extension on/off stands for ArcMap's Extensions dialog; Initialize asks the window's form to
-// initialize as the extension's helper would (it stops at the form's extension check, a UID, under Mono).
+// creates the classes the add-in registers), and its dockable window. Extension on/off stands for ArcMap's Extensions
+// dialog; Initialize asks the window's form to initialize as the extension's helper would (it stops at the form's
+// extension check, a UID, under Mono).
 using System;
 using System.Linq;
 using System.Windows.Forms;
