@@ -381,12 +381,21 @@ public class JobsViewTests : IDisposable
         View.Save();
         Assert.Equal(UIText("ExtPropFieldsRequiredError"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);
         Assert.True(View.IsDirty);
+        Assert.Equal(DBNull.Value, AuxRecord("PARCEL_REVIEW").get_Data(4));
 
         Find<TextBox>(Editor(panel, "CtrlTextProperty", "REVIEWER"), "txtBoxValue").Text = "Bob Stone";
         View.Save();
         Assert.Equal(new object[] { "Bob Stone", new DateTime(2026, 2, 3), "C", "4", "/plans/12-044.pdf" },
             Enumerable.Range(0, 5).Select(i => AuxRecord("PARCEL_REVIEW").get_Data(i)).Select(v => v is DateTime d ? d.Date : v));
         Assert.False(View.IsDirty);
+    }
+
+    [Fact]
+    public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
+    {
+        Open("alice");
+        SelectJob(2);
+        Assert.True(((ESRI.ArcGIS.JTXUI.Controls.CtrlExtendedPropertyPanel)Get(ShowTab("subpanelExProperties"), "exPropertyPanel")).CanUpdate);
     }
 
     [Fact]
@@ -455,7 +464,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "No parcel data yet" }, Rows(grid, "Comment"));
         Find<RadioButton>(panel, "radioButton_filterAll").Checked = true;
         Assert.Equal(1, grid.Rows.Count);
-        Assert.Equal(new[] { "Create hold", "View hold", "Prompt Release Hold" }, m_dialogs.Select(d => d.Split(':')[0]));
+        Assert.Equal(new[] { "Create hold", "View hold", "Release Hold" }, m_dialogs.Select(d => d.Split(':')[0]));
         int hold = ((IJTXJobHolds)Job(1)).InactiveHolds[0].ID;
         Assert.Equal(new[] { "Hold " + hold + " added", "Hold " + hold + " released" }, History("MESSAGE").Reverse().Take(2).Reverse());
     }

@@ -233,7 +233,7 @@ public class CommandTests : IDisposable
         Click("&Job", "Re&open Closed Job");
         Assert.Equal(jtxJobStage.jtxJobStageWorking, Job(2).Stage);
 
-        Job(1).AssignedTo = Environment.UserName;
+        Db.Store.Rows("JTX_JOBS").First().SetAttributeValue("ASSIGNED_TO", Environment.UserName);
         Select(1);
         Answer(DialogResult.Yes);
         Click("&Job", "Recreate &Workflow");
@@ -274,6 +274,16 @@ public class CommandTests : IDisposable
     }
 
     [Fact]
+    public void SaveResultsWritesTheResultsList()
+    {
+        Select(1, 3);
+        string file = Path.Combine(m_dir, "results.csv");
+        Answer(f => SaveAs(f, file));
+        Click("&File", "Save &Results...");
+        Assert.Contains("Parcel split (review)", File.ReadAllText(file));
+    }
+
+    [Fact]
     public void FindJobsAndRefreshTheResults()
     {
         Answer(f =>
@@ -285,7 +295,7 @@ public class CommandTests : IDisposable
         Assert.Equal(new[] { 1 }, Listed);
         Assert.Equal(string.Format(Text("NumJobsFound"), 1), Status);
 
-        Job(3).AssignedTo = "alice";
+        Db.Store.Rows("JTX_JOBS").Last().SetAttributeValue("ASSIGNED_TO", "alice");
         Select(2);
         Click("&Job", "&Refresh");
         Assert.Equal(new[] { 1, 3 }, Listed);
@@ -308,10 +318,9 @@ public class CommandTests : IDisposable
         Click("&Job", "Show C&hild Jobs");
         Assert.Equal(new[] { 3 }, Listed);
 
-        ((IJTXJobDependencies)Db.JobManager).AddDependency(2, jtxDependencyType.jtxDepTypeStage, 0, 1, jtxDependencyType.jtxDepTypeStage, 0);
-        Select(1);
+        Select(2);
         Click("&Job", "Find &Dependent Jobs");
-        Assert.Equal(new[] { 2 }, Listed);
+        Assert.Equal(new[] { 3 }, Listed);
     }
 
     [Fact]
@@ -337,7 +346,7 @@ public class CommandTests : IDisposable
     [Fact]
     public void CheckAndRunTheCurrentStepFromTheWorkflowToolbar()
     {
-        Job(1).AssignedTo = Environment.UserName;
+        Db.Store.Rows("JTX_JOBS").First().SetAttributeValue("ASSIGNED_TO", Environment.UserName);
         Select(1);
         ToolStrip workflow = Strips().Single(s => s.Items.Count == 2 && s.Items[0].Text == Text("CaptionCheckOffCurrentStep"));
         Tick();

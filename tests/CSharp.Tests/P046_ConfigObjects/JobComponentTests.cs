@@ -141,4 +141,23 @@ public partial class ConfigObjectTests
         Assert.Equal(new[] { "Define AOI", "Edit Parcels", "Run QC", "Close Job" }, workflow.GetAllSteps().Select(id => ((IJTXStep3)workflow.GetStep(id)).StepName));
         Assert.Equal(new[] { 1 }, ((IJTXWorkflowExecution)job).GetCurrentSteps());
     }
+
+    [Fact]
+    public void TheActivityTypeListAsksBeforeDeletingTheActivityTypeItNames()
+    {
+        var list = new P046::ESRI.ArcGIS.JTXUI.ActivityTypeList();
+        using (var form = new Form())
+        {
+            form.Controls.Add(list);
+            list.InitializeActivityTypes(Db);
+            form.Show();
+            Get<ListView>(list, "lvwActivityTypes").Items[0].Selected = true;
+            string said = null;
+            Answering(Get<Button>(list, "cmdDelete").PerformClick, box => { said = Message(box); return DialogResult.No; });
+            Assert.Contains("CreateVersion", said);
+            Assert.NotNull(Db.ConfigurationManager.GetActivityType("CreateVersion"));
+            // The list releases its database as a COM object when disposed, which the stand-in database is not.
+            form.Controls.Remove(list);
+        }
+    }
 }
