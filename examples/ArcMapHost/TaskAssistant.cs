@@ -1,10 +1,12 @@
 // The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its classes registered as its setup does, the
 // editor and its extension, its design toolbar (commands found by the ProgIDs the toolbar definition lists) and the
-// help command, step commands of 024 with the parameters a workflow step gives them, and its dockable window.
+// help command, every step command of 024 (as ArcMap creates the classes the add-in registers), four of them with the
+// parameters a workflow step gives them, and its dockable window.
 // Extension on/off stands for ArcMap's Extensions dialog: turning it on initializes the window's form.
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using ESRI.ArcGIS.Editor;
 using ESRI.ArcGIS.esriSystem;
@@ -41,20 +43,21 @@ namespace ArcMapHost
             }
             bar.VisibleChanged += () => buttons.ForEach(b => b.Visible = bar.IsVisible());
             ((CommandBarsClass)window.App.Document.CommandBars).Items.Add(bar);
-            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD(), new ActivateContentsViewCMD(), new ExecuteApplicationCMD() })
+            foreach (ICommand command in new ICommand[] { new TaskAssistantHelpCMD(), new TaskAssistantDockWinConfigFileCMD() })
                 window.AddCommand(command);
+            List<ICommand> steps = typeof(ShowToolbarCMD).Assembly.GetExportedTypes().Where(t => typeof(ICommand).IsAssignableFrom(t) && !t.IsAbstract)
+                .Select(t => (ICommand)Activator.CreateInstance(t)).ToList();
+            steps.ForEach(c => window.AddCommand(c));
 
             TaskAssistantDockableWin dockableWindow = new TaskAssistantDockableWin();
             window.AddDockableWindow(dockableWindow);
             window.FormClosing += (s, e) => dockableWindow.OnDestroy();
             window.AddButton("Extension on/off", () => extension.State = extension.State == esriExtensionState.esriESEnabled ? esriExtensionState.esriESDisabled : esriExtensionState.esriESEnabled);
 
-            OpenWorkflowCMD open = new OpenWorkflowCMD();
-            HideToolbarCMD hide = new HideToolbarCMD();
-            ShowToolbarCMD show = new ShowToolbarCMD();
-            ActivateDockableWindowCMD dock = new ActivateDockableWindowCMD();
-            foreach (ICommand command in new ICommand[] { open, hide, show, dock })
-                window.AddCommand(command);
+            OpenWorkflowCMD open = steps.OfType<OpenWorkflowCMD>().Single();
+            HideToolbarCMD hide = steps.OfType<HideToolbarCMD>().Single();
+            ShowToolbarCMD show = steps.OfType<ShowToolbarCMD>().Single();
+            ActivateDockableWindowCMD dock = steps.OfType<ActivateDockableWindowCMD>().Single();
             // The sample workflow is opened from the temp folder: the tree's recent-files list shortens longer paths
             // with shlwapi (Windows only).
             string sample = Path.Combine(Path.GetTempPath(), "TaskAssistantSample.xml");
