@@ -453,9 +453,13 @@ public class CommandTests : IDisposable
         string old = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER");
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer);
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", m_dir);
-        try { Click("&Help", "&Help Contents"); }
+        // Mono's help reads the viewer on a thread of its own: the variable stays until the viewer has run.
+        try
+        {
+            Click("&Help", "&Help Contents");
+            for (int i = 0; i < 50 && !File.Exists(shown); i++) System.Threading.Thread.Sleep(100);
+        }
         finally { Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", old); }
-        for (int i = 0; i < 50 && !File.Exists(shown); i++) System.Threading.Thread.Sleep(100);
         Assert.Equal(Path.Combine(m_dir, "Help", "WorkflowManager.chm"), File.ReadAllText(shown).Trim());
 
         string version = null;
