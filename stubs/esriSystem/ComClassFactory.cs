@@ -47,14 +47,10 @@ namespace ESRI.ArcGIS.esriSystem
         /// <summary>The managed object behind a COM object that this factory made (or the object itself).</summary>
         public static object Unwrap(object comObject)
         {
-            return comObject != null && Marshal.IsComObject(comObject) ? Marshal.GetObjectForIUnknown(Marshal.GetIUnknownForObject(comObject)) : comObject;
-        }
-
-        /// <summary>The types of an assembly that load.</summary>
-        public static Type[] LoadableTypes(Assembly assembly)
-        {
-            try { return assembly.GetTypes(); }
-            catch (ReflectionTypeLoadException e) { return System.Array.FindAll(e.Types, t => t != null); }
+            if (comObject == null || !Marshal.IsComObject(comObject)) return comObject;
+            IntPtr unknown = Marshal.GetIUnknownForObject(comObject);
+            try { return Marshal.GetObjectForIUnknown(unknown); }
+            finally { Marshal.Release(unknown); }
         }
 
         [ModuleInitializer]

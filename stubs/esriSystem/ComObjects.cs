@@ -72,12 +72,17 @@ namespace ESRI.ArcGIS.esriSystem
                 for (UID clsid = clsids.Next(); clsid != null; clsid = clsids.Next())
                 {
                     Guid guid = new Guid(Convert.ToString(clsid.Value));
-                    Type type = AppDomain.CurrentDomain.GetAssemblies().SelectMany(ComClassFactory.LoadableTypes).FirstOrDefault(t => t.IsClass && !t.IsAbstract && t.GUID == guid);
+                    Type type = AppDomain.CurrentDomain.GetAssemblies().SelectMany(LoadableTypes).FirstOrDefault(t => t.IsClass && !t.IsAbstract && t.GUID == guid);
                     if (type != null) m_classes.Enqueue(type);
                 }
             }
         }
         public object CreateNext() { return m_classes.Count > 0 ? Activator.CreateInstance(m_classes.Dequeue()) : null; }
+        private static Type[] LoadableTypes(System.Reflection.Assembly assembly)
+        {
+            try { return assembly.GetTypes(); }
+            catch (System.Reflection.ReflectionTypeLoadException e) { return System.Array.FindAll(e.Types, t => t != null); }
+        }
     }
 
     /// <summary>A stream of bytes in memory, loaded from and saved to files (the workflow core hands it out as it is).</summary>

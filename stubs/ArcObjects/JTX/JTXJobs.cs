@@ -300,8 +300,9 @@ namespace ESRI.ArcGIS.JTX
             string message = activityType.Message ?? "";
             object names = new object[0], values = null;
             overrides?.GetAllProperties(out names, out values);
-            for (int i = 0; i < ((object[])names).Length; i++)
-                message = message.Replace((string)((object[])names)[i], Convert.ToString(((object[])values)[i]));
+            object[] n = (object[])names, v = (object[])values;
+            for (int i = 0; i < n.Length; i++)
+                message = message.Replace((string)n[i], Convert.ToString(v[i]));
             XElement row = JTXTables.NewRow(Data, "JTX_HISTORY", "HISTORY_ID");
             row.SetAttributeValue("JOB_ID", ID);
             row.SetAttributeValue("ACTIVITY_TYPE_ID", activityType.ID);
