@@ -261,8 +261,26 @@ namespace ESRI.ArcGIS.JTX
             return DueDate == DateTime.MinValue ? 0 : Math.Max(0, (int)(DueDate.Date - DateTime.Today).TotalDays);
         }
 
-        public bool VersionExists() { return false; }
-        public IVersion CreateVersion(esriVersionAccess access) { throw new NotSupportedException("Versions need a versioned data workspace"); }
+        /// <summary>The job's version is one of the versions of its data workspace.</summary>
+        public bool VersionExists()
+        {
+            return VersionName != "" && ActiveDatabase != null && ((GdbWorkspace)m_db.GetDataWorkspace(Get("DATA_WORKSPACE_ID"), "")).Version(VersionName) != null;
+        }
+
+        /// <summary>
+        /// Creates the job's version in its data workspace, owned by the user and named as the job's version without its
+        /// owner, under the job's parent version (else its job type's default parent version, else DEFAULT); the job
+        /// keeps the full names of both.
+        /// </summary>
+        public IVersion CreateVersion(esriVersionAccess access)
+        {
+            GdbWorkspace workspace = (GdbWorkspace)m_db.GetDataWorkspace(Get("DATA_WORKSPACE_ID"), "");
+            IVersion parent = workspace.FindVersion(new[] { ParentVersion, JobType?.DefaultParentVersionName, "DEFAULT" }.First(n => !string.IsNullOrEmpty(n)));
+            IVersion version = workspace.CreateVersion(Environment.UserName + "." + VersionName.Substring(VersionName.LastIndexOf('.') + 1), access, parent);
+            Set("VERSION", version.VersionName);
+            Set("PARENT_VERSION", parent.VersionName);
+            return version;
+        }
         public void RetrieveJobMXD(string fileName) { throw new NotSupportedException("Job maps need the map document library"); }
 
         public IJTXAttachmentSet Attachments => new JTXAttachmentSet(JTXTables.Rows(Data, "JTX_JOB_ATTACHMENTS")

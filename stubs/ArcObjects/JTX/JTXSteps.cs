@@ -71,11 +71,15 @@ namespace ESRI.ArcGIS.JTX
 
     internal partial class JTXJob
     {
-        /// <summary>The job's version is dropped from the job (the stand-in's data workspaces keep no versions).</summary>
+        /// <summary>
+        /// The job's version is deleted from its data workspace as the database holds it (the workspace given is the
+        /// caller's connection to it) and dropped from the job.
+        /// </summary>
         public void DeleteVersionEx(IWorkspace workspace, string databaseID, string versionName)
         {
             if (workspace == null || databaseID != Get("DATA_WORKSPACE_ID") || versionName != VersionName)
                 throw new ArgumentException("Job " + ID + " has no version " + versionName + " in data workspace " + databaseID);
+            ((GdbWorkspace)m_db.GetDataWorkspace(databaseID, "")).DeleteVersion(versionName);
             Row.SetAttributeValue("VERSION", null);
         }
     }

@@ -282,6 +282,34 @@ public class JobsViewTests : IDisposable
         Assert.False(View.IsDirty);
     }
 
+    /// <summary>The Browse lists are the data workspace's versions; the version prompt creates the job's version under the parent.</summary>
+    [Fact]
+    public void AParentVersionIsPickedAndTheJobsVersionCreatedUnderIt()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab<subpanelProperties>();
+        Find<TabControl>(panel, "tabControl_jobProperties").SelectedTab = Find<TabPage>(panel, "tabPage_dataWorkspace");
+        Answer(f =>
+        {
+            Assert.Equal(new[] { "DEFAULT", "HydrantSurvey2" }, Find<ListView>(f, "m_versionListView").Items.Cast<ListViewItem>().Select(i => i.Text));
+            Find<ListView>(f, "m_versionListView").Items[0].Selected = true;
+            Find<Button>(f, "button_okay").PerformClick();
+        });
+        Find<Button>(panel, "button_browseParentVersion").PerformClick();
+        Assert.Equal("sde.DEFAULT", Find<TextBox>(panel, "textBox_parentVersion").Text);
+
+        Answer(f => Find<Button>(f, "button_create").PerformClick());
+        Answer(f => Accept(f, "ParcelSplit1"));
+        Find<Button>(panel, "button_browseVersion").PerformClick();
+        string version = Environment.UserName + ".ParcelSplit1";
+        Assert.Equal(version, Find<TextBox>(panel, "textBox_version").Text);
+        View.Save();
+        Assert.True(Job(1).VersionExists());
+        var workspace = (ESRI.ArcGIS.Geodatabase.IVersionedWorkspace)((IJTXDatabase2)m_app.CurrentDatabase).GetDataWorkspace("data1", "");
+        Assert.Equal(new[] { version, "sde.DEFAULT" }, new[] { Job(1).VersionName, workspace.FindVersion(version).VersionInfo.Parent.VersionName });
+    }
+
     [Fact]
     public void SaveAllSavesEveryDirtyPanelAndAReassignmentIsLogged()
     {

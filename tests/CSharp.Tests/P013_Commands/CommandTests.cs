@@ -35,6 +35,7 @@ public class CommandTests : IDisposable
         Directory.CreateDirectory(m_dir);
         string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
         File.WriteAllText(Path.Combine(m_dir, "P013.xml"), data);
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData.xml"), Path.Combine(m_dir, "SampleData.xml"));
         File.WriteAllText(Path.Combine(m_dir, "Second.xml"), data.Replace("Workflow Administrator", "Second Administrator"));
         File.WriteAllText(Path.Combine(m_dir, "Versioned.xml"), data.Replace("<JTX_JOBS oid=", "<JTX_JOBS versioned=\"true\" oid="));
         File.WriteAllText(Path.Combine(m_dir, "Other.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\""));

@@ -237,6 +237,7 @@ public class StepsTests : IDisposable
             // The workspace is released as a COM object, which the stand-in's workspace is not.
             Assert.Throws<ArgumentException>(() => new DeleteVersionUI().DeleteVersionWithPrompt(job));
             Assert.Equal("", job.VersionName);
+            Assert.Throws<System.Runtime.InteropServices.COMException>(() => ((ESRI.ArcGIS.Geodatabase.IVersionedWorkspace)m_db.GetDataWorkspace("data1", "")).FindVersion("bob.HydrantSurvey2"));
         }));
     }
 
