@@ -15,8 +15,6 @@ namespace ESRI.ArcGIS.Catalog
     public interface IGxGISServersFolder { }
     public interface IGxCatalog { }
     public interface IGxObjectWizard { void Invoke(int hParent); }
-    public class GxGISServersFolderClass : IGxGISServersFolder { }
-    public class GxAddAGSConnection : IGxObjectWizard { public void Invoke(int hParent) { } }
 
 
     public interface IGxFile { string Path { get; set; } void New(); }

@@ -1,4 +1,5 @@
-// Stand-in for the host's CatalogUI library: the catalog browser dialog picks a file with the file dialog.
+// Stand-in for the host's CatalogUI library: the catalog browser dialog picks a file with the file dialog; its catalog
+// holds the GIS Servers folder (GISServer.cs).
 using System.Collections.Generic;
 using System.Windows.Forms;
 using ESRI.ArcGIS.Catalog;
@@ -38,7 +39,7 @@ namespace ESRI.ArcGIS.CatalogUI
         public string ButtonCaption { set { } }
         public string Title { set { m_dialog.Title = value; } }
         public IGxObjectFilter ObjectFilter { set { } }
-        public object InternalCatalog => new GxFiles(new List<IGxObject>());
+        public object InternalCatalog => new GxFiles(new List<IGxObject> { new GxGISServersFolderClass() });
 
         public bool DoModalOpen(int parentWindow, out IEnumGxObject selection)
         {

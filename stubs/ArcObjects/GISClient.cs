@@ -10,5 +10,5 @@ namespace ESRI.ArcGIS.GISClient
     public interface IAGSServerConnectionName3 { GISClient.esriAGSConnectionMode ConnectionMode { get; } GISClient.esriAGSServerType ServerType { get; } }
     public interface IAGSServerObjectName { string Type { get; } string Name { get; } }
     public enum esriAGSConnectionMode { esriAGSConnectionModePublisher, esriAGSConnectionModeAdmin }
-    public enum esriAGSServerType { esriAGSServerTypeUnknown }
+    public enum esriAGSServerType { esriAGSServerTypeUnknown, esriAGSServerTypeGISServer }
 }

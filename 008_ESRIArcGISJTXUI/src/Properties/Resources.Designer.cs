@@ -2572,6 +2572,24 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
             }
         }
 
+        internal static string ServiceDefinitionSaved {
+            get {
+                return ResourceManager.GetString("ServiceDefinitionSaved", resourceCulture);
+            }
+        }
+
+        internal static string ServicePublished {
+            get {
+                return ResourceManager.GetString("ServicePublished", resourceCulture);
+            }
+        }
+
+        internal static string ServiceReplaced {
+            get {
+                return ResourceManager.GetString("ServiceReplaced", resourceCulture);
+            }
+        }
+
         internal static string Responses {
             get {
                 return ResourceManager.GetString("Responses", resourceCulture);

@@ -1,5 +1,8 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Xml.Linq;
 using System.Windows.Forms;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.GISClient;
@@ -58,26 +61,35 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 
 	/// <summary>
 	/// Edits the settings of the service that the publish wizard named: one page per group of settings (general,
-	/// capabilities, area of interest, parameters, pooling). OK gathers them into the service's property set.
+	/// capabilities, area of interest, parameters, pooling), starting from the service's own settings when it is
+	/// overwritten. OK gathers them into the service's property set and does the job of its kind: the service definition
+	/// written to the chosen folder, the service published to the chosen server, or the service of its name there replaced.
 	/// </summary>
 	public class WorkflowManagerServiceEditor2 : Form
 	{
 		private readonly List<IJTXPublishServicePanel> m_pages = new List<IJTXPublishServicePanel>();
 		private readonly TabControl m_tabs = new TabControl { Dock = DockStyle.Fill };
 		private readonly TabPage m_aoiPage;
+		private readonly IAGSServerConnectionName m_ipServerName;
+		private readonly esriJTXServiceDefinitionType m_eType;
 
 		public WorkflowManagerServiceEditor2(IJTXDatabase ipDatabase, string strServiceName, string strServiceFolder, string strPathToSD,
 			IAGSServerConnectionName ipServerName, esriJTXServiceDefinitionType eType, IWin32Window parent)
 		{
+			m_ipServerName = ipServerName;
+			m_eType = eType;
 			Text = strServiceName;
-			ClientSize = new System.Drawing.Size(520, 460);
+			ClientSize = new System.Drawing.Size(580, 440);
 			Panel body = new Panel { Dock = DockStyle.Fill };
 			body.Controls.Add(m_tabs);
 			Controls.Add(body);
+			IServerObjectConfiguration existing = eType == esriJTXServiceDefinitionType.esriJTXOverwriteService ? HelperFunctions.GetExistingService(strServiceName, strServiceFolder, ipServerName) : null;
 			AOICapabilitiesControl aoi = new AOICapabilitiesControl { ServiceFolder = strServiceFolder };
 			foreach (IJTXPublishServicePanel page in new IJTXPublishServicePanel[] { new GeneralProperties(), new CapabilitiesControl(), aoi, new ParametersControl(), new PoolingControl() })
 			{
 				page.Attach(ipDatabase, strServiceName, ipServerName);
+				if (existing != null && page is IJTXPublishServiceOverwritePanel)
+					((IJTXPublishServiceOverwritePanel)page).Attach(existing);
 				TabPage tab = new TabPage(page.PanelName);
 				((Control)page).Dock = DockStyle.Fill;
 				tab.Controls.Add((Control)page);
@@ -91,8 +103,8 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_SD_LOCATION, strPathToSD);
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_DEF_TYPE, eType);
 			Panel buttons = new Panel { Dock = DockStyle.Bottom, Height = 36 };
-			Button ok = new Button { Text = Properties.Resources.OK, Location = new System.Drawing.Point(350, 6) };
-			Button cancel = new Button { Text = Properties.Resources.Cancel, Location = new System.Drawing.Point(435, 6), DialogResult = DialogResult.Cancel };
+			Button ok = new Button { Text = Properties.Resources.OK, Location = new System.Drawing.Point(410, 6) };
+			Button cancel = new Button { Text = Properties.Resources.Cancel, Location = new System.Drawing.Point(495, 6), DialogResult = DialogResult.Cancel };
 			ok.Click += (s, e) =>
 			{
 				foreach (IJTXPublishServicePanel page in m_pages)
@@ -101,11 +113,59 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 						return;
 					page.SetProperties(ServiceProperties);
 				}
-				DialogResult = DialogResult.OK;
+				try
+				{
+					MessageBox.Show(this, Publish(), Text);
+					DialogResult = DialogResult.OK;
+				}
+				catch (Exception ex)
+				{
+					MessageBox.Show(this, ex.Message, Properties.Resources.ServiceDefinitionError, MessageBoxButtons.OK, MessageBoxIcon.Error);
+				}
 			};
 			buttons.Controls.Add(ok);
 			buttons.Controls.Add(cancel);
 			Controls.Add(buttons);
+			AcceptButton = ok;
+			CancelButton = cancel;
+		}
+
+		/// <summary>
+		/// Does the job of the editor's kind with the settings gathered (those that are texts or flags) and says what was done.
+		/// </summary>
+		private string Publish()
+		{
+			string name = (string)ServiceProperties.GetProperty(Constants.PUBLISH_SERVICE_NAME);
+			string folder = (string)ServiceProperties.GetProperty(Constants.PUBLISH_SERVICE_FOLDER);
+			object names, values;
+			ServiceProperties.GetAllProperties(out names, out values);
+			var settings = ((object[])names).Select((n, i) => new { Key = (string)n, Value = ((object[])values)[i] }).Where(p => p.Value is string || p.Value is bool).ToList();
+			if (m_eType == esriJTXServiceDefinitionType.esriJTXLocalFile)
+			{
+				string file = Path.Combine((string)ServiceProperties.GetProperty(Constants.PUBLISH_SERVICE_SD_LOCATION), name + ".sd");
+				new XElement("ServiceDefinition", new XAttribute("type", Constants.JTXSO_TYPE_NAME),
+					settings.Select(p => new XElement("Property", new XAttribute("name", p.Key), new XAttribute("value", p.Value)))).Save(file);
+				return string.Format(Properties.Resources.ServiceDefinitionSaved, file);
+			}
+
+			IServerObjectAdmin admin = ((IAGSServerConnectionAdmin)((IName)m_ipServerName).Open()).ServerObjectAdmin;
+			IServerObjectConfiguration5 config = (IServerObjectConfiguration5)admin.CreateConfiguration();
+			config.Name = string.IsNullOrEmpty(folder) ? name : folder + "/" + name;
+			config.TypeName = Constants.JTXSO_TYPE_NAME;
+			config.TargetCluster = (string)ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_CLUSTER);
+			config.MinInstances = Convert.ToInt32(ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_MININSTANCES));
+			config.MaxInstances = Convert.ToInt32(ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_MAXINSTANCES));
+			config.UsageTimeout = Convert.ToInt32(ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_USAGETIMEOUT));
+			config.WaitTimeout = Convert.ToInt32(ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_WAITTIMEOUT));
+			config.IdleTimeout = Convert.ToInt32(ServiceProperties.GetProperty(Constants.JTXSO_SERVICE_IDLETIMEOUT));
+			foreach (var p in settings)
+				config.Properties.SetProperty(p.Key, p.Value);
+			bool replace = m_eType == esriJTXServiceDefinitionType.esriJTXOverwriteService;
+			if (replace)
+				admin.UpdateConfiguration(config);
+			else
+				admin.AddConfiguration(config);
+			return string.Format(replace ? Properties.Resources.ServiceReplaced : Properties.Resources.ServicePublished, config.Name, ((IName)m_ipServerName).NameString);
 		}
 
 		/// <summary>

@@ -314,20 +314,6 @@ public class UICoreTests
     }
 
     [Fact]
-    public void PublishWizardGoesOnToThePagesOfTheChosenKindOfService()
-    {
-        using (var wizard = new PublishAsService(Db(), null))
-        {
-            wizard.Show();
-            RadioButton[] choices = Find<Control>(wizard, "panel_container").Controls[0].Controls.OfType<RadioButton>().ToArray();
-            choices[1].Checked = true;
-            Find<Button>(wizard, "btnNext").PerformClick();
-            // Saving a service definition file goes on to its definition page.
-            Assert.Equal("SaveServiceDefinitionControl", Find<Control>(wizard, "panel_container").Controls.Cast<Control>().Single(c => c.Visible).GetType().Name);
-        }
-    }
-
-    [Fact]
     public void SharePackageFormHandsOnThePackageDescription()
     {
         var form = new frmSharePackage("Workflows");

@@ -3,10 +3,13 @@ using System;
 using System.Drawing;
 using System.IO;
 using System.Linq;
+using System.Reflection;
 using System.Windows.Forms;
+using System.Xml.Linq;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI;
+using ESRI.ArcGIS.JTXUI.Forms;
 using Infragistics.Win.UltraWinListView;
 using Infragistics.Win.UltraWinTree;
 using Microsoft.Win32;
@@ -274,5 +277,90 @@ public class ConfigManagerTests : P046Fixture
             Assert.Equal(new Size(700, 500), f.Size);
             Assert.Equal(new Point(40, 30), f.Location);
         }
+    }
+
+    /// <summary>A string of the UI core's resources (the publish wizard's messages).</summary>
+    static string UIText(string name) => (string)typeof(PublishAsService).Assembly.GetType("ESRI.ArcGIS.JTXUI.Properties.Resources").GetProperty(name, BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+
+    /// <summary>
+    /// Answers Publish as Service's wizard: picks the kind of service on its first page, then fills each page shown with
+    /// the next action and goes on with Next (the last page's Next opens the service editor).
+    /// </summary>
+    static Func<Form, DialogResult> Wizard(int kind, params Action<Control>[] pages) => form =>
+    {
+        Control panel = Get<Panel>(form, "panel_container");
+        panel.Controls[0].Controls.OfType<RadioButton>().ElementAt(kind).Checked = true;
+        Get<Button>(form, "btnNext").PerformClick();
+        foreach (Action<Control> fill in pages)
+        {
+            fill(panel.Controls.Cast<Control>().Single(c => c.Visible));
+            Call(form, "UpdateButtonEnabled");
+            Get<Button>(form, "btnNext").PerformClick();
+        }
+        return DialogResult.None;
+    };
+
+    static void Enter(Control page, string text) => page.Controls.OfType<TextBox>().Single().Text = text;
+    static Control Box(Form form, string name) => Controls(form).Single(c => c.Name == name);
+
+    /// <summary>Publish as Service on the connected database, its dialogs answered in turn.</summary>
+    static void Publish(params Func<Form, DialogResult>[] answers)
+    {
+        using (ConfigManagerForm f = Open())
+        {
+            ((IDatabaseObject)Tree(f).Nodes[1].Tag).Connect();
+            Tree(f).Nodes[1].Selected = true;
+            Click(Command<SimplePublishCommand>(f), answers);
+        }
+    }
+
+    [Fact]
+    public void PublishAsServiceSavesTheServiceDefinitionInTheFolderGiven()
+    {
+        string said = null;
+        Publish(Wizard(1, page => Enter(page, "Parcels"), page => Enter(page, m_dir)),
+            editor => { editor.AcceptButton.PerformClick(); return DialogResult.None; },
+            box => { said = Message(box); return DialogResult.OK; });
+        string file = Path.Combine(m_dir, "Parcels.sd");
+        Assert.Equal(string.Format(UIText("ServiceDefinitionSaved"), file), said);
+        Assert.Equal("2", XElement.Load(file).Elements("Property").Single(p => (string)p.Attribute("name") == Constants.JTXSO_SERVICE_MAXINSTANCES).Attribute("value").Value);
+    }
+
+    [Fact]
+    public void PublishAsServiceRefusesANameWithADotThenPublishesToTheServerChosen()
+    {
+        string server = Path.Combine(m_dir, "localhost.ags"), refused = null, said = null;
+        File.WriteAllText(server, "<AGSConnection url=\"http://localhost/arcgis/admin\"/>");
+        Publish(Wizard(0, page => { page.Controls.OfType<ComboBox>().Single().SelectedIndex = 1; Enter(page, "Jobs.Tracking"); }, page => Enter(page, "Tracking"), page => Enter(page, "Work")),
+            box => { refused = Message(box); return DialogResult.OK; },
+            editor => { Box(editor, "txt_MinInstances").Text = "2"; editor.AcceptButton.PerformClick(); return DialogResult.None; },
+            box => { said = Message(box); return DialogResult.OK; });
+        Assert.Equal(UIText("ServiceDefinitionInvalidServiceName"), refused);
+        Assert.Equal(string.Format(UIText("ServicePublished"), "Work/Tracking", "http://localhost/arcgis/admin"), said);
+        XElement service = XElement.Load(server).Elements("Service").Single();
+        Assert.Equal(new[] { "Work/Tracking", Constants.JTXSO_TYPE_NAME, "2" }, new[] { "name", "type", "minInstances" }.Select(a => (string)service.Attribute(a)));
+    }
+
+    [Fact]
+    public void PublishAsServiceReplacesTheServiceChosenStartingFromItsSettings()
+    {
+        string server = Path.Combine(m_dir, "localhost.ags"), said = null;
+        File.WriteAllText(server, "<AGSConnection url=\"http://localhost/arcgis/admin\"><Service name=\"Work/Tracking\" type=\"WMServer\" cluster=\"\" minInstances=\"3\" maxInstances=\"5\" usageTimeout=\"600\" waitTimeout=\"60\" idleTimeout=\"0\"/></AGSConnection>");
+        Publish(Wizard(2, page =>
+            {
+                page.Controls.OfType<ComboBox>().Single().SelectedIndex = 1;
+                page.Controls.OfType<DataGridView>().Single().Rows[0].Selected = true;
+            }),
+            editor =>
+            {
+                Assert.Equal("3", Box(editor, "txt_MinInstances").Text);
+                Box(editor, "txt_MaxInstances").Text = "6";
+                editor.AcceptButton.PerformClick();
+                return DialogResult.None;
+            },
+            box => { said = Message(box); return DialogResult.OK; });
+        Assert.Equal(string.Format(UIText("ServiceReplaced"), "Work/Tracking", "http://localhost/arcgis/admin"), said);
+        XElement service = XElement.Load(server).Elements("Service").Single();
+        Assert.Equal(new[] { "3", "6" }, new[] { "minInstances", "maxInstances" }.Select(a => (string)service.Attribute(a)));
     }
 }
