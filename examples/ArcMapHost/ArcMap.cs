@@ -1,5 +1,6 @@
 // The ArcMap stand-in of this example: the main window around the host stand-in's application (MxApplicationClass)
-// and its document and map; it hosts the add-ins' commands, tools, dockable windows and layer property pages as ArcMap does.
+// and its document and map, with ArcMap's own ArcToolbox extension; it hosts the add-ins' commands, tools, dockable
+// windows and layer property pages as ArcMap does.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -12,6 +13,7 @@ using ESRI.ArcGIS.Carto;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.Framework;
 using ESRI.ArcGIS.Geometry;
+using ESRI.ArcGIS.GeoprocessingUI;
 using ESRI.ArcGIS.SystemUI;
 using ICommand = ESRI.ArcGIS.esriSystem.ICommand;
 using ITool = ESRI.ArcGIS.esriSystem.ITool;
@@ -64,6 +66,7 @@ namespace ArcMapHost
             m_map.Resize += (s, e) => map.ScreenDisplay.DisplayTransformation.DeviceFrame = new tagRECT { right = m_map.ClientSize.Width, bottom = m_map.ClientSize.Height };
             m_map.MouseDown += (s, e) => CurrentTool?.OnMouseDown(e.Button == MouseButtons.Right ? 2 : 1, 0, e.X, e.Y);
             Application.Idle += (s, e) => { Text = App.Caption; foreach (var c in m_commands) c.Key.Enabled = c.Value.Enabled; };
+            AddExtension(new ArcToolboxExtensionClass());
         }
 
         /// <summary>Loads an extension as ArcMap does at start: Startup with the application.</summary>

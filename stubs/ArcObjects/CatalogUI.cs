@@ -1,5 +1,8 @@
-// Stand-in for the host's CatalogUI library: the catalog browser dialog picks a file with the file dialog.
+// Stand-in for the host's CatalogUI library: the catalog browser dialog picks a file with the file dialog, or an item of
+// the file that its object filter opens as a container (a toolbox's tool).
 using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using ESRI.ArcGIS.Catalog;
 
@@ -33,11 +36,12 @@ namespace ESRI.ArcGIS.CatalogUI
     public class GxDialogClass : GxDialog
     {
         private readonly OpenFileDialog m_dialog = new OpenFileDialog();
+        private GxFilter m_filter;
         public bool AllowMultiSelect { set { m_dialog.Multiselect = value; } }
         public bool RememberLocation { set { m_dialog.RestoreDirectory = !value; } }
         public string ButtonCaption { set { } }
         public string Title { set { m_dialog.Title = value; } }
-        public IGxObjectFilter ObjectFilter { set { } }
+        public IGxObjectFilter ObjectFilter { set { m_filter = value as GxFilter; m_dialog.Filter = m_filter?.FileTypes ?? ""; } }
         public object InternalCatalog => new GxFiles(new List<IGxObject>());
 
         public bool DoModalOpen(int parentWindow, out IEnumGxObject selection)
@@ -45,18 +49,46 @@ namespace ESRI.ArcGIS.CatalogUI
             List<IGxObject> files = new List<IGxObject>();
             if (m_dialog.ShowDialog() == DialogResult.OK)
                 foreach (string f in m_dialog.FileNames)
-                    files.Add(new GxFile(f));
+                {
+                    IGxObject item = m_filter != null ? m_filter.Open(f) : new GxFile(f);
+                    if (item is IGxObjectContainer container) item = PickItem(item.Name, container.Children);
+                    if (item != null) files.Add(item);
+                }
             selection = new GxFiles(files);
             return files.Count > 0;
+        }
+
+        /// <summary>A container picked: the user picks one of its items in a list, as the catalog browses into it.</summary>
+        private static IGxObject PickItem(string container, IEnumGxObject children)
+        {
+            List<IGxObject> items = new List<IGxObject>();
+            children.Reset();
+            for (IGxObject item = children.Next(); item != null; item = children.Next()) items.Add(item);
+            using (Form form = new Form { Text = container, ClientSize = new Size(320, 260), StartPosition = FormStartPosition.CenterParent })
+            {
+                ListBox list = new ListBox { Dock = DockStyle.Fill };
+                list.Items.AddRange(items.Select(i => i.Name).ToArray());
+                Button open = new Button { Text = "Open", DialogResult = DialogResult.OK, Dock = DockStyle.Bottom };
+                Button cancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel, Dock = DockStyle.Bottom };
+                list.DoubleClick += (s, e) => open.PerformClick();
+                form.Controls.AddRange(new Control[] { list, open, cancel });
+                form.AcceptButton = open;
+                form.CancelButton = cancel;
+                return form.ShowDialog() == DialogResult.OK && list.SelectedIndex >= 0 ? items[list.SelectedIndex] : null;
+            }
         }
     }
     public class GxFilterGeoDatasetsClass : GxFilter { }
     public class GxFilterDatasetsAndLayersClass : GxFilter { }
-    public class GxFilterToolsClass : GxFilter { }
 
-    /// <summary>The dialog picks files, so a filter shows every item and saves under a name not yet taken.</summary>
+    /// <summary>
+    /// The dialog picks files: a filter offers the files of its types (all by default) and opens the one picked as its
+    /// catalog item; it shows every item and saves under a name not yet taken.
+    /// </summary>
     public abstract class GxFilter : IGxObjectFilter
     {
+        public virtual string FileTypes => "";
+        public virtual IGxObject Open(string path) { return new GxFile(path); }
         public bool CanDisplayObject(IGxObject obj) { return true; }
         public bool CanSaveObject(IGxObject Location, string newObjectName, ref bool objectAlreadyExists)
         {
@@ -75,7 +107,7 @@ namespace ESRI.ArcGIS.CatalogUI
         public object ClassID => null;
         public void Refresh() { }
     }
-    internal class GxFiles : IEnumGxObject, IGxObjectContainer
+    public class GxFiles : IEnumGxObject, IGxObjectContainer
     {
         private readonly List<IGxObject> m_items;
         private int m_next;

@@ -1,5 +1,5 @@
 // Stand-in for the host's runtime binder (namespace ESRI.ArcGIS): the runtimes installed on this machine, which here
-// is the stand-in Desktop itself, installed where this assembly is.
+// is the stand-in Desktop itself, installed where this assembly is (where it was loaded from, were it shadow-copied).
 using System.Collections.Generic;
 
 namespace ESRI.ArcGIS
@@ -17,7 +17,7 @@ namespace ESRI.ArcGIS
     {
         private static readonly List<RuntimeInfo> s_installed = new List<RuntimeInfo>
         {
-            new RuntimeInfo { Product = ProductCode.Desktop, Path = System.IO.Path.GetDirectoryName(typeof(RuntimeManager).Assembly.Location) + System.IO.Path.DirectorySeparatorChar, Version = "10.8" }
+            new RuntimeInfo { Product = ProductCode.Desktop, Path = System.IO.Path.GetDirectoryName(new System.Uri(typeof(RuntimeManager).Assembly.CodeBase).LocalPath) + System.IO.Path.DirectorySeparatorChar, Version = "10.8" }
         };
 
         public static IEnumerable<RuntimeInfo> InstalledRuntimes { get { return s_installed; } }

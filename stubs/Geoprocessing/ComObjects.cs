@@ -68,7 +68,7 @@ namespace ESRI.ArcGIS.Geoprocessing
         private XElement Root => m_root ?? (m_root = XDocument.Load(PathName).Root);
         public string Alias => (string)Root.Attribute("alias") ?? "";
         public string DisplayName => (string)Root.Attribute("displayName") ?? Path.GetFileNameWithoutExtension(PathName);
-        private IEnumerable<GPToolObject> All => Root.Elements("Tool").Select(t => new GPToolObject(this, t));
+        internal IEnumerable<GPToolObject> All => Root.Elements("Tool").Select(t => new GPToolObject(this, t));
         public IEnumGPToolName ToolNames => new GPEnum(All);
         public IEnumGPTool Tools => new GPEnum(All);
 

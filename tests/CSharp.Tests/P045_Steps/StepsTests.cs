@@ -283,6 +283,33 @@ public class StepsTests : IDisposable
         });
     }
 
+    /// <summary>Browse picks a toolbox in the catalog dialog, then one of its tools: the editor shows that tool and its parameters.</summary>
+    [Fact]
+    public void TheToolEditorsBrowseFillsInThePickedToolAndItsParameters()
+    {
+        string toolbox = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ArcToolbox", "Toolboxes", "Workflow Manager Tools.tbx");
+        string[] shown = null;
+        Answer(editor =>
+        {
+            Answer(files =>
+            {
+                Answer(tools =>
+                {
+                    All(tools).OfType<ListBox>().Single().SelectedItem = "ClearReplicationInfo";
+                    Button(tools, "Open").PerformClick();
+                });
+                All(files).OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text = toolbox;
+                Button(files, "Open").PerformClick();
+            });
+            Find<Button>(editor, "cmdBrowseToolbox").PerformClick();
+            shown = new[] { Find<TextBox>(editor, "txtToolbox").Text, Find<TextBox>(editor, "txtTool").Text }
+                .Concat(Find<DataGridView>(editor, "gridParameters").Rows.Cast<DataGridViewRow>().Select(r => (string)r.Cells[0].Value)).ToArray();
+            Find<Button>(editor, "cmdCancel").PerformClick();
+        });
+        new LaunchGPToolArgEditor(m_db).ShowDialog(new object[0], out _);
+        Assert.Equal(new[] { toolbox, "ClearReplicationInfo", "Input_Repository_URL", "Output_Status" }, shown);
+    }
+
     private class Feedback : IJTXCustomStepFeedback
     {
         public readonly List<string> Messages = new List<string>();

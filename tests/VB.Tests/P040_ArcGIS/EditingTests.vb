@@ -89,35 +89,25 @@ Public Class EditingTests
         Assert.Equal(1, mEditor.SnapAgentCount)
     End Sub
 
-    ''' <summary>The application's ArcToolbox extension, whose toolbox knows no tool.</summary>
-    <ProgId("esriGeoprocessingUI.ArcToolboxExtension")>
-    Public Class ArcToolboxExtension
-        Implements IExtension, IArcToolboxExtension, IArcToolbox
-        Public ReadOnly Property Name As String Implements IExtension.Name
-            Get
-                Return "ArcToolbox"
-            End Get
-        End Property
-        Public Sub Startup(ByRef initializationData As Object) Implements IExtension.Startup
-        End Sub
-        Public Sub Shutdown() Implements IExtension.Shutdown
-        End Sub
-        Public ReadOnly Property ArcToolbox As IArcToolbox Implements IArcToolboxExtension.ArcToolbox
-            Get
-                Return Me
-            End Get
-        End Property
-        Public Function GetToolbyNameString(ByVal sName As String) As ESRI.ArcGIS.Geoprocessing.IGPTool Implements IArcToolbox.GetToolbyNameString
-            Return Nothing
-        End Function
-    End Class
-
+    ''' <summary>
+    ''' The ArcToolbox extension that ArcMap holds finds the tools of the system toolboxes (the sample one beside the
+    ''' tests) and lists those toolboxes; a tool that it lacks is looked up in the folders given, by name and alias.
+    ''' </summary>
     <Fact>
-    Public Sub GeoprocessingToolsAreLookedUpThroughTheApplicationsArcToolboxExtension()
-        Dim ext As New ArcToolboxExtension
-        mApp.Extensions.Add(ext)
+    Public Sub GeoprocessingToolsAreFoundThroughTheApplicationsArcToolboxExtensionAndInTheFoldersGiven()
+        mApp.Extensions.Add(New ArcToolboxExtensionClass)
         Dim pItems As New ManipulateGPItems(mApp)
-        Assert.Same(ext, pItems.ToolboxExtension)
-        Assert.False(pItems.ExecuteGPItem("Buffer", ""))
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), "P040_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sFolder)
+        Try
+            File.WriteAllText(Path.Combine(sFolder, "Mine.tbx"), "<Toolbox alias=""mine""><Tool name=""Tidy""/></Toolbox>")
+            Assert.Equal("ClearReplicationInfo", pItems.GetGPItem("ClearReplicationInfo", sFolder).Name)
+            Assert.Equal("Tidy", pItems.GetGPItem("Tidy_mine", sFolder).Name)
+            Assert.False(pItems.ExecuteGPItem("Buffer", sFolder))
+            Dim names = pItems.GetArcToolboxToolboxes(sFolder).Values.Cast(Of ESRI.ArcGIS.Geoprocessing.IGPToolbox2).Select(Function(t) t.DisplayName)
+            Assert.Equal({"Mine", "Workflow Manager Tools"}, names.OrderBy(Function(n) n))
+        Finally
+            Directory.Delete(sFolder, True)
+        End Try
     End Sub
 End Class
