@@ -506,6 +506,8 @@ Partial Public Class TaskAssistExtension
             ' stored in every case below.
             If TypeOf m_App Is ESRI.ArcGIS.ArcMapUI.IMxApplication Then
                 If m_state <> value Then
+                    ' Stored first: the form reads the extension's state as it initializes.
+                    m_state = value
                     If value = ESRI.ArcGIS.esriSystem.esriExtensionState.esriESEnabled Then
                         Try
                             ' Sometimes we get an error; apparently we are called too early when

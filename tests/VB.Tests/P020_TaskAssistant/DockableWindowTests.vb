@@ -42,6 +42,7 @@ Namespace P020
         Public Sub WorkflowsAreResetPropertiesShownStepsTakenFromTheMapAndTheDesignerConfigSaved()
             Dim app As New MxApplicationClass
             Dim win As TaskAssistantDockableWin = Nothing
+            StepConfiguration.Instance.ClearAllContent()
             Dim frm As frmTaskAssistant = WithWorkflow(app, win)
             Dim seen As New List(Of String)
             Dim tmr As Timer = CloseWhenShown("Workflow Properties", seen)
@@ -53,8 +54,10 @@ Namespace P020
                 Assert.Equal(StepInfo.enumStepStatus.stepNone, stepInfo.Status)
                 frm.WorkflowProperties()
                 Assert.Contains("tester", seen.Single())
-                ' The validation list opens with the steps whose settings the map cannot meet.
+                ' The validation list opens with the steps whose settings the map cannot meet; the form, initialized
+                ' as the extension turned on, read the map's data frame "Layers".
                 frm.ValidateWorkflows()
+                Assert.DoesNotContain("Layers", stepInfo.Validate(True, False))
                 Assert.Contains(Application.OpenForms.OfType(Of frmValidate)(), Function(f) f.Visible)
                 ' The designer's configuration: the commands of the config file loaded at start (the registry scan
                 ' stops at ole32), and the data frames and layers of the map as Initialize reads them.
