@@ -53,17 +53,13 @@ Public Class GPToolboxUtils
                 End If
             Next
             If sInstallPath.Length > 0 Then
-                ' Strips a trailing backslash and splits off the last folder as the product
+                ' Strips a trailing separator and splits off the last folder as the product
                 ' version. For example, "C:\ArcGIS\Desktop10.8\" gives sProdVersion "Desktop10.8"
                 ' and sInstallPath "C:\ArcGIS", and the add-on toolbox folders below are built as
                 ' its siblings.
-                Dim iIndex As Integer = sInstallPath.LastIndexOf("\")
-                If iIndex = sInstallPath.Length - 1 Then
-                    sInstallPath = sInstallPath.Substring(0, iIndex)
-                    iIndex = sInstallPath.LastIndexOf("\")
-                End If
-                sProdVersion = sInstallPath.Substring(iIndex + 1)
-                sInstallPath = sInstallPath.Substring(0, iIndex)
+                sInstallPath = sInstallPath.TrimEnd(IO.Path.DirectorySeparatorChar, IO.Path.AltDirectorySeparatorChar)
+                sProdVersion = IO.Path.GetFileName(sInstallPath)
+                sInstallPath = IO.Path.GetDirectoryName(sInstallPath)
 
                 ' All paths are joined with commas and split again below, so no single path may
                 ' contain a comma. A folder that does not exist is skipped by GetToolboxes.

@@ -88,6 +88,24 @@ Public Class SymbolTests
         Assert.Null(ipToolboxes.Next())
     End Sub
 
+    ''' <summary>The runtime's install path is a '/' path here; the Workflow Manager's toolboxes are a solution's.</summary>
+    <Fact>
+    Public Sub TheSolutionToolboxesAreListedFromTheWorkflowManagersInstallFolder()
+        Dim sInstall As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Dim sToolboxes As String = Directory.CreateDirectory(Path.Combine(sInstall, "Geoprocessing", "ArcToolbox", "Toolboxes")).FullName
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ArcToolbox", "Toolboxes", "Workflow Manager Tools.tbx"), Path.Combine(sToolboxes, "Workflow Manager Tools.tbx"))
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\ESRI\WMX\10.8")
+            Dim oOld As Object = key.GetValue("InstallDir")
+            key.SetValue("InstallDir", sInstall)
+            Try
+                Dim ipToolbox As ESRI.ArcGIS.Geoprocessing.IGPToolbox2 = New GPToolboxUtils().GetSolutionToolboxes().Cast(Of ESRI.ArcGIS.Geoprocessing.IGPToolbox2)().Single()
+                Assert.Equal("Workflow Manager Tools", ipToolbox.DisplayName)
+            Finally
+                If oOld Is Nothing Then key.DeleteValue("InstallDir") Else key.SetValue("InstallDir", oOld)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NamesAreComparedByTheirLastPart()
         Assert.Equal("Editor", ArcGISCommon.NormalizeName("esriEditor.Editor"))
