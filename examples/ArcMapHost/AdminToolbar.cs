@@ -1,11 +1,10 @@
-// The administration toolbar and commands (part 035) in the ArcMap stand-in: the sample database, the editor and the
-// administration extension, the JTX Administration toolbar built from its item definitions (an item whose class no
+// The administration toolbar and commands (part 035) in the ArcMap stand-in: the sample database and the administration
+// extension, the JTX Administration toolbar built from its item definitions (an item whose class no
 // part holds shows as Missing, as in ArcMap), and the commands a user adds from the Customize dialog. The last two
 // buttons stand for ArcMap's Extensions dialog and for a job opened by the workflow extension.
 using System;
 using System.IO;
 using System.Linq;
-using ESRI.ArcGIS.Editor;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTXExt;
@@ -25,7 +24,6 @@ namespace ArcMapHost
         {
             JTXDatabase db = new JTXDatabase("Sample", new JTXDataStore(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")));
             JTXExtensionClass extension = new JTXExtensionClass { Name = "JTX Administration Extension", Database = db };
-            window.AddExtension(new EditorClass());
             window.AddExtension(extension);
 
             IToolBarDef toolbar = new JTXConfigToolbar();

@@ -9,6 +9,7 @@ using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using ESRI.ArcGIS.ArcMapUI;
 using ESRI.ArcGIS.Carto;
+using ESRI.ArcGIS.Editor;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.Framework;
 using ESRI.ArcGIS.Geometry;
@@ -34,6 +35,8 @@ namespace ArcMapHost
     {
         public readonly MxApplicationClass App = new MxApplicationClass();
         public MapClass Map => (MapClass)((IMxDocument)App.Document).FocusMap;
+        /// <summary>ArcMap's own editor extension, loaded once for every add-in.</summary>
+        public readonly EditorClass Editor = new EditorClass();
         /// <summary>The registered layer property pages; the sheet creates each page anew, as it does a COM class.</summary>
         public readonly List<Func<IComPropertyPage>> LayerPropertyPages = new List<Func<IComPropertyPage>>();
         private readonly ToolStrip m_toolbar = new ToolStrip { LayoutStyle = ToolStripLayoutStyle.Flow };
@@ -54,6 +57,7 @@ namespace ArcMapHost
             Controls.Add(m_toolbar);
             Controls.Add(m_status);
             m_status.Items.Add("");
+            AddExtension(Editor);
             MapClass map = Map;
             map.ScreenDisplay.hWnd = m_map.Handle.ToInt32();
             m_map.Paint += (s, e) => Map.Draw(e.Graphics, m_map.ClientRectangle);

@@ -1,5 +1,5 @@
 // The geodatabase history tools (part 005) in the ArcMap stand-in: the sample database's data layers, the
-// editor and workflow extensions, the History Inspector window and tool, the Load History command and the
+// workflow extension, the History Inspector window and tool, the Load History command and the
 // transaction layer's property page.
 using System;
 using System.IO;
@@ -25,8 +25,7 @@ namespace ArcMapHost
                 layer.FeatureClass = data.OpenFeatureClass(name);
                 window.Map.AddLayer(layer);
             }
-            EditorClass editor = new EditorClass();
-            window.AddExtension(editor);
+            EditorClass editor = window.Editor;
             window.AddExtension(new JTXExtensionClass { Database = db });
 
             window.AddDockableWindow(new HistoryInspectorForm());

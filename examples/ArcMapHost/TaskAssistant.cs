@@ -1,5 +1,5 @@
-// The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its classes registered as its setup does, the
-// editor and its extension, its design toolbar (commands found by the ProgIDs the toolbar definition lists) and the
+// The task assistant (parts 023, 024, 029, 043) in the ArcMap stand-in: its classes registered as its setup does, its
+// extension, its design toolbar (commands found by the ProgIDs the toolbar definition lists) and the
 // help command, every step command of 024 (as ArcMap creates the classes the add-in registers), four of them with the
 // parameters a workflow step gives them, and its dockable window.
 // Extension on/off stands for ArcMap's Extensions dialog: turning it on initializes the window's form.
@@ -8,7 +8,6 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
-using ESRI.ArcGIS.Editor;
 using ESRI.ArcGIS.esriSystem;
 using ESRI.ArcGIS.Framework;
 using Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap;
@@ -29,7 +28,6 @@ namespace ArcMapHost
             ArcMapWindow.Register(typeof(TaskAssistExtension).Assembly);
             ArcMapWindow.Register(typeof(ShowToolbarCMD).Assembly);
             TaskAssistExtension extension = new TaskAssistExtension();
-            window.AddExtension(new EditorClass());
             window.AddExtension(extension);
 
             IToolBarDef toolbar = new TaskAssistantDockWinDesignToolbar();
