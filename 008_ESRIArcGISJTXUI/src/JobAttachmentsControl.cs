@@ -45,7 +45,7 @@ namespace ESRI.ArcGIS.JTXUI
 				bar.Controls.Add(b.Item1);
 			}
 			listView_attachments.SubItemColumns.Add(new UltraListViewSubItemColumn("Path") { Text = Properties.Resources.Attachment, Width = 200 });
-			listView_attachments.SubItemColumns.Add(new UltraListViewSubItemColumn { Text = Properties.Resources.Attachments, Width = 80 });
+			listView_attachments.SubItemColumns.Add(new UltraListViewSubItemColumn { Text = Properties.Resources.AttachmentsPanelStorageCol, Width = 80 });
 			listView_attachments.ItemSelectionChanged += listView_attachments_ItemSelectionChanged;
 			listView_attachments.ItemDoubleClick += (s, e) => OpenSelectedAttachments();
 			Controls.Add(listView_attachments);

@@ -79,7 +79,7 @@ namespace JTXDesktopSteps
 					esriLicenseExtensionCode code = (esriLicenseExtensionCode)int.Parse(licence);
 					if (ao.CheckOutExtension(code) != esriLicenseStatus.esriLicenseCheckedOut)
 					{
-						ipFeedback?.AddMessage(jtxCustomStepMessageType.jtxStepMsgError, string.Format(Resources.UnableToCheckOutLicense, code));
+						ipFeedback?.AddMessage(jtxCustomStepMessageType.jtxStepMsgError, string.Format(Resources.UnableToCheckOutLicense, Resources.ResourceManager.GetString(code.ToString(), Resources.Culture) ?? code.ToString()));
 						return 0;
 					}
 				}

@@ -132,6 +132,12 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
             }
         }
 
+        internal static string AttachmentsPanelStorageCol {
+            get {
+                return ResourceManager.GetString("AttachmentsPanelStorageCol", resourceCulture);
+            }
+        }
+
         internal static string BrowseFeatureClass {
             get {
                 return ResourceManager.GetString("BrowseFeatureClass", resourceCulture);

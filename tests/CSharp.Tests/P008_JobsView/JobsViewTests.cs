@@ -390,6 +390,7 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new object[] { "Bob Stone", new DateTime(2026, 2, 3), "C", "4", "/plans/12-044.pdf" },
             Enumerable.Range(0, 5).Select(i => AuxRecord("PARCEL_REVIEW").get_Data(i)).Select(v => v is DateTime d ? d.Date : v));
         Assert.False(View.IsDirty);
+        Assert.Equal("Extended properties updated", History("MESSAGE").Last());
     }
 
     [Fact]

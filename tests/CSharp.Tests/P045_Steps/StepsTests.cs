@@ -307,7 +307,7 @@ public class StepsTests : IDisposable
             Assert.Equal(1, step.Execute(1, 1, ref tool, ref ipFeedback));
             argv = tool.Concat(new object[] { "/license:10" }).ToArray();
             Assert.Equal(0, step.Execute(1, 1, ref argv, ref ipFeedback));
-            Assert.StartsWith("jtxStepMsgError: ", feedback.Messages.Last());
+            Assert.Equal("jtxStepMsgError: Unable to check out the Spatial Analyst license.", feedback.Messages.Last());
             File.Delete(Path.Combine(Path.GetTempPath(), "ClearReplicationInfo_1.log"));
         });
     }
