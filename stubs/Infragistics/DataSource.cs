@@ -99,9 +99,11 @@ namespace Infragistics.Win.UltraWinDataSource
             }
         }
 
+        /// <summary>The rows and columns go, and with them the sort on a column; a grid sorts the next columns afresh.</summary>
         public void Clear()
         {
             m_source.Table.Clear();
+            m_source.Table.DefaultView.Sort = "";
             m_source.Table.Columns.Clear();
             m_source.RowMap.Clear();
             m_columns.Clear();

@@ -34,22 +34,24 @@ namespace ESRI.ArcGIS.JTX
             Set("END_DATE", DateTime.Now);
         }
 
-        /// <summary>A closed job is worked on again.</summary>
+        /// <summary>A closed job is worked on again: it takes the stage and the status (named as the stage) of a job at work.</summary>
         public void Reopen()
         {
             if (Stage != jtxJobStage.jtxJobStageClosed)
                 throw new InvalidOperationException("Job " + Name + " is not closed");
             Set("STAGE", (int)jtxJobStage.jtxJobStageWorking);
+            Set("STATUS", m_db.ConfigurationManager.GetStatus("Working")?.ID);
             Set("END_DATE", null);
         }
 
-        /// <summary>The job's own workflow goes: it is copied afresh from its job type, and committed when asked.</summary>
+        /// <summary>The job's own workflow goes, with its progress: it is copied afresh from its job type, and committed when asked.</summary>
         public void RecreateWorkflow(bool autoCommitWorkflow)
         {
             foreach (string table in new[] { "JTX_JOB_STEP", "JTX_JOB_STEP_XREF" })
                 JTXTables.Rows(Data, table).Where(r => (int?)r.Attribute("JOB_ID") == ID).Remove();
             foreach (string column in new[] { "WORKFLOW_LAYOUT", "CURRENT_STEPS", "WORKFLOW_COMMITTED" })
                 Set(column, null);
+            Set("PERCENT_COMPLETE", 0);
             m_model = null;
             if (autoCommitWorkflow)
                 CommitWorkflow();

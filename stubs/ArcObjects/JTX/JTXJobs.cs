@@ -367,12 +367,15 @@ namespace ESRI.ArcGIS.JTX
         public virtual string OrderBy { get; set; } = "";
         public virtual string SysWhereClause { get; set; } = "";
         public virtual string UserWhereClause { get { return WhereClause; } set { WhereClause = value; } }
-        public bool TokenParse { get; set; }
+        /// <summary>Whether the where clause's tokens ([SYS:CUR_USER], ...) are replaced before it is worked out (so unless turned off).</summary>
+        public bool TokenParse { get; set; } = true;
 
         public string EvaluateXML()
         {
             string table = (Tables ?? "JTX_JOBS").Split(',')[0].Trim();
             string where = string.Join(" AND ", new[] { SysWhereClause, WhereClause }.Where(w => !string.IsNullOrWhiteSpace(w)).Select(w => "(" + w + ")"));
+            if (TokenParse)
+                where = new JTXTokenManagerClass { SourceText = where }.Parse();
             ITable t = new GdbWorkspace(m_store.Document.Root).OpenTable(table);
             ICursor cursor = t.Search(new QueryFilterClass { WhereClause = where }, false);
             string[] fields = (FieldNames ?? "").Split(',').Select(f => f.Trim()).Where(f => f.Length > 0).Select(f => f.Substring(f.LastIndexOf('.') + 1)).ToArray();

@@ -193,6 +193,30 @@ public class JobsViewTests : IDisposable
         for (int i = 0; i < 2; i++)
             Raise(Grid, "OnColumnHeaderMouseClick", new DataGridViewCellMouseEventArgs(((DataGridView)Grid).Columns["JOB_NAME"].Index, -1, 5, 5, new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)));
         Assert.Equal(new[] { "Parcel split (review)", "Parcel split", "Hydrant survey" }, Column("JOB_NAME"));
+        // Run again, the query lists all its jobs, still sorted on the clicked column.
+        Click(Node(string.Format(UIText("SearchResultCount"), 1)));
+        Assert.Equal(new[] { "Parcel split (review)", "Parcel split", "Hydrant survey" }, Column("JOB_NAME"));
+    }
+
+    /// <summary>A click on the first cell of the results' row, Ctrl held as Mono's X11 keyboard holds it when asked.</summary>
+    void ClickRow(int row, bool ctrl = false)
+    {
+        object keyboard = typeof(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
+        byte[] keys = (byte[])keyboard.GetType().GetField("key_state_table", F).GetValue(keyboard);
+        Rectangle cell = ((DataGridView)Grid).GetCellDisplayRectangle(0, row, false);
+        keys[(int)Keys.ControlKey] = (byte)(ctrl ? 0x80 : 0);
+        try { Raise(Grid, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)); }
+        finally { keys[(int)Keys.ControlKey] = 0; }
+    }
+
+    [Fact]
+    public void ACtrlClickAddsAJobToTheSelection()
+    {
+        Open();
+        Click(Node("All jobs"));
+        ClickRow(1);
+        ClickRow(2, ctrl: true);
+        Assert.Equal(new[] { 2, 3 }, ((IJTXJobViewPanel)View).SelectedJobs.Select(j => j.ID));
     }
 
     [Fact]
@@ -615,6 +639,22 @@ public class JobsViewTests : IDisposable
         SelectJob(3);
         Assert.Equal(UIText("SaveJobCaption") + ": " + UIText("SaveJobPrompt"), m_dialogs.Last());
         Assert.Equal(4, panel.WorkflowControl.Edges.Count);
+    }
+
+    [Fact]
+    public void AStoredQueryListsTheJobsOfTheUserItsTokenNames()
+    {
+        Open();
+        Answer(f =>
+        {
+            Find<TextBox>(f, "textBox_queryName").Text = "My jobs";
+            Find<ESRI.ArcGIS.JTXUI.QueryBuilder.QueryFieldChooserControl>(f, "queryFieldChooserControl").LoadFieldsFromString("", "JTX_JOBS.JOB_ID,JTX_JOBS.JOB_NAME");
+            Find<ESRI.ArcGIS.JTXUI.QueryBuilder.QueryFilterControl>(f, "queryFilterControl").SQL = "JTX_JOBS.ASSIGNED_TO = '[SYS:CUR_USER]'";
+            Find<Button>(f, "button_okay").PerformClick();
+        });
+        Click(Tree.Nodes[1], "menuItem_newQuery");
+        Click(Node("My jobs"));
+        Assert.Equal(new[] { "Parcel split" }, Column(Grid.DisplayLayout.Bands[0].Columns[0].Key));
     }
 
     [Fact]

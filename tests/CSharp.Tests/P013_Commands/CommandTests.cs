@@ -232,12 +232,14 @@ public class CommandTests : IDisposable
 
         Click("&Job", "Re&open Closed Job");
         Assert.Equal(jtxJobStage.jtxJobStageWorking, Job(2).Stage);
+        Assert.Equal("Working", Job(2).Status.Name);
 
         Db.Store.Rows("JTX_JOBS").First().SetAttributeValue("ASSIGNED_TO", Environment.UserName);
         Select(1);
         Answer(DialogResult.Yes);
         Click("&Job", "Recreate &Workflow");
         Assert.Equal(new[] { 1 }, ((IJTXWorkflowExecution)Job(1)).GetCurrentSteps());
+        Assert.Equal(0, ((IJTXJob2)Job(1)).PercentageComplete);
         Assert.Contains(Text("RecreateWorkflowComment"), History("COMMENTS"));
     }
 
