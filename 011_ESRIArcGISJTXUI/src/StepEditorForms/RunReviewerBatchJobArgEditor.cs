@@ -1234,7 +1234,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
         private void UpdateExpandCollapsePicture()
         {
             //For Batch Data Revision Workspace
-            if (this.grpRevDataWorkspace.Height == 0)
+            if (this.grpRevDataWorkspace.Height <= 1)
             {
                 BatchDataPictureBox.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e1;
             }
@@ -1245,7 +1245,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
 
 
             //For Revision Output Workspace
-            if (this.grpRevWorkspace.Height == 0)
+            if (this.grpRevWorkspace.Height <= 1)
             {
                 RevWSPictureBox.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e1;
             }
@@ -1256,7 +1256,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
 
 
             //For Area Validation
-            if (this.grpArea.Height == 0)
+            if (this.grpArea.Height <= 1)
             {
                 AreaValidationPictureBox.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e1;
             }
@@ -1266,7 +1266,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
             }
 
             //For Revision Session
-            if (this.grpSession.Height == 0)
+            if (this.grpSession.Height <= 1)
             {
                 RevSessionPictureBox.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e1;
             }
@@ -1276,7 +1276,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
             }
 
             //For Created By Section
-            if (this.grpCreatedBy.Height == 0)
+            if (this.grpCreatedBy.Height <= 1)
             {
                 CreatedByPictureBox.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e1;
             }
@@ -1291,7 +1291,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
         /// </summary>
         private void UpdateExpandCollapsePictureOnMouseHover(PictureBox picBoxControl, GroupBox grpBoxControl)
         {
-            if (grpBoxControl.Height == 0)
+            if (grpBoxControl.Height <= 1)
             {
                 picBoxControl.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.e2;
             }
@@ -1307,11 +1307,12 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
             // drives (1 batch data, 2 reviewer workspace, 3 area, 4 session, 5 created by).
             m_intGrpNumber = intGroupBoxID;
 
-            // The direction comes from the current height alone: a group at height 0 opens, and
-            // any other height closes. The caller stores the result in that group's own flag,
-            // which the tick handler reads.
+            // The direction comes from the current height alone: a group at height 0 opens (Mono
+            // reads 1 for a group collapsed before the form is shown), and any other height
+            // closes. The caller stores the result in that group's own flag, which the tick
+            // handler reads.
             bool m_bExpand = false;
-            if (grpBoxControl.Height == 0)
+            if (grpBoxControl.Height <= 1)
             {
                 m_bExpand = true;
                 picBoxControl.Image = global::ESRI.ArcGIS.JTXUI.JTXShared.Properties.Resources.c2;
@@ -1334,7 +1335,8 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
             {
                 // Each tick moves half the open height, so a group opens or closes in two ticks.
                 // For example, 264 goes 0, 132, 264, and closing goes 264, 132, 0. The four open
-                // heights used here are all even, so each one lands exactly on 0 or on its target.
+                // heights used here are all even, so each one lands exactly on 0 or on its target
+                // (one pixel past it when it opens from Mono's 1).
                 grpBoxControl.Height = grpBoxControl.Height + (intGroupBoxOriginalHeight / 2);
             }
             else if (bExpand == false && grpBoxControl.Height > 0)

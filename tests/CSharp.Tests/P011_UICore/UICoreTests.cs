@@ -223,6 +223,25 @@ public class UICoreTests
         Assert.Equal(new object[] { "/BatchJobPath:" + rbj, "/AreaValidation:AOI", "/RevSessionName:QA", "/RevIsSameAsJobDW", "/RevWSVersion:[JOB:VERSION]", "/ResultsCreatedBy:[JOB:ASSIGNED_TO]" }, args);
     }
 
+    /// <summary>The sections start collapsed before the form shows (Mono reads such a group's height as 1).</summary>
+    [Fact]
+    public void ReviewerBatchJobSectionOpensOnTheFirstClickOfItsExpandControl()
+    {
+        string rbj = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".rbj");
+        File.WriteAllText(rbj, "<BatchJob><Check/></BatchJob>");
+        int height = 0;
+        Edit(db => new RunReviewerBatchJobArgEditor(db), f =>
+        {
+            var area = Find<GroupBox>(f, "grpArea");
+            typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(Find<PictureBox>(f, "AreaValidationPictureBox"), new object[] { EventArgs.Empty });
+            for (DateTime end = DateTime.Now.AddSeconds(5); area.Height < 100 && DateTime.Now < end; ) Application.DoEvents();
+            height = area.Height;
+            Find<Button>(f, "btnOK").PerformClick();
+        }, "/BatchJobPath:" + rbj);
+        File.Delete(rbj);
+        Assert.True(height >= 100, "the Area group opened to " + height);
+    }
+
     /// <summary>The copies are made with the base job's attachments, and each is logged.</summary>
     [Fact]
     public void CloneJobsMakesTheNumberOfCopiesAsked()
