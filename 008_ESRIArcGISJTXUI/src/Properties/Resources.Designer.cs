@@ -2566,6 +2566,12 @@ namespace ESRI.ArcGIS.JTXUI.Properties {
             }
         }
 
+        internal static string ServiceServer {
+            get {
+                return ResourceManager.GetString("ServiceServer", resourceCulture);
+            }
+        }
+
         internal static string PublishService {
             get {
                 return ResourceManager.GetString("PublishService", resourceCulture);

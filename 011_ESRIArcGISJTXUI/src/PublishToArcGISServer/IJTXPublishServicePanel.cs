@@ -68,8 +68,8 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 	public class WorkflowManagerServiceEditor2 : Form
 	{
 		private readonly List<IJTXPublishServicePanel> m_pages = new List<IJTXPublishServicePanel>();
-		private readonly TabControl m_tabs = new TabControl { Dock = DockStyle.Fill };
-		private readonly TabPage m_aoiPage;
+		private readonly ListBox m_list = new ListBox { Dock = DockStyle.Left, Width = 120, DisplayMember = "PanelName" };
+		private readonly AOICapabilitiesControl m_aoiPage;
 		private readonly IAGSServerConnectionName m_ipServerName;
 		private readonly esriJTXServiceDefinitionType m_eType;
 
@@ -79,10 +79,11 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 			m_ipServerName = ipServerName;
 			m_eType = eType;
 			Text = strServiceName;
-			ClientSize = new System.Drawing.Size(580, 440);
+			ClientSize = new System.Drawing.Size(690, 440);
+			// Each page sits in the body, so that its Parent.Parent is this editor; the list on the left shows the one chosen.
 			Panel body = new Panel { Dock = DockStyle.Fill };
-			body.Controls.Add(m_tabs);
 			Controls.Add(body);
+			Controls.Add(m_list);
 			IServerObjectConfiguration existing = eType == esriJTXServiceDefinitionType.esriJTXOverwriteService ? HelperFunctions.GetExistingService(strServiceName, strServiceFolder, ipServerName) : null;
 			AOICapabilitiesControl aoi = new AOICapabilitiesControl { ServiceFolder = strServiceFolder };
 			foreach (IJTXPublishServicePanel page in new IJTXPublishServicePanel[] { new GeneralProperties(), new CapabilitiesControl(), aoi, new ParametersControl(), new PoolingControl() })
@@ -90,21 +91,24 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 				page.Attach(ipDatabase, strServiceName, ipServerName);
 				if (existing != null && page is IJTXPublishServiceOverwritePanel)
 					((IJTXPublishServiceOverwritePanel)page).Attach(existing);
-				TabPage tab = new TabPage(page.PanelName);
 				((Control)page).Dock = DockStyle.Fill;
-				tab.Controls.Add((Control)page);
-				m_tabs.TabPages.Add(tab);
+				((Control)page).Visible = false;
+				body.Controls.Add((Control)page);
+				m_list.Items.Add(page);
 				m_pages.Add(page);
 			}
-			m_aoiPage = m_tabs.TabPages[2];
+			m_aoiPage = aoi;
+			m_list.SelectedIndexChanged += (s, e) => { foreach (Control page in body.Controls) page.Visible = page == m_list.SelectedItem; };
+			ShoworHidePanel(false);
+			m_list.SelectedIndex = 0;
 			ServiceProperties = new PropertySetClass();
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_NAME, strServiceName);
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_FOLDER, strServiceFolder);
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_SD_LOCATION, strPathToSD);
 			ServiceProperties.SetProperty(Constants.PUBLISH_SERVICE_DEF_TYPE, eType);
 			Panel buttons = new Panel { Dock = DockStyle.Bottom, Height = 36 };
-			Button ok = new Button { Text = Properties.Resources.OK, Location = new System.Drawing.Point(410, 6) };
-			Button cancel = new Button { Text = Properties.Resources.Cancel, Location = new System.Drawing.Point(495, 6), DialogResult = DialogResult.Cancel };
+			Button ok = new Button { Text = Properties.Resources.OK, Location = new System.Drawing.Point(520, 6) };
+			Button cancel = new Button { Text = Properties.Resources.Cancel, Location = new System.Drawing.Point(605, 6), DialogResult = DialogResult.Cancel };
 			ok.Click += (s, e) =>
 			{
 				foreach (IJTXPublishServicePanel page in m_pages)
@@ -178,10 +182,10 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 		/// </summary>
 		public void ShoworHidePanel(bool bShow)
 		{
-			if (bShow && !m_tabs.TabPages.Contains(m_aoiPage))
-				m_tabs.TabPages.Insert(2, m_aoiPage);
+			if (bShow && !m_list.Items.Contains(m_aoiPage))
+				m_list.Items.Insert(2, m_aoiPage);
 			else if (!bShow)
-				m_tabs.TabPages.Remove(m_aoiPage);
+				m_list.Items.Remove(m_aoiPage);
 		}
 	}
 

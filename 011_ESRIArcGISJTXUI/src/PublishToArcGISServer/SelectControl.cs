@@ -41,9 +41,11 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 
 		public PublishDetailsControl(IJTXDatabase ipDatabase) : base(Properties.Resources.ServiceEditorPanelGeneral)
 		{
-			m_servers = AddRow(Properties.Resources.ServiceNoConnection, new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList });
+			m_servers = AddRow(Properties.Resources.ServiceServer, new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList });
 			AddField(Properties.Resources.ServiceName, Constants.PUBLISH_SERVICE_NAME);
 			HelperFunctions.PopulateServers(m_servers);
+			// The first entry adds a server connection, as New... does on the overwrite page.
+			m_servers.SelectionChangeCommitted += (s, e) => { if (m_servers.SelectedIndex == 0) HelperFunctions.CreateNewServer(m_servers); };
 		}
 
 		public override bool ValidateProperties()
@@ -59,13 +61,21 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 	}
 
 	/// <summary>
-	/// The server folder the new service goes to.
+	/// The server folder the new service goes to, empty for the root.
 	/// </summary>
 	internal class PublishFolderDetailsControl : PublishPropertyPage
 	{
 		public PublishFolderDetailsControl() : base(Properties.Resources.ServiceEditorPanelGeneral)
 		{
 			AddField(Properties.Resources.ServiceFolder, Constants.PUBLISH_SERVICE_FOLDER);
+		}
+
+		/// <summary>
+		/// An empty folder is the server's root folder.
+		/// </summary>
+		public override bool ValidateProperties()
+		{
+			return true;
 		}
 	}
 

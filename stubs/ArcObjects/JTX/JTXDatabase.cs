@@ -1,10 +1,14 @@
 // Stand-in for the workflow core's database, configuration and connection classes. Connections are files
 // <alias>.jtc in the connection folder (HKLM\Software\ESRI\WMX\10.8, value ConnPath); each names its data file:
 // <JTXConnection dataFile="SampleDatabase.xml"/>, a relative path being read from the connection file's folder,
-// else from the program's folder. The active database is HKCU\Environment, value DEFAULT_JTX_DB.
+// else from the program's folder. The active database is HKCU\Environment, value DEFAULT_JTX_DB. 011's
+// IJTXDatabaseNewPS.cs is compiled into this assembly (see ArcObjects.csproj) so that the database can implement it.
 using System;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using ESRI.ArcGIS.esriSystem;
+using ESRI.ArcGIS.Server;
 using Microsoft.Win32;
 using System.Xml.Linq;
 
@@ -140,6 +144,27 @@ namespace ESRI.ArcGIS.JTX
         }
     }
 
+    /// <summary>The server clusters a service can be published to: those of the server's services, in their order.</summary>
+    public partial class JTXDatabase : JTXUI.IJTXDatabaseNewPS
+    {
+        public IStringArray GetDiscoveryServerClusters(IServerObjectAdmin pSOAdmin)
+        {
+            List<string> clusters = new List<string>();
+            IEnumServerObjectConfiguration services = pSOAdmin.GetConfigurations();
+            services.Reset();
+            for (IServerObjectConfiguration service; (service = services.Next()) != null;)
+            {
+                string cluster = ((IServerObjectConfiguration5)service).TargetCluster;
+                if (!string.IsNullOrEmpty(cluster) && !clusters.Contains(cluster))
+                    clusters.Add(cluster);
+            }
+            return new JTXStringArray(clusters);
+        }
+
+        void JTXUI.IJTXDatabaseNewPS.MarkForAutoUpdate(ITrackCancel pTrackCancel) { throw new NotSupportedException(); }
+        bool JTXUI.IJTXDatabaseNewPS.CheckTrackCancel(ITrackCancel pTrackCancel) { throw new NotSupportedException(); }
+    }
+
     /// <summary>The configuration tables of one database.</summary>
     internal partial class JTXConfiguration : IJTXConfiguration2, IJTXConfigurationEdit, IJTXConfigurationProperties, IJTXNotificationConfiguration
     {
@@ -189,3 +214,6 @@ namespace ESRI.ArcGIS.JTX
         }
     }
 }
+
+// 011's IJTXDatabaseNewPS.cs names this namespace of the UI core.
+namespace ESRI.ArcGIS.JTXUI.Forms { }

@@ -342,6 +342,30 @@ public class ConfigManagerTests : P046Fixture
     }
 
     [Fact]
+    public void PublishAsServiceShowsTheAOIPageWhileItsBoxIsTickedAndPublishesToTheRootFolderWhenNoneIsGiven()
+    {
+        string server = Path.Combine(m_dir, "localhost.ags"), said = null;
+        File.WriteAllText(server, "<AGSConnection url=\"http://localhost/arcgis/admin\"/>");
+        Publish(Wizard(0, page => { page.Controls.OfType<ComboBox>().Single().SelectedIndex = 1; Enter(page, "Tracking"); }, page => { }),
+            editor =>
+            {
+                ListBox pages = Controls(editor).OfType<ListBox>().Single();
+                CheckBox aoi = (CheckBox)Box(editor, "chkAOI");
+                int shown() => pages.Items.OfType<ESRI.ArcGIS.JTXUI.PublishToArcGISServer.AOICapabilitiesControl>().Count();
+                Assert.Equal(0, shown());
+                aoi.Checked = true;
+                Assert.Equal(1, shown());
+                aoi.Checked = false;
+                Assert.Equal(0, shown());
+                editor.AcceptButton.PerformClick();
+                return DialogResult.None;
+            },
+            box => { said = Message(box); return DialogResult.OK; });
+        Assert.Equal(string.Format(UIText("ServicePublished"), "Tracking", "http://localhost/arcgis/admin"), said);
+        Assert.Equal("Tracking", (string)XElement.Load(server).Elements("Service").Single().Attribute("name"));
+    }
+
+    [Fact]
     public void PublishAsServiceReplacesTheServiceChosenStartingFromItsSettings()
     {
         string server = Path.Combine(m_dir, "localhost.ags"), said = null;
