@@ -178,10 +178,12 @@ namespace ESRI.ArcGIS.JTX
         public IJTXJobSet GetJobs(ref int[] jobIDs) { return GetJobs(jobIDs); }
         public IJTXJobSet GetJobs(int[] jobIDs) { return new JTXJobSet(jobIDs.Select(GetJob)); }
 
-        /// <summary>Copies of the job's row, each with a new id and "Copy of" name.</summary>
+        /// <summary>Copies of the job's row, each with a new id and a copy of the job's workflow.</summary>
         public IJTXJobSet CloneJob(IJTXJob2 job, int copies, bool autoCommitWorkflow)
         {
             XElement source = ((JTXJob)job).Row;
+            // Read before the row is copied: its first read gives the job its own copy of its job type's workflow.
+            JTXWorkflowModel workflow = ((JTXJob)job).WorkflowModel;
             List<IJTXJob> clones = new List<IJTXJob>();
             for (int i = 0; i < copies; i++)
             {
@@ -189,7 +191,9 @@ namespace ESRI.ArcGIS.JTX
                 foreach (XAttribute a in source.Attributes().Where(a => a.Name != "JOB_ID"))
                     row.SetAttributeValue(a.Name, a.Value);
                 row.SetAttributeValue("CREATED_DATE", JTXTables.Date(DateTime.Now));
-                clones.Add(new JTXJob(m_db, row));
+                JTXJob clone = new JTXJob(m_db, row);
+                clone.WorkflowModel.CopyFrom(workflow);
+                clones.Add(clone);
             }
             return new JTXJobSet(clones);
         }

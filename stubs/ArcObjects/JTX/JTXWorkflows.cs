@@ -194,7 +194,7 @@ namespace ESRI.ArcGIS.JTX
         private JTXWorkflowModel m_model;
 
         /// <summary>The job's workflow, read once; the first time, a copy of its job type's (WORKFLOW_LAYOUT is set from then on).</summary>
-        private JTXWorkflowModel WorkflowModel
+        internal JTXWorkflowModel WorkflowModel
         {
             get
             {

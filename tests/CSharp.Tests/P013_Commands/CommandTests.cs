@@ -213,11 +213,16 @@ public class CommandTests : IDisposable
             Find<TextBox>(f, "textNumCopies").Text = "2";
             Find<Button>(f, "CmdOK").PerformClick();
         });
-        Answer(DialogResult.OK);
         Click("&File", "C&lone Job...");
-        // The clone form logs the clones with a property set, a COM class that is not here: it shows that error.
-        Assert.Equal(new[] { Job(1).JobType.ID, Job(1).JobType.ID }, new[] { Job(4).JobType.ID, Job(5).JobType.ID });
-        Assert.Equal(3, m_dialogs.Count);
+        // Only the clone form shows; the list shows the clones, each with the job's workflow, and the panels show the first.
+        Assert.Single(m_dialogs);
+        Assert.Equal(new[] { 4, 5 }, Listed);
+        var source = (IJTXWorkflowConfiguration)Job(1);
+        int current = ((IJTXWorkflowExecution)source).GetCurrentSteps().Single();
+        foreach (var clone in Listed.Select(id => (IJTXWorkflowConfiguration)Job(id)))
+            Assert.Equal(new object[] { Job(1).JobType.ID, source.GetAllSteps(), source.Layout, new[] { current } },
+                new object[] { ((IJTXJob)clone).JobType.ID, clone.GetAllSteps(), clone.Layout, ((IJTXWorkflowExecution)clone).GetCurrentSteps() });
+        Assert.StartsWith(((IJTXStepType)source.GetStep(current)).Name, Find<Label>(m_form, "label_currentStepValue").Text);
     }
 
     [Fact]
