@@ -410,7 +410,6 @@ public class JobsViewTests : IDisposable
         "<AuxProps TABLE_NAME='PARCEL_OWNERS' CARDINALITY='1' FOREIGN_KEY='JOB_ID' FIELDS='OWNER_NAME,SHARE' REQUIRED_0='true' DISPLAY_TYPE_0='1' DISPLAY_TYPE_1='1'/>";
     const string ReviewTables =
         "<PARCEL_REVIEW domains='ZONING:R=Residential|C=Commercial'><Row OBJECTID='1' JOB_ID='1'/></PARCEL_REVIEW>" +
-        "<DISTRICTS><Row CODE='4' NAME='District 4'/><Row CODE='5' NAME='District 5'/></DISTRICTS>" +
         "<PARCEL_OWNERS><Row OBJECTID='1' JOB_ID='1' OWNER_NAME='M. Garcia' SHARE='60'/><Row OBJECTID='2' JOB_ID='1' OWNER_NAME='J. Garcia' SHARE='40'/></PARCEL_OWNERS>";
 
     static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
@@ -425,12 +424,12 @@ public class JobsViewTests : IDisposable
         Open(auxProps: ReviewProps, tables: ReviewTables);
         SelectJob(1);
         var panel = ShowTab("subpanelExProperties");
-        var date = Editor(panel, "CtrlDateProperty");
+        var date = Editor(panel, "CtrlDateProperty", "REVIEW_DATE");
         Find<CheckBox>(date, "chkDateOn").Checked = true;
         Find<DateTimePicker>(date, "dateTimePicker1").Value = new DateTime(2026, 2, 3);
-        Editor(panel, "CtrlDomainProperty").Controls[0].Controls.OfType<ComboBox>().Single().SelectedIndex = 1;
-        All(Editor(panel, "CtrlTableListProperty")).OfType<ComboBox>().Single().SelectedIndex = 0;
-        Find<TextBox>(Editor(panel, "CtrlFileProperty"), "txtBoxValue").Text = "/plans/12-044.pdf";
+        Editor(panel, "CtrlDomainProperty", "ZONING").Controls[0].Controls.OfType<ComboBox>().Single().SelectedIndex = 1;
+        All(Editor(panel, "CtrlTableListProperty", "DISTRICT")).OfType<ComboBox>().Single().SelectedIndex = 0;
+        Find<TextBox>(Editor(panel, "CtrlFileProperty", "PLAN"), "txtBoxValue").Text = "/plans/12-044.pdf";
         Answer(f => f.DialogResult = DialogResult.OK);
         View.Save();
         Assert.Equal(UIText("ExtPropFieldsRequiredError"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);

@@ -190,7 +190,7 @@ public class CommandTests : IDisposable
         Assert.Equal(new[] { 4, 5 }, Listed);
         Assert.Equal("Field Survey", Job(4).JobType.Name);
         Assert.Equal("Created", Job(5).Status.Name);
-        Assert.Equal(new[] { "[CreateJob]", "[CreateJob]" }, History("MESSAGE"));
+        Assert.Equal(new[] { "Job created", "Job created" }, History("MESSAGE"));
 
         Select(2);
         Answer(f =>

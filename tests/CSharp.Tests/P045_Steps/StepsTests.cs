@@ -187,7 +187,7 @@ public class StepsTests : IDisposable
             All(f).OfType<Button>().First(b => b.DialogResult == DialogResult.Cancel).PerformClick();
         });
         Execute(Step<EditExtendedProperties>(), 1);
-        Assert.Equal(new[] { "12-044", "M. Garcia", "1250" }, shown);
+        Assert.Equal(new[] { "12-044", "M. Garcia", "1250", "/plans/12-044.pdf" }, shown);
     });
 
     [Fact]

@@ -28,7 +28,7 @@ public class TransferTests : P046Fixture
 {
     readonly ConfigManagerForm f = new ConfigManagerForm();
 
-    public TransferTests() : base(("P046", d => d), ("Other", d => Regex.Replace(d, "<PARCEL_INFO>.*?</PARCEL_INFO>|<HoldType [^>]*>", "", RegexOptions.Singleline)
+    public TransferTests() : base(("P046", d => d), ("Other", d => Regex.Replace(d, "<PARCEL_INFO.*?</PARCEL_INFO>|<HoldType [^>]*>", "", RegexOptions.Singleline)
         .Replace("<Status id=\"5\" name=\"Closed\"/>", "<Status id=\"5\" name=\"Closed\"/><Status id=\"6\" name=\"Extra\"/>")))
     {
         foreach (string step in new[] { "SetupMenusToolbars", "InitializeDatabaseObjects" })
