@@ -1509,7 +1509,7 @@ Public Class StepInfoExecuteHandler
         Return bRet
     End Function
 
-    Private Function FireAllGPItems(ByVal gpItems As IList, Optional ByVal bExecute As Boolean = True, Optional ByVal sMsg As String = "") As Boolean
+    Private Function FireAllGPItems(ByVal gpItems As IList, Optional ByVal bExecute As Boolean = True, Optional ByRef sMsg As String = "") As Boolean
         Try
             Log("FireAllGPItems")
             'This iterates thru all step's GP items and executes them (by names).
