@@ -138,12 +138,9 @@ namespace ESRI.ArcGIS.GISClient
     }
 
     /// <summary>The items that the server hands out one by one.</summary>
-    internal class ServerItems : List<object>, IAGSEnumServerObjectName, IEnumBSTR, IEnumServerDirectory, IEnumServerObjectConfiguration
+    internal class ServerItems : JTX.JTXList<object>, IAGSEnumServerObjectName, IEnumBSTR, IEnumServerDirectory, IEnumServerObjectConfiguration
     {
-        private int m_next;
         public ServerItems(IEnumerable<object> items) : base(items) { }
-        public void Reset() { m_next = 0; }
-        private object Next() { return m_next < Count ? this[m_next++] : null; }
         IAGSServerObjectName IAGSEnumServerObjectName.Next() { return (IAGSServerObjectName)Next(); }
         string IEnumBSTR.Next() { return (string)Next(); }
         IServerDirectory IEnumServerDirectory.Next() { return (IServerDirectory)Next(); }
