@@ -1547,7 +1547,7 @@ Public Class StepInfoExecuteHandler
                     End If
                 Else
                     If gpManipulator.GetGPItem(theGPInfo.msName, folder) Is Nothing Then
-                        sMsg = String.Format(My.Resources.sExecuteGPTool, theGPInfo.msDisplayName)
+                        sMsg = String.Format(My.Resources.sExecuteGPTool, theGPInfo.ToString())
                         Return False
                     End If
                 End If

@@ -49,15 +49,14 @@ Namespace P020
             Dim app As New MxApplicationClass
             app.Extensions.Add(New ESRI.ArcGIS.GeoprocessingUI.ArcToolboxExtensionClass)
             Dim win As TaskAssistantDockableWin = Nothing
-            Dim frm As frmTaskAssistant = WithWorkflow(app, win)
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, P038.TAHost.Workflow.Replace("<dataframe>", "<arcmapgpitem>Analysis Tools;Buffer_analysis</arcmapgpitem><dataframe>"))
             Try
                 Dim ta As TaskAssistant = frm.TaskAssistantControl
                 ta.EvaluateSteps = True
                 Dim following As StepInfo = CType(ta.TreeView.Nodes(0).Nodes(1).Tag, StepInfo)
-                following.GPItems.Add(New GPItemConfig("Buffer_analysis", "Buffer", Nothing, Nothing, "Analysis Tools", GPItemConfig.GPToolType.GPFunctionTool))
                 ta.SelectedStep = CType(ta.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
                 Assert.Equal(StepInfo.enumStepEvaluation.mInvalid, following.Evaluation)
-                Assert.Equal("The geoprocessing tool 'Buffer' was not found.", following.EvaluationMessage)
+                Assert.Equal("The geoprocessing tool 'Buffer_analysis' was not found.", following.EvaluationMessage)
             Finally
                 Close(win)
             End Try

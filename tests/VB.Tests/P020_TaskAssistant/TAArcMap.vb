@@ -28,13 +28,13 @@ Namespace P020
             Return CType(win.UserData, frmTaskAssistant)
         End Function
 
-        ''' <summary>The shown form, initialized by turning the extension on, with the sample workflow open.</summary>
-        Friend Function WithWorkflow(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin) As frmTaskAssistant
+        ''' <summary>The shown form, initialized by turning the extension on, with the workflow (by default the sample) open.</summary>
+        Friend Function WithWorkflow(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin, Optional ByVal sWorkflow As String = P038.TAHost.Workflow) As frmTaskAssistant
             Dim ext As TaskAssistExtension = Nothing
             Dim frm As frmTaskAssistant = Window(app, win, ext)
             frm.Show()
             ext.State = esriExtensionState.esriESEnabled
-            frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", P038.TAHost.Workflow))
+            frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", sWorkflow))
             Return frm
         End Function
 
