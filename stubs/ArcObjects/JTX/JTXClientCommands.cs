@@ -60,21 +60,26 @@ namespace ESRI.ArcGIS.JTX
 
     internal partial class JTXJobManager : IJTXJobManager2
     {
-        /// <summary>A new job with its job type's defaults, created by the user running the program, not yet assigned.</summary>
+        /// <summary>
+        /// A new job with its job type's defaults, created by the user running the program, not yet assigned, with a record
+        /// in each one-to-one extended property table of its job type.
+        /// </summary>
         public IJTXJob CreateJob(IJTXJobType jobType, int parentJobID, bool autoCommitWorkflow)
         {
             XElement row = JTXTables.NewRow(m_db.Store, "JTX_JOBS", "JOB_ID");
-            DateTime start = jobType.DefaultStartDate == DateTime.MinValue ? DateTime.Today.AddHours(12) : jobType.DefaultStartDate;
+            DateTime start = jobType.DefaultStartDate == JTXTables.NoDate ? DateTime.Today.AddHours(12) : jobType.DefaultStartDate;
             JTXJob job = new JTXJob(m_db, row)
             {
                 Name = jobType.Name + " " + (int)row.Attribute("JOB_ID"), Description = jobType.DefaultDescription, ParentJob = Math.Max(0, parentJobID),
                 OwnedBy = Environment.UserName, Priority = jobType.DefaultPriority, StartDate = start,
-                DueDate = jobType.DefaultDueDate != DateTime.MinValue ? jobType.DefaultDueDate : start.AddDays(jobType.DefaultJobDuration),
+                DueDate = jobType.DefaultDueDate != JTXTables.NoDate ? jobType.DefaultDueDate : start.AddDays(jobType.DefaultJobDuration),
             };
             foreach (var value in new (string, object)[] { ("JOB_TYPE_ID", jobType.ID), ("CREATED_BY", Environment.UserName), ("CREATED_DATE", JTXTables.Date(DateTime.Now)),
                 ("ASSIGNED_TYPE", (int)jtxAssignmentType.jtxAssignmentTypeUnassigned), ("STAGE", (int)jtxJobStage.jtxJobStageDefining) })
                 row.SetAttributeValue(value.Item1, value.Item2);
             job.Store();
+            foreach (JTXAuxRecordContainer records in job.OneToOneContainers)
+                records.CreateRecord();
             if (autoCommitWorkflow)
                 job.CommitWorkflow();
             return job;

@@ -325,7 +325,8 @@ namespace ESRI.ArcGIS.JTX
                 JTXReplicationNodeSet set = new JTXReplicationNodeSet();
                 foreach (XElement r in JTXTables.Rows(m_store, "JTX_REPLICATION_NODES"))
                     set.Add(new JTXReplicationNode { ID = (int)r.Attribute("NODE_ID"), Name = (string)r.Attribute("NAME"), ServerURL = (string)r.Attribute("SERVER_URL"),
-                        IsParent = (bool?)r.Attribute("IS_PARENT") ?? false, IsConnected = (bool?)r.Attribute("IS_CONNECTED") ?? false, LastSync = JTXTables.Date(r, "LAST_SYNC") });
+                        IsParent = (bool?)r.Attribute("IS_PARENT") ?? false, IsConnected = (bool?)r.Attribute("IS_CONNECTED") ?? false,
+                        LastSync = r.Attribute("LAST_SYNC") == null ? DateTime.MinValue : JTXTables.Date(r, "LAST_SYNC") }); // never synchronized
                 return set;
             }
         }

@@ -3,7 +3,11 @@
 // the job's ID, one attribute per field. Field i is described by the columns <name>_i of its JTX_AUX_PROPS row: TYPE
 // (esriFieldType, text when absent), ALIAS, REQUIRED (true/false), DISPLAY_TYPE, DOMAIN, LIST_TABLE, LIST_DISPLAY,
 // LIST_STORE, FILTER.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
 using System.Linq;
+using System.Runtime.InteropServices;
 using System.Xml.Linq;
 using ESRI.ArcGIS.Geodatabase;
 
@@ -21,6 +25,10 @@ namespace ESRI.ArcGIS.JTX
         }
 
         public string[] ContainerNames => Containers.Select(c => c.TableName).ToArray();
+
+        /// <summary>The job's records in the one-to-one extended property tables of its job type.</summary>
+        internal IEnumerable<JTXAuxRecordContainer> OneToOneContainers => Containers.Where(c => c.Cardinality == esriRelCardinality.esriRelCardinalityOneToOne)
+            .Select(c => new JTXAuxRecordContainer(Data, c, ID));
 
         public IJTXAuxRecordContainer GetRecordContainer(string name)
         {
@@ -46,17 +54,22 @@ namespace ESRI.ArcGIS.JTX
         public string TableAlias => m_config.TableName;
         public esriRelCardinality RelationshipType => m_config.Cardinality;
 
-        public IJTXAuxRecordSet GetRecords()
-        {
-            return new JTXAuxRecordSet(JTXTables.Rows(m_store, TableName).Where(r => (int?)r.Attribute(m_config.ForeignKeyField) == m_jobID)
-                .Select(r => (IJTXAuxRecord)new JTXAuxRecord(m_store, r, m_config)));
-        }
+        private IEnumerable<XElement> Rows => JTXTables.Rows(m_store, TableName).Where(r => (int?)r.Attribute(m_config.ForeignKeyField) == m_jobID);
+        public IJTXAuxRecordSet GetRecords() { return new JTXAuxRecordSet(Rows.Select(r => (IJTXAuxRecord)new JTXAuxRecord(m_store, r, m_config))); }
+        public IJTXAuxRecord CreateRecord() { return new JTXAuxRecord(m_store, NewRow(m_jobID), m_config); }
 
-        public IJTXAuxRecord CreateRecord()
+        private XElement NewRow(int jobID)
         {
             XElement row = JTXTables.NewRow(m_store, TableName, "OBJECTID");
-            row.SetAttributeValue(m_config.ForeignKeyField, m_jobID);
-            return new JTXAuxRecord(m_store, row, m_config);
+            row.SetAttributeValue(m_config.ForeignKeyField, jobID);
+            return row;
+        }
+
+        /// <summary>Gives the other job a copy of each of this job's records.</summary>
+        internal void CopyTo(int jobID)
+        {
+            foreach (XElement r in Rows.ToList())
+                NewRow(jobID).Add(r.Attributes().Where(a => a.Name != "OBJECTID" && a.Name != m_config.ForeignKeyField));
         }
 
         public void DeleteRecord(IJTXAuxRecord record) { ((JTXAuxRecord)record).Row.Remove(); }
@@ -107,6 +120,31 @@ namespace ESRI.ArcGIS.JTX
         public int get_DisplayOrder(int index) { return index + 1; }
         public object DisplayProperty => m_config.get_FieldName(0);
         public bool get_UserVisible(int index) { return true; }
-        public void Store() { StoreKept(); }
+
+        /// <summary>The types that a field's value converts to; a field of another type takes any text.</summary>
+        private static readonly Dictionary<esriFieldType, Type> ValueTypes = new Dictionary<esriFieldType, Type>
+        {
+            { esriFieldType.esriFieldTypeInteger, typeof(int) }, { esriFieldType.esriFieldTypeSmallInteger, typeof(short) },
+            { esriFieldType.esriFieldTypeSingle, typeof(float) }, { esriFieldType.esriFieldTypeDouble, typeof(double) }, { esriFieldType.esriFieldTypeDate, typeof(DateTime) }
+        };
+
+        /// <summary>Writes the values set; a value that does not convert to its field's type is refused, and nothing is written.</summary>
+        public void Store()
+        {
+            for (int i = 0; i < Count; i++)
+            {
+                string v = Get(m_config.get_FieldName(i));
+                try
+                {
+                    if (!string.IsNullOrEmpty(v) && ValueTypes.TryGetValue(get_DataType(i), out Type type))
+                        Convert.ChangeType(v, type, CultureInfo.InvariantCulture);
+                }
+                catch (Exception e) when (e is FormatException || e is OverflowException)
+                {
+                    throw new COMException("The value of " + get_PropAlias(i) + " does not fit its field", -2147216083);
+                }
+            }
+            StoreKept();
+        }
     }
 }

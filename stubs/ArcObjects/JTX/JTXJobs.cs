@@ -43,14 +43,17 @@ namespace ESRI.ArcGIS.JTX
             return row;
         }
 
-        public static string Date(DateTime d) { return d == DateTime.MinValue ? null : d.ToString("s", CultureInfo.InvariantCulture); }
+        /// <summary>The database's "no date": what a date column gives when its row holds none, and writes as none.</summary>
+        public static readonly DateTime NoDate = new DateTime(9999, 12, 31);
+
+        public static string Date(DateTime d) { return d == DateTime.MinValue || d == NoDate ? null : d.ToString("s", CultureInfo.InvariantCulture); }
 
         public static DateTime Date(XElement row, string column) { return ParseDate((string)row.Attribute(column)); }
 
         public static DateTime ParseDate(string text)
         {
             DateTime d;
-            return DateTime.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) ? d : DateTime.MinValue;
+            return DateTime.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.None, out d) ? d : NoDate;
         }
     }
 
@@ -178,7 +181,10 @@ namespace ESRI.ArcGIS.JTX
         public IJTXJobSet GetJobs(ref int[] jobIDs) { return GetJobs(jobIDs); }
         public IJTXJobSet GetJobs(int[] jobIDs) { return new JTXJobSet(jobIDs.Select(GetJob)); }
 
-        /// <summary>Copies of the job's row, each with a new id and a copy of the job's workflow.</summary>
+        /// <summary>
+        /// Copies of the job's row, created by the user running the program, each with a copy of the job's workflow and of
+        /// its one-to-one extended property records.
+        /// </summary>
         public IJTXJobSet CloneJob(IJTXJob2 job, int copies, bool autoCommitWorkflow)
         {
             XElement source = ((JTXJob)job).Row;
@@ -191,8 +197,11 @@ namespace ESRI.ArcGIS.JTX
                 foreach (XAttribute a in source.Attributes().Where(a => a.Name != "JOB_ID"))
                     row.SetAttributeValue(a.Name, a.Value);
                 row.SetAttributeValue("CREATED_DATE", JTXTables.Date(DateTime.Now));
+                row.SetAttributeValue("CREATED_BY", Environment.UserName);
                 JTXJob clone = new JTXJob(m_db, row);
                 clone.WorkflowModel.CopyFrom(workflow);
+                foreach (JTXAuxRecordContainer records in ((JTXJob)job).OneToOneContainers)
+                    records.CopyTo(clone.ID);
                 clones.Add(clone);
             }
             return new JTXJobSet(clones);
@@ -262,7 +271,7 @@ namespace ESRI.ArcGIS.JTX
 
         public int GetPendingDays(bool bUseHolds)
         {
-            return DueDate == DateTime.MinValue ? 0 : Math.Max(0, (int)(DueDate.Date - DateTime.Today).TotalDays);
+            return DueDate == JTXTables.NoDate ? 0 : Math.Max(0, (int)(DueDate.Date - DateTime.Today).TotalDays);
         }
 
         /// <summary>The job's version is one of the versions of its data workspace.</summary>

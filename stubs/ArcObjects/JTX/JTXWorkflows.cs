@@ -2,7 +2,7 @@
 // its steps in JTX_JOB_TYPE_STEP and its paths in JTX_JOB_TYPE_STEP_XREF (rows whose JOB_TYPE_ID is its ID, as 046's
 // CleanUpWorkflow reads them); a job type's workflow is the one its WORKFLOW_ID names; a job's own copy, made from it
 // when first read, in JTX_JOB_STEP and JTX_JOB_STEP_XREF; the diagram's layout in the WORKFLOW_LAYOUT column of the
-// workflow or job. A job's progress: its columns CURRENT_STEPS (step IDs) and WORKFLOW_COMMITTED, and
+// workflow or job. A job's progress: its columns CURRENT_STEPS (step IDs), WORKFLOW_COMMITTED and STARTED_DATE, and
 // each step's STARTED, DONE, RETURN_CODE and PERC_COMPLETE.
 using System;
 using System.Collections.Generic;
@@ -255,7 +255,15 @@ namespace ESRI.ArcGIS.JTX
         }
 
         public bool IsStepStarted(int stepID) { return (bool?)WorkflowModel.StepRow(stepID)?.Attribute("STARTED") ?? false; }
-        public void MarkStepAsStarted(int stepID) { CurrentStepRow(stepID).SetAttributeValue("STARTED", true); SaveModel(); }
+        public void MarkStepAsStarted(int stepID) { Start(CurrentStepRow(stepID)); SaveModel(); }
+
+        /// <summary>The step is started (also when it is run or marked done), and with the first one the job (its STARTED_DATE).</summary>
+        private void Start(XElement step)
+        {
+            step.SetAttributeValue("STARTED", true);
+            if (Row.Attribute("STARTED_DATE") == null)
+                Set("STARTED_DATE", DateTime.Now);
+        }
 
         /// <summary>
         /// Runs the step's program (waiting for its exit code unless the step is asynchronous), custom step or URL, its
@@ -294,7 +302,7 @@ namespace ESRI.ArcGIS.JTX
                 default:
                     throw new InvalidOperationException("Step " + step.StepName + " is not run: it is marked done");
             }
-            row.SetAttributeValue("STARTED", true);
+            Start(row);
             row.SetAttributeValue("RETURN_CODE", returnCode);
             SaveModel();
             return new JTXExecuteInfo(returnCode);
@@ -307,6 +315,7 @@ namespace ESRI.ArcGIS.JTX
         public int[] MarkStepAsDone(int stepID)
         {
             XElement row = CurrentStepRow(stepID);
+            Start(row);
             row.SetAttributeValue("DONE", true);
             row.SetAttributeValue("PERC_COMPLETE", 100);
             int returnCode = (int?)row.Attribute("RETURN_CODE") ?? 0;

@@ -444,6 +444,22 @@ public class JobsViewTests : IDisposable
         Assert.Equal("Extended properties updated", History("MESSAGE").Last());
     }
 
+    /// <summary>A number field refuses "12x" as not valid, and nothing of its record is stored.</summary>
+    [Fact]
+    public void AnEntryThatDoesNotFitItsFieldIsRefused()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab("subpanelExProperties");
+        Find<TextBox>(Editor(panel, "CtrlTextProperty", "OWNER"), "txtBoxValue").Text = "J. Garcia";
+        Find<TextBox>(Editor(panel, "CtrlTextProperty", "AREA"), "txtBoxValue").Text = "12x";
+        Answer(f => f.DialogResult = DialogResult.OK);
+        View.Save();
+        Assert.Equal(UIText("InvalidEntry"), m_dialogs.Single().Split(new[] { ": " }, 2, StringSplitOptions.None)[1]);
+        Assert.Equal(new object[] { "M. Garcia", "1250" }, new[] { AuxRecord("PARCEL_INFO").get_Data(1), AuxRecord("PARCEL_INFO").get_Data(2) });
+        Assert.True(View.IsDirty);
+    }
+
     [Fact]
     public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
     {

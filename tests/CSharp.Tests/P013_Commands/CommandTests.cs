@@ -204,6 +204,24 @@ public class CommandTests : IDisposable
         Assert.Equal(string.Format(Text("JobCreated"), 6), Status);
     }
 
+    /// <summary>A new job has a record in its job type's one-to-one extended property table, edited in its panel and saved.</summary>
+    [Fact]
+    public void ANewJobsExtendedPropertiesAreEditedAndSaved()
+    {
+        Answer(f =>
+        {
+            Find<JobTypeTree>(f, "jobTypeTree").SelectJobType(Job(1).JobType);
+            Find<Button>(f, "ok").PerformClick();
+        });
+        Click("&File", "&New Job...");
+        Control panel = View.JobPanels.OfType<Control>().Single(p => p.GetType().Name == "subpanelExProperties"), page = panel;
+        while (!(page is TabPage)) page = page.Parent;
+        ((TabControl)page.Parent).SelectedTab = (TabPage)page;
+        Find<TextBox>(panel.Controls.Find("lblPropertyName", true).Single(l => l.Text == "OWNER").Parent, "txtBoxValue").Text = "A. Lopez";
+        Click("&File", "Save &All");
+        Assert.Equal("A. Lopez", ((IJTXAuxProperties)Job(4)).GetRecordContainer("PARCEL_INFO").GetRecords()[0].get_Data(1));
+    }
+
     [Fact]
     public void CloneAJob()
     {
@@ -214,14 +232,16 @@ public class CommandTests : IDisposable
             Find<Button>(f, "CmdOK").PerformClick();
         });
         Click("&File", "C&lone Job...");
-        // Only the clone form shows; the list shows the clones, each with the job's workflow, and the panels show the first.
+        // Only the clone form shows; the list shows the clones, each with the job's workflow and extended property record,
+        // and the panels show the first.
         Assert.Single(m_dialogs);
         Assert.Equal(new[] { 4, 5 }, Listed);
         var source = (IJTXWorkflowConfiguration)Job(1);
         int current = ((IJTXWorkflowExecution)source).GetCurrentSteps().Single();
         foreach (var clone in Listed.Select(id => (IJTXWorkflowConfiguration)Job(id)))
-            Assert.Equal(new object[] { Job(1).JobType.ID, source.GetAllSteps(), source.Layout, new[] { current } },
-                new object[] { ((IJTXJob)clone).JobType.ID, clone.GetAllSteps(), clone.Layout, ((IJTXWorkflowExecution)clone).GetCurrentSteps() });
+            Assert.Equal(new object[] { Job(1).JobType.ID, source.GetAllSteps(), source.Layout, new[] { current }, "12-044" },
+                new object[] { ((IJTXJob)clone).JobType.ID, clone.GetAllSteps(), clone.Layout, ((IJTXWorkflowExecution)clone).GetCurrentSteps(),
+                    ((IJTXAuxProperties)clone).GetRecordContainer("PARCEL_INFO").GetRecords()[0].get_Data(0) });
         Assert.StartsWith(((IJTXStepType)source.GetStep(current)).Name, Find<Label>(m_form, "label_currentStepValue").Text);
     }
 
