@@ -485,13 +485,15 @@ namespace ESRI.ArcGIS.Geodatabase
         public IFeature NextFeature() { return (IFeature)NextRow(); }
     }
 
-    internal class GdbQueryDef : IQueryDef
+    /// <summary>A query on one table; the prefix clause DISTINCT gives each set of sub-field values once.</summary>
+    internal class GdbQueryDef : IQueryDef, IQueryDef2
     {
         private readonly GdbWorkspace m_ws;
         public GdbQueryDef(GdbWorkspace ws) { m_ws = ws; }
         public string Tables { get; set; }
         public string SubFields { get; set; } = "*";
         public string WhereClause { get; set; }
+        public string PrefixClause { get; set; }
         public ICursor Evaluate()
         {
             GdbTable table = (GdbTable)m_ws.OpenTable(Tables.Trim());
@@ -499,8 +501,11 @@ namespace ESRI.ArcGIS.Geodatabase
                 return table.Query(new QueryFilterClass { WhereClause = WhereClause });
             string[] names = SubFields.Split(',').Select(n => n.Trim()).ToArray();
             GdbFields fields = new GdbFields(names.Select(n => new GdbField { Name = n, Type = table.Fields.List[table.FindField(n)].Type }));
-            return new GdbCursor(fields, table.Query(new QueryFilterClass { WhereClause = WhereClause }).Rows()
-                .Select(r => (IRow)new GdbRowView(r, fields, names.Select(table.FindField).ToArray())));
+            IEnumerable<IRow> rows = table.Query(new QueryFilterClass { WhereClause = WhereClause }).Rows()
+                .Select(r => (IRow)new GdbRowView(r, fields, names.Select(table.FindField).ToArray()));
+            if ("DISTINCT".Equals(PrefixClause?.Trim(), StringComparison.OrdinalIgnoreCase))
+                rows = rows.GroupBy(r => string.Join("\n", Enumerable.Range(0, names.Length).Select(i => r.get_Value(i) is DBNull ? "\0" : r.get_Value(i)))).Select(g => g.First());
+            return new GdbCursor(fields, rows);
         }
     }
 
@@ -529,8 +534,8 @@ namespace ESRI.ArcGIS.Geodatabase
 
     /// <summary>
     /// Works out a where clause as the DBMS would, on the stand-in's rows: comparisons (=, &lt;&gt;, &lt;, &gt;, &lt;=,
-    /// &gt;=, LIKE), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR and
-    /// parentheses. A quoted value compared with a number or a date column is read as a number or a date.
+    /// &gt;=, LIKE), IN with a list or a sub-query (IN (SELECT c FROM t WHERE ...)), IS [NOT] NULL, NOT, AND, OR,
+    /// parentheses and UPPER(...). A quoted value compared with a number or a date column is read as a number or a date.
     /// </summary>
     internal class WhereClause
     {
@@ -632,6 +637,12 @@ namespace ESRI.ArcGIS.Geodatabase
             if (t.StartsWith("'")) { string s = t.Substring(1, t.Length - 2).Replace("''", "'"); return r => s; }
             if (char.IsDigit(t[0]) || t[0] == '-') { double d = double.Parse(t, CultureInfo.InvariantCulture); return r => d; }
             if (t.Equals("NULL", StringComparison.OrdinalIgnoreCase)) return r => DBNull.Value;
+            if (t.Equals("UPPER", StringComparison.OrdinalIgnoreCase) && Accept("("))
+            {
+                Func<GdbRow, object> x = Operand();
+                Expect(")");
+                return r => x(r) is string s ? s.ToUpperInvariant() : x(r);
+            }
             if (!char.IsLetter(t[0]) && t[0] != '_' || Peek == "(") { m_pos--; throw Error(); }
             return r => r.Value(t);
         }

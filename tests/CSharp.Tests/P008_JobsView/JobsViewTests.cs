@@ -445,6 +445,25 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
+    public void AMultiLevelTableListListsEachDistrictOnceAndItsZonesAndStoresTheChosenZone()
+    {
+        Open(auxProps: "<AuxProps TABLE_NAME='PARCEL_ZONE' CARDINALITY='0' FOREIGN_KEY='JOB_ID' FIELDS='ZONE' DISPLAY_TYPE_0='8'" +
+            " LIST_TABLE_0='ZONES' LIST_DISPLAY_0='DISTRICT,NAME' LIST_STORE_0='CODE'/>",
+            tables: "<PARCEL_ZONE><Row OBJECTID='1' JOB_ID='1' ZONE='R2'/></PARCEL_ZONE><ZONES><Row DISTRICT='North' NAME='Residential 1' CODE='R1'/>" +
+            "<Row DISTRICT='North' NAME='Residential 2' CODE='R2'/><Row DISTRICT='South' NAME='Commercial' CODE='C1'/></ZONES>");
+        SelectJob(1);
+        var levels = All(Editor(ShowTab("subpanelExProperties"), "CtrlMultiLevelTableList")).OfType<ComboBox>().ToList();
+        string[] Items(int level) => levels[level].Items.Cast<object>().Select(i => i.ToString()).ToArray();
+        Assert.Equal(new[] { "North", "South" }, Items(0));
+        Assert.Equal(new[] { "Residential 1", "Residential 2" }, Items(1));
+        Assert.Equal("Residential 2", levels[1].SelectedItem.ToString());
+        levels[0].SelectedItem = "South";
+        Assert.Equal(new[] { "Commercial" }, Items(1));
+        View.Save();
+        Assert.Equal("C1", AuxRecord("PARCEL_ZONE").get_Data(0));
+    }
+
+    [Fact]
     public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
     {
         Open("alice");
