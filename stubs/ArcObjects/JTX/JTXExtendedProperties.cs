@@ -41,7 +41,7 @@ namespace ESRI.ArcGIS.JTX
     {
         internal string Alias(int index) { string a = Column("ALIAS", index); return a.Length > 0 ? a : get_FieldName(index); }
         internal bool Required(int index) { return Column("REQUIRED", index) == "true"; }
-        internal esriFieldType Type(int index) { return int.TryParse(Column("TYPE", index), out int t) ? (esriFieldType)t : get_DataType(index); }
+        internal esriFieldType Type(int index) { return int.TryParse(Column("TYPE", index), out int t) ? (esriFieldType)t : esriFieldType.esriFieldTypeString; }
     }
 
     internal class JTXAuxRecordContainer : IJTXAuxRecordContainer, IJTXAuxRecordContainerSchema2

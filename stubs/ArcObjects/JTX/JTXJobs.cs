@@ -412,16 +412,16 @@ namespace ESRI.ArcGIS.JTX
             string[] fields = (FieldNames ?? "").Split(',').Select(f => f.Trim()).Where(f => f.Length > 0).Select(f => f.Substring(f.LastIndexOf('.') + 1)).ToArray();
             string[] names = (FieldDescriptions ?? "").Split(',').Select(f => f.Trim()).ToArray();
             int[] index = fields.Select(f => cursor.FindField(f)).ToArray();
-            List<string[]> rows = new List<string[]>();
+            List<object[]> rows = new List<object[]>();
             for (IRow r = cursor.NextRow(); r != null; r = cursor.NextRow())
-                rows.Add(index.Select(i => i < 0 ? "" : Convert.ToString(r.get_Value(i), CultureInfo.InvariantCulture)).ToArray());
+                rows.Add(index.Select(i => i < 0 ? "" : r.get_Value(i)).ToArray());
             if (!string.IsNullOrWhiteSpace(OrderBy))
             {
                 string[] o = OrderBy.Trim().Split(' ');
                 int k = System.Array.FindIndex(fields, f => f.Equals(o[0].Substring(o[0].LastIndexOf('.') + 1), StringComparison.OrdinalIgnoreCase));
                 if (k >= 0)
                 {
-                    rows = rows.OrderBy(r => r[k], StringComparer.OrdinalIgnoreCase).ToList();
+                    rows = rows.OrderBy(r => r[k] as string, StringComparer.OrdinalIgnoreCase).ThenBy(r => r[k] is string ? null : r[k] as IComparable).ToList();
                     if (o.Length > 1 && o[1].Equals("DESC", StringComparison.OrdinalIgnoreCase))
                         rows.Reverse();
                 }
@@ -431,8 +431,8 @@ namespace ESRI.ArcGIS.JTX
                 xml.Append("<COLUMN esriFieldType=\"").Append(index[i] < 0 ? 4 : (int)cursor.Fields.get_Field(index[i]).Type).Append("\">")
                    .Append(SecurityElement.Escape(i < names.Length && names[i].Length > 0 ? names[i] : fields[i])).Append("</COLUMN>");
             xml.Append("</COLUMNS>");
-            foreach (string[] r in rows)
-                xml.Append("<ROW>").Append(string.Concat(r.Select(v => "<VALUE>" + SecurityElement.Escape(v) + "</VALUE>"))).Append("</ROW>");
+            foreach (object[] r in rows)
+                xml.Append("<ROW>").Append(string.Concat(r.Select(v => "<VALUE>" + SecurityElement.Escape(Convert.ToString(v, CultureInfo.InvariantCulture)) + "</VALUE>"))).Append("</ROW>");
             return xml.Append("</RS>").ToString();
         }
     }
@@ -780,7 +780,7 @@ namespace ESRI.ArcGIS.JTX
         public string ForeignKeyField => Get("FOREIGN_KEY") ?? "JOB_ID";
         public int Count => Fields.Length;
         public string get_FieldName(int index) { return Fields[index]; }
-        public esriFieldType get_DataType(int index) { return esriFieldType.esriFieldTypeString; }
+        public esriFieldType get_DataType(int index) { return Type(index); }
     }
 
     internal partial class JTXConfiguration

@@ -158,6 +158,26 @@ public class JobsViewTests : IDisposable
         Assert.Equal(2, Grid.Rows.Count);
     }
 
+    [Fact]
+    public void AQueryOrdersNumbersAsNumbersAndDatesInTimeOrder()
+    {
+        Open();
+        IJTXJob job = Job(3);
+        job.DueDate = new DateTime(2025, 12, 1);
+        job.Store();
+        IJTXQuery query = m_app.CurrentDatabase.CreateQuery();
+        query.FieldNames = "JOB_ID,JOB_NAME,DUE_DATE";
+        query.OrderBy = "DUE_DATE DESC";
+        Contents.AddSearchQuery(new TempJobQuery(query), "");
+        Click(Node(string.Format(UIText("SearchResultCount"), 1)));
+        Assert.Equal(new[] { "Hydrant survey", "Parcel split", "Parcel split (review)" }, Column("JOB_NAME"));
+
+        for (int i = 4; i <= 11; i++)
+            ((IJTXJobManager2)m_app.CurrentDatabase.JobManager).CreateJob(m_app.CurrentDatabase.ConfigurationManager.GetJobType("Parcel Edit"), 0, false);
+        Click(Node("All jobs"));
+        Assert.Equal(new[] { "Parcel split", "Hydrant survey", "Parcel split (review)" }.Concat(Enumerable.Range(4, 8).Select(i => "Parcel Edit " + i)), Column("Job Name"));
+    }
+
     /// <summary>Types the file name into the open or save dialog and clicks its button.</summary>
     static void ChooseFile(Form dialog, string path)
     {
