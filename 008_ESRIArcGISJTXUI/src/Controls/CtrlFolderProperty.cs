@@ -33,7 +33,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
 		public CtrlInvalidProperty()
 		{
 			Controls.Add(m_label);
-			Height = 24;
+			Size = new System.Drawing.Size(350, 24);
 		}
 
 		public string Label
