@@ -675,8 +675,8 @@ Partial Public Class TaskAssistant
                 frmDescTooltip.BringToFront()
                 frmDescTooltip.Focus() 'need to do this here
                 ' Repaints the tree view over the region the tooltip form had before it was moved
-                ' or shown.
-                tvwsteps.Invalidate(ptOld)
+                ' or shown, or the whole tree view when the form has no region.
+                If ptOld Is Nothing Then tvwsteps.Invalidate() Else tvwsteps.Invalidate(ptOld)
             End If
         Else
             'Close the description tooltip if open
