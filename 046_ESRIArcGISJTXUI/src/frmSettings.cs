@@ -21,7 +21,7 @@ namespace ESRI.ArcGIS.JTXUI
             Text = Resources.SystemSettingsTitle;
             ClientSize = new System.Drawing.Size(480, 420);
             Label lblCaution = new Label { Text = Resources.SystemSettingsCaution, Dock = DockStyle.Top, Height = 36 };
-            Panel pnlButtons = new Panel { Dock = DockStyle.Bottom, Height = 40 };
+            Panel pnlButtons = new Panel { Dock = DockStyle.Bottom, Size = new System.Drawing.Size(480, 40) };
             Button cmdOK = new Button { Text = "OK", Location = new System.Drawing.Point(310, 8), Anchor = AnchorStyles.Top | AnchorStyles.Right };
             Button cmdCancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel, Location = new System.Drawing.Point(395, 8), Anchor = AnchorStyles.Top | AnchorStyles.Right };
             pnlButtons.Controls.AddRange(new Control[] { cmdOK, cmdCancel });
