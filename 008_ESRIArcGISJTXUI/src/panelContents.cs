@@ -921,6 +921,7 @@ namespace ESRI.ArcGIS.JTXUI
                             try
                             {
                                 ipResults = new JTXQueryResults(m_ipApplication, ipJobQueryForm.JobQuery);
+                                m_ipLastQueryExecuted = ipJobQueryForm.JobQuery;
                             }
                             catch (Exception ex)
                             {
@@ -1085,6 +1086,7 @@ namespace ESRI.ArcGIS.JTXUI
                             try
                             {
                                 ipResults = new JTXQueryResults(m_ipApplication, ipQueryForm.JobQuery);
+                                m_ipLastQueryExecuted = ipQueryForm.JobQuery;
                             }
                             catch (Exception ex)
                             {
@@ -1095,8 +1097,8 @@ namespace ESRI.ArcGIS.JTXUI
                             {
                                 // Display the new query that was just edited, have to re-run it since
                                 // the display is still showing the old query
-                                // we need to check if the current order-by is out of date as well by passing in the bool
-                                OnJobQueryChanged(this, new JobQueryChangedArgs(ipResults, ipEditingQuery != null && String.IsNullOrWhiteSpace(ipEditingQuery.OrderBy)));
+                                // the bool is true only when the edited query carries a non-blank OrderBy
+                                OnJobQueryChanged(this, new JobQueryChangedArgs(ipResults, ipEditingQuery != null && !String.IsNullOrWhiteSpace(ipEditingQuery.OrderBy)));
                             }
                         }
                     }
@@ -1325,7 +1327,7 @@ namespace ESRI.ArcGIS.JTXUI
                 // If no query has been run yet, nothing happens.
                 if (ipResults != null)
                 {
-                    OnJobQueryChanged(this, new JobQueryChangedArgs(ipResults, ipLastQuery != null && string.IsNullOrWhiteSpace(ipLastQuery.OrderBy)));
+                    OnJobQueryChanged(this, new JobQueryChangedArgs(ipResults, ipLastQuery != null && !string.IsNullOrWhiteSpace(ipLastQuery.OrderBy)));
                 }
             }
             catch(Exception ex)
