@@ -12,6 +12,8 @@ namespace Infragistics.Win.UltraWinDataSource
     {
         internal readonly DataTable Table = new DataTable();
         internal readonly Dictionary<DataRow, UltraDataRow> RowMap = new Dictionary<DataRow, UltraDataRow>();
+        /// <summary>Set while a row is added: among sorted rows, that moves the grid's active row, and its selection with it.</summary>
+        internal bool AddingRow;
 
         public UltraDataSource()
         {
@@ -149,7 +151,9 @@ namespace Infragistics.Win.UltraWinDataSource
             DataRow row = m_source.Table.NewRow();
             for (int i = 0; i < values.Length; i++)
                 row[i] = values[i] ?? DBNull.Value;
-            m_source.Table.Rows.Add(row);
+            m_source.AddingRow = true;
+            try { m_source.Table.Rows.Add(row); }
+            finally { m_source.AddingRow = false; }
             return m_source.Wrap(row);
         }
 
