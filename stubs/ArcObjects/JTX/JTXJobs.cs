@@ -703,8 +703,18 @@ namespace ESRI.ArcGIS.JTX
     internal partial class JTXJob : IJTXJobHolds
     {
         private IEnumerable<XElement> HoldRows => JTXTables.Rows(Data, "JTX_JOB_HOLDS").Where(r => (int?)r.Attribute("JOB_ID") == ID);
-        public IJTXJobHoldSet Holds => new JTXJobHoldSet(HoldRows.Where(r => r.Attribute("RELEASED_BY") == null).Select(r => (IJTXJobHold)new JTXJobHold(Data, r)));
-        public IJTXJobHoldSet InactiveHolds => new JTXJobHoldSet(HoldRows.Where(r => r.Attribute("RELEASED_BY") != null).Select(r => (IJTXJobHold)new JTXJobHold(Data, r)));
+        private readonly JTXJobHoldSet m_holds = new JTXJobHoldSet(new IJTXJobHold[0]), m_inactiveHolds = new JTXJobHoldSet(new IJTXJobHold[0]);
+        public IJTXJobHoldSet Holds { get { ReadHolds(); return m_holds; } }
+        public IJTXJobHoldSet InactiveHolds { get { ReadHolds(); return m_inactiveHolds; } }
+
+        /// <summary>The job hands out the same active and released sets each time, read again here, so a set handed out earlier follows the holds this job adds and releases.</summary>
+        private void ReadHolds()
+        {
+            m_holds.Clear();
+            m_inactiveHolds.Clear();
+            foreach (XElement r in HoldRows)
+                (r.Attribute("RELEASED_BY") == null ? m_holds : m_inactiveHolds).Add(new JTXJobHold(Data, r));
+        }
 
         public IJTXJobHold AddHold(IJTXHoldType holdType, string comments)
         {
@@ -713,12 +723,14 @@ namespace ESRI.ArcGIS.JTX
             row.SetAttributeValue("HOLD_TYPE_ID", holdType.ID);
             row.SetAttributeValue("COMMENTS", comments);
             row.SetAttributeValue("HOLD_DATE", JTXTables.Date(DateTime.UtcNow));
+            ReadHolds();
             return new JTXJobHold(Data, row);
         }
 
         public void ReleaseHold(IJTXJobHold hold)
         {
             ((JTXJobHold)hold).Row.SetAttributeValue("RELEASED_BY", Environment.UserName);
+            ReadHolds();
         }
     }
 
