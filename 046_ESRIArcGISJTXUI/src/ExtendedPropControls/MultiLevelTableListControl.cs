@@ -307,6 +307,7 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
                     item.Selected = true;
                 }
             }
+            this.UpdateTableDisplayField();
             // Set the Focus flag on the previously focused item.
             if (focusIt != null)
             {
@@ -340,6 +341,7 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
                     item.Selected = true;
                 }
             }
+            this.UpdateTableDisplayField();
             // Set the Focus flag on the previously focused item.
             if (focusIt != null)
             {
