@@ -1174,7 +1174,7 @@ namespace ESRI.ArcGIS.JTXUI
                 {
                     IJTXJobQuery selectedQuery = (IJTXJobQuery)m_pseudoSelectedNode.Tag;
                     //If the query is the resulting query from the last query run then use the results of that query for export otherwise run the query again
-                    if (m_ipLastQueryExecuted != null && selectedQuery.ID == ((IJTXJobQuery)m_ipLastQueryExecuted).ID)
+                    if (m_ipLastQueryExecuted is IJTXJobQuery && selectedQuery.ID == ((IJTXJobQuery)m_ipLastQueryExecuted).ID)
                         xml = ((IJTXJobViewPanel)m_ipApplication.CurrentView.ViewPanel).CurrentResults.XML;
                     else
                         xml = selectedQuery.EvaluateXML();

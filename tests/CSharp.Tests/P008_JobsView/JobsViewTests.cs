@@ -260,6 +260,8 @@ public class JobsViewTests : IDisposable
     public void TheResultsOfAQueryAreExportedToCsv()
     {
         Open();
+        // A search before it: the last query run is then no stored job query, and All jobs is evaluated again.
+        Contents.AddSearchQuery(new TempJobQuery(m_app.CurrentDatabase.CreateQuery()), "");
         string csv = Path.Combine(m_dir, "jobs.csv");
         Answer(f => ChooseFile(f, csv));
         Answer(f => f.DialogResult = DialogResult.OK);
