@@ -216,11 +216,11 @@ namespace Esri.Dorvito.Common
             // on the handle being a 32bpp DIB section that exposes its bits.
             for (int i = 0; i < biPicture.dsBmih.biWidth; i++)
             {
-                for (int j = 0; j < biPicture.dsBmih.biHeight; j++)
+                for (int j = 0; j < high; j++)
                 {
                     // Rows are taken as packed at exactly biWidth pixels. This holds for 32bpp,
                     // where every row is already a multiple of 4 bytes.
-                    int t = j * biPicture.dsBmih.biWidth + i;
+                    int t = (biPicture.dsBmih.biHeight > 0 ? high - 1 - j : j) * biPicture.dsBmih.biWidth + i;
                     // Pixels with zero alpha are skipped. They keep the new Bitmap's initial fully
                     // transparent value.
                     if (ptr[t].rgbReserved != 0)
@@ -379,12 +379,12 @@ namespace Esri.Dorvito.Common
 
             // Fix transparency problem on some icons
             IntPtr p = data.Scan0;
-            long* pc = (long*)p;
+            int* pc = (int*)p;
 
             // Reason: PNG icons without transparent may have user-defined transparent pixel,
             //  Windows just okay, but C# cannot. Noted that C# cannot deal the special-case
             //  where some pixels have invalid alpha along with color bits.
-            long firstpixel = *pc & 0xFFFFFFFF00;
+            long firstpixel = *pc & 0xFFFFFF;
 
             IntPtr hbitmap = Native.CreateDIBSection(dc, ref bi, Native.DIB_RGB_COLORS,
                 out bits, new IntPtr(0), 0);
@@ -401,10 +401,10 @@ namespace Esri.Dorvito.Common
                 // BitmapData format is always 32-bits at this point
                 for (long count = 0; count < bitmap.Width * bitmap.Height; count++)
                 {
-                    long pcc = *pc;
-                    if ((pcc & 0xFFFFFFFF00) == firstpixel)
+                    int pcc = pc[count];
+                    if ((pcc & 0xFFFFFF) == firstpixel)
                         pcc = 0;
-                    *(long*)((long)bits + count * 8) = pcc;
+                    *(int*)((long)bits + count * 4) = pcc;
                 }
             }
 
