@@ -370,7 +370,7 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools
                             changes.Add(change);
 
                             IJTXChange change2 = changeFactory.CreateFromRows2(db,
-                                jobID, dbID, classDataset, dataOIDField, jtxTransactionType.jtxTransactionTypeUpdateOld,
+                                jobID, dbID, classDataset, dataOIDField, jtxTransactionType.jtxTransactionTypeUpdateNew,
                                 list.Keys[i + 1], detailRecord, nextDetailRecord, user);
                             changes.Add(change2);
                         }

@@ -210,10 +210,10 @@ public class GDBHistoryTests
         List<IJTXChange> changes = Changes("Parcels", null, out List<JobSessionRecord> sessions);
         Assert.Equal(new[]
         {
-            (jtxTransactionType.jtxTransactionUpdate, "1", 1, S1), (jtxTransactionType.jtxTransactionUpdate, "1", 1, S1),
+            (jtxTransactionType.jtxTransactionUpdate, "1", 1, S1), (jtxTransactionType.jtxTransactionTypeUpdateNew, "1", 1, S1),
             (jtxTransactionType.jtxTransactionDelete, "2", 2, S2),
             (jtxTransactionType.jtxTransactionInsert, "3", 1, S1),
-            (jtxTransactionType.jtxTransactionUpdate, "4", 2, S2), (jtxTransactionType.jtxTransactionUpdate, "4", 2, S2),
+            (jtxTransactionType.jtxTransactionUpdate, "4", 2, S2), (jtxTransactionType.jtxTransactionTypeUpdateNew, "4", 2, S2),
         }, changes.Select(c => (c.ChangeType, (c.AfterFeature ?? c.BeforeFeature).GFID, c.JobID, c.ChangeTime)));
         Assert.Equal(new[] { "alice", "bob" }, sessions.Select(s => s.LoggedBy).OrderBy(u => u));
         Assert.Equal("data1", changes[0].DatabaseID);
