@@ -89,20 +89,18 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         }
         
         /// <summary>
-        /// Marshaled as IUnknown in both directions. Any COM-visible object can be stored, and
-        /// reading it back yields a runtime callable wrapper, not necessarily the same managed
-        /// reference that was set.
+        /// Marshaled as a VARIANT in both directions. A value or any COM-visible object can be
+        /// stored, and reading an object back yields a runtime callable wrapper, not necessarily
+        /// the same managed reference that was set.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
         object userObject {
-            // Declaring IUnknown instead of VARIANT means the value crosses as an interface
-            // pointer. A boxed value type or string is not passed as a plain value.
-            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
             [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
             get;
             [param: System.Runtime.InteropServices.InAttribute()]
-            [param: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [param: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
             [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
             set;
@@ -416,12 +414,12 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         
         [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
         object userObject {
-            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [return: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
             [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
             get;
             [param: System.Runtime.InteropServices.InAttribute()]
-            [param: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [param: System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.Struct)]
             [System.Runtime.InteropServices.DispIdAttribute(1610809358)]
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
             set;

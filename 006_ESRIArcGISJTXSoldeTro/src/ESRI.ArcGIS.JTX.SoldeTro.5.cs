@@ -49,11 +49,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { [DispId(0x6003000c), MethodImpl(MethodImplOptions.InternalCall)] get; [param: In][DispId(0x6003000c), MethodImpl(MethodImplOptions.InternalCall)] set; }
         /// <summary>
-        /// The value crosses as a raw IUnknown, so only COM-visible objects survive the round trip.
-        /// A plain managed value is passed as a COM-callable wrapper.
+        /// The value crosses as a VARIANT, so a plain value or a COM-visible object survives the
+        /// round trip.
         /// </summary>
         [DispId(0x6003000e)]
-        object userObject { [DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)][return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)][DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)] set; }
+        object userObject { [DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)][return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)][DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)] set; }
         [DispId(0x60040000), MethodImpl(MethodImplOptions.InternalCall)]
         bool hasChildGraph();
         /// <summary>

@@ -340,18 +340,18 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
             set;
         }
         /// <summary>
-        /// userObject is marshaled as a raw IUnknown, so any COM-visible object can be attached;
+        /// userObject is marshaled as a VARIANT, so a value or any COM-visible object can be attached;
         /// the component holds a reference to it until it is replaced.
         /// </summary>
         [System.Runtime.InteropServices.DispId(1610743833)]
         object userObject
         {
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.InteropServices.DispId(1610743833)]
-            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
             get;
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall), System.Runtime.InteropServices.DispId(1610743833)]
             [param: System.Runtime.InteropServices.In]
-            [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+            [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
             set;
         }
         /// <summary>

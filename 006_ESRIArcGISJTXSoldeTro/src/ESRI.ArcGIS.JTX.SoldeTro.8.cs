@@ -35,10 +35,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		[DispId(1610743829)] int magnifyingGlassWidth{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743829)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743829)][param: In] set;}
 		[DispId(1610743831)] int mouseDownCursorID{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743831)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743831)][param: In] set;}
 		/// <summary>
-		/// Marshalled as a bare IUnknown, so any COM object can be stored here. Callers must cast
-		/// it back to the interface they need.
+		/// Marshalled as a VARIANT, so a value or any COM object can be stored here. Callers must
+		/// cast it back to the type they need.
 		/// </summary>
-		[DispId(1610743833)] object userObject{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743833)][return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743833)][param: In][param: MarshalAs(UnmanagedType.IUnknown)] set;}
+		[DispId(1610743833)] object userObject{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743833)][return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743833)][param: In][param: MarshalAs(UnmanagedType.Struct)] set;}
 		[DispId(1610743835)] int userData{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743835)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743835)][param: In] set;}
 		[DispId(1610743837)] double zoomedMagnificationFactor{[MethodImpl(MethodImplOptions.InternalCall), DispId(1610743837)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610743837)][param: In] set;}
 		/// <summary>

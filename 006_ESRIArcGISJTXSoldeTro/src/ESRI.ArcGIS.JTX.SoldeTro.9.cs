@@ -77,11 +77,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int userField { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809356)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809356)] [param: In] set; }
 
         /// <summary>
-        /// The value is marshalled as a bare IUnknown, so whatever is stored here must be a
-        /// COM-visible object.
+        /// The value is marshalled as a VARIANT, so a value type, a string or a COM-visible object
+        /// can be stored here.
         /// </summary>
         [DispId(1610809358)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// Passing false returns the rectangle in the graph's coordinate system, and true returns

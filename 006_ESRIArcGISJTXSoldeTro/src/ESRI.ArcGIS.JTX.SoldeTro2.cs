@@ -158,9 +158,9 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         /// data.
         /// </remarks>
         [System.Runtime.InteropServices.DispId(1610809358)]
-        object userObject { [System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)] get; [System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        object userObject { [System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] get; [System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [param: System.Runtime.InteropServices.In()]
-        [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)] set; }
+        [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// Checks whether this node has a child graph.

@@ -100,19 +100,19 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         }
         
         /// <summary>
-        /// This is marshalled as a raw IUnknown, so any COM-visible object can be stored. A managed
+        /// This is marshalled as a VARIANT, so a value or any COM-visible object can be stored. A managed
         /// object passed here is exposed through a COM callable wrapper. The reference it holds can
         /// keep that object alive while the engine keeps it.
         /// </summary>
         [DispId(1610809358)]
         object userObject {
             [DispId(1610809358)]
-            [return: MarshalAs(UnmanagedType.IUnknown)]
+            [return: MarshalAs(UnmanagedType.Struct)]
             [MethodImpl(MethodImplOptions.InternalCall)]
             get;
             [DispId(1610809358)]
             [param: In()]
-            [param: MarshalAs(UnmanagedType.IUnknown)]
+            [param: MarshalAs(UnmanagedType.Struct)]
             [MethodImpl(MethodImplOptions.InternalCall)]
             set;
         }

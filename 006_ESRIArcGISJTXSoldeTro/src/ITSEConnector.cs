@@ -49,7 +49,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] [param: In] set; }
         [DispId(0x6003000e)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
         /// <summary>
         /// The optional default is compiled into each caller. Changing it here has no effect until
         /// callers are rebuilt.

@@ -191,7 +191,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// Marshalled as IUnknown, so any COM object can be stored; a managed object crosses as its
+		/// Marshalled as a VARIANT, so a value or any COM object can be stored; a managed object crosses as its
 		/// COM wrapper.
 		/// </summary>
 		[DispId(1610743833)]
@@ -199,12 +199,12 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		{
 			[DispId(1610743833)]
 			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-			[return: MarshalAs(UnmanagedType.IUnknown)]
+			[return: MarshalAs(UnmanagedType.Struct)]
 			get;
 			[DispId(1610743833)]
 			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
 			[param: In]
-			[param: MarshalAs(UnmanagedType.IUnknown)]
+			[param: MarshalAs(UnmanagedType.Struct)]
 			set;
 		}
 

@@ -189,19 +189,19 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// Marshalled as IUnknown; any COM object can be held here.
+		/// Marshalled as a VARIANT; a value or any COM object can be held here.
 		/// </summary>
 		[DispId(1610743833)]
 		object userObject
 		{
 			[DispId(1610743833)]
 			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
-			[return: MarshalAs(UnmanagedType.IUnknown)]
+			[return: MarshalAs(UnmanagedType.Struct)]
 			get;
 			[DispId(1610743833)]
 			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
 			[param: In]
-			[param: MarshalAs(UnmanagedType.IUnknown)]
+			[param: MarshalAs(UnmanagedType.Struct)]
 			set;
 		}
 

@@ -96,19 +96,19 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         }
         
         /// <summary>
-        /// Marshalled as IUnknown, not IDispatch. Any COM object can be stored, but late-bound
-        /// callers get back only an IUnknown and must query for the interface they need.
+        /// Marshalled as a VARIANT. A value or any COM object can be stored, and callers must query
+        /// an object for the interface they need.
         /// </summary>
         [DispId(1610809358)]
         object userObject {
             [MethodImpl(MethodImplOptions.InternalCall)]
-            [return: MarshalAs(UnmanagedType.IUnknown)]
+            [return: MarshalAs(UnmanagedType.Struct)]
             [DispId(1610809358)]
             get;
             [MethodImpl(MethodImplOptions.InternalCall)]
             [DispId(1610809358)]
             [param: In()]
-            [param: MarshalAs(UnmanagedType.IUnknown)]
+            [param: MarshalAs(UnmanagedType.Struct)]
             set;
         }
         

@@ -45,11 +45,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { get; set; }
         /// <summary>
-        /// The object is marshalled as a raw IUnknown, so any COM-visible object can be stored with
-        /// the label.
+        /// The object is marshalled as a VARIANT, so a value or any COM-visible object can be stored
+        /// with the label.
         /// </summary>
         [DispId(0x6003000e)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
         /// <summary>
         /// With the default of false, the rectangle is given in the coordinate system of the graph
         /// that contains the label. The same default applies to the other methods that take

@@ -39,10 +39,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x60020017)]
         int mouseDownCursorID { get; set; }
         /// <summary>
-        /// The object is held as a raw IUnknown, so any COM object can be attached to the tool.
+        /// The object is held as a VARIANT, so a value or any COM object can be attached to the tool.
         /// </summary>
         [DispId(0x60020019)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
         [DispId(0x6002001b)]
         int userData { get; set; }
         [DispId(0x6002001d)]

@@ -53,11 +53,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		[DispId(1610809356)]
 		int userField { [return: MarshalAs(UnmanagedType.I4)][DispId(1610809356)] get; [DispId(1610809356)] [param: In][param:MarshalAs(UnmanagedType.I4)] set; }
 		/// <summary>
-		/// Marshalled as IUnknown, so any COM object can be attached here, and a managed object
-		/// passes through its COM wrapper.
+		/// Marshalled as a VARIANT, so a value or any COM object can be attached here, and a managed
+		/// object passes through its COM wrapper.
 		/// </summary>
 		[DispId(1610809358)]
-		object userObject { [return: MarshalAs(UnmanagedType.IUnknown)][DispId(1610809358)] get; [DispId(1610809358)] [param: In][param:MarshalAs(UnmanagedType.IUnknown)] set; }
+		object userObject { [return: MarshalAs(UnmanagedType.Struct)][DispId(1610809358)] get; [DispId(1610809358)] [param: In][param:MarshalAs(UnmanagedType.Struct)] set; }
         /// <summary>
         /// Topology members are numbered from 1610874880, one block above the type queries, so the
         /// blocks can grow without renumbering each other.

@@ -77,11 +77,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		int userField { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809356)]get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809356)][param: In]set; }
 
 		/// <summary>
-		/// Marshalled as a bare IUnknown, so any COM object can be stored, and callers must cast it
-		/// back to the interface they expect.
+		/// Marshalled as a VARIANT, so a value or any COM object can be stored, and callers must cast
+		/// it back to the type they expect.
 		/// </summary>
 		[DispId(1610809358)]
-		object userObject { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)][return: MarshalAs(UnmanagedType.IUnknown)]get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)][param: In][param: MarshalAs(UnmanagedType.IUnknown)]set; }
+		object userObject { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)][return: MarshalAs(UnmanagedType.Struct)]get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)][param: In][param: MarshalAs(UnmanagedType.Struct)]set; }
 
 		/// <summary>
 		/// The default of false for inOwnCoordSystem is written into the caller at compile time.

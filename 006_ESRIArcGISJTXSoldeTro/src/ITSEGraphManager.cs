@@ -55,11 +55,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { [DispId(0x6003000c), MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] [param: In] set; }
         /// <summary>
-        /// The value is marshaled as IUnknown rather than IDispatch, so any COM object can be
-        /// stored, including ones without late binding.
+        /// The value is marshaled as a VARIANT, so a value or any COM object can be stored,
+        /// including ones without late binding.
         /// </summary>
         [DispId(0x6003000e)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
         /// <summary>
         /// Both end nodes are passed as COM interfaces. The returned edge is a new runtime-callable
         /// wrapper over the native object.

@@ -62,17 +62,17 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
     int userField { [DispId(1610809356), MethodImpl(MethodImplOptions.InternalCall)] get; [DispId(1610809356), MethodImpl(MethodImplOptions.InternalCall)] [param: In] set; }
 
     /// <summary>
-    /// Marshalled as a raw IUnknown, so any COM object can be stored here; a managed object is
+    /// Marshalled as a VARIANT, so a value or any COM object can be stored here; a managed object is
     /// exposed through its COM-callable wrapper. Callers must cast the result back to the interface
     /// they expect.
     /// </summary>
     [DispId(1610809358)]
     object userObject { 
       [DispId(1610809358), MethodImpl(MethodImplOptions.InternalCall)] 
-      [return: MarshalAs(UnmanagedType.IUnknown)] 
+      [return: MarshalAs(UnmanagedType.Struct)] 
       get; 
       [DispId(1610809358), MethodImpl(MethodImplOptions.InternalCall)] 
-      [param: In, MarshalAs(UnmanagedType.IUnknown)] 
+      [param: In, MarshalAs(UnmanagedType.Struct)] 
       set; 
     }
 

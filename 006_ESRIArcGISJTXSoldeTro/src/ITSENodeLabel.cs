@@ -64,20 +64,17 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 			set;
 		}
 		/// <summary>
-		/// Marshalled as a raw IUnknown, not a VARIANT. Whatever is stored must be a COM-visible
-		/// object, and a plain managed value such as a boxed int is wrapped as an IUnknown rather
-		/// than kept as a number.
+		/// Marshalled as a VARIANT, so a COM-visible object or a plain value such as a number can
+		/// be stored.
 		/// </summary>
 		[System.Runtime.InteropServices.DispId(1610809358)]
 		object userObject
 		{
-			// The return value is marshalled as IUnknown, so callers get back an object reference
-			// to cast. The original managed type is not carried across.
 			[System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-			[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+			[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
 			get;
 			[System.Runtime.InteropServices.DispId(1610809358), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
-			[param: System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+			[param: System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
 			set;
 		}
 		/// <summary>

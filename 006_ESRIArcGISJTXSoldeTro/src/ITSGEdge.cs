@@ -79,7 +79,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int userField { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809356)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809356)] [param: In] set; }
 
         [DispId(1610809358)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// An edge can own a nested child graph. hasChildGraph should be checked before reading

@@ -115,7 +115,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		/// <returns>Property</returns>
 		/// <remarks>Objects that reference to the pointers are not serialized.</remarks>
 		[DispId(1610809358)]
-		object userObject { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+		object userObject { [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)] [return: MarshalAs(UnmanagedType.Struct)] get; [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1610809358)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
 		/// <summary>
 		/// Determines if this node instance has a child graph.

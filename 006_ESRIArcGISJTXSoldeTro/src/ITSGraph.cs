@@ -54,11 +54,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(1610809356)]
         int userField { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809356)] get; [param: In] [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809356)] set; }
         /// <summary>
-        /// Marshalled as a raw IUnknown, so any COM object can be attached; a managed object passes
+        /// Marshalled as a VARIANT, so a value or any COM object can be attached; a managed object passes
         /// through its COM-callable wrapper.
         /// </summary>
         [DispId(1610809358)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In] [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [param: MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [return: MarshalAs(UnmanagedType.Struct)] get; [param: In] [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [param: MarshalAs(UnmanagedType.Struct)] set; }
         [MethodImpl(MethodImplOptions.InternalCall), DispId(1610874880)]
         bool hasNodes();
         [MethodImpl(MethodImplOptions.InternalCall), DispId(1610874881)]

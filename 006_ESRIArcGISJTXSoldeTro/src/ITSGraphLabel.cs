@@ -47,7 +47,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(1610809356)]
         int userField { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809356)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809356)] [param: In] set; }
         [DispId(1610809358)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: MarshalAs(UnmanagedType.IUnknown)] [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [param: In] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] [MethodImpl(MethodImplOptions.InternalCall), DispId(1610809358)] [param: In] set; }
         /// <summary>
         /// Coordinate methods take inOwnCoordSystem, default false; passing true switches to the
         /// label's own coordinate system, so mixing the two gives misplaced results.

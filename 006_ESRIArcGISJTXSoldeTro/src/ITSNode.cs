@@ -89,19 +89,19 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// Marshalled as IUnknown, so any COM object can be attached to the node and read back.
+		/// Marshalled as a VARIANT, so a value or any COM object can be attached to the node and read back.
 		/// </summary>
 		[DispId(1610809358)]
 		object userObject
 		{
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
-			[return: MarshalAs(UnmanagedType.IUnknown)]
+			[return: MarshalAs(UnmanagedType.Struct)]
 			get;
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
 			[param: In]
-			[param: MarshalAs(UnmanagedType.IUnknown)]
+			[param: MarshalAs(UnmanagedType.Struct)]
 			set;
 		}
 

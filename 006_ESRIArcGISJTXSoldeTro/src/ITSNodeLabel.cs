@@ -52,10 +52,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { [DispId(0x6003000c), MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] [param: In] set; }
         /// <summary>
-        /// Marshalled as IUnknown so any COM object can be attached; the label keeps the reference.
+        /// Marshalled as a VARIANT so a value or any COM object can be attached; the label keeps it.
         /// </summary>
         [DispId(0x6003000e)]
-        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] [return: MarshalAs(UnmanagedType.Struct)] get; [DispId(0x6003000e), MethodImpl(MethodImplOptions.InternalCall)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// When inOwnCoordSystem is false, values are in the engine's default coordinate space

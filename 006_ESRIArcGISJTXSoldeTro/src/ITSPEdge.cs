@@ -94,7 +94,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// Marshaled as IUnknown, so any COM object can be stored. A managed object passed here is
+		/// Marshaled as a VARIANT, so a value or any COM object can be stored. A managed object passed here is
 		/// wrapped for COM rather than copied by value.
 		/// </summary>
 		[DispId(1610809358)]
@@ -102,12 +102,12 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		{
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
-			[return: MarshalAs(UnmanagedType.IUnknown)]
+			[return: MarshalAs(UnmanagedType.Struct)]
 			get;
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
 			[param: In]
-			[param: MarshalAs(UnmanagedType.IUnknown)]
+			[param: MarshalAs(UnmanagedType.Struct)]
 			set;
 		}
 

@@ -90,19 +90,19 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// Stored as IUnknown, so only COM-visible objects round-trip as their original identity.
+		/// Stored as a VARIANT, so values and COM-visible objects round-trip.
 		/// </summary>
 		[DispId(1610809358)]
 		object userObject
 		{
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
-			[return: MarshalAs(UnmanagedType.IUnknown)]
+			[return: MarshalAs(UnmanagedType.Struct)]
 			get;
 			[MethodImpl(MethodImplOptions.InternalCall)]
 			[DispId(1610809358)]
 			[param: In]
-			[param: MarshalAs(UnmanagedType.IUnknown)]
+			[param: MarshalAs(UnmanagedType.Struct)]
 			set;
 		}
 

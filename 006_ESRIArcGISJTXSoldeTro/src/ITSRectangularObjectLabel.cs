@@ -47,10 +47,10 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(1610809356)]
         int userField { [DispId(1610809356)]get; [DispId(1610809356)]set; }
         /// <summary>
-        /// Marshalled as a bare IUnknown, so the value given must be a COM-visible object.
+        /// Marshalled as a VARIANT, so the value given may be a plain value or a COM-visible object.
         /// </summary>
         [DispId(1610809358)]
-        object userObject { [DispId(1610809358)][return: MarshalAs(UnmanagedType.IUnknown)] get; [DispId(1610809358)][param: MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [DispId(1610809358)][return: MarshalAs(UnmanagedType.Struct)] get; [DispId(1610809358)][param: MarshalAs(UnmanagedType.Struct)] set; }
         /// <summary>
         /// The optional flag defaults to false, and the same default is used on every geometry call
         /// below. Pass true only when the coordinates are meant to be in the owner's own coordinate

@@ -99,11 +99,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         [DispId(0x6003000c)]
         int userField { [MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] get; [param: In][MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000c)] set; }
         /// <summary>
-        /// Marshalled as IUnknown, so any COM object can be attached; the edge only holds the
+        /// Marshalled as a VARIANT, so a value or any COM object can be attached; the edge only holds the
         /// reference for the caller.
         /// </summary>
         [DispId(0x6003000e)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)][MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)][MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)][MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] get; [param: In, MarshalAs(UnmanagedType.Struct)][MethodImpl(MethodImplOptions.InternalCall), DispId(0x6003000e)] set; }
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60040000)]
         bool hasChildGraph();
         /// <summary>

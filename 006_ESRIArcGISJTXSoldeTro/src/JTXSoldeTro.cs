@@ -147,11 +147,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		[DispId(1610809356)]
 		int userField { get; [param: In] set; }
 		/// <summary>
-		/// Marshalled as IUnknown, so any COM-visible object may be stored; managed objects are
-		/// wrapped in a COM-callable wrapper for as long as the engine holds them.
+		/// Marshalled as a VARIANT, so a value or any COM-visible object may be stored; managed
+		/// objects are wrapped in a COM-callable wrapper for as long as the engine holds them.
 		/// </summary>
 		[DispId(1610809358)]
-		object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get;[param: MarshalAs(UnmanagedType.IUnknown)] [param: In] set; }
+		object userObject { [return: MarshalAs(UnmanagedType.Struct)] get;[param: MarshalAs(UnmanagedType.Struct)] [param: In] set; }
 		/// <summary>
 		/// Optional parameters default to false, which measures in the enclosing coordinate system;
 		/// pass true to measure in the label's own coordinate system.

@@ -100,7 +100,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		}
 
 		/// <summary>
-		/// The value crosses as a raw IUnknown, so any COM-visible object can be stored. A managed
+		/// The value crosses as a VARIANT, so a value or any COM-visible object can be stored. A managed
 		/// object is wrapped in a COM callable wrapper on the way in.
 		/// </summary>
 		[System.Runtime.InteropServices.DispId(1610809358)]
@@ -108,12 +108,12 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		{
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 			[System.Runtime.InteropServices.DispId(1610809358)]
-			[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+			[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
 			get;
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 			[System.Runtime.InteropServices.DispId(1610809358)]
 			[param: System.Runtime.InteropServices.In]
-			[param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.IUnknown)]
+			[param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)]
 			set;
 		}
 

@@ -67,11 +67,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int userField { get; [param: In] set; }
 
         /// <summary>
-        /// This is marshaled as a raw IUnknown, so the value must be a COM-visible object. The
+        /// This is marshaled as a VARIANT, so the value may be a plain value or a COM-visible object. The
         /// runtime holds the returned object through a runtime callable wrapper.
         /// </summary>
         [DispId(0x6002000e)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         /// <summary>
         /// Both nodes must already exist when this is called. No PreserveSig is set, so a failing
@@ -200,7 +200,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int userField { get; [param: In] set; }
 
         [DispId(0x6002000e)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x60030000)]
         bool hasChildGraph();
@@ -267,7 +267,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
         int userField { get; [param: In] set; }
 
         [DispId(0x6002000e)]
-        object userObject { [return: MarshalAs(UnmanagedType.IUnknown)] get; [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+        object userObject { [return: MarshalAs(UnmanagedType.Struct)] get; [param: In, MarshalAs(UnmanagedType.Struct)] set; }
     }
 
 

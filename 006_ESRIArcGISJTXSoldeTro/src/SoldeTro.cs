@@ -100,15 +100,15 @@ namespace ESRI.ArcGIS.JTX.SoldeTro {
         // VARIANT __stdcall UserObject();
         [DispId(1610809358)]
         object userObject {
-            // The value crosses as a raw IUnknown, so whatever is stored must be a COM-visible
-            // object. A value type or string cannot be marshalled this way.
+            // The value crosses as a VARIANT, so value types, strings and COM-visible objects
+            // can all be stored.
             [DispId(1610809358)]
-            [return: MarshalAs(UnmanagedType.IUnknown)]
+            [return: MarshalAs(UnmanagedType.Struct)]
             get;
-            // This must marshal as IUnknown, the same as the getter, so that an object set here
+            // This must marshal as a VARIANT, the same as the getter, so that an object set here
             // comes back out under the same identity.
             [DispId(1610809358)]
-            [param: In, MarshalAs(UnmanagedType.IUnknown)]
+            [param: In, MarshalAs(UnmanagedType.Struct)]
             set;
         }
 

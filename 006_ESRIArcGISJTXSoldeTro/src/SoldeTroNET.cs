@@ -188,11 +188,11 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		int mouseDownCursorID { [DispId(0x60010017)] get; [DispId(0x60010017)] [param: In] set; }
 
 		/// <summary>
-		/// userObject is marshalled as IUnknown, so any COM object can be stored in it; a plain
-		/// managed value type cannot.
+		/// userObject is marshalled as a VARIANT, so a plain value or any COM object can be stored
+		/// in it.
 		/// </summary>
 		[DispId(0x60010019)]
-		object userObject { [DispId(0x60010019)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [DispId(0x60010019)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+		object userObject { [DispId(0x60010019)] [return: MarshalAs(UnmanagedType.Struct)] get; [DispId(0x60010019)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
 		[DispId(0x6001001B)]
 		int userData { [DispId(0x6001001B)] get; [DispId(0x6001001B)] [param: In] set; }
@@ -305,7 +305,7 @@ namespace ESRI.ArcGIS.JTX.SoldeTro
 		int mouseDownCursorID { [DispId(0x60010017)] get; [DispId(0x60010017)] [param: In] set; }
 
 		[DispId(0x60010019)]
-		object userObject { [DispId(0x60010019)] [return: MarshalAs(UnmanagedType.IUnknown)] get; [DispId(0x60010019)] [param: In, MarshalAs(UnmanagedType.IUnknown)] set; }
+		object userObject { [DispId(0x60010019)] [return: MarshalAs(UnmanagedType.Struct)] get; [DispId(0x60010019)] [param: In, MarshalAs(UnmanagedType.Struct)] set; }
 
 		[DispId(0x6001001B)]
 		int userData { [DispId(0x6001001B)] get; [DispId(0x6001001B)] [param: In] set; }
