@@ -127,9 +127,9 @@ namespace ESRI.ArcGIS.JTX.Utilities
                     catch (Exception ex)
                     {
                         // -2147467259 is E_FAIL (0x80004005) and gets no message box. A non-COM
-                        // exception makes the cast null and this line throws
-                        // NullReferenceException.
-                        if ((ex as COMException).ErrorCode != -2147467259)
+                        // exception always gets the message box.
+                        COMException comEx = ex as COMException;
+                        if (comEx == null || comEx.ErrorCode != -2147467259)
                             MessageBox.Show(string.Format(Properties.Resources.UnableToConnectAGOL, strPortalName), Properties.Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Stop);
                     }
                 }
