@@ -28,6 +28,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
         public void SetPropertyValue(IWorkspace pWorkspace, IJTXAuxRecord pAuxRecord, int index)
         {
             object pData = pAuxRecord.get_Data(index);
+            m_pAuxRecord = null;
             
             // DBNull and Constants.NullDate both mean "no date". The DateTime cast runs only after
             // the DBNull test has passed.
@@ -57,7 +58,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
             lblPropertyName.Text = required + pAuxRecord.get_PropAlias(index);
 
             // These fields are set last. Both change handlers return while m_pAuxRecord is null,
-            // so filling the editors above on the first call neither writes back nor raises
+            // so filling the editors above on any call neither writes back nor raises
             // PropertyUpdated.
             m_pWorkspace = pWorkspace;
             m_pAuxRecord = pAuxRecord;

@@ -47,6 +47,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
             }
 
             // The list is cleared first so that calling this again does not duplicate the entries.
+            m_pAuxRecord = null;
             this.ctrlDropdownBase1.cboItems.Items.Clear();
             for (int i = 0; i < pCVDomain.CodeCount; i++)
             {
@@ -71,8 +72,8 @@ namespace ESRI.ArcGIS.JTXUI.Controls
             }
             ctrlDropdownBase1.lblPropertyName.Text = required + pAuxRecord.get_PropAlias(index);
 
-            // This is assigned after filling the list. Any selection handler fired during the
-            // first load returns early because m_pAuxRecord is still null.
+            // This is assigned after filling the list. Any selection handler fired during a
+            // load returns early because m_pAuxRecord is null until here.
             m_pWorkspace = pWorkspace;
             m_pAuxRecord = pAuxRecord;
             m_iIndex = index;

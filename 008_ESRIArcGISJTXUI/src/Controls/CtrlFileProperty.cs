@@ -36,6 +36,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
         public void SetPropertyValue(IWorkspace pWorkspace, IJTXAuxRecord pAuxRecord, int index)
         {
             object pData = pAuxRecord.get_Data(index);
+            m_pAuxRecord = null;
             // DBNull and an empty string both show an empty box. Any other value is cast to
             // string.
             if (pData != DBNull.Value && (string)pData != "")
@@ -61,8 +62,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
             }
             lblPropertyName.Text = required + pAuxRecord.get_PropAlias(index);
 
-            // These are set last so the TextChanged fired by filling the box returns early on the
-            // first call.
+            // These are set last so the TextChanged fired by filling the box returns early.
             m_pWorkspace = pWorkspace;
             // IJTXAuxRecord2 is needed for get_Filter in cmdBrowse_Click.
             m_pAuxRecord = (IJTXAuxRecord2)pAuxRecord;

@@ -74,11 +74,12 @@ namespace ESRI.ArcGIS.JTXUI.Controls
       }
 
       // Cleared because the same control can be loaded again.
+      m_pAuxRecord = null;
       ctrlDropdownBase.cboItems.Items.Clear();
       for (int i = 0; i < Values.Count; i++)
       {
         ctrlDropdownBase.cboItems.Items.Add(Values[i]);
-        // On the first load m_pAuxRecord is still unset, so the change handler fired by this
+        // m_pAuxRecord is unset until the end of the load, so the change handler fired by this
         // selection returns without writing.
         if (DBNull.Value != value && (Values[i].Store).ToString() == pAuxRecord.get_Data(index).ToString())
             ctrlDropdownBase.cboItems.SelectedIndex = i;

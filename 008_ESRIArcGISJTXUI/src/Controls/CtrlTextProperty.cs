@@ -32,6 +32,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
     public void SetPropertyValue(IWorkspace pWorkspace, IJTXAuxRecord pAuxRecord, int index)
     {
       object value = pAuxRecord.get_Data(index);
+      m_pAuxRecord = null;
       if (pAuxRecord.get_DataType(index) == esriFieldType.esriFieldTypeBlob)
       {
         // A blob is shown as a read-only placeholder instead of its contents.
