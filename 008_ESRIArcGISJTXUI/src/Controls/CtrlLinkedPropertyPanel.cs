@@ -387,9 +387,9 @@ namespace ESRI.ArcGIS.JTXUI.Controls
       jtxExtendedPropertiesDisplayType displayType = pAuxRecord.get_DisplayType(iRecordIndex);
       if (displayType == jtxExtendedPropertiesDisplayType.jtxInteger)
       {
-        // An integer field with a domain name takes its value from a FieldPair cell, and only the
-        // Store part is written. Without a domain, the cell text is written as is.
-        if (pAuxRecord.get_Domain(iRecordIndex) != "")
+        // An integer field with a domain name writes only the Store part of a FieldPair cell. Its
+        // column is a text column, so the cell text is otherwise written as is.
+        if (pAuxRecord.get_Domain(iRecordIndex) != "" && e.Cell.Value is FieldPair)
         {
           FieldPair pPair = (FieldPair)e.Cell.Value;
           pAuxRecord.set_Data(iRecordIndex, pPair.Store);
@@ -808,7 +808,7 @@ namespace ESRI.ArcGIS.JTXUI.Controls
         UltraGrid pGrid = (UltraGrid)rowContextMenu.Tag;
         if (pGrid.Selected.Rows.Count > 0)
         {
-          for (int i = 0; i < pGrid.Selected.Rows.Count; i++)
+          for (int i = pGrid.Selected.Rows.Count - 1; i >= 0; i--)
           {
             UltraGridRow pRow = pGrid.Selected.Rows[i];
             IJTXAuxRecord pAuxRecord = pRow.Tag as IJTXAuxRecord;

@@ -533,6 +533,18 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "M. Garcia", "A. Lopez" }, Enumerable.Range(0, owners.Count).Select(i => owners[i].get_Data(0)));
     }
 
+    /// <summary>A whole number field that names a domain is edited as text, as one without.</summary>
+    [Fact]
+    public void ALinkedNumberFieldThatNamesADomainIsEditedAndStored()
+    {
+        Open(auxProps: "<AuxProps TABLE_NAME='PARCEL_OWNERS' CARDINALITY='1' FOREIGN_KEY='JOB_ID' FIELDS='OWNER_NAME,SHARE' DISPLAY_TYPE_0='1' DISPLAY_TYPE_1='9' DOMAIN_1='SHARES'/>",
+            tables: ReviewTables);
+        SelectJob(1);
+        All(ShowTab<subpanelLinkedProperties>()).OfType<UltraGrid>().Single().Rows[0].Cells["SHARE"].Value = "50";
+        View.Save();
+        Assert.Equal("50", AuxRecord("PARCEL_OWNERS").get_Data(1));
+    }
+
     [Fact]
     public void TheFirstRowOfAnEmptyLinkedTableIsShownAndCheckedBeforeItIsSaved()
     {
