@@ -69,6 +69,9 @@ namespace ESRI.ArcGIS.JTXUI.Controls
         IQueryDef2 pQuery = ((IFeatureWorkspace)pWorkspace).CreateQueryDef() as IQueryDef2;
         pQuery.Tables = m_pTableListQuery.Table;
         pQuery.SubFields = displayFields[0];
+        // With a single display field the top level is also the last, so it needs the store field.
+        if (displayFields.Length == 1)
+          pQuery.SubFields += "," + m_pTableListQuery.StoreField;
         // DISTINCT makes each top-level value appear once, even though many rows share it.
         pQuery.PrefixClause = "DISTINCT";
         ICursor pCursor = pQuery.Evaluate();
@@ -77,9 +80,12 @@ namespace ESRI.ArcGIS.JTXUI.Controls
         IRow pRow;
         while ((pRow = pCursor.NextRow()) != null)
         {
-          // The cast expects the first display field to be a text column.
-          string value0 = (string)pRow.get_Value(iFldIndex);
-          m_pDropdowns[0].cboItems.Items.Add(value0);
+          // A NULL value becomes an empty string, which the filter treats as a blank choice.
+          string value0 = pRow.get_Value(iFldIndex).ToString();
+          if (displayFields.Length == 1)
+            m_pDropdowns[0].cboItems.Items.Add(new FieldPair(pRow.get_Value(0), pRow.get_Value(1)));
+          else
+            m_pDropdowns[0].cboItems.Items.Add(value0);
         }
 
         // This runs after the top level is filled, so each stored level value it selects can

@@ -502,6 +502,20 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
+    public void ATableListOfOneLevelShowsTheStoredZoneAndStoresTheChosenOne()
+    {
+        Open(auxProps: "<AuxProps TABLE_NAME='PARCEL_ZONE' CARDINALITY='0' FOREIGN_KEY='JOB_ID' FIELDS='ZONE' DISPLAY_TYPE_0='8'" +
+            " LIST_TABLE_0='ZONES' LIST_DISPLAY_0='NAME' LIST_STORE_0='CODE'/>",
+            tables: "<PARCEL_ZONE><Row OBJECTID='1' JOB_ID='1' ZONE='R2'/></PARCEL_ZONE><ZONES><Row NAME='Residential 2' CODE='R2'/><Row NAME='Commercial' CODE='C1'/></ZONES>");
+        SelectJob(1);
+        var level = All(Editor(ShowTab("subpanelExProperties"), "CtrlMultiLevelTableList")).OfType<ComboBox>().Single();
+        Assert.Equal("Residential 2", level.SelectedItem.ToString());
+        level.SelectedIndex = 1;
+        View.Save();
+        Assert.Equal("C1", AuxRecord("PARCEL_ZONE").get_Data(0));
+    }
+
+    [Fact]
     public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
     {
         Open("alice");
