@@ -167,8 +167,9 @@ namespace ESRI.ArcGIS.JTXUI
 
                     JobUtilities.SendNotification(Constants.NOTIF_VERSION_CREATED, m_ipDatabase, m_ipJob, pPropertySet);
 
-                    // No DialogResult is set before closing, so a modal caller sees Cancel here,
-                    // while Version and ParentVersion already hold the new version's values.
+                    // A modal caller sees OK here, and Version and ParentVersion hold the new
+                    // version's values.
+                    DialogResult = DialogResult.OK;
                     this.Close();
 
                 }
