@@ -45,8 +45,11 @@ namespace ESRI.ArcGIS.JTXUI
             {
                 // An empty set closes with OK and leaves JobID at its default of 0. Callers must
                 // treat 0 as "no job".
-                DialogResult = DialogResult.OK;
-                this.Close();
+                this.Load += delegate
+                {
+                    DialogResult = DialogResult.OK;
+                    this.Close();
+                };
             }
         }
 
