@@ -375,6 +375,7 @@ namespace ESRI.ArcGIS.JTXUI
 
 					ipJob.LOIExtent = (IGeometry)m_ipExistingLOIGeometry;
 					ipJob.Store();
+					return;
 				}
 
 				//
@@ -930,11 +931,15 @@ namespace ESRI.ArcGIS.JTXUI
 						if (m_ipDrawGeometry != null)
 						{
 							object o;
-							// Polygons use the fill symbol. Points and multipoints use the marker
-							// symbol.
+							// Polygons use the fill symbol, envelopes the envelope symbol. Points and
+							// multipoints use the marker symbol.
 							if (m_ipDrawGeometry is IPolygon)
 							{
 								o = m_ipFillSymbol;
+							}
+							else if (m_ipDrawGeometry is IEnvelope)
+							{
+								o = m_ipEnvelopeFillSymbol;
 							}
 							else
 							{
