@@ -380,6 +380,13 @@ namespace ESRI.ArcGIS.JTXUI
 					{
 						// If not - the Renew Link
 						RenewLinkedAttachment( fileName, attachmentID, out fileName, out attachmentID );
+						if ( fileName != ipItem.Text )
+						{
+							path = fileName;
+							ipItem.Tag = attachmentID;
+							ipItem.Value = System.IO.Path.GetFileName( fileName );
+							ipItem.SubItems[ "Path" ].Value = fileName;
+						}
 					}
 
 					if ( bAllSelected )

@@ -692,6 +692,33 @@ public class JobsViewTests : IDisposable
         Assert.Equal(2, Job(1).Attachments.Count);
     }
 
+    /// <summary>A linked file that has moved is linked anew on Save As (two links to it): the file chosen is copied, and its row then stands for the new link.</summary>
+    [Fact]
+    public void AMovedLinkedFileIsLinkedAnewOnSaveAsAndItsRowDeletesTheNewLink()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab<subpanelAttachments>();
+        string file = Path.Combine(m_dir, "parcel.txt"), moved = Path.Combine(m_dir, "moved.txt"), copy = Path.Combine(m_dir, "copy.txt");
+        File.WriteAllText(file, "Parcel 12-044");
+        for (int i = 0; i < 2; i++)
+        {
+            Answer(f => ChooseFile(f, file));
+            ((ContextMenuStrip)GetBase<JobAttachmentsControl>(panel, "m_addMenu")).Items[1].PerformClick();
+        }
+        File.Move(file, moved);
+        ((Infragistics.Win.UltraWinListView.UltraListView)GetBase<JobAttachmentsControl>(panel, "listView_attachments")).Items.First().Selected = true;
+        Answer(f => f.DialogResult = DialogResult.Yes);
+        Answer(f => ChooseFile(f, moved));
+        Answer(f => ChooseFile(f, copy));
+        ((Button)GetBase<JobAttachmentsControl>(panel, "button_saveAs")).PerformClick();
+        Assert.Equal("Parcel 12-044", File.ReadAllText(copy));
+
+        Answer(f => f.DialogResult = DialogResult.Yes);
+        ((Button)GetBase<JobAttachmentsControl>(panel, "button_deleteAttachment")).PerformClick();
+        Assert.Equal(1, Job(1).Attachments.Count);
+    }
+
     [Fact]
     public void JobsAndAJobsVersionAreDeletedFromTheResultsByAUserWhoMay()
     {
