@@ -1000,9 +1000,9 @@ namespace ESRI.ArcGIS.JTXUI
         {
             if (m_bCanManageDependencies)
             {
-                // The action only runs with exactly one row selected. Otherwise the click does
+                // The action only runs with exactly one data row selected. Otherwise the click does
                 // nothing.
-                if (m_dataGrid.Selected.Rows.Count == 1)
+                if (m_dataGrid.Selected.Rows.Count == 1 && !m_dataGrid.Selected.Rows[0].IsGroupByRow)
                 {
                     // ListIndex is used to index m_dataSource.Rows directly, because each grid row
                     // is bound one-to-one to a data source row, and the row Tag holds the
