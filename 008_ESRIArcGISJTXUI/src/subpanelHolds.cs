@@ -296,7 +296,7 @@ namespace ESRI.ArcGIS.JTXUI {
 		}
 		
 		private void button_viewHold_Click(object sender, EventArgs e) {
-			if(this.m_holdGrid.Selected.Rows.Count == 1) {
+			if(this.m_holdGrid.Selected.Rows.Count == 1 && this.m_holdGrid.Selected.Rows[0].ListIndex >= 0) {
 				// ListIndex is the row's position in m_holdDataSource, not its on-screen position,
 				// so it still finds the right row when the grid is sorted or grouped.
 				var tag = this.m_holdDataSource.Rows[this.m_holdGrid.Selected.Rows[0].ListIndex].Tag;
@@ -320,6 +320,7 @@ namespace ESRI.ArcGIS.JTXUI {
 					var tmpHold = promptHold.JobHold;
 					if(tmpHold != null) {
 						var dtHoldDateUTC = DateTime.SpecifyKind(tmpHold.HoldDate, DateTimeKind.Utc);
+						this.m_ipActiveHolds = (ipJob as IJTXJobHolds).Holds;
 						// The new row is added by hand because setting filterAll.Checked below
 						// only repopulates when it was not already checked.
 						var row = this.m_holdDataSource.Rows.Add(new object[] { tmpHold.ID.ToString(), tmpHold.Type.Name, tmpHold.HoldComments, Constants.HOLD_STATUS_ACTIVE_YES, dtHoldDateUTC.ToLocalTime().ToLongDateString(), "" });
@@ -369,6 +370,7 @@ namespace ESRI.ArcGIS.JTXUI {
 									if(string.IsNullOrEmpty(releaseBy))
 										releaseBy = tmpHold.ReleasedBy;
 									this.m_holdDataSource.Rows[holdIndex]["ReleasedBy"] = releaseBy;
+									this.button_releaseHold.Enabled = false;
 								}
 
 								var ipPropSetToLog = new PropertySetClass();

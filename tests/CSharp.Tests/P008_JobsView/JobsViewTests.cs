@@ -633,6 +633,23 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "Hold " + hold + " added", "Hold " + hold + " released" }, History("MESSAGE").Reverse().Take(2).Reverse());
     }
 
+    /// <summary>Under the All filter the hold just added can be released, once.</summary>
+    [Fact]
+    public void AHoldAddedUnderTheAllFilterIsReleasedOnce()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab<subpanelHolds>();
+        Find<RadioButton>(panel, "radioButton_filterAll").Checked = true;
+        Answer(f => { f.Controls.OfType<ComboBox>().Single().SelectedIndex = 0; Accept(f, "No parcel data yet"); });
+        Find<Button>(panel, "button_addHold").PerformClick();
+        SelectRow(Find<UltraGrid>(panel, "m_holdGrid"), 0);
+        Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });
+        Find<Button>(panel, "button_releaseHold").PerformClick();
+        Assert.Equal("Data arrived", ((IJTXJobHolds)Job(1)).InactiveHolds[0].ReleaseComments);
+        Assert.False(Find<Button>(panel, "button_releaseHold").Enabled);
+    }
+
     [Fact]
     public void DependenciesAreCreatedListedAndDeleted()
     {
