@@ -812,8 +812,8 @@ namespace ESRI.ArcGIS.JTXUI
                 }
 
                 //   Disable branch versioning if current data workspace is hosted feature service
-                button_browseVersion.Enabled = ((IJTXJob2)m_jobCache.CachedJob).ActiveDatabase != null && !isFeatureService;
-                button_browseParentVersion.Enabled = ((IJTXJob2)m_jobCache.CachedJob).ActiveDatabase != null && !isFeatureService;
+                button_browseVersion.Enabled = bCanUpdate && m_bHasManageVersion && ((IJTXJob2)m_jobCache.CachedJob).ActiveDatabase != null && !isFeatureService;
+                button_browseParentVersion.Enabled = bCanUpdate && m_bHasManageVersion && !ipJob.VersionExists() && ((IJTXJob2)m_jobCache.CachedJob).ActiveDatabase != null && !isFeatureService;
             }
             else
             {

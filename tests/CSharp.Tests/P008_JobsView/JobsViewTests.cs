@@ -357,6 +357,15 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
+    public void AUserWhoMayNotUpdateTheJobCannotBrowseForItsVersions()
+    {
+        Open("alice");
+        SelectJob(1);
+        var panel = ShowTab<subpanelProperties>();
+        Assert.False(Find<Button>(panel, "button_browseVersion").Enabled || Find<Button>(panel, "button_browseParentVersion").Enabled);
+    }
+
+    [Fact]
     public void SaveAllSavesEveryDirtyPanelAndAReassignmentIsLogged()
     {
         Open(auxProps: ReviewProps, tables: ReviewTables);
