@@ -265,8 +265,8 @@ namespace ESRI.ArcGIS.JTXUI
 				    {
 					    dataRow.Tag = jobId;
 					    // Every row left in the data source gets an entry here keyed by its list
-					    // index. SetSelectedJobs and SetJobResultsWithOrderBy index m_rowLookup by
-					    // ListIndex and rely on that entry existing.
+					    // index. SetJobResultsWithOrderBy indexes m_rowLookup by ListIndex and relies
+					    // on that entry existing.
 					    m_rowLookup.Add(dataRow.Index, jobId);
 				    }
 				    else
@@ -330,7 +330,7 @@ namespace ESRI.ArcGIS.JTXUI
 				m_iJobID = jobIDs[0];
 			}
 			
-			OnSelectedJobChanged(this, new SelectedJobChangedEventArgs( jobIDs, bAfterDelete ));
+			OnSelectedJobChanged?.Invoke(this, new SelectedJobChangedEventArgs( jobIDs, bAfterDelete ));
 		}
 
 		private void m_jobQueryGrid_MouseUp(object sender, MouseEventArgs e)
@@ -420,6 +420,16 @@ namespace ESRI.ArcGIS.JTXUI
 					// Each processed id is expected to be one passed in JobIDs, all of which are
 					// keys of rowLookup.
 					rowsCollection.Remove(rowLookup[id]);
+				}
+
+				// rebuild the list index lookup, since removing rows shifts the remaining indices
+				m_rowLookup.Clear();
+				foreach (UltraDataRow remainingRow in rowsCollection)
+				{
+					if (remainingRow.Tag != null)
+					{
+						m_rowLookup.Add(remainingRow.Index, (int)remainingRow.Tag);
+					}
 				}
 
 				// check if job panel wants to reload data
@@ -569,9 +579,9 @@ namespace ESRI.ArcGIS.JTXUI
 				while(!found && rows.MoveNext())
 				{
 					int dataRowId = rows.Current.ListIndex;
-					int selectedRowId = m_rowLookup[dataRowId];
+					int selectedRowId;
 
-					if (selectedRowId == jobId)
+					if (m_rowLookup.TryGetValue(dataRowId, out selectedRowId) && selectedRowId == jobId)
 					{
 						m_jobQueryGrid.ActiveRow = rows.Current;
 						rows.Current.Selected = true;
