@@ -510,12 +510,14 @@ namespace ESRI.ArcGIS.JTXUI
         /// </summary>
         public void RotateTabLeft()
         {
-            m_subviewManager.RotateTabLeft();
+            if (m_subviewManager != null)
+                m_subviewManager.RotateTabLeft();
         }
 
         public void RotateTabRight()
         {
-            m_subviewManager.RotateTabRight();
+            if (m_subviewManager != null)
+                m_subviewManager.RotateTabRight();
         }
 
         #region IJTXViewPanel Members

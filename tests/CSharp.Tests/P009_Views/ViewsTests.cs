@@ -121,6 +121,8 @@ public class ViewsTests : IDisposable
         IJTXView view = Open("Reports");
         var tree = (TreeView)view.ContentsPanel.Panel.Controls[0];
         Assert.Equal(@"Jobs,Jobs\Jobs by status,Jobs\Users,Jobs\Users\Jobs of a user", Tree(tree));
+        // The keys that rotate the report tabs (F6, F7) do nothing while no report is open.
+        m_form.Controls.OfType<JTXMainControl>().Single().ExecuteCommand(ESRI.ArcGIS.JTXUI.Shortcut.RotateTabRight);
 
         m_answers.Enqueue(f =>
         {
