@@ -109,20 +109,20 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 			if (save.ShowDialog(this) == DialogResult.OK)
 			{
 				// Get the current report.
-				string html = m_ipCurrentReport.GenerateFormattedReport();
+				string html = GetFormattedReport(m_ipCurrentReport);
 
 				// Write the contents of the current report to the specified file.
 				string fileName = save.FileName;
 				try
 				{
 					// false overwrites an existing file; OverwritePrompt has already asked the
-					// user. Only IOException from the write is caught here.
+					// user. Only IOException and UnauthorizedAccessException from the write are caught here.
 					using (System.IO.TextWriter tw = new System.IO.StreamWriter(fileName, false))
 					{
 						tw.Write(html);
 					}
 				}
-                catch (System.IO.IOException e)
+                catch (System.Exception e) when (e is System.IO.IOException || e is System.UnauthorizedAccessException)
 				{
 					// Error writing file.
 					MessageBox.Show(this, e.Message, Resources.FileWriteError, MessageBoxButtons.OK, MessageBoxIcon.Hand);
