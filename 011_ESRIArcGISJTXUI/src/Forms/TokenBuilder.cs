@@ -122,7 +122,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 
         private void lvwTokens_DoubleClick(object sender, System.EventArgs e)
         {
-            if (this.lvwTokenCats.SelectedItems.Count == 0)
+            if (this.lvwTokens.SelectedItems.Count == 0)
                 return;
 
             // Inserts at the caret, replacing any selected text.

@@ -321,6 +321,8 @@ public class UICoreTests
             ListView cats = Find<ListView>(f, "lvwTokenCats");
             cats.Items[0].Selected = true;
             ListView tokens = Find<ListView>(f, "lvwTokens");
+            // A double click with no token selected adds nothing.
+            typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tokens, new object[] { EventArgs.Empty });
             tokens.Items.Cast<ListViewItem>().First(i => i.Text == "[JOB:NAME]").Selected = true;
             TextBox expression = Find<TextBox>(f, "txtExpression");
             expression.SelectionStart = expression.Text.Length;
