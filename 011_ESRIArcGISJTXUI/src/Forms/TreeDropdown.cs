@@ -66,6 +66,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         private void dd_AfterCloseUp(object sender, EditorButtonEventArgs e)
         {
             selectedNode = m_tree.SelectedNode;
+            editor.Text = EditorFormatFunction(selectedNode);
         }
 
         private void editor_MouseDown(object sender, MouseEventArgs e)
@@ -100,9 +101,9 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 
                     // Moving onto a parent lands on its first child. If that child is already
                     // selected, the move came from below, so go to the node above the parent, or
-                    // to that node's last child when it has children. Nodes are matched by Name,
-                    // ignoring case.
-                    if (lastNode != null && lastNode.Name.Equals(clickedNode.Name, System.StringComparison.OrdinalIgnoreCase))
+                    // to that node's last child when it has children. Nodes are matched by
+                    // reference.
+                    if (lastNode != null && lastNode == clickedNode)
                     {
                         TreeNode previousNode = e.Node.PrevVisibleNode;
                         if (previousNode != null && previousNode.Nodes.Count == 0)
