@@ -540,7 +540,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 txtBoxVersion.Text = sVersion;
                 // The parent version shown is the chosen version's parent, or empty when it has
                 // none.
-                IVersion ipVersion = ((IVersionedWorkspace)(m_pDatabase as IJTXDatabase2).GetDataWorkspace(m_ipSelectedDataWorkspaceName.DatabaseID, "")).FindVersion(sVersion);
+                IVersionedWorkspace ipVersionedWS = m_ipSelectedDataWorkspaceName != null ? (IVersionedWorkspace)(m_pDatabase as IJTXDatabase2).GetDataWorkspace(m_ipSelectedDataWorkspaceName.DatabaseID, "") : (IVersionedWorkspace)m_pDatabase.DataWorkspace;
+                IVersion ipVersion = ipVersionedWS.FindVersion(sVersion);
                 txtBoxParentVersion.Text = ipVersion.HasParent() ? ipVersion.VersionInfo.Parent.VersionName : "";
             }
         }
@@ -661,6 +662,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
           try
           {
               int iNumCopies = System.Convert.ToInt32(textNumCopies.Text);
+              int iParentJob = (txtBoxParentJob.Enabled && txtBoxParentJob.Text != "") ? System.Convert.ToInt32(txtBoxParentJob.Text) : 0;
               IJTXJobManager pManager = m_pDatabase.JobManager;
               // CloneJob creates all copies in one call. The loop below then overrides each copy's
               // properties according to the dialog. Convert.ToInt32 throws on empty or non-numeric
@@ -704,7 +706,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                   // Parent job
                   if (txtBoxParentJob.Enabled && txtBoxParentJob.Text != "")
                   {
-                      ipJob.ParentJob = System.Convert.ToInt32(txtBoxParentJob.Text);
+                      ipJob.ParentJob = iParentJob;
                   }
 
                   // Parent version
@@ -719,7 +721,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                   }
 
                   // Priority
-                  if (cmbBoxPriority.Enabled)
+                  if (cmbBoxPriority.Enabled && cmbBoxPriority.SelectedIndex >= 0)
                   {
                     // The combo items were added in the same order as m_pPriorities.Values, so the
                     // selected index maps directly to the priority object.
@@ -733,7 +735,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                   // Start date
                   if (DTPStartDate.Enabled)
                   {
-                    ipJob.StartDate = DTPStartDate.Value.ToUniversalTime();
+                    ipJob.StartDate = DTPStartDate.Value;
                   }
                   // handle default start date = current date
                   else if (ipJobType.DefaultStartDate.Date == Constants.NullDate.Subtract(new TimeSpan(1, 0, 0, 0)))
@@ -892,7 +894,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
           // The null entry yields a null Name, which clears the selection and the parent version
           // text.
           WSObject wsObj = (cmb.SelectedItem as WSObject);
-          IJTXDataWorkspaceName ipName = wsObj.Name;
+          IJTXDataWorkspaceName ipName = wsObj != null ? wsObj.Name : null;
           if (ipName != null)
           {
             m_ipSelectedDataWorkspaceName = ipName;

@@ -267,6 +267,24 @@ public class UICoreTests
         Assert.Equal(2, db.Store.Rows("JTX_HISTORY").Count(r => (string)r.Attribute("MESSAGE") == "Cloned from job 1"));
     }
 
+    /// <summary>The error is shown and the dialog stays open, so OK can be pressed again.</summary>
+    [Fact]
+    public void CloneJobsMakesNoCopyWhenTheParentJobIsNoNumber()
+    {
+        var db = Db();
+        int jobs = db.Store.Rows("JTX_JOBS").Count();
+        OnDialog<frmCloneJobs>(f =>
+        {
+            Find<TextBox>(f, "textNumCopies").Text = "2";
+            Find<TextBox>(f, "txtBoxParentJob").Text = "job 1";
+            OnDialog<Form>(error => { }, error => error.GetType().Name == "MessageBoxForm");
+            Find<Button>(f, "CmdOK").PerformClick();
+            Assert.True(f.Visible);
+        });
+        new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
+        Assert.Equal(jobs, db.Store.Rows("JTX_JOBS").Count());
+    }
+
     [Fact]
     public void JobRelationshipViewerShowsTheParentAndChildJobs()
     {
