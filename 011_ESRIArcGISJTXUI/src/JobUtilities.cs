@@ -202,7 +202,6 @@ namespace ESRI.ArcGIS.JTXUI
                     // differ in length.
                     pBuffer = new object[pChildNodes.Count];
                     iIndex = 0;
-                    pChildNodes.MoveNext();
                     while (pChildNodes.MoveNext())
                     {
                         pChildNavigator = pChildNodes.Current;
