@@ -442,7 +442,7 @@ namespace ESRI.ArcGIS.JTXUI
                             pGeoBag1.SpatialReference = pFeat.Shape.SpatialReference;
                         }
 
-                        IPolygon pPoly = (IPolygon)BufferIfNotPolygon(pFeat.Shape, ref bufferUsed);
+                        IPolygon pPoly = BufferIfNotPolygon(pFeat.Shape, ref bufferUsed) as IPolygon;
 
                         // query layer will need a buffer if one wasn't defined
                         if ((pFeat.Shape.GeometryType == esriGeometryType.esriGeometryPoint ||
@@ -504,7 +504,7 @@ namespace ESRI.ArcGIS.JTXUI
                         {
                             pGeoBag1.SpatialReference = pFeat.Shape.SpatialReference;
                         }
-                        IPolygon pPoly = (IPolygon)BufferIfNotPolygon(pFeat.Shape, ref bufferUsed);
+                        IPolygon pPoly = BufferIfNotPolygon(pFeat.Shape, ref bufferUsed) as IPolygon;
 
                         // if user chooses to cancel out of the buffer for points and polylines
                         if ((pFeat.Shape.GeometryType == esriGeometryType.esriGeometryPoint ||
@@ -633,7 +633,7 @@ namespace ESRI.ArcGIS.JTXUI
                     return null;
                 }
 
-                // The layer's shape type, not each result's type, decides what kind of geometry
+                // The layer's shape type, or a polygon first result, decides what kind of geometry
                 // the union is built into.
                 esriGeometryType geoType = pFeatLayer.FeatureClass.ShapeType;
 
@@ -704,7 +704,8 @@ namespace ESRI.ArcGIS.JTXUI
 
                         // For any other shape type, pNewGeo is still the first collected geometry
                         // when ConstructUnion is called on it.
-                        if (geoType == esriGeometryType.esriGeometryPolygon)
+                        if (geoType == esriGeometryType.esriGeometryPolygon ||
+                            pNewGeo.GeometryType == esriGeometryType.esriGeometryPolygon)
                         {
                             pNewGeo = new PolygonClass();
                         }
