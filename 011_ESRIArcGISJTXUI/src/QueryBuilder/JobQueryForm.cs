@@ -221,7 +221,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
 				{
 					// A filter table is appended only if its name is not already in the list. For
 					// example, field tables [A, B] and filter tables [B, C] give "A,B,C".
-					if (!tablesStr.Contains(tableName))
+					if (!("," + tablesStr + ",").Contains("," + tableName + ","))
 					{
 						if (tablesStr.Length > 0)
 							tablesStr += ",";
