@@ -320,6 +320,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
 		{ 
 			// The list is cleared even when no field names are given.
 			listView_selectedDisplayFields.Items.Clear();
+			m_joinMap.Clear();
 
 			if (string.IsNullOrEmpty(strFieldNames))
 				return;
