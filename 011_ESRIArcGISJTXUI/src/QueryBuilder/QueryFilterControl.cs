@@ -263,7 +263,7 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                         }
                         else if (fld.FieldType == "string")
                         {
-                            strFldValue = this.checkBox_autoQuoteStrings.Checked ? "'" + strFldValue + "'" : strFldValue;
+                            strFldValue = this.checkBox_autoQuoteStrings.Checked ? "'" + (strFldValue ?? String.Empty).Replace("'", "''") + "'" : strFldValue;
                             if (!String.IsNullOrEmpty(strFldValue) && (comparer == "CONTAINS" || comparer == "DOES NOT CONTAIN"))
                             {
                                 comparer = "LIKE";
@@ -446,6 +446,8 @@ namespace ESRI.ArcGIS.JTXUI.QueryBuilder
                         {
                             fldVal = fldVal.TrimStart(new char[] { '\'' });
                             fldVal = fldVal.TrimEnd(new char[] { '\'' });
+                            if (this.checkBox_autoQuoteStrings.Checked && strTmpSQLEl != "IN")
+                                fldVal = fldVal.Replace("''", "'");
                             if (isContainsComparer)
                             {
                                 fldVal = fldVal.TrimStart(new char[] { '%' });

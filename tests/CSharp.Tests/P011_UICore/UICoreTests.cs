@@ -84,6 +84,24 @@ public class UICoreTests
         }
     }
 
+    /// <summary>An apostrophe typed in a value is doubled in the clause, and shows once when the clause is loaded again.</summary>
+    [Fact]
+    public void AFilterValueWithAnApostropheGivesAValidClauseAndLoadsBackAsTyped()
+    {
+        var db = Db();
+        using (var form = new JobQueryForm(db, db.ConfigurationManager.GetPublicQueryContainer()))
+        {
+            form.Show();
+            var filter = Find<QueryFilterControl>(form, "queryFilterControl");
+            filter.SQL = "JTX_JOBS.JOB_NAME = 'Parcel split'";
+            var grid = Find<UltraGrid>(filter, "ultraGrid_inputFilter");
+            grid.Rows[0].Cells["Value"].Value = "O'Brien parcel";
+            Assert.Equal("JTX_JOBS.JOB_NAME = 'O''Brien parcel'", filter.SQL);
+            filter.SQL = filter.SQL;
+            Assert.Equal("O'Brien parcel", grid.Rows[0].Cells["Value"].Value);
+        }
+    }
+
     [Fact]
     public void TheSqlTabShowsItsControlsWithinThePageAndListsTheTables()
     {
