@@ -119,7 +119,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
 				{
 					CollectArgs(subNode.Nodes, ref args);
 				}
-				else if (subNode.Checked)
+				else if (subNode.Checked && subNode.Parent != null)
 				{
 					string shortName = GetShortName(subNode.Parent.Text, subNode.Text);
 					args.Add(StepUtilities.CreateSingleArgument(ARG_NAME, shortName));
@@ -145,7 +145,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
 				// shown.
 				tvwExProps.AfterCheck -= m_tvwExProps_AfterCheck_Handler;
 				TreeNode node = e.Node;
-				if (node.Nodes.Count == 0)
+				if (node.Nodes.Count == 0 && node.Parent != null)
 				{
 					bool parentChecked = false;
 					TreeNodeCollection subNodes = node.Parent.Nodes;

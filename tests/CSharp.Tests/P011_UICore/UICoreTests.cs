@@ -151,6 +151,23 @@ public class UICoreTests
         Assert.Contains(args, a => a.ToString().Contains("PARCEL_INFO.OWNER"));
     }
 
+    /// <summary>A related table with no field but its key is a table node without fields: checked, it gives no property.</summary>
+    [Fact]
+    public void ExtendedPropertiesArgumentEditorGivesNoPropertyForACheckedTableWithoutFields()
+    {
+        var db = Db();
+        ((IJTXConfigurationEdit2)db.ConfigurationManager).AddTableRelationship("PARCEL_SKETCH", "JOB_ID");
+        OnDialog<ExtPropsArgEditor>(f =>
+        {
+            TreeView tree = Find<TreeView>(f, "tvwExProps");
+            tree.Nodes[0].Nodes[1].Checked = true;
+            tree.Nodes[1].Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        Assert.Equal(DialogResult.OK, new ExtPropsArgEditor(db).ShowDialog(new object[0], out object[] args));
+        Assert.Equal(new object[] { "/Property:PARCEL_INFO.OWNER" }, args);
+    }
+
     [Fact]
     public void LaunchGPToolEditorReturnsTheToolboxTyped()
     {
