@@ -526,6 +526,7 @@ namespace ESRI.ArcGIS.JTXUI.StepEditorForms
         {
             cboTools.Items.Clear();
             cboTools.SelectedItem = null;
+            m_pCurrentTool = null;
 
             if (tbx == null)
                 return;

@@ -218,6 +218,25 @@ public class UICoreTests
         Assert.Equal(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child", "/outParam:Output_Status" }, args);
     }
 
+    /// <summary>Another toolbox empties the tool list, so OK without a new choice gives no tool rather than the first toolbox's.</summary>
+    [Fact]
+    public void LaunchGPToolEditorGivesNoToolOnceAnotherToolboxIsChosen()
+    {
+        var db = Db();
+        object[] args = null;
+        WithValue(@"SOFTWARE\ESRI\ArcGIS", "InstallDir", AppDomain.CurrentDomain.BaseDirectory, () =>
+        {
+            OnDialog<LaunchGPToolArgEditor>(f =>
+            {
+                Find<RadioButton>(f, "rdoToolbox").Checked = true;
+                Find<TextBox>(f, "txtToolbox").Text = "/data/Tools.tbx";
+                Find<Button>(f, "cmdOK").PerformClick();
+            });
+            new LaunchGPToolArgEditor(db).ShowDialog(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo" }, out args);
+        });
+        Assert.Equal(new object[] { "/toolboxpath:/data/Tools.tbx", "/tool:" }, args);
+    }
+
     /// <summary>The reviewer editors list the data workspaces of the database's connection: the sample connection beside the tests.</summary>
     static object[] Edit<T>(Func<IJTXDatabase, T> editor, Action<T> act, params object[] argsIn) where T : Form
     {
