@@ -43,7 +43,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 			}
 
 			IJTXDatabaseManager ipJTXDatabaseManager = new JTXDatabaseManagerClass();
-			IJTXDatabase ipDatabase = ipJTXDatabaseManager.GetActiveDatabase(true);
+			IJTXDatabase ipDatabase = null;
+			try
+			{
+			ipDatabase = ipJTXDatabaseManager.GetActiveDatabase(true);
 			IFeatureWorkspace ipFeatureWorkspace = ipDatabase.JTXWorkspace as IFeatureWorkspace;
 			IFeatureWorkspaceManage2 ipFeatureWorkspaceManage = ipDatabase.JTXWorkspace as IFeatureWorkspaceManage2;
 
@@ -68,6 +71,12 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 					Properties.Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Error);
 				ipJTXDatabaseConnectionManager.SetActiveDatabase(strActiveDatabaseName);
 				return;
+			}
+			}
+			catch
+			{
+				ipJTXDatabaseConnectionManager.SetActiveDatabase(strActiveDatabaseName);
+				throw;
 			}
 
 			string strCurrentUser = "";

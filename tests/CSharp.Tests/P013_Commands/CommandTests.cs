@@ -40,7 +40,8 @@ public class CommandTests : IDisposable
         File.WriteAllText(Path.Combine(m_dir, "Versioned.xml"), data.Replace("<JTX_JOBS oid=", "<JTX_JOBS versioned=\"true\" oid="));
         File.WriteAllText(Path.Combine(m_dir, "Other.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\""));
         File.WriteAllText(Path.Combine(m_dir, "Tech.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\"").Replace("\"alice\"", "\"" + Environment.UserName + "\""));
-        foreach (string alias in new[] { "P013", "Second", "Versioned", "Other", "Tech" })
+        File.WriteAllText(Path.Combine(m_dir, "NoPoints.xml"), data.Replace("<JTX_JOBS_POI shapeType=\"Point\"/>", ""));
+        foreach (string alias in new[] { "P013", "Second", "Versioned", "Other", "Tech", "NoPoints" })
             File.WriteAllText(Path.Combine(m_dir, alias + ".jtc"), "<JTXConnection dataFile=\"" + alias + ".xml\"/>");
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", null);
@@ -558,6 +559,9 @@ public class CommandTests : IDisposable
     [Fact]
     public void ADatabaseWithVersionedSystemTablesOrWithoutTheUserIsRefused()
     {
+        // A database that lacks a system table is refused with the error of opening it.
+        Click("&File", "Change &Database", "NoPoints");
+        Assert.Equal(": Table not found: JTX_JOBS_POI", m_dialogs.Last());
         Click("&File", "Change &Database", "Versioned");
         Assert.Equal(Text("Error") + ": " + Text("SystemTablesVersioned"), m_dialogs.Last());
         Click("&File", "Change &Database", "Other");
