@@ -117,8 +117,13 @@ namespace ESRI.ArcGIS.JTXUI
                     }
                 }
             }
-            catch (Exception)
-            { }
+            catch (Exception ex)
+            {
+                Cursor.Current = Cursors.Default;
+                MessageBox.Show(this, ex.Message, this.Text, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                this.DialogResult = DialogResult.None;
+                return;
+            }
             finally
             { Cursor.Current = Cursors.Default; }
 
