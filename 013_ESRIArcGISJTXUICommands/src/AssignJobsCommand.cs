@@ -117,7 +117,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
             {
                 // The panel is looked up lazily here because OnClick relies on it and Enabled is
                 // queried before any click.
-                if (m_ipJobViewPanel == null)
+                if (!ReferenceEquals(m_ipJobViewPanel, m_pApplication.CurrentView.ViewPanel))
                 {
                     m_ipJobViewPanel = m_pApplication.CurrentView.ViewPanel as IJTXJobViewPanel;
                 }

@@ -65,9 +65,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 		{
 			get
 			{
-				// The panel is cached on first access and never refreshed, so a later view change
-				// keeps the old panel. If the first view is not a job panel, the next line throws.
-				if (m_ipJobViewPanel == null)
+				// The panel is cached and refreshed whenever the current view's panel changes.
+				// If a job view's panel is not a job view panel, the next line throws.
+				if (!ReferenceEquals(m_ipJobViewPanel, m_pApplication.CurrentView.ViewPanel))
 				{
 					m_ipJobViewPanel = m_pApplication.CurrentView.ViewPanel as IJTXJobViewPanel;
 				}

@@ -353,6 +353,30 @@ public class CommandTests : IDisposable
         Assert.Equal(new[] { 3 }, Listed);
     }
 
+    /// <summary>With a second Jobs view configured, the job commands act on the view that the user turned to.</summary>
+    [Fact]
+    public void JobCommandsActOnTheJobViewShown()
+    {
+        var config = System.Xml.Linq.XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "jtxuiconfig.xml"));
+        System.Xml.Linq.XElement jobs = config.Root.Element("VIEWS").Element("VIEW");
+        jobs.AddAfterSelf(jobs);
+        ((System.Xml.Linq.XElement)jobs.NextNode).SetAttributeValue("name", "Jobs 2");
+        config.Save(Path.Combine(Directory.CreateDirectory(Path.Combine(m_dir, "bin")).FullName, "jtxuiconfig.xml"));
+        Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", m_dir);
+        Open("P013");
+        Select(1);
+        Assert.True(Enabled("&Job", "&Assign Jobs...") && Enabled("&Job", "Find &Dependent Jobs"));
+        var bar = (Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar)typeof(JTXMainControl).GetField("m_explorerBar", F).GetValue(Control);
+        bar.Controls.OfType<ToolStrip>().Single().Items.Cast<ToolStripItem>().Single(i => i.Text == "Jobs 2").PerformClick();
+        Select(2);
+        // The assignment form opens on the group of the job selected there.
+        Answer(f => { Find<AssignmentControl>(f, "assignmentControl").AssignedTo = "Administrators"; Find<Button>(f, "button_okay").PerformClick(); });
+        Click("&Job", "&Assign Jobs...");
+        Assert.Equal(new[] { "alice", "Administrators" }, new[] { Job(1).AssignedTo, Job(2).AssignedTo });
+        Click("&Job", "Find &Dependent Jobs");
+        Assert.Equal(new[] { 3 }, Listed);
+    }
+
     [Fact]
     public void SaveAndSaveAllTheEditedJobWhileUndoAndRedoFollowThePanel()
     {
