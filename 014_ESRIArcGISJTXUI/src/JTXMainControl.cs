@@ -105,8 +105,14 @@ namespace ESRI.ArcGIS.JTXUI
                 m_ipApplication.OnApplicationShutdown -= new OnApplicationShutdownEventHandler(m_ipApplication_OnApplicationShutdown);
                 m_ipApplication.OnApplicationSuspend -= new OnApplicationSuspendEventHandler(m_ipApplication_OnApplicationSuspend);
                 m_ipApplication.OnApplicationResume -= new OnApplicationResumeEventHandler(m_ipApplication_OnApplicationResume);
+                m_ipApplication.OnDatabaseChanged -= new OnDatabaseChangedEventHandler(m_ipApplication_OnDatabaseChanged);
 
                 m_ipApplication.RequestClearAllViews();
+
+                m_explorerBar.Groups.Clear();
+                m_toolbars.Toolbars.Clear();
+                m_toolbars.Tools.Clear();
+                m_toolMap.Clear();
 
                 m_ipApplication = null;
                 m_ipCurrentView = null;
@@ -256,6 +262,8 @@ namespace ESRI.ArcGIS.JTXUI
             }
             // Click and dropdown handling for every generated tool goes through these two
             // handlers.
+            m_toolbars.ToolClick -= new ToolClickEventHandler(OnToolClick);
+            m_toolbars.BeforeToolDropdown -= new BeforeToolDropdownEventHandler(BeforeToolDropdown);
             m_toolbars.ToolClick += new ToolClickEventHandler(OnToolClick);
             m_toolbars.BeforeToolDropdown += new BeforeToolDropdownEventHandler(BeforeToolDropdown);
         }

@@ -72,6 +72,12 @@ namespace Infragistics.Win.UltraWinExplorerBar
             return group;
         }
 
+        public void Clear()
+        {
+            m_groups.Clear();
+            m_owner.ClearGroups();
+        }
+
         public IEnumerator<UltraExplorerBarGroup> GetEnumerator() { return m_groups.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
@@ -110,6 +116,12 @@ namespace Infragistics.Win.UltraWinExplorerBar
             };
             if (m_content.Controls.Count == 0)
                 Select(group);
+        }
+
+        internal void ClearGroups()
+        {
+            m_headers.Items.Clear();
+            m_content.Controls.Clear();
         }
 
         private void Select(UltraExplorerBarGroup group)

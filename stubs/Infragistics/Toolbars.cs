@@ -473,6 +473,14 @@ namespace Infragistics.Win.UltraWinToolbars
             }
         }
 
+        public void Clear()
+        {
+            foreach (UltraToolbar toolbar in m_toolbars)
+                if (toolbar.Strip.Parent != null)
+                    toolbar.Strip.Parent.Controls.Remove(toolbar.Strip);
+            m_toolbars.Clear();
+        }
+
         public IEnumerator<UltraToolbar> GetEnumerator() { return m_toolbars.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
