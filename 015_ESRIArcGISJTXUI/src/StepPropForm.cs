@@ -176,7 +176,7 @@ namespace ESRI.ArcGIS.JTXUI
 
 		private void CheckEnabledControls()
 		{
-			button_okay.Enabled = textbox_name.Text.Length > 0;
+			button_okay.Enabled = m_bEditable && textbox_name.Text.Length > 0;
 		}
 
 

@@ -273,6 +273,17 @@ public class WorkflowPanelTests : IDisposable
         Assert.True(m_form.Enabled, "the window is usable again after OK");
     }
 
+    /// <summary>A committed workflow's step is only shown: its properties cannot be stored.</summary>
+    [Fact]
+    public void AStepOfACommittedWorkflowIsShownReadOnly()
+    {
+        Open(1);
+        bool? ok = null;
+        Answer(f => { ok = Find<Button>(f, "button_okay").Enabled; f.DialogResult = DialogResult.Cancel; });
+        Mouse("OnMouseDoubleClick", Center(Node("Edit Parcels")));
+        Assert.False(ok);
+    }
+
     [Fact]
     public void PrintGoesAsFarAsThePrintDialogs()
     {
