@@ -81,6 +81,14 @@ namespace ESRI.ArcGIS.esriSystem {
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern void Clone([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] out IStream ppstm);
         
+        public virtual extern uint Size {
+            [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+            [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [param: System.Runtime.InteropServices.In()]
+            set;
+        }
+        
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern void SaveToFile([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName);
         
@@ -148,8 +156,7 @@ namespace ESRI.ArcGIS.esriSystem {
         extern void ESRI.ArcGIS.esriSystem.IMemoryBlobStream2.Clone([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] out IStream ppstm);
         
         /// <summary>
-        /// Stream length in bytes as a 32-bit unsigned value. It is reachable only through
-        /// IMemoryBlobStream2.
+        /// Stream length in bytes as a 32-bit unsigned value.
         /// </summary>
         extern uint ESRI.ArcGIS.esriSystem.IMemoryBlobStream2.Size {
             [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -28,6 +28,7 @@ namespace ESRI.ArcGIS.esriSystem
         void UnlockRegion([In] _ULARGE_INTEGER libOffset, [In] _ULARGE_INTEGER cb, [In] uint dwLockType);
         void Stat(out tagSTATSTG pstatstg, [In] uint grfStatFlag);
         void Clone([Out, MarshalAs(UnmanagedType.Interface)] out IStream ppstm);
+        uint Size { get; [param: In] set; }
         new void SaveToFile([In, MarshalAs(UnmanagedType.BStr)] string FileName);
         new void LoadFromFile([In, MarshalAs(UnmanagedType.BStr)] string FileName);
         /// <summary>

@@ -28,7 +28,7 @@ namespace ESRI.ArcGIS.esriSystem
         /// the vtable.
         /// </summary>
         [DispId(1610809344)]
-        uint Size { get; [param: In] set; }
+        new uint Size { get; [param: In] set; }
         new void SaveToFile([In, MarshalAs(UnmanagedType.BStr)] string FileName);
         new void LoadFromFile([In, MarshalAs(UnmanagedType.BStr)] string FileName);
         /// <summary>

@@ -91,6 +91,7 @@ namespace ESRI.ArcGIS.esriSystem
         private byte[] m_data = new byte[0];
         public void SaveToFile(string FileName) { File.WriteAllBytes(FileName, m_data); }
         public void LoadFromFile(string FileName) { m_data = File.ReadAllBytes(FileName); }
+        public uint Size { get { return (uint)m_data.Length; } set { System.Array.Resize(ref m_data, (int)value); } }
         public void RemoteRead(out byte pv, uint cb, out uint pcbRead) { throw new NotSupportedException(); }
         public void RemoteWrite(ref byte pv, uint cb, out uint pcbWritten) { throw new NotSupportedException(); }
         public void RemoteSeek(_LARGE_INTEGER dlibMove, uint dwOrigin, out _ULARGE_INTEGER plibNewPosition) { throw new NotSupportedException(); }
