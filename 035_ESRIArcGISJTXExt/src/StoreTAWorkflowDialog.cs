@@ -48,8 +48,9 @@ namespace ESRI.ArcGIS.JTXExt
                     pJTXConfig.AddTaskAssistantWorkflowRecord(aliasName, xmlFilePath, styleFilePath);
                     MessageBox.Show(Properties.Resources.TAMStoreWorkflowSuccess);
                 }
-                catch (Exception)
+                catch (Exception ex)
                 {
+                    MessageBox.Show(string.Format(Properties.Resources.TAMStoreWorkflowError, xmlFilePath, ex.Message), Properties.Resources.TAMStoreWorkflowTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 }
                 finally
                 {
