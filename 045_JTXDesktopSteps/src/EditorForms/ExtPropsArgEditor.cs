@@ -107,7 +107,7 @@ namespace JTXDesktopSteps.EditorForms
       {
         if (node.Nodes.Count > 0)
           CollectArgs(node.Nodes, ref args);
-        else if (node.Checked)
+        else if (node.Checked && node.Parent != null)
         {
           // Output always uses the short form, so a selection saved with the qualified table name
           // is rewritten when OK is pressed.
@@ -138,7 +138,7 @@ namespace JTXDesktopSteps.EditorForms
         TreeNode node = e.Node;
         // A field node checks its group when any sibling is checked and clears it when none is; a
         // group node copies its own state to every field under it.
-        if (node.Nodes.Count == 0)
+        if (node.Nodes.Count == 0 && node.Parent != null)
         {
           bool enbl = false;
           TreeNodeCollection nodes = node.Parent.Nodes;

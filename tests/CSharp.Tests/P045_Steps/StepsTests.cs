@@ -262,6 +262,21 @@ public class StepsTests : IDisposable
         Assert.Same(kept, step.InvokeEditor(0, kept));
     });
 
+    /// <summary>A related table with no field but its key is a group without fields: checked, it gives no property.</summary>
+    [Fact]
+    public void TheExtendedPropertiesEditorGivesNoPropertyForACheckedTableWithoutFields() => WithInstallDir(() =>
+    {
+        ((IJTXConfigurationEdit2)m_db.ConfigurationManager).AddTableRelationship("PARCEL_SKETCH", "JOB_ID");
+        Answer(f =>
+        {
+            TreeView tree = Find<TreeView>(f, "tvwExProps");
+            tree.Nodes[0].Nodes.Cast<TreeNode>().Single(n => n.Text == "AREA").Checked = true;
+            tree.Nodes[1].Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        Assert.Equal(new object[] { "/Property:PARCEL_INFO.AREA" }, Step<EditExtendedProperties>().InvokeEditor(0, new object[0]));
+    });
+
     [Fact]
     public void TheToolEditorKeepsTheLicencesAndTheLogFlagOfTheStep()
     {
