@@ -115,8 +115,11 @@ namespace JTXDesktopSteps.EditorForms
         }
         catch (Exception ex)
         {
-          String msg = ex.Message;
-          msg += "My String. ";
+          LogDebugMessage(String.Format("Failed to load tool {0} from {1} - {2}", toolName, toolboxPath, ex.ToString()));
+          MessageBox.Show(Resources.ToolIsUnavailable, Resources.Error);
+          // Keep the saved toolbox and tool so OK does not write them back empty.
+          txtToolbox.Text = toolboxPath;
+          txtTool.Text = toolName;
         }
         finally
         {
@@ -125,7 +128,7 @@ namespace JTXDesktopSteps.EditorForms
 
         if (m_pCurrentTool != null)
         {
-          // The text boxes are filled only when the tool loaded.
+          // The text boxes are filled when the tool loaded, or in the catch above when it failed.
           txtToolbox.Text = toolboxPath;
           txtTool.Text = toolName;
         }

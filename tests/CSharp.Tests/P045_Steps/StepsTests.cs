@@ -299,6 +299,23 @@ public class StepsTests : IDisposable
         });
     }
 
+    /// <summary>A step whose tool does not load: the editor says so and OK keeps the step's toolbox and tool.</summary>
+    [Fact]
+    public void TheToolEditorKeepsTheToolboxAndToolOfAStepWhoseToolDoesNotLoad()
+    {
+        WithValues(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, new Dictionary<string, string> { { Constants.ARCGIS_INSTALLDIR_KEY, m_dir } }, () =>
+        {
+            Answer(message =>
+            {
+                Answer(f => Find<Button>(f, "cmdOK").PerformClick());
+                message.Close();
+            });
+            object[] args;
+            Assert.Equal(DialogResult.OK, new LaunchGPToolArgEditor(m_db).ShowDialog(new object[] { "/toolboxpath:/data/Missing.tbx", "/tool:Buffer" }, out args));
+            Assert.Equal(new object[] { "/toolboxpath:/data/Missing.tbx", "/tool:Buffer" }, args);
+        });
+    }
+
     /// <summary>Browse picks a toolbox in the catalog dialog, then one of its tools: the editor shows that tool and its parameters.</summary>
     [Fact]
     public void TheToolEditorsBrowseFillsInThePickedToolAndItsParameters()
