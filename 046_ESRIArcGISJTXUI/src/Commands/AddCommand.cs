@@ -287,9 +287,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 if (selectedObjects.Count != 1)
                     return;
                 IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
-                bool CanUpdateUserGroup = ((IJTXConfiguration2)(db.ConfigurationManager)).CanManageUserGroupXREF;
+                bool CanUpdateGroupPrivilege = ((IJTXConfiguration2)(db.ConfigurationManager)).CanManageGroupPrivilegeXREF;
                 frmPrivilege newPrivilege = new frmPrivilege(db);
-                IJTXPrivilege2 pPriv = (IJTXPrivilege2)(newPrivilege.AddPrivilege(CanUpdateUserGroup));
+                IJTXPrivilege2 pPriv = (IJTXPrivilege2)(newPrivilege.AddPrivilege(CanUpdateGroupPrivilege));
 
                 if (pPriv != null)
                 {

@@ -170,6 +170,8 @@ public partial class ConfigObjectTests : P046Fixture
     [Fact]
     public void PrivilegesAreAddedWithTheGroupsChosenEditedAndDeletedAndAnEmptyNameIsRefused()
     {
+        // Users and their groups come from the domain; a privilege's groups are still managed here.
+        ((IJTXConfigurationProperties)Db.ConfigurationManager).SetProperty("USE_USER_DOMAIN", "TRUE");
         string privileges = In(Res.SecurityFolder, Res.PrivilegesFolder);
         Add(privileges, form =>
         {
