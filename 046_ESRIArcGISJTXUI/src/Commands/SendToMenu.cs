@@ -41,10 +41,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 			exportCommand.Caption = Resources.SendToExportCaption;
 			exportCommand.ToolTip = Resources.SendToExportTooltip;
 			commands.Add((IJTXToolbarItem)exportCommand);
-			// Two group flags are added for the export item while showText gets none, so the three
-			// arrays differ in length from the item array.
+			// One group flag and one show-text flag are added for the export item, so the three
+			// arrays match the item array in length.
 			groups.Add(true);
-			groups.Add(true);
+			showText.Add(true);
 
 			// Get selected database -- don't want to show that as an option in the list, better off exporting
 			// to a file instead
