@@ -241,7 +241,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 					// "everyone" is handled by the boolean flag, not the group list, so it is
 					// removed before the list is joined; this also changes the caller's
 					// description.
-					if (pDescription.Groups.Contains("everyone"))
+					if (pDescription.Groups != null && pDescription.Groups.Contains("everyone"))
 					{
 						blnGroupEveryone = true;
 						pDescription.Groups.Remove("everyone");
