@@ -418,9 +418,9 @@ namespace ESRI.ArcGIS.JTXUI
                     // their commands each time the menu opens.
                     foreach (ToolBase tb in popupTool.Tools)
                     {
-                        if (tb is ButtonTool)
+                        if (tb is ButtonTool || tb is StateButtonTool)
                         {
-                            ButtonTool btnTool = (ButtonTool)tb;
+                            ToolBase btnTool = tb;
                             if (m_commandMap.ContainsKey(btnTool.Key))
                             {
                                 IJTXToolbarItemDef toolDef = m_commandMap[btnTool.Key];
@@ -862,6 +862,11 @@ namespace ESRI.ArcGIS.JTXUI
 
             for (int c = 0; c < configObj.Children.Count; c++)
             {
+                attrValues.Clear();
+                for (int j = 0; j < this.lvwProperties.SubItemColumns.Count; j++)
+                {
+                    attrValues.Add("");
+                }
                 if (columns != null && columns.Count > 0)
                 {
                     // Loop through the attributes, assinging them to the correct column
@@ -884,7 +889,7 @@ namespace ESRI.ArcGIS.JTXUI
                                     // Places the value at the index of its matching sub-item
                                     // column, so values line up with columns whatever order the
                                     // attributes arrive in.
-                                    attrValues.Insert(j, sValue);
+                                    attrValues[j] = sValue;
                                     break;
                                 }
                             }
