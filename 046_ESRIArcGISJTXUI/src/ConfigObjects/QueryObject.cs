@@ -153,8 +153,8 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
         }
 
         /// <summary>
-        /// Releases both the COM query and the COM container. The container is shared with the
-        /// parent folder and sibling queries.
+        /// Releases the COM query. The container is shared with the parent folder and sibling
+        /// queries, so only this node's reference to it is dropped.
         /// </summary>
         protected override void Dispose(bool disposing)
         {
@@ -164,7 +164,7 @@ namespace ESRI.ArcGIS.JTXUI.ConfigObjects
             }
             if (m_container != null)
             {
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_container);
+                m_container = null;
             }
 
         }
