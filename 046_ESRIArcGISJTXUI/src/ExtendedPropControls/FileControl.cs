@@ -27,6 +27,11 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
         /// </summary>
         public void Initialize(IWorkspace pWorkspace, IJTXAuxContainerConfig pAuxConfig, int index)
         {
+            // Empty the text box before the new config is saved, so the previous field's text is
+            // not written to this field.
+            m_pContainerConfig = null;
+            txtDefault.Text = String.Empty;
+
             // Set up references.
             m_pContainerConfig = pAuxConfig;
             m_iIndex = index;
@@ -38,7 +43,7 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
             if (m_pContainerConfig.get_DefaultValue(m_iIndex) != null && m_pContainerConfig.get_DefaultValue(m_iIndex) is string)
             {
                 // Assigning the text raises TextChanged with the config already set, which writes
-                // the same value back. A non-string default leaves the box as it was.
+                // the same value back. A non-string default leaves the box empty.
                 txtDefault.Text = (string)m_pContainerConfig.get_DefaultValue(m_iIndex);
             }
             txtFilter.Text = pAuxContainerConfig2.get_Filter(m_iIndex);

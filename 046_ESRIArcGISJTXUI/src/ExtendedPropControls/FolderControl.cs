@@ -34,6 +34,11 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
         /// <param name="index">Integer - Index of the field being updated</param>
         public void Initialize(IWorkspace pWorkspace, IJTXAuxContainerConfig pAuxConfig, int index)
         {
+            // Empty the text box before the new config is saved, so the previous field's text is
+            // not written to this field.
+            m_pContainerConfig = null;
+            txtDefault.Text = String.Empty;
+
             // Save the input properties
             m_pContainerConfig = pAuxConfig;
             // Kept so the event handlers below write to the same field until ClearProperty resets
@@ -44,7 +49,7 @@ namespace ESRI.ArcGIS.JTXUI.ExtendedPropControls
             if (m_pContainerConfig.get_DefaultValue(m_iIndex) is String)
             {
                 // Setting Text raises txtDefault_TextChanged, which writes the same value back to
-                // the config. A non-string default leaves whatever text the box already held.
+                // the config. A non-string default leaves the box empty.
                 txtDefault.Text = (String)m_pContainerConfig.get_DefaultValue(m_iIndex);
             }
         }
