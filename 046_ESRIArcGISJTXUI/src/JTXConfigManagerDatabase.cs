@@ -81,6 +81,7 @@ namespace ESRI.ArcGIS.JTXUI
             if (pWorkspaceManage.IsRegisteredAsVersioned(name) || pWorkspaceManage.IsRegisteredAsVersioned(aoiFCName) || pWorkspaceManage.IsRegisteredAsVersioned(poiFCName))
             {
                 // Can't have versioned tables
+                m_database = null;
                 throw new Exception(Resources.SystemTablesVersioned);
             }
 

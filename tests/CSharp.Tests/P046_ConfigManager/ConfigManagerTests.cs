@@ -129,7 +129,9 @@ public class ConfigManagerTests : P046Fixture
         var other = new JTXConfigManagerDatabase("Other");
         Assert.Equal(Res.UserIsNotAdmin, Assert.Throws<Exception>(() => other.Connect()).Message);
         Assert.False(other.Connected);
-        Assert.Equal(Res.SystemTablesVersioned, Assert.Throws<Exception>(() => new JTXConfigManagerDatabase("Versioned").Connect()).Message);
+        var versioned = new JTXConfigManagerDatabase("Versioned");
+        Assert.Equal(Res.SystemTablesVersioned, Assert.Throws<Exception>(() => versioned.Connect()).Message);
+        Assert.False(versioned.Connected);
     }
 
     [Fact]
