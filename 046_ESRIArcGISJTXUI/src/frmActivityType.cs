@@ -285,7 +285,8 @@ namespace ESRI.ArcGIS.JTXUI
 				return false;
 			}
 
-			m_bStoredSuccessfully = false;
+			if (m_pActivityType == null)
+				m_bStoredSuccessfully = false;
 			try
 			{
 				// A new type is created only once. After a failed Store, or after Apply, later

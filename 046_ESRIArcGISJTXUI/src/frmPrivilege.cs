@@ -301,10 +301,11 @@ namespace ESRI.ArcGIS.JTXUI
 						MessageBox.Show(Resources.SpecifyName);
 						return false;
 					}
-                    // Cleared before creating or storing and set back to true only at the end, so
-                    // a failed create or store leaves the closing handler able to release the
+                    // Cleared before creating the privilege and set back to true only at the end, so
+                    // a failed create or first store leaves the closing handler able to release the
                     // object.
-                    m_bStoredSuccessfully = false;
+                    if (m_pPriv == null)
+                        m_bStoredSuccessfully = false;
 					// Creates the privilege only on the first apply in add mode. Later applies
 					// store the same object again instead of making a duplicate.
 					if (!m_bViewEdit && m_pPriv == null)

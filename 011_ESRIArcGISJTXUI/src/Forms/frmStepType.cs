@@ -848,9 +848,10 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 				return false;
 			}
 
-			// Cleared until Store succeeds so frmStepType_Closing can release a step created here
-			// but never stored.
-			m_bStoredSuccessfully = false;
+			// Cleared before the step is created and set back when Store succeeds, so
+			// frmStepType_Closing can release a step created here but never stored.
+			if (m_pStepType == null)
+				m_bStoredSuccessfully = false;
 
 			try
 			{
@@ -1239,7 +1240,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 
 		private void frmStepType_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			// Releases only a newly created step whose last save failed, so AddStepType then
+			// Releases only a newly created step that was never stored, so AddStepType then
 			// returns null. An edited step belongs to the caller and is never released here.
 			if (!m_bStoredSuccessfully && m_pStepType != null && !m_bEdit)
 			{
