@@ -357,6 +357,15 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
+    public void AUserWhoMayNotUpdateTheJobCannotBrowseForItsVersions()
+    {
+        Open("alice");
+        SelectJob(1);
+        var panel = ShowTab<subpanelProperties>();
+        Assert.False(Find<Button>(panel, "button_browseVersion").Enabled || Find<Button>(panel, "button_browseParentVersion").Enabled);
+    }
+
+    [Fact]
     public void SaveAllSavesEveryDirtyPanelAndAReassignmentIsLogged()
     {
         Open(auxProps: ReviewProps, tables: ReviewTables);
@@ -502,6 +511,20 @@ public class JobsViewTests : IDisposable
     }
 
     [Fact]
+    public void ATableListOfOneLevelShowsTheStoredZoneAndStoresTheChosenOne()
+    {
+        Open(auxProps: "<AuxProps TABLE_NAME='PARCEL_ZONE' CARDINALITY='0' FOREIGN_KEY='JOB_ID' FIELDS='ZONE' DISPLAY_TYPE_0='8'" +
+            " LIST_TABLE_0='ZONES' LIST_DISPLAY_0='NAME' LIST_STORE_0='CODE'/>",
+            tables: "<PARCEL_ZONE><Row OBJECTID='1' JOB_ID='1' ZONE='R2'/></PARCEL_ZONE><ZONES><Row NAME='Residential 2' CODE='R2'/><Row NAME='Commercial' CODE='C1'/></ZONES>");
+        SelectJob(1);
+        var level = All(Editor(ShowTab("subpanelExProperties"), "CtrlMultiLevelTableList")).OfType<ComboBox>().Single();
+        Assert.Equal("Residential 2", level.SelectedItem.ToString());
+        level.SelectedIndex = 1;
+        View.Save();
+        Assert.Equal("C1", AuxRecord("PARCEL_ZONE").get_Data(0));
+    }
+
+    [Fact]
     public void ATechnicianMayEditTheExtendedPropertiesOfTheirGroupsJob()
     {
         Open("alice");
@@ -531,6 +554,18 @@ public class JobsViewTests : IDisposable
         View.Save();
         IJTXAuxRecordSet owners = ((IJTXAuxProperties)Job(1)).GetRecordContainer("PARCEL_OWNERS").GetRecords();
         Assert.Equal(new[] { "M. Garcia", "A. Lopez" }, Enumerable.Range(0, owners.Count).Select(i => owners[i].get_Data(0)));
+    }
+
+    /// <summary>A whole number field that names a domain is edited as text, as one without.</summary>
+    [Fact]
+    public void ALinkedNumberFieldThatNamesADomainIsEditedAndStored()
+    {
+        Open(auxProps: "<AuxProps TABLE_NAME='PARCEL_OWNERS' CARDINALITY='1' FOREIGN_KEY='JOB_ID' FIELDS='OWNER_NAME,SHARE' DISPLAY_TYPE_0='1' DISPLAY_TYPE_1='9' DOMAIN_1='SHARES'/>",
+            tables: ReviewTables);
+        SelectJob(1);
+        All(ShowTab<subpanelLinkedProperties>()).OfType<UltraGrid>().Single().Rows[0].Cells["SHARE"].Value = "50";
+        View.Save();
+        Assert.Equal("50", AuxRecord("PARCEL_OWNERS").get_Data(1));
     }
 
     [Fact]
@@ -607,6 +642,23 @@ public class JobsViewTests : IDisposable
         Assert.Equal(new[] { "Hold " + hold + " added", "Hold " + hold + " released" }, History("MESSAGE").Reverse().Take(2).Reverse());
     }
 
+    /// <summary>Under the All filter the hold just added can be released, once.</summary>
+    [Fact]
+    public void AHoldAddedUnderTheAllFilterIsReleasedOnce()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab<subpanelHolds>();
+        Find<RadioButton>(panel, "radioButton_filterAll").Checked = true;
+        Answer(f => { f.Controls.OfType<ComboBox>().Single().SelectedIndex = 0; Accept(f, "No parcel data yet"); });
+        Find<Button>(panel, "button_addHold").PerformClick();
+        SelectRow(Find<UltraGrid>(panel, "m_holdGrid"), 0);
+        Answer(f => { Find<TextBox>(f, "textBox_releaseComment").Text = "Data arrived"; Find<Button>(f, "button_okay").PerformClick(); });
+        Find<Button>(panel, "button_releaseHold").PerformClick();
+        Assert.Equal("Data arrived", ((IJTXJobHolds)Job(1)).InactiveHolds[0].ReleaseComments);
+        Assert.False(Find<Button>(panel, "button_releaseHold").Enabled);
+    }
+
     [Fact]
     public void DependenciesAreCreatedListedAndDeleted()
     {
@@ -664,6 +716,33 @@ public class JobsViewTests : IDisposable
         Answer(f => f.DialogResult = DialogResult.Yes);
         ((Button)GetBase<JobAttachmentsControl>(panel, "button_deleteAttachment")).PerformClick();
         Assert.Equal(2, Job(1).Attachments.Count);
+    }
+
+    /// <summary>A linked file that has moved is linked anew on Save As (two links to it): the file chosen is copied, and its row then stands for the new link.</summary>
+    [Fact]
+    public void AMovedLinkedFileIsLinkedAnewOnSaveAsAndItsRowDeletesTheNewLink()
+    {
+        Open();
+        SelectJob(1);
+        var panel = ShowTab<subpanelAttachments>();
+        string file = Path.Combine(m_dir, "parcel.txt"), moved = Path.Combine(m_dir, "moved.txt"), copy = Path.Combine(m_dir, "copy.txt");
+        File.WriteAllText(file, "Parcel 12-044");
+        for (int i = 0; i < 2; i++)
+        {
+            Answer(f => ChooseFile(f, file));
+            ((ContextMenuStrip)GetBase<JobAttachmentsControl>(panel, "m_addMenu")).Items[1].PerformClick();
+        }
+        File.Move(file, moved);
+        ((Infragistics.Win.UltraWinListView.UltraListView)GetBase<JobAttachmentsControl>(panel, "listView_attachments")).Items.First().Selected = true;
+        Answer(f => f.DialogResult = DialogResult.Yes);
+        Answer(f => ChooseFile(f, moved));
+        Answer(f => ChooseFile(f, copy));
+        ((Button)GetBase<JobAttachmentsControl>(panel, "button_saveAs")).PerformClick();
+        Assert.Equal("Parcel 12-044", File.ReadAllText(copy));
+
+        Answer(f => f.DialogResult = DialogResult.Yes);
+        ((Button)GetBase<JobAttachmentsControl>(panel, "button_deleteAttachment")).PerformClick();
+        Assert.Equal(1, Job(1).Attachments.Count);
     }
 
     [Fact]

@@ -84,6 +84,24 @@ public class UICoreTests
         }
     }
 
+    /// <summary>An apostrophe typed in a value is doubled in the clause, and shows once when the clause is loaded again.</summary>
+    [Fact]
+    public void AFilterValueWithAnApostropheGivesAValidClauseAndLoadsBackAsTyped()
+    {
+        var db = Db();
+        using (var form = new JobQueryForm(db, db.ConfigurationManager.GetPublicQueryContainer()))
+        {
+            form.Show();
+            var filter = Find<QueryFilterControl>(form, "queryFilterControl");
+            filter.SQL = "JTX_JOBS.JOB_NAME = 'Parcel split'";
+            var grid = Find<UltraGrid>(filter, "ultraGrid_inputFilter");
+            grid.Rows[0].Cells["Value"].Value = "O'Brien parcel";
+            Assert.Equal("JTX_JOBS.JOB_NAME = 'O''Brien parcel'", filter.SQL);
+            filter.SQL = filter.SQL;
+            Assert.Equal("O'Brien parcel", grid.Rows[0].Cells["Value"].Value);
+        }
+    }
+
     [Fact]
     public void TheSqlTabShowsItsControlsWithinThePageAndListsTheTables()
     {
@@ -131,6 +149,23 @@ public class UICoreTests
         });
         new ExtPropsArgEditor(db).ShowDialog(new object[0], out object[] args);
         Assert.Contains(args, a => a.ToString().Contains("PARCEL_INFO.OWNER"));
+    }
+
+    /// <summary>A related table with no field but its key is a table node without fields: checked, it gives no property.</summary>
+    [Fact]
+    public void ExtendedPropertiesArgumentEditorGivesNoPropertyForACheckedTableWithoutFields()
+    {
+        var db = Db();
+        ((IJTXConfigurationEdit2)db.ConfigurationManager).AddTableRelationship("PARCEL_SKETCH", "JOB_ID");
+        OnDialog<ExtPropsArgEditor>(f =>
+        {
+            TreeView tree = Find<TreeView>(f, "tvwExProps");
+            tree.Nodes[0].Nodes[1].Checked = true;
+            tree.Nodes[1].Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        Assert.Equal(DialogResult.OK, new ExtPropsArgEditor(db).ShowDialog(new object[0], out object[] args));
+        Assert.Equal(new object[] { "/Property:PARCEL_INFO.OWNER" }, args);
     }
 
     [Fact]
@@ -181,6 +216,25 @@ public class UICoreTests
             new LaunchGPToolArgEditor(db).ShowDialog(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child" }, out args);
         });
         Assert.Equal(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo", "/param:Input_Repository_URL=http://child", "/outParam:Output_Status" }, args);
+    }
+
+    /// <summary>Another toolbox empties the tool list, so OK without a new choice gives no tool rather than the first toolbox's.</summary>
+    [Fact]
+    public void LaunchGPToolEditorGivesNoToolOnceAnotherToolboxIsChosen()
+    {
+        var db = Db();
+        object[] args = null;
+        WithValue(@"SOFTWARE\ESRI\ArcGIS", "InstallDir", AppDomain.CurrentDomain.BaseDirectory, () =>
+        {
+            OnDialog<LaunchGPToolArgEditor>(f =>
+            {
+                Find<RadioButton>(f, "rdoToolbox").Checked = true;
+                Find<TextBox>(f, "txtToolbox").Text = "/data/Tools.tbx";
+                Find<Button>(f, "cmdOK").PerformClick();
+            });
+            new LaunchGPToolArgEditor(db).ShowDialog(new object[] { "/toolbox:\"Workflow Manager Tools\"", "/tool:ClearReplicationInfo" }, out args);
+        });
+        Assert.Equal(new object[] { "/toolboxpath:/data/Tools.tbx", "/tool:" }, args);
     }
 
     /// <summary>The reviewer editors list the data workspaces of the database's connection: the sample connection beside the tests.</summary>
@@ -267,6 +321,24 @@ public class UICoreTests
         Assert.Equal(2, db.Store.Rows("JTX_HISTORY").Count(r => (string)r.Attribute("MESSAGE") == "Cloned from job 1"));
     }
 
+    /// <summary>The error is shown and the dialog stays open, so OK can be pressed again.</summary>
+    [Fact]
+    public void CloneJobsMakesNoCopyWhenTheParentJobIsNoNumber()
+    {
+        var db = Db();
+        int jobs = db.Store.Rows("JTX_JOBS").Count();
+        OnDialog<frmCloneJobs>(f =>
+        {
+            Find<TextBox>(f, "textNumCopies").Text = "2";
+            Find<TextBox>(f, "txtBoxParentJob").Text = "job 1";
+            OnDialog<Form>(error => { }, error => error.GetType().Name == "MessageBoxForm");
+            Find<Button>(f, "CmdOK").PerformClick();
+            Assert.True(f.Visible);
+        });
+        new frmCloneJobs(db, db.JobManager.GetJob(1)).ShowDialog();
+        Assert.Equal(jobs, db.Store.Rows("JTX_JOBS").Count());
+    }
+
     [Fact]
     public void JobRelationshipViewerShowsTheParentAndChildJobs()
     {
@@ -321,6 +393,8 @@ public class UICoreTests
             ListView cats = Find<ListView>(f, "lvwTokenCats");
             cats.Items[0].Selected = true;
             ListView tokens = Find<ListView>(f, "lvwTokens");
+            // A double click with no token selected adds nothing.
+            typeof(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tokens, new object[] { EventArgs.Empty });
             tokens.Items.Cast<ListViewItem>().First(i => i.Text == "[JOB:NAME]").Selected = true;
             TextBox expression = Find<TextBox>(f, "txtExpression");
             expression.SelectionStart = expression.Text.Length;

@@ -40,7 +40,8 @@ public class CommandTests : IDisposable
         File.WriteAllText(Path.Combine(m_dir, "Versioned.xml"), data.Replace("<JTX_JOBS oid=", "<JTX_JOBS versioned=\"true\" oid="));
         File.WriteAllText(Path.Combine(m_dir, "Other.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\""));
         File.WriteAllText(Path.Combine(m_dir, "Tech.xml"), data.Replace("\"" + Environment.UserName + "\"", "\"nobody\"").Replace("\"alice\"", "\"" + Environment.UserName + "\""));
-        foreach (string alias in new[] { "P013", "Second", "Versioned", "Other", "Tech" })
+        File.WriteAllText(Path.Combine(m_dir, "NoPoints.xml"), data.Replace("<JTX_JOBS_POI shapeType=\"Point\"/>", ""));
+        foreach (string alias in new[] { "P013", "Second", "Versioned", "Other", "Tech", "NoPoints" })
             File.WriteAllText(Path.Combine(m_dir, alias + ".jtc"), "<JTXConnection dataFile=\"" + alias + ".xml\"/>");
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "ConnPath", m_dir);
         Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", null);
@@ -352,6 +353,30 @@ public class CommandTests : IDisposable
         Assert.Equal(new[] { 3 }, Listed);
     }
 
+    /// <summary>With a second Jobs view configured, the job commands act on the view that the user turned to.</summary>
+    [Fact]
+    public void JobCommandsActOnTheJobViewShown()
+    {
+        var config = System.Xml.Linq.XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "jtxuiconfig.xml"));
+        System.Xml.Linq.XElement jobs = config.Root.Element("VIEWS").Element("VIEW");
+        jobs.AddAfterSelf(jobs);
+        ((System.Xml.Linq.XElement)jobs.NextNode).SetAttributeValue("name", "Jobs 2");
+        config.Save(Path.Combine(Directory.CreateDirectory(Path.Combine(m_dir, "bin")).FullName, "jtxuiconfig.xml"));
+        Set(Registry.LocalMachine, Constants.LOCALMACHINE_JTX_KEY, "InstallDir", m_dir);
+        Open("P013");
+        Select(1);
+        Assert.True(Enabled("&Job", "&Assign Jobs...") && Enabled("&Job", "Find &Dependent Jobs"));
+        var bar = (Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar)typeof(JTXMainControl).GetField("m_explorerBar", F).GetValue(Control);
+        bar.Controls.OfType<ToolStrip>().Single().Items.Cast<ToolStripItem>().Single(i => i.Text == "Jobs 2").PerformClick();
+        Select(2);
+        // The assignment form opens on the group of the job selected there.
+        Answer(f => { Find<AssignmentControl>(f, "assignmentControl").AssignedTo = "Administrators"; Find<Button>(f, "button_okay").PerformClick(); });
+        Click("&Job", "&Assign Jobs...");
+        Assert.Equal(new[] { "alice", "Administrators" }, new[] { Job(1).AssignedTo, Job(2).AssignedTo });
+        Click("&Job", "Find &Dependent Jobs");
+        Assert.Equal(new[] { 3 }, Listed);
+    }
+
     [Fact]
     public void SaveAndSaveAllTheEditedJobWhileUndoAndRedoFollowThePanel()
     {
@@ -558,6 +583,9 @@ public class CommandTests : IDisposable
     [Fact]
     public void ADatabaseWithVersionedSystemTablesOrWithoutTheUserIsRefused()
     {
+        // A database that lacks a system table is refused with the error of opening it.
+        Click("&File", "Change &Database", "NoPoints");
+        Assert.Equal(": Table not found: JTX_JOBS_POI", m_dialogs.Last());
         Click("&File", "Change &Database", "Versioned");
         Assert.Equal(Text("Error") + ": " + Text("SystemTablesVersioned"), m_dialogs.Last());
         Click("&File", "Change &Database", "Other");

@@ -262,6 +262,21 @@ public class StepsTests : IDisposable
         Assert.Same(kept, step.InvokeEditor(0, kept));
     });
 
+    /// <summary>A related table with no field but its key is a group without fields: checked, it gives no property.</summary>
+    [Fact]
+    public void TheExtendedPropertiesEditorGivesNoPropertyForACheckedTableWithoutFields() => WithInstallDir(() =>
+    {
+        ((IJTXConfigurationEdit2)m_db.ConfigurationManager).AddTableRelationship("PARCEL_SKETCH", "JOB_ID");
+        Answer(f =>
+        {
+            TreeView tree = Find<TreeView>(f, "tvwExProps");
+            tree.Nodes[0].Nodes.Cast<TreeNode>().Single(n => n.Text == "AREA").Checked = true;
+            tree.Nodes[1].Checked = true;
+            Find<Button>(f, "cmdOK").PerformClick();
+        });
+        Assert.Equal(new object[] { "/Property:PARCEL_INFO.AREA" }, Step<EditExtendedProperties>().InvokeEditor(0, new object[0]));
+    });
+
     [Fact]
     public void TheToolEditorKeepsTheLicencesAndTheLogFlagOfTheStep()
     {
@@ -281,6 +296,23 @@ public class StepsTests : IDisposable
             Assert.True(StepUtilities.GetArgument(ref args, "attach", true, out _));
             StepUtilities.GetArguments(ref args, "license", true, out string[] licenceCodes);
             Assert.Equal(new[] { "8", "10" }, licenceCodes);
+        });
+    }
+
+    /// <summary>A step whose tool does not load: the editor says so and OK keeps the step's toolbox and tool.</summary>
+    [Fact]
+    public void TheToolEditorKeepsTheToolboxAndToolOfAStepWhoseToolDoesNotLoad()
+    {
+        WithValues(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, new Dictionary<string, string> { { Constants.ARCGIS_INSTALLDIR_KEY, m_dir } }, () =>
+        {
+            Answer(message =>
+            {
+                Answer(f => Find<Button>(f, "cmdOK").PerformClick());
+                message.Close();
+            });
+            object[] args;
+            Assert.Equal(DialogResult.OK, new LaunchGPToolArgEditor(m_db).ShowDialog(new object[] { "/toolboxpath:/data/Missing.tbx", "/tool:Buffer" }, out args));
+            Assert.Equal(new object[] { "/toolboxpath:/data/Missing.tbx", "/tool:Buffer" }, args);
         });
     }
 
