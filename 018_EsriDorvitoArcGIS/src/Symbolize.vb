@@ -332,13 +332,13 @@ Public Class SymbolizePolygonElement
         'Create symbol
         Dim LFillSym As ISimpleFillSymbol = New SimpleFillSymbol
         LFillSym.Color = mColor
-        If CType(LFillSym, ISimpleFillSymbol).Style <> mFillStyle Then
-            CType(LFillSym, ISimpleFillSymbol).Style = mFillStyle
+        If LFillSym.Style <> mFillStyle Then
+            LFillSym.Style = mFillStyle
         End If
         ' Transparency wins over mFillStyle, but mFillStyle is kept so that setting
         ' IsTransparent back to False can restore it.
         If mbIsTransparent = True Then
-            CType(LFillSym, ISimpleFillSymbol).Style = ESRI.ArcGIS.Display.esriSimpleFillStyle.esriSFSNull
+            LFillSym.Style = ESRI.ArcGIS.Display.esriSimpleFillStyle.esriSFSNull
         End If
         LFillSym.Outline = pOutline
         mipGeomElement = New PolygonElement

@@ -330,7 +330,7 @@ Public Class LayerItemEditorDlg
             ' Keys are lower-cased names, so names differing only by case share one entry.
             ' Existing edits are kept, not overwritten.
             If Not mdictSelLayerInfo.Contains(li.Name.ToLower) Then
-                mdictSelLayerInfo.Add(DirectCast(li, LayerInfo).Name.ToLower, New LayerInfo(DirectCast(li, LayerInfo)))
+                mdictSelLayerInfo.Add(li.Name.ToLower, New LayerInfo(li))
             End If
         Next li
 

@@ -548,7 +548,7 @@ Public Class StepInfoExecuteHandler
         ' The map is made the TOC selection and context item before the context-menu command
         ' below fires. If this fails, the error is swallowed and the command still fires.
         Try
-            Dim contentsView As DorvitoContentsView = CType(New TableOfContents(mApp.Document), DorvitoContentsView)
+            Dim contentsView As DorvitoContentsView = New TableOfContents(mApp.Document)
             contentsView.SetSelection(pBaseMap.Map, True)
             contentsView.SetContextItemToSelectedItem(mApp.Document)
 
@@ -1783,7 +1783,7 @@ Public Class StepInfoExecuteHandler
 
         Dim pFSnapAgent As IFeatureSnapAgent
         Dim eHitType As esriGeometryHitPartType
-        pFSnapAgent = CType(mpSnapping.FeatureSnapAgent(ipFLayer), IFeatureSnapAgent)
+        pFSnapAgent = mpSnapping.FeatureSnapAgent(ipFLayer)
         ' An existing agent keeps its other hit parts. Only the parts set to SETON or SETOFF
         ' change.
         If Not pFSnapAgent Is Nothing Then
@@ -1799,7 +1799,7 @@ Public Class StepInfoExecuteHandler
             ' with Edge and End UNCHANGED gives a hit type of 1.
             eHitType = CType(0, esriGeometryHitPartType)
             eHitType = ModifyHitType(eHitType, tsVertex, tsEdge, tsEnd)
-            mpSnapping.AddFeatureSnapAgent(ipFLayer, CType(eHitType, esriGeometryHitPartType))
+            mpSnapping.AddFeatureSnapAgent(ipFLayer, eHitType)
         End If
 
     End Sub
