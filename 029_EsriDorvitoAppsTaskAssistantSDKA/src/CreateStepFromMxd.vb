@@ -152,8 +152,7 @@ Public Class CreateStepFromMxd
                         ' The command is stored as "progid;category;caption". If the ProgID
                         ' lookup fails, the step keeps no commands.
                         Dim item As New ArcCommandItemConfig(progid + ";" + pCmd.Category + ";" + pCmd.Caption)
-                        Dim cmd As ArcCommandItemConfig = CType(item, ArcCommandItemConfig)
-                        pCmds.Add(cmd)
+                        pCmds.Add(item)
 
                         Dim pCmdInfo As New StepCmdInfo(pCmds)
                         [step].Commands = pCmdInfo
