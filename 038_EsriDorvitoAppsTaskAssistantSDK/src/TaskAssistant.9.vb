@@ -22,7 +22,7 @@ Public Class MyTreeView
     Public Sub New()
     End Sub
 
-    Sub c()
+    Sub AddNodeMouseClickHandler()
         AddHandler Me.NodeMouseClick, AddressOf Me.CustomTreeView_NodeMouseClick
     End Sub
     Private nodeLastClickedOnCheckBox As Boolean = False
