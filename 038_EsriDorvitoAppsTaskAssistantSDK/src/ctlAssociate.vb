@@ -361,7 +361,7 @@ Public Class ctlAssociate
                     '   load each of the workflows
                     For iIndex2 = 0 To lstWorkflows.Items.Count - 1
                         'reselect the selected ones
-                        If Not lstWorkflows.SelectedIndices.Contains(iIndex2) Then '#9086: wenn nicht in der Selectierten Liste enthalten, dann übernehmen
+                        If Not lstWorkflows.SelectedIndices.Contains(iIndex2) Then 'wenn nicht in der Selectierten Liste enthalten, dann übernehmen
 
                             If sWorkflows.Length = 0 Then
                                 sWorkflows = lstWorkflows.Items.Item(iIndex2).ToString.Trim
@@ -659,7 +659,7 @@ Public Class ctlAssociate
                 'split arcmap-process-name after -
                 Dim Entities() As String = Split(oProcess.MainWindowTitle, "-")
                 'if only one entity, the process contains only the mxd-name
-                '#9000e1 Bug fix: Name des MXD kann auch /-Zeichen enthalten! Deshalb Erweiterung, um Sonderzeichen handeln zu können.
+                'Name des MXD kann auch /-Zeichen enthalten! Deshalb Erweiterung, um Sonderzeichen handeln zu können.
                 If Entities.Length < 3 Then
                     sMapname = Entities(0).Trim()
                 Else

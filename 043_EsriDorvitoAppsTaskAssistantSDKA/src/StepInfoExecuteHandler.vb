@@ -46,9 +46,6 @@ Public Class StepInfoExecuteHandler
     Protected mpLayerSearchOption1 As enumLayerSearchOption
     Protected mpLayerSearchOption2 As enumLayerSearchOption
     Protected mpLayerResults As enumLayerSearchResults
-    ''' <summary>
-    ''' TFS# 551: 08-Nov-2013
-    ''' </summary>
     Protected WithEvents mpTaskAssistant As TaskAssistant
 
     Protected mipHost As ITaskAssistantControlHost
@@ -72,9 +69,6 @@ Public Class StepInfoExecuteHandler
         mhtInvalidLayers = Nothing
     End Sub
 
-    ''' <summary>
-    ''' TFS# 587: 19-Dec-2013
-    ''' </summary>
     Private Sub mpTaskAssistant_AfterStepSelected(ByVal sender As Object, ByVal e As StepEventArgs) Handles mpTaskAssistant.AfterStepSelected
         'Do the current step, then evaluate the following ones (if exist)
         If Not mpTaskAssistant.IgnoreSelect Then
@@ -117,9 +111,6 @@ Public Class StepInfoExecuteHandler
 
     End Sub
 
-    ''' <summary>
-    ''' TFS# 587: 20-Dec-2013
-    ''' </summary>
     Private Sub mpTaskAssistant_CmdItemMenuClicked(ByVal sender As Object, _
                                                    ByVal e As ArcGISToolStripMenuItemEventArgs) _
         Handles mpTaskAssistant.PaletteItemClicked
@@ -175,9 +166,6 @@ Public Class StepInfoExecuteHandler
         End If
     End Sub
 
-    ''' <summary>
-    ''' TFS# 551: 08-Nov-2013
-    ''' </summary>
     Public Property FirstSearchOption() As enumLayerSearchOption
         Set(ByVal value As enumLayerSearchOption)
             mpLayerSearchOption1 = value
@@ -187,9 +175,6 @@ Public Class StepInfoExecuteHandler
         End Get
     End Property
 
-    ''' <summary>
-    ''' TFS# 551: 08-Nov-2013
-    ''' </summary>
     Public Property SecondSearchOption() As enumLayerSearchOption
         Set(ByVal value As enumLayerSearchOption)
             mpLayerSearchOption2 = value
@@ -199,9 +184,6 @@ Public Class StepInfoExecuteHandler
         End Get
     End Property
 
-    ''' <summary>
-    ''' TFS# 551: 08-Nov-2013
-    ''' </summary>
     Public Property SearchResults() As enumLayerSearchResults
         Set(ByVal value As enumLayerSearchResults)
             mpLayerResults = value
@@ -260,8 +242,7 @@ Public Class StepInfoExecuteHandler
         End If
 
         If bCannotExecute Then
-            'TFS #367 & #368: 06-Feb-2013
-            '    reset palette only when cannot execute a step.
+            'Reset palette only when cannot execute a step.
             Me.mpTaskAssistant.ResetPalette()
 
             Return False
@@ -386,7 +367,6 @@ Public Class StepInfoExecuteHandler
 
     ''' <summary>
     ''' Called when getting the inital status of a step to check if executed or evaluated as inactive.(Used in ImportReferenceItemStatus)
-    ''' TFS#9: 6-May-2010
     ''' </summary>
     Public Sub PerformEvaluateSteps()
         ' Following steps are evaluated only when EvaluateSteps is on. EnforceStepOrder is not
@@ -507,7 +487,7 @@ Public Class StepInfoExecuteHandler
         ' case-insensitively), succeeds without prompting, even while editing.
         If sDataFrame.Length = 0 Then
             Return True
-        ElseIf mApp.FocusMap.Name.ToLower.CompareTo(sDataFrame.ToLower) = 0 Then        'TFS # 3: 26-Oct-2011 change CompareString to CompareTo
+        ElseIf mApp.FocusMap.Name.ToLower.CompareTo(sDataFrame.ToLower) = 0 Then
             Return True
         End If
 
@@ -531,7 +511,7 @@ Public Class StepInfoExecuteHandler
             Return True
         End If
 
-        'TFS # 3, 26-Oct-2011: Fix: When Changing Map Frame before Saving Edits, the checksum error may occur =>
+        'When Changing Map Frame before Saving Edits, the checksum error may occur =>
         '   "ArcMap ran into a checksum error when loading the layer during ArcMap startup" 
         If mpBaseEditor.IsEditing() Then
             If MsgBox(My.Resources.sActivateMapFrame & vbNewLine & vbNewLine & My.Resources.sActivateMapFrame2, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.sSaveEdits) = MsgBoxResult.Yes Then
@@ -552,7 +532,6 @@ Public Class StepInfoExecuteHandler
             contentsView.SetSelection(pBaseMap.Map, True)
             contentsView.SetContextItemToSelectedItem(mApp.Document)
 
-            'TFS# 361: 17-Jul-2013
             mbUpdateTOC = True
         Catch ex As Exception
         End Try
@@ -595,7 +574,7 @@ Public Class StepInfoExecuteHandler
 
     Private Function FireSetEditTask(ByVal sEditTask As String) As Boolean
         Log("FireSetEditTask")
-        'TFS # 381 - When creating a new workpage -> Select "None"(Construct None) as Advanced Edit Target Subtype in TA Palette TAB-> "Assets"
+        'When creating a new workpage -> Select "None"(Construct None) as Advanced Edit Target Subtype in TA Palette TAB-> "Assets"
         If sEditTask.ToLower.CompareTo(My.Resources.sNone.ToLower) = 0 Then
             Return True
         End If
@@ -617,7 +596,7 @@ Public Class StepInfoExecuteHandler
             If sTargetLayer.ToLower.CompareTo(My.Resources.sNone.ToLower) = 0 Then
                 Return True
             End If
-            '10-Mar-2010: TFS# 8: support loading a layer that is on a different dataframe.
+            'Support loading a layer that is on a different dataframe.
             Dim pMap As IMap = Nothing
             If sDataFrame.Length > 0 Then
                 Dim pBaseMap As BaseMap = Nothing
@@ -708,7 +687,6 @@ Public Class StepInfoExecuteHandler
         Return True
     End Function
 
-    'TFS# 5: 19-Jun-2012
     Private Function CanFireTemplate(ByVal template As StepTemplateInfo, ByRef sMsg As String) As Boolean
         ' A template with an empty frame, layer or template name means the step sets no
         ' template, so the check passes.
@@ -749,7 +727,6 @@ Public Class StepInfoExecuteHandler
                     End While
                 End If
             Else
-                'TFS # 5
                 pTemplate = FindTemplateOnLayer(layers, Nothing, template.LayerName, template.TemplateName)
             End If
             '-------------------------------------------
@@ -774,9 +751,6 @@ Public Class StepInfoExecuteHandler
         Return True
     End Function
 
-    ''' <summary>
-    ''' TFS# 5: 19-Jun-2012 refactoring
-    ''' </summary>
     ''' <param name="template">the step's template settings</param>
     ''' <returns>False when the template or its construction tool cannot be set</returns>
     Private Function FireTemplate(ByVal template As StepTemplateInfo) As Boolean
@@ -792,7 +766,7 @@ Public Class StepInfoExecuteHandler
             If Not IsEditing(sMsg) Then
                 Return False
             End If
-            'TFS#5: 06-Jan-2012: The Template's Layer should be found in the TargetDataFrame 
+            'The Template's Layer should be found in the TargetDataFrame 
             '   and not necessarily in the FocusDataFrame
             '-------------------------------------------
             Dim layers As FindLayersInMap = New FindLayersInMap(mApp.Editor.Map, True)
@@ -814,7 +788,6 @@ Public Class StepInfoExecuteHandler
                     End While
                 End If
             Else
-                'TFS # 5
                 pTemplate = FindTemplateOnLayer(layers, editLayers, template.LayerName, template.TemplateName)
             End If
             '-------------------------------------------
@@ -946,7 +919,6 @@ Public Class StepInfoExecuteHandler
     ''' <param name="sMsg">set to the invalid or missing layers</param>
     ''' <remarks>06-Oct-2011: previously returned Boolean only</remarks>
     Private Function CanFireAllLayers(ByVal sDataFrame As String, ByVal layerInfoList As IList, ByRef sMsg As String) As Boolean
-        'TFS#12, merging CHANGESET14122
         Log("CanFireAllLayers")
 
         '-------------------------------------------
@@ -1142,7 +1114,6 @@ Public Class StepInfoExecuteHandler
         'Go thru and handle each Layer in the collection of PaletteLayerInfo,
         '   one at a time, setting the various aspects.
         For Each pStepLayerInfo In layerInfoList
-            'TFS#12
             ' NOTE: Important to check mhtInvalidLayers only here and not within following loop.
             If Not mhtInvalidLayers.ContainsKey(pStepLayerInfo.Name) Then
 
@@ -1320,9 +1291,6 @@ Public Class StepInfoExecuteHandler
         Return True
     End Function
 
-    ''' <summary>
-    ''' TFS# 592: 29-Dec-2013
-    ''' </summary>
     ''' <param name="snappingList">the step's snapping commands</param>
     ''' <returns>False when a snapping command fails</returns>
     Private Function FireSnappingCmdItems(ByVal snappingList As IList) As Boolean
@@ -1374,9 +1342,6 @@ Public Class StepInfoExecuteHandler
         Return True
     End Function
 
-    ''' <summary>
-    ''' TFS# 592: 30-Dec-2013
-    ''' </summary>
     ''' <param name="pSnapCmd">the snapping command to toggle</param>
     ''' <param name="pFireCmds">reference to a ManipulateCommandItems</param>
     ''' <returns>False when the command could not be executed</returns>
@@ -1409,7 +1374,7 @@ Public Class StepInfoExecuteHandler
 
 
     ''' <summary>
-    ''' TFS# 592: 30-Dec-2013: all code within has been moved to FireCmdItem() method
+    ''' All code within has been moved to FireCmdItem() method
     ''' </summary>
     ''' <param name="cmdItems">the step's command items</param>
     ''' <param name="bExecute">when False, only check that the commands can be fired</param>
@@ -1423,7 +1388,6 @@ Public Class StepInfoExecuteHandler
             Dim currentTool As ICommandItem = mApp.Application.CurrentTool
             Dim theICmdInfo As ArcCommandItemConfig
             Dim manipulateCmdItem As New ManipulateCommandItems(mApp.Application)
-            '31-Dec-2013 TFS# 592: refactoring
             '1st iteration
             For Each theICmdInfo In cmdItems
                 If (Not FireCmdItem(theICmdInfo, manipulateCmdItem, bExecute, sMsg)) Then
@@ -1450,9 +1414,6 @@ Public Class StepInfoExecuteHandler
         Return True
     End Function 'FireAllCmdItems
 
-    ''' <summary>
-    ''' TFS# 592: 30-Dec-2013
-    ''' </summary>
     ''' <param name="pCmdInfo">current CommandInfo from the collection</param>
     ''' <param name="pFireCmds">reference to a ManipulateCommandItems</param>
     ''' <param name="bExecute">boolean value if <> False then EXECUTE the tool, else simply confirm that it can be set</param>
@@ -1621,7 +1582,7 @@ Public Class StepInfoExecuteHandler
                     bmpTooltip = Nothing
                 End Try
 
-                'TFS #367: 06-Feb-2013: pass the real category instead of "<Workflow Command>"
+                'Pass the real category instead of "<Workflow Command>"
                 mpTaskAssistant.AddItemToPalette(New ArcCommandItemConfig(pItemCfg.msProgId,
                                                                           pCmd.Category(),
                                                                           pCmd.Caption(),
@@ -1696,7 +1657,7 @@ Public Class StepInfoExecuteHandler
     ''' <param name="colLayerOn">collects the layers turned visible</param>
     ''' <param name="colLayerOff">collects the layers turned invisible</param>
     ''' <returns>False when the snapping settings need an edit session that was not started.
-    ''' TFS# 1: a layer with an invalid source (FeatureClass = Nothing) is recorded as invalid.</returns>
+    ''' A layer with an invalid source (FeatureClass = Nothing) is recorded as invalid.</returns>
     ''' <remarks>Called only by FireAllLayers</remarks>
     Private Function ApplyStepSettingsTolayer(ByVal playerInfo As LayerInfo,
                                               ByVal iplayer As ESRI.ArcGIS.Carto.ILayer,
