@@ -1,88 +1,70 @@
-Imports System.Windows.Forms
-Imports System.Xml
-Imports Esri.Dorvito.Apps.TaskAssistantSDK.Common
-Imports Esri.Dorvito.Windows
-Imports Esri.Dorvito.Windows.Controls
-Imports Esri.Dorvito.Windows.Components
-Imports Esri.Dorvito.Common.ConfigFile
+<Serializable(), _
+System.ComponentModel.Editor(GetType(LayerItemEditor), GetType(System.Drawing.Design.UITypeEditor))> _
+Partial Public Class StepLayerInfo
+   Inherits StepPropertyHlpr
+   Private msDataFrameName As String
 
+   ''' <summary>
+   ''' Layer list for one data frame. The list-only constructor leaves DataFrameName unset.
+   ''' </summary>
+   Public Sub New()
+      MyBase.New()
+   End Sub
 
-Partial Public Class LayerInfoEventArgs : Inherits EventArgs
-    Private mpSteplayerInfo As StepLayerInfo
+   Public Sub New(ByVal sDataFrameName As String)
+      MyBase.New()
+      StepInfoLogger.Log("New StepLayerInfo")
+      msDataFrameName = sDataFrameName
+   End Sub
 
-    Sub New(ByVal pStepLayerInfo As StepLayerInfo)
-        mpSteplayerInfo = pStepLayerInfo
-    End Sub
-    Public ReadOnly Property SelectedStepLayerInfo() As StepLayerInfo
-        Get
-            Return mpSteplayerInfo
-        End Get
-    End Property
-End Class 'LayerInfoEventArgs
+   Public Sub New(ByVal arrItemList As System.Collections.IList)
+      MyBase.New(arrItemList)
+   End Sub
 
-Public Class SnapAgentCategoryConfig : Inherits CollectionBase
-    Implements IStepInfoConfig
+   ''' <summary>
+   ''' Me.New first creates an empty list. AddItemInfo then replaces it with a copy of arrItemList.
+   ''' </summary>
+   Public Sub New(ByVal sDataFrameName As String, ByVal arrItemList As System.Collections.IList)
+      Me.New(sDataFrameName)
+      AddItemInfo(arrItemList)
+   End Sub
 
-    Private msName As String
+   Friend Property DataFrameName() As String
+      Get
+         Return msDataFrameName
+      End Get
+      Set(ByVal Value As String)
+         msDataFrameName = Value
+      End Set
+   End Property
 
-    Public Sub New(ByVal sSnapAgentCategory As String)
-        ' Every "&" is removed, so "E&dge" and "Edge" give the same category name.
-        msName = sSnapAgentCategory.Replace("&", "")
-    End Sub
+   ''' <summary>
+   ''' Every item is cast to LayerInfo, so any other item type throws InvalidCastException. Matching
+   ''' follows LayerInfo.CompareTo.
+   ''' </summary>
+   Public Function ContainsLayerName(ByVal sName As String) As Boolean
+      For Each pLayerInfo As LayerInfo In GetItemInfo()
+         If pLayerInfo.CompareTo(sName) = 0 Then
+            Return True
+         End If
+      Next
+      Return False
+   End Function
 
-    Public Sub New(ByVal xmlConfig As System.Xml.XmlNode)
-        PopulateFromConfigXmlNode(xmlConfig)
-    End Sub
+   Public Overrides Function ToString() As String
+      StepInfoLogger.Log("StepLayerInfo ToString")
+      Return My.Resources.sLayerItems
+   End Function
 
-    Public ReadOnly Property Category() As String
-        Get
-            Category = msName
-        End Get
-    End Property
+   ''' <summary>
+   ''' The copy keeps the data frame name as well as the cloned items.
+   ''' </summary>
+   Protected Overrides Function CloneMe() As Object
+      Dim pStepLayerInfo As New StepLayerInfo(DataFrameName, CType(MyBase.CloneItems(), System.Collections.IList))
+      Return pStepLayerInfo
+   End Function
 
-    Public Sub Add(ByVal sSnapAgent As String)
-        List.Add(sSnapAgent.Replace("&", ""))
-    End Sub
-
-    Public Function SnapAgents() As IList
-        SnapAgents = List
-    End Function
-
-    Public Overrides Function ToString() As String
-        ToString = msName
-    End Function
-
-    Public Sub PopulateFromConfigXmlNode(ByVal pNode As XmlNode) Implements IStepInfoConfig.PopulateFromConfigXmlNode
-
-        ' Only child elements with text are read, so an empty <category> or <name> is skipped
-        ' instead of adding a blank agent.
-        Dim nl As XmlNodeList = pNode.SelectNodes("*[text()!='']")
-
-        For Each n As XmlNode In nl
-            Select Case n.Name
-                Case "category"
-                    ' A category read here keeps any "&", unlike names added through Add. A later
-                    ' <category> replaces an earlier one.
-                    msName = n.InnerText.Trim
-                Case "name"
-                    Add(n.InnerText.Trim)
-            End Select
-        Next 'n
-
-    End Sub
-
-    ''' <summary>
-    ''' Each agent gets its own &lt;snapagent&gt; block that repeats the category. With no agents
-    ''' nothing is written, so the category is not saved.
-    ''' </summary>
-    Public Sub WriteToConfigXMLString(ByVal sBuf As System.Text.StringBuilder, ByVal sIndent As String) Implements IStepInfoConfig.WriteToConfigXMLString
-        Dim i As Integer
-        For i = 0 To List.Count - 1
-            sBuf.Append(sIndent + "<snapagent>" + vbCrLf)
-            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<name><![CDATA[" + List.Item(i).ToString + "]]></name>" + vbCrLf)
-            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<category><![CDATA[" + msName + "]]></category>" + vbCrLf)
-            sBuf.Append(sIndent + "</snapagent>" + vbCrLf)
-        Next
-    End Sub
-
+   Public Shadows Function Clone() As StepLayerInfo
+      Return CType(CloneMe(), StepLayerInfo)
+   End Function
 End Class
