@@ -1,7 +1,7 @@
 Imports ESRI.ArcGIS.Catalog
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class CatalogTests
         Private Class GxFile
@@ -19,15 +19,15 @@ Namespace P020
 
         <Fact>
         Public Sub CatalogPreviewsShowAWorkflowAndItsSummary()
-            P038.TAHost.Install()
-            Dim sWorkflow As String = P038.TAHost.TempFile("ta020gx.xml", P038.TAHost.Workflow)
-            Dim sOther As String = P038.TAHost.TempFile("ta020gx.txt", "not a workflow")
+            WorkflowTree.TAHost.Install()
+            Dim sWorkflow As String = WorkflowTree.TAHost.TempFile("ta020gx.xml", WorkflowTree.TAHost.Workflow)
+            Dim sOther As String = WorkflowTree.TAHost.TempFile("ta020gx.txt", "not a workflow")
             Dim preview As New TaskAssistantGxView
             preview.Activate(Nothing, Nothing)
             Assert.False(preview.Applies(New GxFile(sOther)))
             Assert.True(preview.Applies(New GxFile(sWorkflow)))
             Dim ta As Esri.Dorvito.Apps.TaskAssistantSDK.TaskAssistant = CType(Windows.Forms.Control.FromHandle(New IntPtr(preview.hWnd)), Esri.Dorvito.Apps.TaskAssistantSDK.TaskAssistant)
-            Assert.Equal("Edit parcels(Select parcels,Split parcel(Draw the line))", P038.TAHost.Names(ta.TreeView.Nodes))
+            Assert.Equal("Edit parcels(Select parcels,Split parcel(Draw the line))", WorkflowTree.TAHost.Names(ta.TreeView.Nodes))
             preview.Deactivate()
 
             Dim summary As New TaskAssistantSummaryGxView

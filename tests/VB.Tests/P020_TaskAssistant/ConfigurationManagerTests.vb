@@ -3,14 +3,14 @@ Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class ConfigurationManagerTests
         Private Const InstallKey As String = "HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\Applications\Desktop10.7\Task Assistant"
 
         <Fact>
         Public Sub AnAdministratorChangesTheSettingsAndTheProductType()
-            P038.TAHost.Install()
+            WorkflowTree.TAHost.Install()
             Try
                 Using frm As New frmConfigurationManager
                     frm.Show()
@@ -23,13 +23,13 @@ Namespace P020
                 Assert.False(New TAMRegistryHelper().IsDesignerInstall())
                 Assert.True(TAFormConfig.Instance.ExecuteSteps)
             Finally
-                P038.TAHost.Install()
+                WorkflowTree.TAHost.Install()
             End Try
         End Sub
 
         <Fact>
         Public Sub ANonAdministratorCannotSave()
-            P038.TAHost.Install()
+            WorkflowTree.TAHost.Install()
             Dim seen As New List(Of String)
             Dim tmr As Timer = CloseWhenShown("Task Assistant Configuration Manager", seen)
             Try

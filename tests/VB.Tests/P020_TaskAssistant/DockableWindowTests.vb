@@ -5,7 +5,7 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.ArcGIS
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class DockableWindowTests
         <Fact>
@@ -28,7 +28,7 @@ Namespace P020
                 Assert.True(show.Enabled)
                 show.OnClick()
                 Assert.True(frm.Visible)
-                frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", P038.TAHost.Workflow))
+                frm.TaskAssistantControl.OpenWorkflow(WorkflowTree.TAHost.TempFile("ta020.xml", WorkflowTree.TAHost.Workflow))
                 Assert.True(validate.Enabled)
                 ext.State = esriExtensionState.esriESDisabled
                 Assert.False(frm.Enabled)
@@ -66,7 +66,7 @@ Namespace P020
                 CType(app.Document, IMxDocument).FocusMap.AddLayer(New ESRI.ArcGIS.Carto.FeatureLayerClass With {.Name = "Parcels"})
                 Dim scan As New TaskAssistantStepConfiguration(app)
                 scan.InitFromMxd(False)
-                Dim sConfig As String = P038.TAHost.TempFile("ta020config.xml")
+                Dim sConfig As String = WorkflowTree.TAHost.TempFile("ta020config.xml")
                 frm.SaveConfigFile(sConfig)
                 Assert.Contains("Zoom.Tool", File.ReadAllText(sConfig))
                 Assert.Contains("Parcels", File.ReadAllText(sConfig))

@@ -5,7 +5,7 @@ Imports ESRI.ArcGIS.JTX.Utilities
 Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class HistoryTests
         <Fact>
@@ -29,12 +29,12 @@ Namespace P020
                 Assert.Equal("Select parcels;alice;1/2/2024;checked twice" & vbCrLf & "Split parcel;bob;1/3/2024;two lots" & vbCrLf, frm.GetHistoryAsString())
                 Assert.Equal(2, frm.GetHistory().Count)
                 ' 007's bridge makes the window's helper by reflection: it reads the history and opens a workflow.
-                Dim sInstall As String = P038.TAHost.TempFile("tam")
+                Dim sInstall As String = WorkflowTree.TAHost.TempFile("tam")
                 Directory.CreateDirectory(sInstall)
-                Process.Start("ln", "-sfn """ & P038.TAHost.BaseDir & """ """ & Path.Combine(sInstall, "bin") & """").WaitForExit()
+                Process.Start("ln", "-sfn """ & WorkflowTree.TAHost.BaseDir & """ """ & Path.Combine(sInstall, "bin") & """").WaitForExit()
                 Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\TaskAssistantManager\10.8", "InstallDir", sInstall)
                 Assert.Equal(frm.GetHistoryAsString(), TAMUtilities.GetTAHistory(app))
-                TAMUtilities.LoadTAWorkflow(app, P038.TAHost.TempFile("ta020b.xml", P038.TAHost.Workflow.Replace("Edit parcels", "Check parcels")))
+                TAMUtilities.LoadTAWorkflow(app, WorkflowTree.TAHost.TempFile("ta020b.xml", WorkflowTree.TAHost.Workflow.Replace("Edit parcels", "Check parcels")))
                 Assert.Equal("Check parcels", frm.TaskAssistantControl.TreeView.Nodes(1).Text)
                 frm.ClearHistory()
                 Assert.Equal("", frm.GetHistoryAsString())

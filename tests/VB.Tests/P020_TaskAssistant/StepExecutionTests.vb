@@ -4,7 +4,7 @@ Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.ArcGIS
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class StepExecutionTests
         <Fact>
@@ -27,7 +27,7 @@ Namespace P020
                 Assert.Equal(StepInfo.enumStepEvaluation.mInvalid, following.Evaluation)
                 Assert.Equal("The data frame 'Layers' could not be found in the map document.", following.EvaluationMessage)
                 ' The window's helper saves the workflow, as 007's bridge and the workflow records do.
-                Dim sSaved As String = P038.TAHost.TempFile("ta020saved.xml")
+                Dim sSaved As String = WorkflowTree.TAHost.TempFile("ta020saved.xml")
                 CType(New TaskAssistantDockWinHelper(app), ITaskAssistantControl).SaveWorkflow(sSaved)
                 Assert.Contains("Split parcel", File.ReadAllText(sSaved))
                 ' A step's command, found among the host's commands, goes on the palette, whose redraw in ArcMap
@@ -49,7 +49,7 @@ Namespace P020
             Dim app As New MxApplicationClass
             app.Extensions.Add(New ESRI.ArcGIS.GeoprocessingUI.ArcToolboxExtensionClass)
             Dim win As TaskAssistantDockableWin = Nothing
-            Dim frm As frmTaskAssistant = WithWorkflow(app, win, P038.TAHost.Workflow.Replace("<dataframe>", "<arcmapgpitem>Analysis Tools;Buffer_analysis</arcmapgpitem><dataframe>"))
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, WorkflowTree.TAHost.Workflow.Replace("<dataframe>", "<arcmapgpitem>Analysis Tools;Buffer_analysis</arcmapgpitem><dataframe>"))
             Try
                 Dim ta As TaskAssistant = frm.TaskAssistantControl
                 ta.EvaluateSteps = True

@@ -6,7 +6,7 @@ Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     ''' <summary>
     ''' ArcMap's part, as the example host plays it: the stand-in application with the editor and the task
     ''' assistant's extension loaded (Startup, off), and the dockable window made by OnCreate, where the
@@ -14,7 +14,7 @@ Namespace P020
     ''' </summary>
     Friend Module TAArcMap
         Friend Function Window(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin, Optional ByRef ext As TaskAssistExtension = Nothing) As frmTaskAssistant
-            P038.TAHost.Install()
+            WorkflowTree.TAHost.Install()
             Dim hook As Object = app
             Dim editor As New EditorClass
             editor.Startup(hook)
@@ -29,12 +29,12 @@ Namespace P020
         End Function
 
         ''' <summary>The shown form, initialized by turning the extension on, with the workflow (by default the sample) open.</summary>
-        Friend Function WithWorkflow(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin, Optional ByVal sWorkflow As String = P038.TAHost.Workflow) As frmTaskAssistant
+        Friend Function WithWorkflow(ByVal app As MxApplicationClass, ByRef win As TaskAssistantDockableWin, Optional ByVal sWorkflow As String = WorkflowTree.TAHost.Workflow) As frmTaskAssistant
             Dim ext As TaskAssistExtension = Nothing
             Dim frm As frmTaskAssistant = Window(app, win, ext)
             frm.Show()
             ext.State = esriExtensionState.esriESEnabled
-            frm.TaskAssistantControl.OpenWorkflow(P038.TAHost.TempFile("ta020.xml", sWorkflow))
+            frm.TaskAssistantControl.OpenWorkflow(WorkflowTree.TAHost.TempFile("ta020.xml", sWorkflow))
             Return frm
         End Function
 

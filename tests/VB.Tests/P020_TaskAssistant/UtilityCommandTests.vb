@@ -4,7 +4,7 @@ Imports ESRI.ArcGIS.esriSystem
 Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
 
-Namespace P020
+Namespace ArcMapTaskAssistant
     <Collection("WinForms")>
     Public Class UtilityCommandTests
         <Fact>
@@ -17,7 +17,7 @@ Namespace P020
             view.OnClick()
             Assert.Equal("Source", doc.CurrentContentsView.Name)
 
-            Dim sOut As String = P038.TAHost.TempFile("ran.txt")
+            Dim sOut As String = WorkflowTree.TAHost.TempFile("ran.txt")
             File.Delete(sOut)
             Dim run As New ExecuteApplicationCMD
             run.OnCreate(app)

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P027
+Namespace StepDesigner
     <Collection("WinForms")>
     Public Class StepDesignerTests
 
@@ -14,7 +14,7 @@ Namespace P027
 
         <Fact>
         Public Sub StepEditedInTheGridIsUndoneAndRedone()
-            P038.TAHost.Install()
+            WorkflowTree.TAHost.Install()
             Using frm As New Form, grid As New StepPropertyGrid With {.Dock = DockStyle.Fill}
                 frm.Controls.Add(grid)
                 frm.Show()
@@ -39,7 +39,7 @@ Namespace P027
 
         <Fact>
         Public Sub ConfigFileIsSavedOpenedAndAppendedForItsVersionOnly()
-            P038.TAHost.Install()
+            WorkflowTree.TAHost.Install()
             Dim cfg As StepConfiguration = StepConfiguration.Instance
             Using frm As New Form, grid As New StepPropertyGrid
                 frm.Controls.Add(grid)
@@ -47,7 +47,7 @@ Namespace P027
                 cfg.ClearAllContent()
                 cfg.AddArcCommandItem("", New ArcCommandItemConfig("Zoom.Tool", "Tools", "Zoom In", "{1}", "Zoom", "", "", Nothing))
                 cfg.AddLayerItem("Main map", New LayerItemConfig("Roads", "FeatureLayer", "Polyline"))
-                Dim sFile As String = P038.TAHost.TempFile("designer.xml"), sOther As String = P038.TAHost.TempFile("other.xml")
+                Dim sFile As String = WorkflowTree.TAHost.TempFile("designer.xml"), sOther As String = WorkflowTree.TAHost.TempFile("other.xml")
                 grid.SaveConfigFile(sFile)
                 cfg.ClearAllContent()
                 cfg.AddArcCommandItem("", New ArcCommandItemConfig("Pan.Tool", "Tools", "Pan", "{2}", "Pan", "", "", Nothing))
@@ -66,7 +66,7 @@ Namespace P027
                     Assert.False(grid.OpenConfigFile(sFile, False, False))
                     Assert.Equal(2, cfg.GetAllCommandItems().Count)
                 Finally
-                    P038.TAHost.Install()
+                    WorkflowTree.TAHost.Install()
                 End Try
             End Using
         End Sub

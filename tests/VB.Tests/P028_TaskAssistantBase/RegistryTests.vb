@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P028
+Namespace TaskAssistantBase
     <Collection("WinForms")>
     Public Class RegistryTests
         Private Const InstallKey As String = "HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\Applications\Desktop10.7\Task Assistant"
@@ -19,7 +19,7 @@ Namespace P028
                 Registry.SetValue(InstallKey, "BuildNo", "")
                 Assert.Equal("", reg.GetBuildVersion())
             Finally
-                P038.TAHost.Install()
+                WorkflowTree.TAHost.Install()
             End Try
         End Sub
     End Class

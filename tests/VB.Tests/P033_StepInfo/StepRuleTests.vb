@@ -1,7 +1,7 @@
 Imports System.Xml
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P033
+Namespace StepModel
     <Collection("WinForms")>
     Public Class StepRuleTests
         Private Shared Function Node(ByVal sXml As String) As XmlNode

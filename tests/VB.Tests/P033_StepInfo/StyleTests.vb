@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P033
+Namespace StepModel
     <Collection("WinForms")>
     Public Class StyleTests
 
@@ -14,15 +14,15 @@ Namespace P033
                 pStyle.FontColor = Color.DarkRed
                 pStyles.Add(pStyle)
             Next
-            Dim sFile As String = P038.TAHost.TempFile("export.TMStyle")
+            Dim sFile As String = WorkflowTree.TAHost.TempFile("export.TMStyle")
             Assert.True(ReadWriteStepInfoStyle.ExportStylesToFile(pStyles, sFile))
 
             Dim dlg As New frmImportExportStyles(ReadWriteStepInfoStyle.ReadStylesFromFile(sFile))
             Dim sListed As String = Nothing
-            P038.AssociationTests.WhenShown(Of frmImportExportStyles)(
+            WorkflowTree.AssociationTests.WhenShown(Of frmImportExportStyles)(
                 Sub(frm)
                     Dim tree As TreeView = CType(frm.Controls.Find("tvwStyles", True)(0), TreeView)
-                    sListed = P038.TAHost.Names(tree.Nodes)
+                    sListed = WorkflowTree.TAHost.Names(tree.Nodes)
                     CType(frm.Controls.Find("btnClearAll", True)(0), Button).PerformClick()
                     tree.Nodes(1).Checked = True
                     CType(frm.Controls.Find("btnImportExport", True)(0), Button).PerformClick()

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Common.Config
 
-Namespace P038
+Namespace WorkflowTree
     <Collection("WinForms")>
     Public Class AssociationTests
 

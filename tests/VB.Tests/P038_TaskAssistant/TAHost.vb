@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P038
+Namespace WorkflowTree
     ''' <summary>
     ''' Puts the task assistant's install values in place (the registry values that the setup writes, the data
     ''' folder that ships in the output) and hosts the workflow tree control in a form, as the dockable window does.

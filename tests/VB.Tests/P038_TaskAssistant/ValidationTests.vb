@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P038
+Namespace WorkflowTree
     <Collection("WinForms")>
     Public Class ValidationTests
 

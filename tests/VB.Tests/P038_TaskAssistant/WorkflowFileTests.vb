@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 
-Namespace P038
+Namespace WorkflowTree
     <Collection("WinForms")>
     Public Class WorkflowFileTests
         Private Const OldWorkflow As String =

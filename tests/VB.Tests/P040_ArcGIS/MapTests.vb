@@ -100,7 +100,7 @@ Public Class MapTests
         Dim ipMap As IMap = WithLayers(mDoc.FocusMap)
         Dim sTheme As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Dim seen As New List(Of String)
-        Using P020.CloseWhenShown("Save Layers", seen)
+        Using ArcMapTaskAssistant.CloseWhenShown("Save Layers", seen)
             Call New LayerFileWriter().SaveLayersToTheme(New ArrayList From {"Roads", "Parcels"}, sTheme, ipMap)
         End Using
         Assert.StartsWith("2 layer file(s) saved.", seen.Single())
