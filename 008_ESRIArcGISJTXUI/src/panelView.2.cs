@@ -571,8 +571,7 @@ namespace ESRI.ArcGIS.JTXUI
 			{
 				if (m_ipApplication != null)
 				{
-					//---------
-					// 7/27/09 - resolves ticket#427: Assembly loading happens relative to current working directory
+					// Assembly loading happens relative to the current working directory.
 					string strWorkingDir = ((IJTXApplicationAdmin)m_ipApplication).ApplicationWorkingDir;
 
 					((IJTXApplicationAdmin)m_ipApplication).RestoreWorkingDir();
@@ -581,7 +580,6 @@ namespace ESRI.ArcGIS.JTXUI
 						ipDatabase.LogMessage(LogMessageType.esriLogMessageTypeInformation, 500,
 							"Finished restoring working directory from " + strWorkingDir + " to " + ((IJTXApplicationAdmin)m_ipApplication).ApplicationWorkingDir + " before loading panel assembly " + strAssemblySource +
 							", type " + strAssemblySourceType + ", class " + strViewClassName + ". ");
-					//--- End ticket#427 code changes ---
 				}
 
 				// A source type other than "file" or "gac" leaves the panel null without any

@@ -1104,7 +1104,7 @@ namespace ESRI.ArcGIS.JTXUI
             m_bIsDirty = true;
             m_dtCurrentStartDate = (DateTime)calendarCombo_startDate.Value;
 
-            //  UWT#4006:  focus must be moved off of the calendar or old date gets reloaded under 2015 versions of UWT
+            //  focus must be moved off of the calendar or old date gets reloaded under 2015 versions of UWT
             Focus();
         }
 
@@ -1122,7 +1122,7 @@ namespace ESRI.ArcGIS.JTXUI
             m_bIsDirty = true;
             m_dtCurrentDueDate = (DateTime)calendarCombo_dueDate.Value;
 
-            //  UWT#4006:  focus must be moved off of the calendar or old date gets reloaded under 2015 versions of UWT
+            //  focus must be moved off of the calendar or old date gets reloaded under 2015 versions of UWT
             Focus();
         }
 

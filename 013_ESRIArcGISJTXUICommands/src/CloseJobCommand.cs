@@ -45,7 +45,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
           return;
         }
 
-        //check for job availability (see artf66067)
+        //check for job availability
         if (!string.IsNullOrEmpty(((IJTXJob5)job).UnavailableBy))
         {
           MessageBox.Show(Resources.UnableCloseUnavailableJob);

@@ -59,7 +59,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
         if (m_pApplication.CurrentView is IJTXJobView && m_bHasPrivilege)
         {
           List<IJTXJob> jobs = ((IJTXJobViewPanel)m_pApplication.CurrentView.ViewPanel).SelectedJobs;
-          //only create child jobs for available jobs (artf66067)
+          //only create child jobs for available jobs
           if (jobs != null && jobs.Count == 1 && string.IsNullOrEmpty(((IJTXJob5)jobs[0]).UnavailableBy))
             return true;
         }

@@ -65,7 +65,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
               continue;
             }
 
-            //check for job availability (see artf66067)
+            //check for job availability
             if (!string.IsNullOrEmpty(((IJTXJob5)job).UnavailableBy))
             {
               bReason = true;
@@ -91,7 +91,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
           }
 
           if (bReason)
-          {  // show a warning message indicating why no workflow was recreated (see artf66067)
+          {  // show a warning message indicating why no workflow was recreated
             MessageBox.Show(Resources.RecreateWorkflowUnavailableJobs, Resources.Warning, MessageBoxButtons.OK, MessageBoxIcon.Warning);
           }
 
