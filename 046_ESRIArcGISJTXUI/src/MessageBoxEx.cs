@@ -20,7 +20,7 @@ namespace ESRI.ArcGIS.JTXUI
         /// <summary>
         /// Starts as 3, so closing the dialog without a button click reads as cancel.
         /// </summary>
-        private int m_buttonPressed = 3;
+        private int m_buttonPressed = MessageBoxExButton.CancelButton;
         /// <summary>
         /// Required designer variable.
         /// </summary>
@@ -155,7 +155,7 @@ namespace ESRI.ArcGIS.JTXUI
 
         private void cmdOK_Click(object sender, System.EventArgs e)
         {
-            m_buttonPressed = 1;
+            m_buttonPressed = MessageBoxExButton.Button1;
             // The button's DialogResult also ends ShowDialog, returning OK, Ignore or Cancel.
             // Escape goes through cmdCancel, so it also yields 3.
             this.Hide();
@@ -163,13 +163,13 @@ namespace ESRI.ArcGIS.JTXUI
 
         private void cmdOKAll_Click(object sender, System.EventArgs e)
         {
-            m_buttonPressed = 2;
+            m_buttonPressed = MessageBoxExButton.Button2;
             this.Hide();
         }
 
         private void cmdCancel_Click(object sender, System.EventArgs e)
         {
-            m_buttonPressed = 3;
+            m_buttonPressed = MessageBoxExButton.CancelButton;
             this.Hide();
         }
 	}

@@ -55,10 +55,10 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 }
                 base.Nodes.Add(group);
             }
-            int imageIndex = 1;
+            int imageIndex = userImageIdx;
             if (assignType == ESRI.ArcGIS.JTX.jtxAssignmentType.jtxAssignmentTypeGroup)
             {
-                imageIndex = 3;
+                imageIndex = groupImageIdx;
             }
             if (group != null)
             {
@@ -110,8 +110,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             return new TreeNode { 
                 Name = name, 
                 Text = JTXUI.Properties.Resources.AssignGroup, 
-                ImageIndex = 2, 
-                SelectedImageIndex = 2
+                ImageIndex = groupFolderImageIdx, 
+                SelectedImageIndex = groupFolderImageIdx
             };
         }
 
@@ -121,8 +121,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             return new TreeNode { 
                 Name = name, 
                 Text = JTXUI.Properties.Resources.AssignUser, 
-                ImageIndex = 0, 
-                SelectedImageIndex = 0
+                ImageIndex = userFolderImageIdx, 
+                SelectedImageIndex = userFolderImageIdx
             };
         }
 
@@ -149,7 +149,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         {
             base.Nodes.Clear();
             string name = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), jtxAssignmentType.jtxAssignmentTypeUnassigned);
-            base.Nodes.Add(name, JTXUI.Properties.Resources.Unassigned, 4, 4);
+            base.Nodes.Add(name, JTXUI.Properties.Resources.Unassigned, unassignedImageIdx, unassignedImageIdx);
             TreeNode node2 = CreateUserNode();
             TreeNode node3 = CreateGroupNode();
             users.Sort();
@@ -163,11 +163,11 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 {
                     usernameFromFullName = str2;
                 }
-                node2.Nodes.Add(usernameFromFullName, str2, 1, 1);
+                node2.Nodes.Add(usernameFromFullName, str2, userImageIdx, userImageIdx);
             }
             foreach (string str3 in groups)
             {
-                node3.Nodes.Add(str3, str3, 3, 3);
+                node3.Nodes.Add(str3, str3, groupImageIdx, groupImageIdx);
             }
             if (node2.Nodes.Count > 0)
             {

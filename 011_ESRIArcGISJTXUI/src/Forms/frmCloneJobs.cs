@@ -799,15 +799,15 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                           // The first storage type is re-added by a path built from folder and
                           // file name. The second uses the folder value alone. Any other type is
                           // extracted as data and added to the copy as new embedded data.
-                          if (ipAtt.StoreType == (jtxFileStorageType)1)
+                          if (ipAtt.StoreType == jtxFileStorageType.jtxFileStorageTypeLink)
                           {
                               String path = System.IO.Path.Combine(ipAtt.Folder, ipAtt.FileName);
-                              ipJob.AddAttachment(path, (jtxFileStorageType)1, ipAtt.Type);
+                              ipJob.AddAttachment(path, jtxFileStorageType.jtxFileStorageTypeLink, ipAtt.Type);
                           }
-                          else if (ipAtt.StoreType == (jtxFileStorageType)3)
+                          else if (ipAtt.StoreType == jtxFileStorageType.jtxFileStorageTypeURL)
                           {
                               String path = ipAtt.Folder;
-                              ipJob.AddAttachment(path, (jtxFileStorageType)3, ipAtt.Type);
+                              ipJob.AddAttachment(path, jtxFileStorageType.jtxFileStorageTypeURL, ipAtt.Type);
                           }
                           else
                           {
