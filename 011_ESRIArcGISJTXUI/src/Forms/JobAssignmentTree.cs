@@ -38,10 +38,10 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         public void AddItem(ESRI.ArcGIS.JTX.jtxAssignmentType assignType, string assignedTo, string displayName)
         {
             TreeNode group;
-            string str = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), assignType);
-            if (base.Nodes.ContainsKey(str))
+            string name = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), assignType);
+            if (base.Nodes.ContainsKey(name))
             {
-                group = base.Nodes[str];
+                group = base.Nodes[name];
             }
             else
             {
@@ -150,32 +150,32 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             base.Nodes.Clear();
             string name = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), jtxAssignmentType.jtxAssignmentTypeUnassigned);
             base.Nodes.Add(name, JTXUI.Properties.Resources.Unassigned, unassignedImageIdx, unassignedImageIdx);
-            TreeNode node2 = CreateUserNode();
-            TreeNode node3 = CreateGroupNode();
+            TreeNode userFolder = CreateUserNode();
+            TreeNode groupFolder = CreateGroupNode();
             users.Sort();
             groups.Sort();
-            foreach (string str2 in users)
+            foreach (string fullName in users)
             {
                 // A user is keyed by username when one is found, otherwise by the full name, which
                 // is also the shown text.
-                string usernameFromFullName = ConfigurationCache.GetUsernameFromFullName(str2);
+                string usernameFromFullName = ConfigurationCache.GetUsernameFromFullName(fullName);
                 if (string.IsNullOrEmpty(usernameFromFullName))
                 {
-                    usernameFromFullName = str2;
+                    usernameFromFullName = fullName;
                 }
-                node2.Nodes.Add(usernameFromFullName, str2, userImageIdx, userImageIdx);
+                userFolder.Nodes.Add(usernameFromFullName, fullName, userImageIdx, userImageIdx);
             }
-            foreach (string str3 in groups)
+            foreach (string group in groups)
             {
-                node3.Nodes.Add(str3, str3, groupImageIdx, groupImageIdx);
+                groupFolder.Nodes.Add(group, group, groupImageIdx, groupImageIdx);
             }
-            if (node2.Nodes.Count > 0)
+            if (userFolder.Nodes.Count > 0)
             {
-                base.Nodes.Add(node2);
+                base.Nodes.Add(userFolder);
             }
-            if (node3.Nodes.Count > 0)
+            if (groupFolder.Nodes.Count > 0)
             {
-                base.Nodes.Add(node3);
+                base.Nodes.Add(groupFolder);
             }
         }
 
@@ -185,8 +185,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         public void RemoveItem(ESRI.ArcGIS.JTX.jtxAssignmentType assignType, string assignedTo)
         {
             TreeNode node;
-            string str = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), assignType);
-            if ((node = base.Nodes[str]) != null)
+            string name = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), assignType);
+            if ((node = base.Nodes[name]) != null)
             {
                 node.Nodes.RemoveByKey(assignedTo);
             }
@@ -199,16 +199,16 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         public bool SetAssignment(ESRI.ArcGIS.JTX.jtxAssignmentType assignType, string assignedTo)
         {
             string name = Enum.GetName(typeof(ESRI.ArcGIS.JTX.jtxAssignmentType), assignType);
-            TreeNode node3 = base.Nodes[name];
+            TreeNode folder = base.Nodes[name];
             if (assignType == ESRI.ArcGIS.JTX.jtxAssignmentType.jtxAssignmentTypeUnassigned)
             {
                 base.SelectedNode = base.Nodes[name];
             }
-            else if ((node3 != null) && node3.Nodes.ContainsKey(assignedTo))
+            else if ((folder != null) && folder.Nodes.ContainsKey(assignedTo))
             {
                 // Expands the parent folder and scrolls so the selected child is on screen.
-                node3.Nodes[assignedTo].EnsureVisible();
-                base.SelectedNode = node3.Nodes[assignedTo];
+                folder.Nodes[assignedTo].EnsureVisible();
+                base.SelectedNode = folder.Nodes[assignedTo];
             }
             else
             {
@@ -231,12 +231,12 @@ namespace ESRI.ArcGIS.JTXUI.Forms
                 base.SelectedNode = base.Nodes[name];
                 return true;
             }
-            foreach (TreeNode node2 in base.Nodes)
+            foreach (TreeNode folder in base.Nodes)
             {
-                if (node2.Nodes.ContainsKey(assignedTo))
+                if (folder.Nodes.ContainsKey(assignedTo))
                 {
-                    node2.Nodes[assignedTo].EnsureVisible();
-                    SelectedNode = node2.Nodes[assignedTo];
+                    folder.Nodes[assignedTo].EnsureVisible();
+                    SelectedNode = folder.Nodes[assignedTo];
                     return true;
                 }
             }

@@ -179,32 +179,32 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 		private void panel1_Paint(object sender, System.Windows.Forms.PaintEventArgs e)
 		{
 			int width = panel_backpanel.Width;
-			int width2 = panel_backpanel.Height;
+			int height = panel_backpanel.Height;
 			// Scales a 480 x 304 layout to the panel size. Example: a 960 x 608 panel puts the bar
 			// at (78, 500) with size 786 x 50.
-			double num = ((double)width) / ((double)480);
-			double num2 = ((double)width2) / ((double)304);
-			int num3 = (int) (39 * num);
-			int num4 = (int) (250 * num2);
-			int num5 = (int) (393 * num);
-			int num6 = (int) (25 * num2);
-			Rectangle  rectangle = new Rectangle(num3, num4, num5, num6);
+			double scaleX = ((double)width) / ((double)480);
+			double scaleY = ((double)height) / ((double)304);
+			int barLeft = (int) (39 * scaleX);
+			int barTop = (int) (250 * scaleY);
+			int barWidth = (int) (393 * scaleX);
+			int barHeight = (int) (25 * scaleY);
+			Rectangle  rectangle = new Rectangle(barLeft, barTop, barWidth, barHeight);
 			Pen pen = new Pen(Color.Black);
 			e.Graphics.DrawRectangle(pen, rectangle);
              
 			if (m_bDrawLine)
 			{
-				e.Graphics.DrawLine(pen, new Point((int) (18 * num), (int) (95 * num2)), new Point((int) (218 * num), (int) (95 * num2)));
+				e.Graphics.DrawLine(pen, new Point((int) (18 * scaleX), (int) (95 * scaleY)), new Point((int) (218 * scaleX), (int) (95 * scaleY)));
 			}
             
 			// Min only sets the span; the value is not offset by it. Example: min 0, max 10, value
 			// 5, bar 393 wide gives 5 / 10 * 392 = 196.
-			int width3 = (int) (((m_dValue / ((m_dMax - m_dMin))) * ((num5 - 1))));
+			int fillWidth = (int) (((m_dValue / ((m_dMax - m_dMin))) * ((barWidth - 1))));
 
-			if (width3 > 0)
+			if (fillWidth > 0)
 			{
 				// Filled one pixel inside the outline so the border stays visible.
-				Rectangle rect = new Rectangle(num3 + 1, num4 + 1, width3, num6 - 1);
+				Rectangle rect = new Rectangle(barLeft + 1, barTop + 1, fillWidth, barHeight - 1);
 				System.Drawing.Drawing2D.LinearGradientBrush brush = new System.Drawing.Drawing2D.LinearGradientBrush(rect, Color.FromArgb(50, 50, 200), Color.FromArgb(150, 150, 255), System.Drawing.Drawing2D.LinearGradientMode.Horizontal);
 				e.Graphics.FillRectangle(brush, rect);
 			}
