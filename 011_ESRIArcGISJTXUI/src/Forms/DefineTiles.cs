@@ -91,28 +91,26 @@ namespace ESRI.ArcGIS.JTXUI.Forms
         /// </summary>
         private bool IsInputValid()
         {
-            int num = 0;
-            double num2 = 0.0;
             if (this.radioButton_byTileNumber.Checked)
             {
-                if (!int.TryParse(this.textBox_rows.Text, out num))
+                if (!int.TryParse(this.textBox_rows.Text, out _))
                 {
                     MessageBox.Show(this, string.Format(Resources.IntegerValidation, Resources.RowsField), Resources.InputError, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                     return false;
                 }
-                if (!int.TryParse(this.textBox_columns.Text, out num))
+                if (!int.TryParse(this.textBox_columns.Text, out _))
                 {
                     MessageBox.Show(this, string.Format(Resources.IntegerValidation, Resources.ColumnsField), Resources.InputError, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                     return false;
                 }
                 return true;
             }
-            if (!double.TryParse(this.textBox_width.Text, out num2))
+            if (!double.TryParse(this.textBox_width.Text, out _))
             {
                 MessageBox.Show(this, string.Format(Resources.DoubleValidation, Resources.WidthField), Resources.InputError, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 return false;
             }
-            if (!double.TryParse(this.textBox_height.Text, out num2))
+            if (!double.TryParse(this.textBox_height.Text, out _))
             {
                 MessageBox.Show(this, string.Format(Resources.DoubleValidation, Resources.HeightField), Resources.InputError, MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
                 return false;

@@ -35,8 +35,6 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             // Takes the version from the assembly that called this constructor, not necessarily
             // this one.
             System.Reflection.Assembly assembly = System.Reflection.Assembly.GetCallingAssembly();
-            int major = assembly.GetName().Version.Major;
-            int minor = assembly.GetName().Version.Minor;
             int build = assembly.GetName().Version.Build;
 
             string sBuild = "Build: " + build.ToString();
