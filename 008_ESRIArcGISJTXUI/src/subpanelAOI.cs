@@ -158,7 +158,7 @@ namespace ESRI.ArcGIS.JTXUI
 		{
 			get
 			{
-				Bitmap icon = Resources.tab_area_of_interest as Bitmap;
+				Bitmap icon = Resources.tab_area_of_interest;
 				if (icon != null)
 				{
 					icon.MakeTransparent(Color.White);
@@ -373,7 +373,7 @@ namespace ESRI.ArcGIS.JTXUI
 				{
                     MessageBox.Show(this, ex.Message, Resources.Error, MessageBoxButtons.OK, MessageBoxIcon.Warning);
 
-					ipJob.LOIExtent = (IGeometry)m_ipExistingLOIGeometry;
+					ipJob.LOIExtent = m_ipExistingLOIGeometry;
 					ipJob.Store();
 					return;
 				}
@@ -497,7 +497,7 @@ namespace ESRI.ArcGIS.JTXUI
 
 				if (ipCmd is IJTXAOICommand)
 				{
-					((IJTXAOICommand)ipCmd).Attach(this as ESRI.ArcGIS.JTXUI.IJTXAOIPanel);
+					((IJTXAOICommand)ipCmd).Attach(this);
 				}
 
 				m_toolbarControl.AddItem(ipCmd, -1, -1, bStartGroup,

@@ -567,7 +567,7 @@ namespace ESRI.ArcGIS.JTXUI
 			if (jobs.Count > 0)
 			{
 				// get selected job id
-				IJTXJob firstJob = (IJTXJob)jobs[0];
+				IJTXJob firstJob = jobs[0];
 				int jobId = firstJob.ID;
 				m_iJobID = jobId;
 
@@ -807,7 +807,7 @@ namespace ESRI.ArcGIS.JTXUI
 						if (pToolbarItem is IJTXToolbarGroup)
 						{
 							IJTXToolbarGroup pGroup = (IJTXToolbarGroup)pToolbarItem;
-							pGroup.Attach((object)m_ipApplication);
+							pGroup.Attach(m_ipApplication);
 
 							if (bBeginGroup)
 							{
@@ -884,7 +884,7 @@ namespace ESRI.ArcGIS.JTXUI
 				((IJTXXMLConfiguration)pButton).ConfigurationXML = strInnerXML;
 			}
 
-			pButton.Attach((object)m_ipApplication);
+			pButton.Attach(m_ipApplication);
 			ToolStripItem item = new ToolStripMenuItem(pButton.Caption);
 			if (pButton.Icon != null) item.Image = pButton.Icon;
 			item.ToolTipText = pButton.ToolTip;
@@ -910,7 +910,7 @@ namespace ESRI.ArcGIS.JTXUI
 
 				if (item != null && item.Tag is IJTXToolbarButton)
 				{
-					((IJTXToolbarButton)item.Tag).Attach((object)m_ipApplication);
+					((IJTXToolbarButton)item.Tag).Attach(m_ipApplication);
 				}
 				else if (item is ToolStripMenuItem && ((ToolStripMenuItem)item).HasDropDownItems)
 				{

@@ -43,7 +43,7 @@ namespace ESRI.ArcGIS.JTXUI
             // TrackNew takes over the mouse until the user finishes the polygon.
             IPolygon pPolygon = (IPolygon)pRubberBand.TrackNew(m_mapControl.ActiveView.ScreenDisplay, pSym);
             // Each new drag replaces the stored area of interest.
-            m_mapControl.CustomProperty = (object)pPolygon;
+            m_mapControl.CustomProperty = pPolygon;
             m_aoiPanel.CurrentAOI = pPolygon;
             // Only the foreground is redrawn, so the map layers are not redrawn.
             m_mapControl.Refresh(esriViewDrawPhase.esriViewForeground, null, null);

@@ -89,7 +89,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                                 props.SetProperty(Constants.OVERRIDE_ASSIGNED_MODE, Constants.OVERRIDE_ASSIGNED_MODE_MANU);
                                 iJob.LogJobAction(activityType, props, "");
                             }
-                            JobUtilities.SendNotification(Constants.NOTIF_JOB_ASSIGNED, m_pApplication.CurrentDatabase, iJob as IJTXJob, null);
+                            JobUtilities.SendNotification(Constants.NOTIF_JOB_ASSIGNED, m_pApplication.CurrentDatabase, iJob, null);
                         }
                         // Store runs after logging and notification, so a failure here is reported
                         // per job while the log entry and notice already exist.

@@ -40,7 +40,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 
 		public void GetItem(int index, ref ESRI.ArcGIS.JTXUI.IJTXToolbarItemDef itemDef)
 		{
-			itemDef.Item = (IJTXToolbarItem)m_pToolbarButtons[index];
+			itemDef.Item = m_pToolbarButtons[index];
 			itemDef.StartGroup = false;
 		}
 		#endregion
@@ -56,7 +56,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
 			// Checked or OnClick is used.
 			for (int i=0;i<m_pToolbarButtons.Length;i++)
 			{
-				((IJTXToolbarItem)m_pToolbarButtons[i]).Attach(initData);
+				m_pToolbarButtons[i].Attach(initData);
 			}
 		}
 

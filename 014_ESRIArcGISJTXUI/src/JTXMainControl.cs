@@ -685,10 +685,10 @@ namespace ESRI.ArcGIS.JTXUI
         private IJTXToolbarItem FindToolbarItemByName(string name)
         {
             // Linear search by item Name. The first match is returned, or null when none matches.
-            IEnumerator<IJTXToolbarItem> iter = (IEnumerator<IJTXToolbarItem>)m_toolMap.Values.GetEnumerator();
+            IEnumerator<IJTXToolbarItem> iter = m_toolMap.Values.GetEnumerator();
             while (iter.MoveNext())
             {
-                IJTXToolbarItem toolbarItem = iter.Current as IJTXToolbarItem;
+                IJTXToolbarItem toolbarItem = iter.Current;
                 if (toolbarItem != null && toolbarItem.Name == name)
                 {
                     return toolbarItem;
@@ -719,7 +719,7 @@ namespace ESRI.ArcGIS.JTXUI
             }
             else if (eShortcut == Shortcut.FocusOnContents)
             {
-                ((Control)m_ipCurrentView.ContentsPanel.Panel).Focus();
+                m_ipCurrentView.ContentsPanel.Panel.Focus();
             }
             else if (eShortcut == Shortcut.RotateTabRight)
             {

@@ -93,7 +93,7 @@ namespace ESRI.ArcGIS.JTXUI
 					if( p is DockableControlPane )
 					{
 						IJTXSubViewControlPane pane = new JTXSubViewControlPane(p as DockableControlPane);
-						oPanes.Add(pane as IJTXSubViewPane);
+						oPanes.Add(pane);
 					}
 					else
 					{

@@ -153,7 +153,7 @@ namespace ESRI.ArcGIS.JTXUI
                 // Stays empty when there is no control and no config XML.
                 String viewClassName = "";
 
-                DockableControlPane dckControlPane = (DockableControlPane)m_pane as DockableControlPane;
+                DockableControlPane dckControlPane = (DockableControlPane)m_pane;
 
                 // everything is in pod, easy
                 if (dckControlPane.Control != null)
@@ -231,7 +231,7 @@ namespace ESRI.ArcGIS.JTXUI
             else
             {
                 ht = new Dictionary<string, object>();
-                m_pane.Tag = (object)ht;
+                m_pane.Tag = ht;
             }
 
             if (!ht.ContainsKey(settingName))

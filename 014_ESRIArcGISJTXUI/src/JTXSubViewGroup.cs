@@ -55,7 +55,7 @@ namespace ESRI.ArcGIS.JTXUI
                     if (dpb is DockableControlPane)
                     {
                         IJTXSubViewControlPane xViewPane = new JTXSubViewControlPane((DockableControlPane)dpb);
-                        panes.Add(xViewPane as IJTXSubViewPane);
+                        panes.Add(xViewPane);
                     }
                     else
                         panes.Add(new JTXSubViewGroup((DockableGroupPane)dpb));

@@ -100,12 +100,10 @@ namespace ESRI.ArcGIS.JTXUI
                     else if (strAssemblySourceType == "gac")
                         toolbarOb = ReflectionUtilities.LoadAssemblyFromGAC(strAssemblySource, strTypename);
 
-                    // Dll toolbars are then cast to the item interface, so a type must implement
-                    // both interfaces or the cast throws.
                     if (toolbarOb is IJTXToolbarGroup)
                     {
                         toolbar = (IJTXToolbarGroup)toolbarOb;
-                        ((IJTXToolbarItem)toolbar).Attach(m_pApplication);
+                        toolbar.Attach(m_pApplication);
                     }
                 }
                 else

@@ -402,7 +402,7 @@ namespace ESRI.ArcGIS.JTXUI
 			comboBox_workflowStatus.Items.Clear();
 
 			// No selection
-			comboBox_workflowStatus.Items.Add((object)"");
+			comboBox_workflowStatus.Items.Add("");
 
 			// Clearing the items leaves no selection. If no status ID matches, nothing is selected
 			// and StatusID returns -1.
@@ -419,7 +419,7 @@ namespace ESRI.ArcGIS.JTXUI
 		private void LoadNotifTypes(string currentNotificationType)
 		{
 			cboNotificationTypes.Items.Clear();
-			cboNotificationTypes.Items.Add((object)"");
+			cboNotificationTypes.Items.Add("");
 
 			// The list is sorted, so indexes change as items are added; the matching item itself
 			// is kept and selected afterwards. If nothing matches, selected stays null, the list
@@ -433,7 +433,7 @@ namespace ESRI.ArcGIS.JTXUI
 					selected = disp;
 			}
 
-			cboNotificationTypes.SelectedItem = (object)selected;
+			cboNotificationTypes.SelectedItem = selected;
 		}
 		#endregion
 

@@ -166,7 +166,7 @@ namespace JTXDesktopSteps
             ParseQuestion(strQuestion);
             ParseReponses(strResponses);
             // Display the dialog and wait for the result
-            ((System.Windows.Forms.Form)(this)).ShowDialog();
+            ShowDialog();
 
             // Setting up variables and putting back the response and response values to the calling
             // function

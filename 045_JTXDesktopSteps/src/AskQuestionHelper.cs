@@ -54,7 +54,7 @@ namespace JTXDesktopSteps
 				{
 					int currentPixelCountDepthVertical = GetDeviceCaps(desktop, (int)DeviceCap.LOGPIXELSY);
 					// 96 logical pixels per inch is 100% scaling, so 144 gives 1.5.
-					scalingFactor = (float)currentPixelCountDepthVertical / 96.0f;
+					scalingFactor = currentPixelCountDepthVertical / 96.0f;
 				}
 				finally
 				{

@@ -180,8 +180,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
 			int height = panel_backpanel.Height;
 			// Scales a 480 x 304 layout to the panel size. Example: a 960 x 608 panel puts the bar
 			// at (78, 500) with size 786 x 50.
-			double scaleX = ((double)width) / ((double)480);
-			double scaleY = ((double)height) / ((double)304);
+			double scaleX = ((double)width) / 480;
+			double scaleY = ((double)height) / 304;
 			int barLeft = (int) (39 * scaleX);
 			int barTop = (int) (250 * scaleY);
 			int barWidth = (int) (393 * scaleX);

@@ -1155,7 +1155,7 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             if (sbWorking.Length > 0)
                 ReturnStringVariants.Add(sbWorking.ToString());
 
-            System.Collections.ArrayList arr = new System.Collections.ArrayList((System.Collections.ICollection)ReturnStringVariants);
+            System.Collections.ArrayList arr = new System.Collections.ArrayList(ReturnStringVariants);
 
             return arr;
         }

@@ -286,7 +286,7 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 bool CanUpdateGroupPrivilege = ((IJTXConfiguration2)(db.ConfigurationManager)).CanManageGroupPrivilegeXREF;
                 frmPrivilege newPrivilege = new frmPrivilege(db);
                 IJTXPrivilege2 pPriv = (IJTXPrivilege2)(newPrivilege.AddPrivilege(CanUpdateGroupPrivilege));
@@ -309,11 +309,11 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmJobType newJobType = new frmJobType(db);
                 // The dialog is given the selected folder node, not just the database.
                 newJobType.ConfigObject = selectedObjects[0];
-                IJTXJobType pJobType = (IJTXJobType)newJobType.AddJobType();
+                IJTXJobType pJobType = newJobType.AddJobType();
 
                 if (pJobType != null)
                 {
@@ -383,9 +383,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmActivityType frm = new frmActivityType(db);
-                IJTXActivityType pActType = (IJTXActivityType)frm.AddActivityType();
+                IJTXActivityType pActType = frm.AddActivityType();
 
                 if (pActType != null)
                 {
@@ -405,9 +405,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmNotificationType frm = new frmNotificationType(db);
-                IJTXNotificationType pNotifType = (IJTXNotificationType)frm.AddNotificationType();
+                IJTXNotificationType pNotifType = frm.AddNotificationType();
 
                 if (pNotifType != null)
                 {
@@ -427,9 +427,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmPriority frm = new frmPriority(db);
-                IJTXPriority pPriority = (IJTXPriority)frm.AddPriority();
+                IJTXPriority pPriority = frm.AddPriority();
 
                 if (pPriority != null)
                 {
@@ -449,10 +449,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmSpatialNotifRule frm = new frmSpatialNotifRule(db);
                 IJTXChangeRule pSpatialRule
-                    = (IJTXChangeRule)frm.AddSpatialNotifRule();
+                    = frm.AddSpatialNotifRule();
 
                 if (pSpatialRule != null)
                 {
@@ -503,9 +503,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmHoldType frm = new frmHoldType(db);
-                IJTXHoldType pHoldType = (IJTXHoldType)frm.AddHoldType();
+                IJTXHoldType pHoldType = frm.AddHoldType();
 
                 if (pHoldType != null)
                 {
@@ -525,10 +525,10 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmStepType frm = new frmStepType(db);
                 // A null argument is passed to AddStepType; the dialog decides what that means.
-                IJTXStepType pStepType = (IJTXStepType)frm.AddStepType(null);
+                IJTXStepType pStepType = frm.AddStepType(null);
 
                 if (pStepType != null)
                 {
@@ -548,9 +548,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmJTXMap frm = new frmJTXMap(db);
-                IJTXMap pJTXMap = (IJTXMap)frm.AddJTXMap();
+                IJTXMap pJTXMap = frm.AddJTXMap();
 
                 if (pJTXMap != null)
                 {
@@ -570,9 +570,9 @@ namespace ESRI.ArcGIS.JTXUI.Commands
                 List<IJTXConfigObject> selectedObjects = m_configApp.SelectedObjects;
                 if (selectedObjects.Count != 1)
                     return;
-                IJTXDatabase db = (IJTXDatabase)m_configApp.GetCurrentDatabase();
+                IJTXDatabase db = m_configApp.GetCurrentDatabase();
                 frmStatus frm = new frmStatus(db);
-                IJTXStatus pStatus = (IJTXStatus)frm.AddStatus();
+                IJTXStatus pStatus = frm.AddStatus();
 
                 if (pStatus != null)
                 {
