@@ -29,7 +29,7 @@ using Settings = P046::ESRI.ArcGIS.JTXUI.Properties.Settings;
 /// (whose job table is registered as versioned).
 /// </summary>
 [Collection("WinForms")]
-public class ConfigManagerTests : P046Fixture
+public class ConfigManagerTests : ConfigManagerFixture
 {
     public ConfigManagerTests() : base(("P046", d => d), ("Other", d => d.Replace("\"" + Environment.UserName + "\"", "\"nobody\"")), ("Versioned", d => d.Replace("<JTX_JOBS ", "<JTX_JOBS versioned=\"true\" ")))
     {

@@ -22,7 +22,7 @@ using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
 /// joined as Initialize joins it behind its licence check, on a copy of the sample database; the list shows the change.
 /// </summary>
 [Collection("WinForms")]
-public partial class ConfigObjectTests : P046Fixture
+public partial class ConfigObjectTests : ConfigManagerFixture
 {
     readonly ConfigManagerForm f;
     readonly Form[] m_open = Application.OpenForms.Cast<Form>().ToArray();

@@ -24,7 +24,7 @@ using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
 /// table PARCEL_INFO, no hold type, a status Extra), both administered by the user running the tests.
 /// </summary>
 [Collection("WinForms")]
-public class TransferTests : P046Fixture
+public class TransferTests : ConfigManagerFixture
 {
     readonly ConfigManagerForm f = new ConfigManagerForm();
 

@@ -15,14 +15,14 @@ using Xunit;
 /// the tests, in a connection folder whose default is P046; the registry values a test sets, put back on Dispose; field
 /// access; and the answering of the modal dialogs that an action shows.
 /// </summary>
-public abstract class P046Fixture : IDisposable
+public abstract class ConfigManagerFixture : IDisposable
 {
     protected const BindingFlags F = BindingFlags.NonPublic | BindingFlags.Instance;
     protected readonly string m_dir = Path.Combine(Path.GetTempPath(), "P046_" + Guid.NewGuid().ToString("N"));
     readonly List<Action> m_restore = new List<Action>();
 
     /// <summary>Writes each database, the sample changed by its function, and its connection file.</summary>
-    protected P046Fixture(params (string alias, Func<string, string> change)[] databases)
+    protected ConfigManagerFixture(params (string alias, Func<string, string> change)[] databases)
     {
         Directory.CreateDirectory(m_dir);
         string data = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleDatabase.xml")).Replace("\"root\"", "\"" + Environment.UserName + "\"");
