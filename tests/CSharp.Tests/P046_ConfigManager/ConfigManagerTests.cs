@@ -1,4 +1,4 @@
-extern alias P046;
+extern alias JTXConfigManager;
 using System;
 using System.Drawing;
 using System.IO;
@@ -13,14 +13,14 @@ using ESRI.ArcGIS.JTXUI.Forms;
 using Infragistics.Win.UltraWinListView;
 using Infragistics.Win.UltraWinTree;
 using Microsoft.Win32;
-using P046::ESRI.ArcGIS.JTXUI.Commands;
-using P046::ESRI.ArcGIS.JTXUI.ConfigObjects;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.Commands;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigObjects;
 using Xunit;
-using ConfigManagerForm = P046::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
-using IJTXConfigObject = P046::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
-using JTXConfigManagerDatabase = P046::ESRI.ArcGIS.JTXUI.JTXConfigManagerDatabase;
-using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
-using Settings = P046::ESRI.ArcGIS.JTXUI.Properties.Settings;
+using ConfigManagerForm = JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
+using IJTXConfigObject = JTXConfigManager::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
+using JTXConfigManagerDatabase = JTXConfigManager::ESRI.ArcGIS.JTXUI.JTXConfigManagerDatabase;
+using Res = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Resources;
+using Settings = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Settings;
 
 /// <summary>
 /// The configuration manager (046): ConfigManagerForm with its menus, shortcuts and database tree joined as Initialize

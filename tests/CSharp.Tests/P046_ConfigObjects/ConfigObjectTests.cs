@@ -1,4 +1,4 @@
-extern alias P046;
+extern alias JTXConfigManager;
 using System;
 using System.IO;
 using System.Linq;
@@ -9,12 +9,12 @@ using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI;
 using Infragistics.Win.UltraWinListView;
 using Infragistics.Win.UltraWinTree;
-using P046::ESRI.ArcGIS.JTXUI.Commands;
-using P046::ESRI.ArcGIS.JTXUI.ConfigObjects;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.Commands;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigObjects;
 using Xunit;
-using ConfigManagerForm = P046::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
-using IJTXConfigObject = P046::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
-using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
+using ConfigManagerForm = JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
+using IJTXConfigObject = JTXConfigManager::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
+using Res = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Resources;
 
 /// <summary>
 /// The configuration objects of the configuration manager (046): each kind is added (AddCommand on its folder), edited
@@ -235,7 +235,7 @@ public partial class ConfigObjectTests : ConfigManagerFixture
         Edit(tables + "\\Survey", form =>
         {
             Set(form, ("txtName", "Hydrant survey"), ("lstFields", "CHECKED"), ("cboDisplayType", Res.DisplayTypeDate));
-            Assert.IsType<P046::ESRI.ArcGIS.JTXUI.ExtendedPropControls.DateControl>(Get<Panel>(form, "pnlProperty").Controls[0]);
+            Assert.IsType<JTXConfigManager::ESRI.ArcGIS.JTXUI.ExtendedPropControls.DateControl>(Get<Panel>(form, "pnlProperty").Controls[0]);
             return Fill()(form);
         });
         Assert.Contains("Hydrant survey|SURVEY_INFO|" + Res.CardinalityLabelOneToMany, Rows(tables));

@@ -1,4 +1,4 @@
-extern alias P046;
+extern alias JTXConfigManager;
 using System;
 using System.IO;
 using System.Linq;
@@ -6,9 +6,9 @@ using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTX.CommonUtilities;
 using ESRI.ArcGIS.JTXUI;
-using P046::ESRI.ArcGIS.JTXUI.Commands;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.Commands;
 using Xunit;
-using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
+using Res = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Resources;
 
 /// <summary>The job components: status types, hold types, priorities, job types, step types, task-assistant workflows and workflows.</summary>
 public partial class ConfigObjectTests
@@ -145,7 +145,7 @@ public partial class ConfigObjectTests
     [Fact]
     public void TheActivityTypeListAsksBeforeDeletingTheActivityTypeItNames()
     {
-        var list = new P046::ESRI.ArcGIS.JTXUI.ActivityTypeList();
+        var list = new JTXConfigManager::ESRI.ArcGIS.JTXUI.ActivityTypeList();
         using (var form = new Form())
         {
             form.Controls.Add(list);

@@ -1,14 +1,14 @@
-extern alias P046;
+extern alias JTXConfigManager;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using ESRI.ArcGIS.JTX;
 using ESRI.ArcGIS.JTXUI.QueryBuilder;
-using P046::ESRI.ArcGIS.JTXUI.Commands;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.Commands;
 using Xunit;
-using IJTXConfigObject = P046::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
-using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
+using IJTXConfigObject = JTXConfigManager::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
+using Res = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Resources;
 
 /// <summary>The notifications (spatial rules, job notification types, activity types), the query folders and queries, and the reports.</summary>
 public partial class ConfigObjectTests

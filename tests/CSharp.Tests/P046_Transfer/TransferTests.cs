@@ -1,4 +1,4 @@
-extern alias P046;
+extern alias JTXConfigManager;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -11,12 +11,12 @@ using ESRI.ArcGIS.JTXUI;
 using ESRI.ArcGIS.esriSystem;
 using Infragistics.Win.UltraWinTree;
 using Microsoft.Win32;
-using P046::ESRI.ArcGIS.JTXUI.Commands;
-using P046::ESRI.ArcGIS.JTXUI.ConfigObjects;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.Commands;
+using JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigObjects;
 using Xunit;
-using ConfigManagerForm = P046::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
-using IJTXConfigObject = P046::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
-using Res = P046::ESRI.ArcGIS.JTXUI.Properties.Resources;
+using ConfigManagerForm = JTXConfigManager::ESRI.ArcGIS.JTXUI.ConfigManagerForm;
+using IJTXConfigObject = JTXConfigManager::ESRI.ArcGIS.JTXUI.IJTXConfigObject;
+using Res = JTXConfigManager::ESRI.ArcGIS.JTXUI.Properties.Resources;
 
 /// <summary>
 /// Import, export, copy, packages and replication of the configuration manager (046), run from its window joined as
@@ -183,7 +183,7 @@ public class TransferTests : ConfigManagerFixture
     public void ThePackageOfTheCommandLineIsImportedIntoTheActiveDatabaseWhenConfirmed()
     {
         string wpk = Temp("other.wpk");
-        new P046::ESRI.ArcGIS.JTXUI.WorkflowManagerPackage().Create(wpk, Db("Other"));
+        new JTXConfigManager::ESRI.ArcGIS.JTXUI.WorkflowManagerPackage().Create(wpk, Db("Other"));
         Assert.Equal(new[] { string.Format(Res.ConfirmPackageImport, wpk, "P046"), string.Format(Res.ImportCompleted, ((IJTXLocalSettings)Db("P046").ConfigurationManager).LogPath) },
             ImportPackage(wpk, DialogResult.Yes, DialogResult.OK));
         Assert.NotNull(Db("P046").ConfigurationManager.GetStatus("Extra"));
@@ -195,7 +195,7 @@ public class TransferTests : ConfigManagerFixture
         string wpk = Temp("other.wpk");
         Assert.Equal(new[] { Res.InputMustBePackage }, ImportPackage(Temp("config.jxl"), DialogResult.OK));
         Assert.Equal(new[] { string.Format(Res.PackageNotFound, wpk) }, ImportPackage(wpk, DialogResult.OK));
-        new P046::ESRI.ArcGIS.JTXUI.WorkflowManagerPackage().Create(wpk, Db("Other"));
+        new JTXConfigManager::ESRI.ArcGIS.JTXUI.WorkflowManagerPackage().Create(wpk, Db("Other"));
         ImportPackage(wpk, DialogResult.No);
         Assert.Null(Db("P046").ConfigurationManager.GetStatus("Extra"));
         ((IJTXUser3)Db("P046").ConfigurationManager.GetUser(Environment.UserName)).IsAdministrator = false;
