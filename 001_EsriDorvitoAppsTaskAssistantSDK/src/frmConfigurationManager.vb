@@ -117,12 +117,12 @@ Public Class frmConfigurationManager
                     TAConfig.Instance.ExecuteOnlyMode = True
                     TAFormConfig.Instance.ExecuteSteps = True
                     If TAFormConfig.Instance.ShowHelp = True Then
-                        TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sHelpTab
+                        TAFormConfig.Instance.DefaultTabOnOpen = "Help"
                     Else
                         If TAFormConfig.Instance.ShowHistory = True Then
-                            TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sHistoryTab
+                            TAFormConfig.Instance.DefaultTabOnOpen = "History"
                         Else
-                            TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sPropertiesTab
+                            TAFormConfig.Instance.DefaultTabOnOpen = "Properties"
                         End If
                     End If
                 End If
@@ -184,6 +184,7 @@ Public Class frmConfigurationManager
         e.Graphics.DrawString(oTabPage.Text, e.Font, pForeBrush, oRect, oStringFormat)
         ' Undoes the rotation so the next tab is drawn unrotated.
         e.Graphics.ResetTransform()
+        oStringFormat.Dispose()
         oStringFormat = Nothing
 
         pBackBrush.Dispose()
@@ -441,7 +442,7 @@ Public Class frmConfigurationManager
     End Sub
 
     Private Sub lstUsers_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lstUsers.SelectedIndexChanged
-        btnRemoveUser.Enabled = True
+        btnRemoveUser.Enabled = (lstUsers.SelectedIndex >= 0)
     End Sub
 
     Private Sub btnRemoveUser_Click(sender As System.Object, e As System.EventArgs) Handles btnRemoveUser.Click
@@ -453,6 +454,7 @@ Public Class frmConfigurationManager
         If pUser.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             lstUsers.Items.Add(pUser.User)
         End If
+        pUser.Dispose()
         pUser = Nothing
     End Sub
 
@@ -481,12 +483,12 @@ Public Class frmConfigurationManager
                     TAConfig.Instance.ExecuteOnlyMode = True
                     TAFormConfig.Instance.ExecuteSteps = True
                     If TAFormConfig.Instance.ShowHelp = True Then
-                        TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sHelpTab
+                        TAFormConfig.Instance.DefaultTabOnOpen = "Help"
                     Else
                         If TAFormConfig.Instance.ShowHistory = True Then
-                            TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sHistoryTab
+                            TAFormConfig.Instance.DefaultTabOnOpen = "History"
                         Else
-                            TAFormConfig.Instance.DefaultTabOnOpen = My.Resources.sPropertiesTab
+                            TAFormConfig.Instance.DefaultTabOnOpen = "Properties"
                         End If
                     End If
                 End If
