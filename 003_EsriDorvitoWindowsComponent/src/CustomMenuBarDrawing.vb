@@ -20,7 +20,7 @@ Public Class CustomMenuBarDrawing
         Public cyMax As Integer
         Public hbrBack As IntPtr
         Public dwContextHelpID As Integer
-        Public dwMenuData As Integer
+        Public dwMenuData As IntPtr
 
         Public Sub New(ByVal owner As Control)
             ' SetMenuInfo checks cbSize, so it must equal the marshalled size of this layout.
@@ -84,11 +84,14 @@ Public Class CustomMenuBarDrawing
             gr.FillRectangle(LinGrBrush, FillRect)
             ' GetHbitmap creates a separate GDI bitmap, so disposing scrbmp below leaves the
             ' brush pattern intact.
-            BarBrush = CreatePatternBrush(scrbmp.GetHbitmap())
+            Dim hbmp As IntPtr = scrbmp.GetHbitmap()
+            BarBrush = CreatePatternBrush(hbmp)
+            DeleteObject(hbmp)
             gr.Dispose()
             scrbmp.Dispose()
             LinGrBrush.Dispose()
         End If
+        Return BarBrush
     End Function
 
     Public Shared Sub DeleteBrushObject()
