@@ -262,15 +262,15 @@ Public Class KMMenuSkinner
 #Region "BarImage"
     <Browsable(False), DefaultValue(GetType(Image), Nothing)> _
      Public Function GetBarImage(ByVal menu_item As MenuItem) As Image
-        ' The index is looked up in the component's ImageList, not in the list stored on the item.
-        ' The stored list only decides whether this branch runs, so m_ImageList must be set
-        ' whenever an item has both a list and an index.
+        ' The index is looked up in the component's ImageList when one is set, otherwise in the
+        ' list stored on the item.
         If Not IsNothing(GetMenuInfo(menu_item).imgList) AndAlso GetMenuInfo(menu_item).imgIndex > -1 Then
             ' The image is drawn at its own size onto a fixed 16x16 bitmap. Anything larger than
             ' 16x16 is cut off at the right and bottom.
             Dim m_Image As New Bitmap(16, 16)
             Dim g As Graphics = Graphics.FromImage(m_Image)
-            g.DrawImage(m_ImageList.Images.Item(GetMenuInfo(menu_item).imgIndex), 0, 0)
+            g.DrawImage(GetMenuItemImageList(menu_item).Images.Item(GetMenuInfo(menu_item).imgIndex), 0, 0)
+            g.Dispose()
             ' The top-left pixel is treated as the background colour and made transparent. This is
             ' skipped when that pixel is already fully transparent.
             If m_Image.GetPixel(0, 0).A > 0 Then
@@ -281,6 +281,7 @@ Public Class KMMenuSkinner
             Dim m_Image2 As New Bitmap(16, 16)
             Dim g2 As Graphics = Graphics.FromImage(m_Image2)
             g2.DrawImage(GetMenuInfo(menu_item).SideBarImage, 0, 0)
+            g2.Dispose()
             If m_Image2.GetPixel(0, 0).A > 0 Then
                 m_Image2.MakeTransparent(m_Image2.GetPixel(0, 0))
             End If
@@ -337,9 +338,8 @@ Public Class KMMenuSkinner
     End Property
     <Browsable(False), DefaultValue(GetType(Globals.IconStyle), Nothing)> _
     Public Function GetMenuIconStyle(ByVal menu_item As MenuItem) As Globals.IconStyle
-        ' m_IconStyle is an enum, a value type, so IsNothing is always False here. The shared
-        ' value is always returned, and the per-item Icon_Style is never read.
-        If Not IsNothing(m_IconStyle) Then
+        ' The shared value is returned unless the item has its own non-default Icon_Style.
+        If GetMenuInfo(menu_item).Icon_Style = New MenuInfo().Icon_Style Then
             Return m_IconStyle
         Else
             Return GetMenuInfo(menu_item).Icon_Style
@@ -365,9 +365,9 @@ Public Class KMMenuSkinner
     End Property
     <Browsable(False), DefaultValue(GetType(Boolean), Nothing)> _
     Public Function GetShadowUnderMBMItem(ByVal menu_item As MenuItem) As Boolean
-        ' Same as GetMenuIconStyle: the Boolean field is never Nothing, so the shared value always
-        ' wins over SSUMBMItem.
-        If Not IsNothing(m_ShadowUnderMenuBarItem) Then
+        ' Same as GetMenuIconStyle: the shared value is used unless SSUMBMItem differs from its
+        ' default.
+        If GetMenuInfo(menu_item).SSUMBMItem = New MenuInfo().SSUMBMItem Then
             Return m_ShadowUnderMenuBarItem
         Else
             Return GetMenuInfo(menu_item).SSUMBMItem
@@ -481,8 +481,8 @@ Public Class KMMenuSkinner
 #Region "MenuStyle"
     <Browsable(False), DefaultValue(GetType(Globals.MenuStyles), "None")> _
     Public Function GetMenuStyle(ByVal menu_item As MenuItem) As Globals.MenuStyles
-        ' The enum field is never Nothing, so the shared menu style is always returned.
-        If Not IsNothing(m_MenuStyle) Then
+        ' The shared menu style is returned unless the item has its own non-default style.
+        If GetMenuInfo(menu_item).mnuStyle = New MenuInfo().mnuStyle Then
             Return m_MenuStyle
         Else
             Return GetMenuInfo(menu_item).mnuStyle
@@ -504,9 +504,8 @@ Public Class KMMenuSkinner
     <Category("Appearance"), DefaultValue(GetType(Drawing.Font), Nothing)> _
     Public Sub SetMenuFont(ByVal menu_item As MenuItem, ByVal menu_font As Font)
         Dim Info As MenuInfo = GetMenuInfo(menu_item)
-        ' Equals is called on the stored font, so Info.MenuFont must not be Nothing when this
-        ' runs. An equal font is not stored again.
-        If Not Info.MenuFont.Equals(menu_font) Then
+        ' A stored font of Nothing is always replaced. An equal font is not stored again.
+        If Info.MenuFont Is Nothing OrElse Not Info.MenuFont.Equals(menu_font) Then
             Info.MenuFont = menu_font
         End If
         AddOrRemoveIfNecessary(menu_item, Info)
@@ -534,9 +533,9 @@ Public Class KMMenuSkinner
     <Category("Appearance"), DefaultValue(GetType(Drawing.Font), Nothing)> _
     Public Sub SetHiLiteFont(ByVal menu_item As MenuItem, ByVal menuhilite_font As Font)
         Dim Info As MenuInfo = GetMenuInfo(menu_item)
-        ' The new highlight font is compared with MenuFont, not with the current HiliteFont. It is
-        ' stored only when it differs from the item's menu font.
-        If Not Info.MenuFont.Equals(menuhilite_font) Then
+        ' The new highlight font is compared with the current HiliteFont. It is stored only when
+        ' it differs from it.
+        If Info.HiliteFont Is Nothing OrElse Not Info.HiliteFont.Equals(menuhilite_font) Then
             Info.HiliteFont = menuhilite_font
         End If
         AddOrRemoveIfNecessary(menu_item, Info)
@@ -607,9 +606,9 @@ Public Class KMMenuSkinner
     End Property
     <Browsable(False), DefaultValue(GetType(Color), Nothing)> _
     Public Function GetBarColor(ByVal menu_item As MenuItem) As Color
-        ' Color is a structure, so the shared m_MenuBarColor is always returned and the per-item
-        ' m_BarColor is never read.
-        If Not IsNothing(m_MenuBarColor) Then
+        ' The shared m_MenuBarColor is returned unless the item's m_BarColor differs from its
+        ' default.
+        If GetMenuInfo(menu_item).m_BarColor = New MenuInfo().m_BarColor Then
             Return m_MenuBarColor
         Else
             Return GetMenuInfo(menu_item).m_BarColor
@@ -781,10 +780,10 @@ Public Class KMMenuSkinner
 
     Public Function GetMenuItemPicture(ByVal menu_item As MenuItem) As Image
         Dim Info As MenuInfo = GetMenuInfo(menu_item)
-        ' As in GetBarImage, the stored list only gates the branch. The picture comes from the
-        ' component's ImageList, unscaled.
+        ' As in GetBarImage, the picture comes from the component's ImageList when set, otherwise
+        ' from the item's list, unscaled.
         If Not IsNothing(Info.imgList) AndAlso Info.imgIndex > -1 Then
-            Return m_ImageList.Images.Item(Info.imgIndex)
+            Return GetMenuItemImageList(menu_item).Images.Item(Info.imgIndex)
         Else
             Return Info.SideBarImage
         End If
