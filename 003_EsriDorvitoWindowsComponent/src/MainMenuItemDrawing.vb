@@ -30,7 +30,7 @@ Public Class MainMenuItemDrawing
 
         Dim menu_info As KMMenuSkinner.MenuInfo = KMMenuSkinner.GetMenuInfo(menu_item)
 
-        ' Disabled items get neither a background nor text from this method.
+        ' Disabled items get a cleared background and grey text from this method.
         If (e.State And DrawItemState.Disabled) = 0 Then
 
             ' HotLight is tested before Selected, so an item with both flags gets the hover look.
@@ -45,6 +45,9 @@ Public Class MainMenuItemDrawing
             ' Text is drawn after the background so the fill does not cover it.
             DrawText(menu_item, e)
 
+        Else
+            mpMenuItemDrawing.ClearBackGround(e, menu_item)
+            DrawText(menu_item, e)
         End If
 
     End Sub
@@ -85,6 +88,7 @@ Public Class MainMenuItemDrawing
 
         ' Selected takes priority over HotLight. Only the Custom style switches to the highlight
         ' font and colour on hover.
+        brh.Dispose()
         If (e.State And DrawItemState.Selected) <> 0 Then
             brh = New SolidBrush(aMenuInfo.MenuFontColor)
             fnt = aMenuInfo.MenuFont
@@ -103,6 +107,7 @@ Public Class MainMenuItemDrawing
 
         ' Applied last, so grey text and the base font override every state chosen above.
         If (e.State And DrawItemState.Disabled) <> 0 Then
+            brh.Dispose()
             brh = New SolidBrush(System.Drawing.SystemColors.GrayText)
             fnt = aMenuInfo.MenuFont
         End If
@@ -213,6 +218,7 @@ Public Class MainMenuItemDrawing
             ' The fill is inset 2 px on the left and 3 px on the right: bounds 0,0,60,20 give
             ' 2,1,55,18.
             e.Graphics.FillRectangle(brush, e.Bounds.X + 2, e.Bounds.Y + 1, (e.Bounds.Width - 5), (e.Bounds.Height - 2))
+            brush.Dispose()
         End If
 
         Dim pen As Pen = Nothing
@@ -243,6 +249,7 @@ Public Class MainMenuItemDrawing
         ' pixels, so X+1 with Width-4 spans X+1..X+W-3, one pixel outside each side of the fill.
         If Not pen Is Nothing Then
             e.Graphics.DrawRectangle(pen, e.Bounds.X + 1, e.Bounds.Y + 1, (e.Bounds.Width - 4), (e.Bounds.Height - 2))
+            pen.Dispose()
         End If
 
     End Sub
@@ -358,6 +365,9 @@ Public Class MainMenuItemDrawing
                 e.Graphics.DrawRectangle(pen, e.Bounds.X + 1, e.Bounds.Y + 1, e.Bounds.Width - 3, e.Bounds.Height - 2)
             End If
         End If
+
+        If Not brush Is Nothing Then brush.Dispose()
+        If Not pen Is Nothing Then pen.Dispose()
 
     End Sub
 
