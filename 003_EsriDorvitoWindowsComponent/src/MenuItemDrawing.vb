@@ -78,6 +78,7 @@ Public Class MenuItemDrawing
         ' Window menus have no separate icon strip. The fill is widened 24 pixels to the left and
         ' uses the bar color over the whole item.
         If (KMMenuSkinner.WindowMenu(menu_item) = True) Then
+            If (Not (BackBrush Is Nothing)) Then BackBrush.Dispose()
             BackBrush = New SolidBrush(mnuInfo.m_BarColor)
             wholeMenu.X = wholeMenu.X - 24
             wholeMenu.Width = wholeMenu.Width + 24
@@ -98,7 +99,7 @@ Public Class MenuItemDrawing
 
 
     Private Sub DrawMenuText(ByVal e As System.Windows.Forms.DrawItemEventArgs, ByVal mi As System.Windows.Forms.MenuItem)
-        Dim sBrush As Brush = New SolidBrush(Color.Black)
+        Dim sBrush As Brush = Nothing
         Dim barInfo As KMMenuSkinner.MenuInfo = KMMenuSkinner.GetMenuInfo(mi)
         Dim pen_Line As Pen = Nothing
 
@@ -129,6 +130,7 @@ Public Class MenuItemDrawing
         If (mi.Text = "-") Then
             If (Not (pen_Line Is Nothing)) Then
                 e.Graphics.DrawLine(pen_Line, e.Bounds.X + Globals.PIC_AREA_SIZE + 3, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Y + 2)
+                pen_Line.Dispose()
             End If
             Exit Sub
         End If
@@ -165,6 +167,9 @@ Public Class MenuItemDrawing
         ' The shortcut reuses the caption's font and brush, so it follows the same disabled and
         ' highlight colors.
         DrawShortCutText(e, mi, m_Font, sBrush)
+        sBrush.Dispose()
+        sFormat.Dispose()
+        If (Not (pen_Line Is Nothing)) Then pen_Line.Dispose()
     End Sub 'DrawMenuText
 
 
@@ -178,7 +183,7 @@ Public Class MenuItemDrawing
             ' joined by "+".
             Dim s As String = converter.ConvertToString(k)
 
-            Dim mSz As SizeF = e.Graphics.MeasureString(s, mnuInfo.MenuFont)
+            Dim mSz As SizeF = e.Graphics.MeasureString(s, fnt)
             ' The rectangle ends PIC_AREA_SIZE short of the right edge, placing the shortcut at
             ' the right side of the item. The extra 5 pixels give slack because Convert.ToInt32
             ' may round the measured width down.
@@ -270,6 +275,7 @@ Public Class MenuItemDrawing
 
         If (Not (brush_sidebar Is Nothing)) Then
             e.Graphics.FillRectangle(brush_sidebar, r)
+            brush_sidebar.Dispose()
         End If
 
     End Sub ' DrawPictureArea
@@ -316,8 +322,8 @@ Public Class MenuItemDrawing
                     ElseIf (mnuInfo.Icon_Style = Globals.IconStyle.IconShadow) Then
                         Dim Shadow As Bitmap = New Bitmap(itemImg)
 
-                        For x As Integer = 0 To 15
-                            For y As Integer = 0 To 15
+                        For x As Integer = 0 To wid - 1
+                            For y As Integer = 0 To hgt - 1
                                 ' Only pixels with alpha above 32 are recolored. Nearly
                                 ' transparent edge pixels stay as they are, so the shadow keeps
                                 ' the icon's outline.
@@ -335,6 +341,7 @@ Public Class MenuItemDrawing
                         ' into wid x hgt instead, so a large icon can look different when it is
                         ' highlighted.
                         e.Graphics.DrawImage(Shadow, ShadowDest, 0, 0, 16, 16, GraphicsUnit.Pixel)
+                        Shadow.Dispose()
 
                         ' The shadow is drawn at +1,+1 and the image at -1,-1. This leaves a
                         ' 2-pixel diagonal offset that makes the icon look lifted above its
@@ -455,9 +462,11 @@ Public Class MenuItemDrawing
 
         If (Not (brush_sel Is Nothing)) Then
             e.Graphics.FillRectangle(brush_sel, selRect)
+            brush_sel.Dispose()
         End If
         If (Not (pen_sel Is Nothing)) Then
             e.Graphics.DrawRectangle(pen_sel, selRect)
+            pen_sel.Dispose()
         End If
     End Sub 'DrawSelectionRect
 
@@ -522,11 +531,15 @@ Public Class MenuItemDrawing
         End If
 
         If ((e.State And DrawItemState.Selected) <> 0) Then
-            e.Graphics.FillRectangle(New SolidBrush(TheChkHiColor), ChkBoxRect)
-            e.Graphics.DrawRectangle(New Pen(TheBorderColor), ChkBoxRect)
+            Using chkBrush As New SolidBrush(TheChkHiColor), chkPen As New Pen(TheBorderColor)
+                e.Graphics.FillRectangle(chkBrush, ChkBoxRect)
+                e.Graphics.DrawRectangle(chkPen, ChkBoxRect)
+            End Using
         Else
-            e.Graphics.FillRectangle(New SolidBrush(TheChkNormColor), ChkBoxRect)
-            e.Graphics.DrawRectangle(New Pen(TheBorderColor), ChkBoxRect)
+            Using chkBrush As New SolidBrush(TheChkNormColor), chkPen As New Pen(TheBorderColor)
+                e.Graphics.FillRectangle(chkBrush, ChkBoxRect)
+                e.Graphics.DrawRectangle(chkPen, ChkBoxRect)
+            End Using
         End If
 
         ' A side bar image, when set, replaces the drawn tick mark as the check indicator.
@@ -547,9 +560,13 @@ Public Class MenuItemDrawing
             ' Only the Disabled state flag grays the tick. The Enabled property is not consulted
             ' here.
             If ((e.State And DrawItemState.Disabled) = 0) Then
-                e.Graphics.DrawLines(New Pen(Color.Black, 1.5F), ChkPoints)
+                Using tickPen As New Pen(Color.Black, 1.5F)
+                    e.Graphics.DrawLines(tickPen, ChkPoints)
+                End Using
             Else
-                e.Graphics.DrawLines(New Pen(Color.Gray, 1.5F), ChkPoints)
+                Using tickPen As New Pen(Color.Gray, 1.5F)
+                    e.Graphics.DrawLines(tickPen, ChkPoints)
+                End Using
             End If
 
         Else
