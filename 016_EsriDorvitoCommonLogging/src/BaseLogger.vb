@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Diagnostics
 Imports Esri.Dorvito.Common.Exception
 '-------------------------------------------------------------------------------------------=
 ' CLASS: BaseLogger
@@ -43,11 +44,24 @@ Public MustInherit Class BaseLogger
     Public ReadOnly Property DefaultLabel() As String
         Get
             '-- Find Calling Assembly name (assumes name is trimmed to exclude .dll)
-            Dim sAssem As String = [Assembly].GetCallingAssembly.FullName()
+            Dim oOwn As [Assembly] = GetType(BaseLogger).Assembly
+            Dim oCaller As [Assembly] = [Assembly].GetCallingAssembly()
+            Dim oFrames() As StackFrame = New StackTrace().GetFrames()
+            If oFrames IsNot Nothing Then
+                For Each oFrame As StackFrame In oFrames
+                    Dim oMethod As MethodBase = oFrame.GetMethod()
+                    If oMethod IsNot Nothing AndAlso oMethod.DeclaringType IsNot Nothing _
+                        AndAlso oMethod.DeclaringType.Assembly IsNot oOwn Then
+                        oCaller = oMethod.DeclaringType.Assembly
+                        Exit For
+                    End If
+                Next
+            End If
+            Dim sAssem As String = oCaller.FullName()
             ' FullName begins with the simple assembly name followed by a comma, so the text
             ' before the first comma is the name alone: "MyApp, Version=..., Culture=neutral"
-            ' gives "MyApp". The calling assembly is whichever assembly's code reads this
-            ' property.
+            ' gives "MyApp". The calling assembly is the first assembly on the call stack
+            ' outside this logger library.
             sAssem = sAssem.Substring(0, sAssem.IndexOf(","))
 
             '-- Return Calling Assembly name 
