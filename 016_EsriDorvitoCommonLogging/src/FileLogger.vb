@@ -36,6 +36,7 @@ Public Class FileLogger
     Private m_LogFile As String = ""
     Private m_Log As System.IO.StreamWriter
     Private m_LogDateTime As Boolean = False
+    Private m_InLogException As Boolean = False
 #End Region 'Variables
 
 #Region "Properties"
@@ -113,13 +114,20 @@ Public Class FileLogger
                 sLogEntry = sLogEntry & ": " & Now
             End If
 
-            ' The StreamWriter from AppendText or CreateText does not flush automatically, so
-            ' entries may stay buffered until Close.
+            ' The StreamWriter from AppendText or CreateText is set to flush automatically, so
+            ' each entry reaches the file as it is written.
             m_Log.WriteLine(sLogEntry)
         Catch ex As System.Exception
             ' MyBase.LogException still dispatches to this class's Log overrides, so the error
             ' report is written to the same file.
-            MyBase.LogException("Exception sending to file '" & m_LogFile & "'", ex)
+            If Not m_InLogException Then
+                m_InLogException = True
+                Try
+                    MyBase.LogException("Exception sending to file '" & m_LogFile & "'", ex)
+                Finally
+                    m_InLogException = False
+                End Try
+            End If
         End Try
     End Sub
 
@@ -187,6 +195,7 @@ Public Class FileLogger
             Else
                 m_Log = System.IO.File.CreateText(m_LogFile)
             End If
+            m_Log.AutoFlush = True
         Catch ex As System.Exception
             ' Errors are swallowed, so the constructor does not throw from here, and m_Log may
             ' remain Nothing.
