@@ -196,10 +196,11 @@ Public Class MSMQLogger
             End Try
         Else
             'In the process of reboot. Give me a break.
-            MyBase.Log(sMsg, sLabel)
+            MyBase.Log(sLabel, sMsg)
             ' Once mq is Nothing it is never recreated, because Connect runs only in the
             ' constructors. From then on CanConnect stays False.
             If NumTries > MaxAttempts Then
+                If mq IsNot Nothing Then mq.Dispose()
                 mq = Nothing
             End If
         End If
