@@ -27,7 +27,7 @@ Public Class ElementSymbolizer
     Public Shared DefaultFillColor As IColor = BasicColors.DefaultColor
 
     Public Sub New(ByVal ipGeom As IGeometry)
-        mColor = BasicColors.DefaultColor
+        mColor = DefaultColor
         SymbolizeElement(ipGeom)
     End Sub
     ''' <summary>
@@ -36,7 +36,7 @@ Public Class ElementSymbolizer
     ''' overridden SymbolizeElement called from here would see them unset.
     ''' </summary>
     Protected Sub New(ByVal ipGeom As IGeometry, ByVal bSymbolizeElem As Boolean)
-        mColor = BasicColors.DefaultColor
+        mColor = DefaultColor
         If bSymbolizeElem Then
             SymbolizeElement(ipGeom)
         End If
@@ -204,7 +204,9 @@ Public Class ElementSymbolizer
                 If mSymSize <= 0 Then
                     mSymSize = DefaultLineWidth
                 End If
-                LFillSym.Outline.Width = mSymSize
+                Dim pOutline As ILineSymbol = LFillSym.Outline
+                pOutline.Width = mSymSize
+                LFillSym.Outline = pOutline
 
                 mipGeomElement = Nothing
                 mipGeomElement = New PolygonElement
