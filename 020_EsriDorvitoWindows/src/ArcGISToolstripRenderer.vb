@@ -37,8 +37,9 @@ Public Class ArcGISToolstripRenderer
         ' The base background is painted first and then fully covered, so only this gradient
         ' shows: light at the top, gray at the bottom.
         MyBase.OnRenderToolStripBackground(e)
-        Dim Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
-        e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        Using Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+            e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        End Using
     End Sub
 
     '边界颜色
@@ -47,15 +48,18 @@ Public Class ArcGISToolstripRenderer
         Dim rect As Rectangle = e.AffectedBounds
         ' Only the bottom edge gets a border. Bottom is one past the last pixel row, so the -1
         ' puts the line on the last visible row.
-        e.Graphics.DrawLine(New Pen(colorToolStripBorder), rect.Left, rect.Bottom - 1, rect.Right, rect.Bottom - 1)
+        Using borderPen As New Pen(colorToolStripBorder)
+            e.Graphics.DrawLine(borderPen, rect.Left, rect.Bottom - 1, rect.Right, rect.Bottom - 1)
+        End Using
     End Sub
 
     Protected Overrides Sub OnRenderImageMargin(ByVal e As ToolStripRenderEventArgs)
         MyBase.OnRenderImageMargin(e)
         ' A horizontal gradient runs light at the left edge to gray at the right edge of the image
         ' margin.
-        Dim Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, Drawing2D.LinearGradientMode.Horizontal)
-        e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        Using Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, Drawing2D.LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        End Using
     End Sub
 
     Protected Overrides Sub OnRenderItemCheck(ByVal e As ToolStripItemImageRenderEventArgs)
@@ -114,6 +118,7 @@ Public Class ArcGISToolstripRenderer
         Dim backRect As New Rectangle(32 - 7, 0, e.Item.Width - 4, e.Item.Height)
         Dim backBrush As New SolidBrush(colorToolStripBackground)
         e.Graphics.FillRectangle(backBrush, backRect)
+        backBrush.Dispose()
         e.Item.ForeColor = Color.Black
 
 
@@ -125,10 +130,12 @@ Public Class ArcGISToolstripRenderer
             Dim outerRect As New Rectangle(4 - 1, 0, e.Item.Width - 4, 22 - 1)
             Dim outerBrush As New SolidBrush(colorSelectItemBorder)
             e.Graphics.FillRectangle(outerBrush, outerRect)
+            outerBrush.Dispose()
             ' Draw the inner area
             Dim innerRect As New Rectangle(5 - 1, 1, e.Item.Width - 4 - 2, 22 - 3)
             Dim innerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(innerBrush, innerRect)
+            innerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
     End Sub
