@@ -200,16 +200,16 @@ Public Class BaseListViewItemComparer
     ''' </returns>
     Protected Overridable Function IntegerCompare(ByVal sItem1 As Object, ByVal sItem2 As Object) As Integer
 
-        ' Convert values to integers.
-        Dim x As Integer
-        Dim y As Integer
-        ' VB string-to-Integer conversion rounds fractional text, so "1.4" and "1.2" both become 1
-        ' and compare equal. Non-numeric text throws InvalidCastException, which makes Compare
+        ' Convert values to numbers.
+        Dim x As Double
+        Dim y As Double
+        ' Fractional text keeps its fraction, so "1.4" sorts after "1.2". Non-numeric text throws
+        ' InvalidCastException, which makes Compare
         ' fall back to text.
-        x = CType(sItem1, Integer)
-        y = CType(sItem2, Integer)
+        x = CType(sItem1, Double)
+        y = CType(sItem2, Double)
 
-        Return (x - y)
+        Return x.CompareTo(y)
 
     End Function
 
