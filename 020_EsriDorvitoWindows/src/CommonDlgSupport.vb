@@ -43,6 +43,7 @@ Public Class CommonDlgSupport
 
         Dim rc As System.Windows.Forms.DialogResult
         Dim oOpenFileDialog As New OpenFileDialog
+        Try
 
         oOpenFileDialog.Title = sTitle
         ' RestoreDirectory puts the process current directory back after the dialog. The folder is
@@ -72,9 +73,13 @@ Public Class CommonDlgSupport
             msPickedFile = oOpenFileDialog.FileName
             ' The folder of the picked file, e.g. "C:\data\roads.shp" gives "C:\data".
             msInitialFolder = System.IO.Path.GetDirectoryName(oOpenFileDialog.FileName)
+            oOpenFileDialog.Dispose()
             oOpenFileDialog = Nothing
             OpenFile = msPickedFile
         End If
+        Finally
+            If oOpenFileDialog IsNot Nothing Then oOpenFileDialog.Dispose()
+        End Try
     End Function
 
     Public Shared Function SaveFileAs(ByVal owner As IWin32Window, _
@@ -91,6 +96,7 @@ Public Class CommonDlgSupport
 
         Dim rc As System.Windows.Forms.DialogResult
         Dim oSaveFileDialog As New SaveFileDialog
+        Try
 
         oSaveFileDialog.Title = sTitle
         oSaveFileDialog.RestoreDirectory = True
@@ -113,9 +119,13 @@ Public Class CommonDlgSupport
         Else
             msPickedFile = oSaveFileDialog.FileName
             msInitialFolder = System.IO.Path.GetDirectoryName(oSaveFileDialog.FileName)
+            oSaveFileDialog.Dispose()
             oSaveFileDialog = Nothing
             SaveFileAs = msPickedFile
         End If
+        Finally
+            If oSaveFileDialog IsNot Nothing Then oSaveFileDialog.Dispose()
+        End Try
     End Function
 
     ''' <summary>
