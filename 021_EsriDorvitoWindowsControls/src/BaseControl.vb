@@ -53,6 +53,7 @@ Partial Public Class BaseControl
       ' ShowDialog blocks until the popup is closed, so the caller resumes only after the user
       ' dismisses it.
       frm.ShowDialog(ParentForm)
+      frm.Dispose()
     End If
   End Sub
 
@@ -80,6 +81,7 @@ Partial Public Class BaseControl
       frm.Caption = caption
       frm.InitialLocation = PointToScreen(ptLocation)
       frm.ShowDialog(ParentForm)
+      frm.Dispose()
     End If
   End Sub
 
