@@ -40,19 +40,26 @@ Public Function GetComputerUsers() As StringCollection
 	cmpcollection = New StringCollection
 	'NOTE: for the "allUsers option, it is "everyone" not "users"
 	entry = New DirectoryEntry("WinNT://" & System.Environment.MachineName)
+	Try
+		Dim Domusers As DirectoryEntry
+		' Find throws if the machine has no group named "users".
+		Domusers = entry.Children.Find("users", "group")
+		Try
+			Dim members As Object
+			members = Domusers.Invoke("members", Nothing)
 
-	Dim Domusers As DirectoryEntry
-	' Find throws if the machine has no group named "users".
-	Domusers = entry.Children.Find("users", "group")
-
-	Dim members As Object
-	members = Domusers.Invoke("members", Nothing)
-
-	For Each Member As Object In CType(members, IEnumerable)
-		' Each member is a raw ADSI object and is wrapped only to read its Name.
-		Dim user As New DirectoryEntry(Member)
-		cmpcollection.Add(user.Name)
-	Next
+			For Each Member As Object In CType(members, IEnumerable)
+				' Each member is a raw ADSI object and is wrapped only to read its Name.
+				Using user As New DirectoryEntry(Member)
+					cmpcollection.Add(user.Name)
+				End Using
+			Next
+		Finally
+			Domusers.Dispose()
+		End Try
+	Finally
+		entry.Dispose()
+	End Try
 
 	GetComputerUsers = cmpcollection
 
@@ -64,8 +71,8 @@ End Function
 Public Function GetDomainUsers() As StringCollection
 
 	Dim dmncollection As New StringCollection
-	Dim SearchRoot As New DirectoryEntry("LDAP://" & System.Environment.UserDomainName)
-	Dim ADSearcher As New DirectorySearcher(SearchRoot)
+	Using SearchRoot As New DirectoryEntry("LDAP://" & System.Environment.UserDomainName)
+	Using ADSearcher As New DirectorySearcher(SearchRoot)
 	' Computer objects also match this class, but they usually have no DisplayName and are dropped
 	' below.
 	ADSearcher.Filter = "(objectClass=user)"
@@ -73,7 +80,8 @@ Public Function GetDomainUsers() As StringCollection
 	Dim result As SearchResult
 	' An entry that throws while loading or reading is skipped, so the result can be partial or
 	' empty instead of failing.
-	For Each result In ADSearcher.FindAll()
+	Using results As SearchResultCollection = ADSearcher.FindAll()
+	For Each result In results
 		Try
 			Dim entry As DirectoryEntry = result.GetDirectoryEntry
 			' Both properties must be set, so accounts without a display name are left out. Each
@@ -88,6 +96,9 @@ Public Function GetDomainUsers() As StringCollection
 		Catch ex As Exception
 		End Try
 	Next
+	End Using
+	End Using
+	End Using
 
 	GetDomainUsers = dmncollection
 
