@@ -195,6 +195,7 @@ Public Class TaskAssistantDockableWin
             ' GetHbitmap creates a GDI bitmap. Its handle is returned as an Integer because the
             ' interface declares Bitmap that way.
             Dim hbmp As System.IntPtr = bmp.GetHbitmap()
+            bmp.Dispose()
             Return hbmp.ToInt32
         End Get
     End Property
