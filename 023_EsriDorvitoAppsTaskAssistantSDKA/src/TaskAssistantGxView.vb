@@ -179,7 +179,7 @@ Imports Microsoft.VisualBasic
     Public ReadOnly Property ClassID() As UID Implements IGxView.ClassID
         Get
             Dim pUID As UID = New UIDClass
-            pUID.Value = "{fc0b13d2-9587-40c0-85d3-ac964e0d20d9}"
+            pUID.Value = "{0e7bf4e4-e2ce-4833-8e34-90efbdd7f2e9}"
             Return pUID
 
         End Get
