@@ -222,12 +222,12 @@ Public Class ActivateContentsViewCMD
             Try
                 Dim sName As String = ""
                 Dim sTooltip As String = ""
-                ' The second field is the view name to match and the first is the text shown if it
-                ' is not found. A value with no comma is used for both.
+                ' The text after the last comma is the view name to match and the text before it is
+                ' shown if it is not found. A value with no comma is used for both.
                 If (msParams.Contains(",")) Then
-                    Dim params As String() = msParams.Split(",".ToCharArray)
-                    sName = params(1)
-                    sTooltip = params(0)
+                    Dim iComma As Integer = msParams.LastIndexOf(",")
+                    sName = msParams.Substring(iComma + 1)
+                    sTooltip = msParams.Substring(0, iComma)
                 Else
                     sName = msParams
                     sTooltip = msParams
@@ -253,6 +253,7 @@ Public Class ActivateContentsViewCMD
                 ' The message names the view by its tooltip text, not by its internal name.
                 MessageBox.Show(String.Format(My.Resources.sContentsViewNotFound, sTooltip), My.Resources.sCmdActivateContentsViewTooltip, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
+                LogException("OnClick - exception", ex)
             End Try
         End If
     End Sub
