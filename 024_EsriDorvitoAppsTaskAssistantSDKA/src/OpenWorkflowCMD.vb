@@ -111,12 +111,13 @@ Public Class OpenWorkflowCMD
         If Not m_Hlpr Is Nothing Then
             Try
                 ' This conversion needs the helper to implement ITaskAssistantControl as well.
-                ' That failure, and any from OpenWorkflow, is swallowed, so a failed open shows
-                ' nothing.
+                ' That failure, and any from OpenWorkflow, is logged and shown to the user in a
+                ' message.
                 Dim docWinHelper As ITaskAssistantControl = m_Hlpr
                 docWinHelper.OpenWorkflow(msParams)
             Catch ex As Exception
-
+                LogException("Exception opening workflow: ", ex)
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, m_caption)
             End Try
         End If
     End Sub
