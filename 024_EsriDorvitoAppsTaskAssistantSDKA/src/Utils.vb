@@ -108,7 +108,7 @@ Public Class Utils
       exceptionGuid = Nothing
     End Try
 
-    ' Checked only on the add-in fallback path below, against the prefixed name.
+    ' Checked on both paths below, against the ID that would be listed.
     Dim exceptionCaption As New StringCollection()
     exceptionCaption.Add("{0101CB95-495A-4ECD-B6F1-C32BFFF17DF9}") ' WMS Toolbar
     exceptionCaption.Add("{4383EF2D-9A23-49FC-ACB9-12BB661F3B67}") ' Esri.Dorvito.Apps.BasicPrintLayout
@@ -140,7 +140,9 @@ Public Class Utils
                 pUid = New UID
                 pUid.Value = pToolbarDef.Name
                 sCaption = pToolbarDef.Caption
-                result.Append(sCaption & "," & pUid.Value.ToString & ";")
+                If (Not exceptionCaption.Contains(pUid.Value.ToString)) Then
+                  result.Append(sCaption & "," & pUid.Value.ToString & ";")
+                End If
                 ' Set only when the Name was accepted as a UID value, so the add-in form below is
                 ' tried only after that fails.
                 isCapOK = True
