@@ -30,8 +30,8 @@ Public Class ConfigFileReader
     End Function
 
     ''' <summary>
-    ''' Unlike ReadFile, this gives no result: failures and version mismatches are swallowed
-    ''' without notice.
+    ''' Unlike ReadFile, this gives no result: failures are rethrown to the caller, and version
+    ''' mismatches are ignored without notice.
     ''' </summary>
     Public Overloads Sub ReadString(ByVal sConfigWorkflowXML As String, ByVal bAppend As Boolean, ByVal bCheckVersion As Boolean)
         Dim domConfigXML As XmlDocument = Nothing
@@ -39,6 +39,7 @@ Public Class ConfigFileReader
             domConfigXML = LoadDom(sConfigWorkflowXML, False)
             LoadConfig(domConfigXML, bAppend, bCheckVersion)
         Catch ex As Exception
+            Throw
         Finally
             domConfigXML = Nothing
         End Try
