@@ -75,8 +75,8 @@ Friend Class PropertyReflection
 				End If
 				Try
 					oProperty.SetValue(mpObject, PropertyValue)
-					' Only a direct assignment reports True. A value that is set through the
-					' converter in the Catch still returns False.
+					' A direct assignment reports True. A value that is set through the
+					' converter in the Catch also returns True.
 					bSetDone = True
 					Exit For
 				Catch ex As Exception
@@ -96,6 +96,7 @@ Friend Class PropertyReflection
 							' Exceptions from ConvertFrom or from this second SetValue are not
 							' caught and reach the caller.
 							oProperty.SetValue(mpObject, oConverter.ConvertFrom(PropertyValue))
+							bSetDone = True
 						Else
 							Log("Can't do the conversion for >" & PropertyValue.ToString() & "<")
 						End If
