@@ -185,8 +185,8 @@ Imports Esri.Dorvito.Windows.Component
 
     <System.ComponentModel.Browsable(False), System.ComponentModel.Category("Internal"), System.ComponentModel.Description("Location of the local user designer configuration file")> Public ReadOnly Property LocalUserConfigFile() As String
         Get
-            ' The path is worked out on first read and cached. HandleDestroyed writes to the
-            ' cached field, not to this property.
+            ' The path is worked out on first read and cached. HandleDestroyed reads this
+            ' property, so the path is worked out before writing.
             If msUserConfigFile.Length = 0 Then
                 msUserConfigFile = TAMCommon.CurrentUserXmlPath & "\" & StepDesignConfig.DefaultConfigFileName
             End If
@@ -409,6 +409,7 @@ Imports Esri.Dorvito.Windows.Component
             bm.MakeTransparent(col)
             aboutBox.AboutHeaderImage = bm
             aboutBox.ShowDialog(ParentForm)
+            aboutBox.Dispose()
             aboutBox = Nothing
             bm.Dispose()
             bm = Nothing
@@ -625,6 +626,8 @@ Imports Esri.Dorvito.Windows.Component
             Update()
 
         Catch exc As Exception
+            mbIgnoreEvents = False
+            LogException("PasteStep: exception on " & sOperation & ": ", exc)
         Finally
             xmlNewDoc = Nothing
         End Try
@@ -1062,7 +1065,7 @@ Imports Esri.Dorvito.Windows.Component
         ' The current configuration is written whenever the handle is destroyed. Write failures
         ' are logged only, because no message can be shown at this point.
         Try
-            writer.WriteFile(msUserConfigFile)
+            writer.WriteFile(LocalUserConfigFile)
         Catch exc As Exception
             LogException("Exception writing config file '" & msUserConfigFile & "' :", exc)
         End Try
@@ -1081,10 +1084,9 @@ Imports Esri.Dorvito.Windows.Component
             msDefaultConfigFile = StepDesignConfig.Instance.DefaultConfigFile
             If msDefaultConfigFile.Length > 0 Then
                 If File.Exists(msDefaultConfigFile) Then
-                    OpenConfigFile(msDefaultConfigFile, False, False)
-                    ' The loaded flag is set once OpenConfigFile has been called, whatever it
-                    ' returned.
-                    mbConfigFileWasLoaded = True
+                    ' The loaded flag is set only when OpenConfigFile succeeds. Otherwise the
+                    ' per-user file is tried next.
+                    mbConfigFileWasLoaded = OpenConfigFile(msDefaultConfigFile, False, False)
                 Else
                     Log("The file '" & msDefaultConfigFile & "' was not found. It may be missing a path component??")
                 End If
