@@ -217,6 +217,10 @@ Friend Class TxEditor
                 OnEndStepEdit(New StepEditEventArgs(pStepInfo, pStepInfo, bSaveChanges))
             End If
             mpStackUndo.Clear()
+            ' The step stays registered, so its saved or restored state becomes the new baseline.
+            If (Not mpRegisteredStepInfo Is Nothing) Then
+                mpStackUndo.Push(New TxStepInfo("", mpRegisteredStepInfo.Clone))
+            End If
         End If
         mpStackRedo.Clear()
 
