@@ -23,7 +23,7 @@ Public Class ArcGISRegistryHelper
             If regHelper.HKLMOpen(False, False) = True Then
                 sInstallPath = CType(regHelper.GetValue("InstallDir"), String)
             End If
-            If sInstallPath.Length = 0 Then
+            If String.IsNullOrEmpty(sInstallPath) Then
                 regHelper = Nothing
                 regHelper = New RegistryHelper(ArcGISRegistryHelper.Install64BitRegKey)
                 If regHelper.HKLMOpen(False, False) = True Then
