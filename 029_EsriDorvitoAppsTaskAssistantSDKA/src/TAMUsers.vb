@@ -38,10 +38,10 @@ Public Class TAMUsers
                If bAdmin = False Then
                    ReadParams()
                    If mpParams IsNot Nothing Then
-                       ' Any entry keyed by the full user name grants access, whatever its value,
-                       ' while Designers lists only entries whose value is "Designer". Windows
+                       ' Only an entry keyed by the full user name whose value is "Designer"
+                       ' grants access, matching what Designers lists. Windows
                        ' administrators always count as designers.
-                       If mpParams.HasParameter(mUserUtil.FullCurrentUserName()) Then
+                       If mpParams.HasParameter(mUserUtil.FullCurrentUserName()) AndAlso mpParams.ReadString(mUserUtil.FullCurrentUserName()) = "Designer" Then
                            bAdmin = True
                        End If
                    End If
@@ -111,7 +111,7 @@ Public Class TAMUsers
 		Dim sDoc As String = ""
 		Dim sError As String = ""
 
-		' Serialization and write errors are swallowed. With no parameters or a failed
+		' Serialization errors are swallowed; write errors are reported. With no parameters or a failed
 		' serialization, the file on disk is left as it was.
 		Try
                If mpParams IsNot Nothing Then
@@ -122,7 +122,8 @@ Public Class TAMUsers
 		If sDoc.Length > 0 Then
                Try
                    TextFileIO.PutFileAsString(msUserFile, sDoc)
-               Catch
+               Catch ex As Exception
+                   sError = ex.Message
                End Try
 		End If
 		If sError.Length > 0 Then
