@@ -253,7 +253,7 @@ Public Class TaskAssistantStepConfiguration
             Log("TaskAssistantStepConfiguration InitFromMxd - done gp items")
 
         Catch ex As Exception
-
+            LogException("TaskAssistantStepConfiguration InitFromMxd exception:", ex)
         Finally
             GPItemMgr = Nothing
             If Not colToolboxes Is Nothing Then
