@@ -1599,14 +1599,16 @@ Public Class frmTaskAssistant
 
             If dlgNotes.TextEdited Then
                 strNotes = dlgNotes.Notes
-                ' Apostrophes are dropped, and CR LF pairs and tabs become spaces, so each
-                ' entry stays on one line of the saved file. Semicolons are kept, and ';' is
-                ' the field separator in that file.
+                ' Apostrophes are dropped, and CR LF pairs, tabs and semicolons become spaces,
+                ' so each entry stays on one line of the saved file, where ';' is the field
+                ' separator.
                 Dim strTemp As String = Replace(strNotes, "'", "")
                 strTemp = Replace(strTemp, vbCrLf, " ")
                 strTemp = Replace(strTemp, vbTab, " ")
+                strTemp = Replace(strTemp, ";", " ")
                 listitem.SubItems(3).Text = strTemp
             End If
+            dlgNotes.Dispose()
         End If
     End Sub
 #End Region
