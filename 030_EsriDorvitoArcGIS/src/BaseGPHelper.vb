@@ -154,9 +154,9 @@ Public MustInherit Class BaseGPHelper
     Public Function CompareTo(ByVal obj As Object) As Integer Implements System.IComparable.CompareTo
         Dim iReturn As Integer
         If TypeOf (obj) Is String Then
-            ' Case and surrounding spaces are ignored, and the comparison uses the type name
-            ' rather than the overridden ToString. Any non-String argument throws.
-            iReturn = MyBase.ToString.Trim.ToLower.CompareTo(CStr(obj).Trim.ToLower)
+            ' Case and surrounding spaces are ignored, and the comparison uses the overridden
+            ' ToString. Any non-String argument throws.
+            iReturn = Me.ToString.Trim.ToLower.CompareTo(CStr(obj).Trim.ToLower)
         Else
             Throw New ArgumentException("Invalid argument. Unsupported type for CompareTo")
         End If
