@@ -121,6 +121,7 @@ Public Class GPToolboxUtils
                                 End If
                                 tbx = tbxs.Next
                             Catch ex As Exception
+                                Exit While
                             End Try
                         End While
                     End If
@@ -330,6 +331,7 @@ Public Class ManipulateGPItems
                         ipToolbox = ipEnumTbx.Next()
                     Catch ex As Exception
                         LogException("exception in GetArcToolboxToolboxes : systemToolboxes ", ex)
+                        Exit While
                     End Try
                 End While
             End If
