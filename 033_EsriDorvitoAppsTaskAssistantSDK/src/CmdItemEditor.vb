@@ -44,8 +44,9 @@ Public Class CmdItemEditor
         End If
         cmdEditor.Dispose()
         cmdEditor = Nothing
-        ' Nothing is returned when the dialog is cancelled or no editor service is available, not
-        ' the original value.
+        ' The original value is returned when the dialog is cancelled or no editor service is
+        ' available.
+        If newStpCmdInfo Is Nothing Then Return value
         Return newStpCmdInfo
     End Function
     Public Overloads Overrides Function GetEditStyle(ByVal context As ITypeDescriptorContext) As UITypeEditorEditStyle
