@@ -422,7 +422,7 @@ Public Class CmdItemEditorDlg
 
             ' Lower-cased for the same comparison. The filter change rebuilds both lists, and this
             ' keeps the current category selected.
-            sCategory = CType(lstCategories.SelectedItem, ArcCommandItemCategoryConfig).Category.ToLower()
+            sCategory = CType(lstCategories.SelectedItem, ArcCommandItemCategoryConfig).Category.Trim().ToLower()
         End If
 
         RefreshCategoriesAndCommands(edtCommandShow.Text, sCategory)
