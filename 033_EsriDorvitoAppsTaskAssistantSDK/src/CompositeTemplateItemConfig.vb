@@ -31,8 +31,9 @@ Public Class CompositeTemplateItemConfig
 
     Public Sub New(ByVal xmlConfig As XmlNode)
         ' Calls the base class makes to PopulateFromConfigXmlNode reach the base version, not
-        ' the Shadows method below, so Templates starts empty.
+        ' the Shadows method below, so that method is called here to fill Templates.
         MyBase.New(xmlConfig)
+        Me.PopulateFromConfigXmlNode(xmlConfig)
 
     End Sub
 
