@@ -102,17 +102,17 @@ Public Class ConstructionToolItemConfig
             Dim xmlDoc As System.Xml.XmlDocument = New Xml.XmlDocument
             Try
                 sCmdBuf.Append(sIndent + "<constructiontask>" + vbCrLf)
-                ' Only the Guid is wrapped in CDATA; the other values go in as plain text, most
+                ' Only the Guid is wrapped in CDATA; the other values go in as escaped text, most
                 ' after StripBrackets.
                 sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<guid><![CDATA[" + Me.msGuid + "]]></guid>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<progid>" + Me.msProgId + "</progid>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<category>" + StripBrackets(Me.msCategory) + "</category>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<constructioncategory>" + StripBrackets(Me.msConstructionCategory) + "</constructioncategory>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<name>" + StripBrackets(Me.msName) + "</name>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<progid>" + System.Security.SecurityElement.Escape(Me.msProgId) + "</progid>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<category>" + System.Security.SecurityElement.Escape(StripBrackets(Me.msCategory)) + "</category>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<constructioncategory>" + System.Security.SecurityElement.Escape(StripBrackets(Me.msConstructionCategory)) + "</constructioncategory>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<name>" + System.Security.SecurityElement.Escape(StripBrackets(Me.msName)) + "</name>" + vbCrLf)
                 ' Always written empty, matching the reader, which skips bitmap.
                 sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<bitmap/>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<message>" + StripBrackets(Me.msMessage) + "</message>" + vbCrLf)
-                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<caption>" + StripBrackets(Me.msCaption) + "</caption>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<message>" + System.Security.SecurityElement.Escape(StripBrackets(Me.msMessage)) + "</message>" + vbCrLf)
+                sCmdBuf.Append(sIndent + StepInfoGlobal.sTab + "<caption>" + System.Security.SecurityElement.Escape(StripBrackets(Me.msCaption)) + "</caption>" + vbCrLf)
                 sCmdBuf.Append(sIndent + "</constructiontask>" + vbCrLf)
                 xmlDoc.LoadXml(sCmdBuf.ToString)
 
