@@ -79,10 +79,10 @@ Public Class DataFrameConfig
     Public Function GetLayer(ByVal sLayerName As String) As LayerItemConfig
         Dim pLayer As LayerItemConfig
         ' Contains is case-sensitive, so a name passes only in its stored case. The loop then
-        ' matches ignoring case and takes the first hit.
+        ' matches the exact name and takes the first hit.
         If Contains(sLayerName) Then
             For Each pItm As LayerItemConfig In List
-                If pItm.LayerName.ToLower.CompareTo(sLayerName.ToLower) = 0 Then
+                If String.Equals(pItm.LayerName, sLayerName) Then
                     pLayer = pItm
                     Exit For
                 End If
