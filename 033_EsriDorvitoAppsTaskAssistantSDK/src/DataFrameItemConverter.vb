@@ -9,6 +9,7 @@ Public Class DataFrameItemConverter
     Inherits StringConverter
 
     Private arrValues As ArrayList
+    Private arrAdded As New ArrayList()
 
     Private Sub GetDataFrameNames()
         arrValues = Nothing
@@ -32,6 +33,10 @@ Public Class DataFrameItemConverter
         '   even if the property grid is in alphabetical mode, the sort order must be "categorized". Will not
         '   influence the sort order (number before letters) for string values?
         GetDataFrameNames()
+        For Each objAdded As Object In arrAdded
+            If Not arrValues.Contains(objAdded) Then arrValues.Add(objAdded)
+        Next
+        If arrAdded.Count > 0 Then arrValues.Sort()
         Return New TypeConverter.StandardValuesCollection(arrValues)
     End Function
 
@@ -56,6 +61,7 @@ Public Class DataFrameItemConverter
                 ' An unknown string is added so that a value read from configuration is still a
                 ' member of the exclusive list. The list is re-sorted after each addition.
                 arrValues.Add(value)
+                If Not arrAdded.Contains(value) Then arrAdded.Add(value)
                 arrValues.Sort()
             End If
 
