@@ -17,8 +17,7 @@ Public Class DescriptionEditor
     Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 
         ' A null value is edited as an empty description, so MyValue is never Nothing.
-        If value Is Nothing Then value = New DescriptionItem()
-        Dim MyValue As DescriptionItem = CType(value, DescriptionItem)
+        Dim MyValue As DescriptionItem = If(CType(value, DescriptionItem), New DescriptionItem())
         Dim DescObj As DescriptionItem = Nothing
 
         Dim DescriptionDlg As New DescriptionEditorDlg
@@ -34,8 +33,9 @@ Public Class DescriptionEditor
         End If
         DescriptionDlg.Dispose()
         DescriptionDlg = Nothing
-        ' Returns Nothing, not the original value, when the dialog is cancelled or no editor
+        ' Returns the original value when the dialog is cancelled or no editor
         ' service is available.
+        If DescObj Is Nothing Then Return value
         Return DescObj
 
     End Function
