@@ -85,7 +85,7 @@ Friend Class DescriptionItemConverter
             ' Conversion to DescriptionItem is always reported as supported.
             Return True
         End If
-        Return MyBase.CanConvertFrom(context, destinationType)
+        Return MyBase.CanConvertTo(context, destinationType)
 
     End Function
 
