@@ -23,12 +23,14 @@ Public Class EditTaskEditor
 
         ' The control is filled before the service check, so it is built even when no drop-down
         ' can be shown.
-        Editor.InitEditTaskSelections(StepConfiguration.Instance.GetAllEditTaskCategories, sEditTask)
+        Editor.InitEditTaskSelections(StepConfiguration.Instance.GetAllEditTaskCategories, If(sEditTask, String.Empty))
         If Not oEditorService Is Nothing Then
             EditTaskEditor.ControlInvoked = True
             oEditorService.DropDownControl(Editor)
             ' Without an editor service, the incoming value is returned unchanged.
-            sEditTask = Editor.SelectedEditTask
+            If Editor.SelectedEditTask IsNot Nothing Then
+                sEditTask = Editor.SelectedEditTask
+            End If
         End If
         Editor.Dispose()
 
