@@ -37,6 +37,7 @@ Public Class frmImportExportStyles
 
     Public Sub SetWorkflowStyles(ByVal sWorkflowStyles As StringCollection)
 		mWorkflowStyles = sWorkflowStyles
+		mbWorkflowOnly = sWorkflowStyles IsNot Nothing
 	End Sub
 
 	''' <summary>
