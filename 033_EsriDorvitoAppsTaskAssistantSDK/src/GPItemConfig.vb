@@ -250,12 +250,12 @@ Imports System.Xml
 		Try
 			gpItemXML.Append(sIndent & "<gpitem>" & vbCrLf)
 			' Angle brackets are removed from values so they cannot open or close tags. Other
-			' markup characters are written unchanged.
-			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<name>" & StripBrackets(msName) & "</name>" & vbCrLf)
-			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<displayname>" & StripBrackets(msDisplayName) & "</displayname>" & vbCrLf)
-			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<toolbox>" & StripBrackets(msToolbox) & "</toolbox>" & vbCrLf)
-			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<category>" & StripBrackets(msCategory) & "</category>" & vbCrLf)
-			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<desc>" & StripBrackets(msDescription) & "</desc>" & vbCrLf)
+			' markup characters are escaped.
+			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<name>" & System.Security.SecurityElement.Escape(StripBrackets(msName)) & "</name>" & vbCrLf)
+			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<displayname>" & System.Security.SecurityElement.Escape(StripBrackets(msDisplayName)) & "</displayname>" & vbCrLf)
+			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<toolbox>" & System.Security.SecurityElement.Escape(StripBrackets(msToolbox)) & "</toolbox>" & vbCrLf)
+			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<category>" & System.Security.SecurityElement.Escape(StripBrackets(msCategory)) & "</category>" & vbCrLf)
+			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<desc>" & System.Security.SecurityElement.Escape(StripBrackets(msDescription)) & "</desc>" & vbCrLf)
 			gpItemXML.Append(sIndent & StepInfoGlobal.sTab & "<tooltype>" & ToolTypeToString(mToolType) & "</tooltype>" & vbCrLf)
 			gpItemXML.Append(sIndent & "</gpitem>" & vbCrLf)
 
@@ -444,7 +444,7 @@ Public Class GPItemEditor
 
 		' value must be a StepGPInfo and not Nothing, or GetItemInfo below throws.
 		Dim InitialGPItems As StepGPInfo = CType(value, StepGPInfo)
-		Dim outGPItems As StepGPInfo = Nothing
+		Dim outGPItems As StepGPInfo = InitialGPItems
 
 		'check to see if the WindowsFormsEditorService can be obtained
 		'from the IServiceProvider. this is our edit service which allows
@@ -461,8 +461,8 @@ Public Class GPItemEditor
 		'then add the currently selected GP items
 		GPItemDialog.AddGPItemsPreSelected(InitialGPItems.GetItemInfo)
 
-		' Without the editor service, or when the dialog is cancelled, the result is Nothing
-		' rather than the initial items.
+		' Without the editor service, or when the dialog is cancelled, the result is the
+		' initial items.
 		If Not (edSvc Is Nothing) Then
 			ControlInvoked = True
 
