@@ -344,6 +344,7 @@ Public Class GPItemEditorDlg
         Dim tb As GPItemToolboxConfig
         tb = DirectCast(lstToolboxes.SelectedItem, GPItemToolboxConfig)
         tvwTools.Nodes.Clear()
+        btnDescription.Enabled = False
 
         If Not tb Is Nothing Then
             ' reload tvwTools
@@ -527,6 +528,7 @@ Done:
 
         lstToolboxes.Items.Clear()
         tvwTools.Nodes.Clear()
+        btnDescription.Enabled = False
 
         Dim dictEntry As DictionaryEntry
         Dim itbConfig As GPItemToolboxConfig = Nothing
