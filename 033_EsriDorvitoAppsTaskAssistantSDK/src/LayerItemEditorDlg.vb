@@ -75,7 +75,7 @@ Public Class LayerItemEditorDlg
         ' splitter at 200 gives 20; moving the splitter to 260 puts the label at 280.
         mDiffX = Label5.Left - Splitter1.Left
 
-        If cmbDataFrame.Items.Count > 0 Then
+        If cmbDataFrame.Items.Count > 0 AndAlso cmbDataFrame.SelectedIndex < 0 Then
             cmbDataFrame.SelectedItem = cmbDataFrame.Items.Item(0)
         End If
 
@@ -157,12 +157,14 @@ Public Class LayerItemEditorDlg
             ' 3/2/16
             Dim slayerItemName As String = siCurrent.Name
             Dim siOrig As LayerInfo = Nothing
-            For Each sliLayerItem As LayerInfo In mpOrigSelLayerInfo.GetItemInfo
-                If sliLayerItem.Name.ToLower.CompareTo(slayerItemName.ToLower) = 0 Then
-                    siOrig = sliLayerItem
-                    Exit For
-                End If
-            Next
+            If mpOrigSelLayerInfo IsNot Nothing Then
+                For Each sliLayerItem As LayerInfo In mpOrigSelLayerInfo.GetItemInfo
+                    If sliLayerItem.Name.ToLower.CompareTo(slayerItemName.ToLower) = 0 Then
+                        siOrig = sliLayerItem
+                        Exit For
+                    End If
+                Next
+            End If
 
             If siOrig IsNot Nothing Then
                 siCurrent.CopyStepInfo(siOrig)
@@ -317,6 +319,7 @@ Public Class LayerItemEditorDlg
         mbBusyWithEvent = True
         cmbDataFrame.SelectedItem = dfc
         PopulateLayerListWithLayers()
+        miPrevDataFrameSelIndex = cmbDataFrame.SelectedIndex
         mbBusyWithEvent = False
 
         ' If the chosen frame has no configured layers, the list is built from the saved step's
@@ -363,7 +366,7 @@ Public Class LayerItemEditorDlg
             If mdictSelLayerInfo.Contains(lvItem.Text.ToLower) Then
                 li = DirectCast(mdictSelLayerInfo(lvItem.Text.ToLower), LayerInfo)
             Else
-                li = New LayerInfo(lvItem.Text.ToLower)
+                li = New LayerInfo(lvItem.Text)
             End If
             mpSelStepLayerInfo.AddItem(li)
         Next
@@ -390,6 +393,7 @@ Public Class LayerItemEditorDlg
         End If
 
         PopulateLayerListWithLayers()
+        miPrevDataFrameSelIndex = cmbDataFrame.SelectedIndex
     End Sub
 
     Private Sub lvwLayers_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvwLayers.SelectedIndexChanged
@@ -407,6 +411,7 @@ Public Class LayerItemEditorDlg
         If lvwLayers.SelectedItems.Count > 1 Then
             'set acetate layer info to display
             Dim li As LayerInfo = DirectCast(gridLayers.SelectedObject, LayerInfo)
+            If li Is Nothing Then Exit Sub
             ' SelectedObject is cleared before BrowsableAttributes changes and then set again, so
             ' the grid rebuilds with the new filter.
             gridLayers.SelectedObject = Nothing
