@@ -29,10 +29,11 @@ Friend Class LayerSelectionDlg
         lstLayers.Sorted = False
         Clear()
 
-        ' Every layer is listed, even one already in selLayers, so a name can appear in both
-        ' lists.
+        ' A layer already in selLayers is listed only among the selected layers.
         For Each lic As LayerItemConfig In dfc.Layers()
-            lstLayers.Items.Add(lic.LayerName)
+            If Not selLayers.Contains(lic.LayerName) Then
+                lstLayers.Items.Add(lic.LayerName)
+            End If
         Next
 
         For Each s As Object In selLayers
