@@ -289,8 +289,10 @@ Public Class ReadWriteStepInfoStyle
         ' open the file for read, then either overwrite the style instance
         ' or add to the array. If it reads to an array, then reserialize 
         ' to the same file. Otherwise, don't reserialize.
-        fs = New FileStream(sTargetFile, FileMode.Open, FileAccess.Read)
-        If fs.Length > 0 Then
+        If File.Exists(sTargetFile) Then
+          fs = New FileStream(sTargetFile, FileMode.Open, FileAccess.Read)
+        End If
+        If Not (fs Is Nothing) AndAlso fs.Length > 0 Then
           pStepInfoStyleList = sf.Deserialize(fs)
         Else
           pStepInfoStyleList = New StepInfoStyleList
@@ -365,7 +367,7 @@ Public Class ReadWriteStepInfoStyle
       For Each pStepInfoStyle As StepInfoStyle In pStyles
         If (pStepInfoStyle.Reserved = False) Then
           pStyleList.Add(pStepInfoStyle)
-          pStepInfoStyle.SetFileName(StyleManager.CustomStyleFile)
+          pStepInfoStyle.SetFileName(sTargetFile)
         End If
       Next
       Return ReadWriteStepInfoStyle.ExportStylesToFile(pStyleList, sTargetFile)
