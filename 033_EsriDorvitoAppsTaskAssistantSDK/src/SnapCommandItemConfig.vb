@@ -32,7 +32,10 @@ Public Class SnapCommandItemConfig
             ' Removes menu accelerator markers, e.g. "&Snap" becomes "Snap".
             msCaption = sCaption.Replace("&", "")
         End If
-        msCategory = sCategory
+        msCategory = ""
+        If (sCategory Is Nothing = False) Then
+            msCategory = sCategory
+        End If
         ' A Nothing guid leaves the default "".
         If (sGuid Is Nothing = False) Then
             msGuid = sGuid
@@ -118,8 +121,8 @@ Public Class SnapCommandItemConfig
             sBuf.Append(sIndent + StepInfoGlobal.sTab + "<progid>" + msProgId + "</progid>" + vbCrLf)
             ' Angle brackets are removed from the caption and category, e.g. "<All>" becomes
             ' "All".
-            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<caption>" + StripBrackets(msCaption) + "</caption>" + vbCrLf)
-            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<category>" + StripBrackets(msCategory) + "</category>" + vbCrLf)
+            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<caption>" + StripBrackets(msCaption).Replace("&", "&amp;") + "</caption>" + vbCrLf)
+            sBuf.Append(sIndent + StepInfoGlobal.sTab + "<category>" + StripBrackets(msCategory).Replace("&", "&amp;") + "</category>" + vbCrLf)
             sBuf.Append(sIndent + "</snapcmditem>" + vbCrLf)
         End If
     End Sub
