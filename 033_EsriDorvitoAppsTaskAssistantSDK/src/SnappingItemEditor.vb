@@ -19,19 +19,16 @@ Public Class SnappingItemEditor
     ''' <returns>New Item</returns>
     Public Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
 
-        If value Is Nothing Then
-            value = String.Empty
-        End If
-
         Dim item As StepSnappingInfo = value
-        Dim editedValue As StepSnappingInfo = Nothing
+        If item Is Nothing Then Return value
+        Dim editedValue As StepSnappingInfo = item
 
         Dim editDlg As SnapAgentCollectionEditorDlg = New SnapAgentCollectionEditorDlg
 
         ' The dialog receives the collection that item holds, not a copy made here.
         editDlg.Snapping = item.GetItemInfo
 
-        ' Without an editor service, no dialog appears and Nothing is returned.
+        ' Without an editor service, no dialog appears and the original value is returned.
         Dim edSvc As IWindowsFormsEditorService = provider.GetService(GetType(IWindowsFormsEditorService))
         If Not edSvc Is Nothing Then
             SnappingItemEditor.ControlInvoked = True
@@ -45,7 +42,7 @@ Public Class SnappingItemEditor
         editDlg.Dispose()
         editDlg = Nothing
 
-        ' Nothing after Cancel or when no service exists.
+        ' The original value after Cancel or when no service exists.
         Return editedValue
 
     End Function
