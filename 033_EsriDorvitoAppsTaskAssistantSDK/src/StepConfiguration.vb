@@ -106,7 +106,7 @@ Public Class StepConfiguration
 		' matched against the sDefaultCategory group.
 		If Not mdictSnapAgents.Contains(CheckItemCat(configSnapAgentCat.Category,""))
 			'add new SnapAgentCategory
-			mdictSnapAgents.Add(configSnapAgentCat.Category, configSnapAgentCat)
+			mdictSnapAgents.Add(CheckItemCat(configSnapAgentCat.Category,""), configSnapAgentCat)
 		Else
 			' merge 
 			Dim dfcNew As SnapAgentCategoryConfig = DirectCast(mdictSnapAgents.Item(CheckItemCat(configSnapAgentCat.Category,"")), SnapAgentCategoryConfig)
@@ -162,7 +162,7 @@ Public Class StepConfiguration
 	Public Sub AddEditTaskCategory(ByVal configEditTaskCat As EditTaskCategoryConfig) Implements IStepConfiguration.AddEditTaskCategory
 		If Not mdictEditTasks.Contains(CheckItemCat(configEditTaskCat.Category,""))
 			'add new EditTask
-			mdictEditTasks.Add(configEditTaskCat.Category, configEditTaskCat)
+			mdictEditTasks.Add(CheckItemCat(configEditTaskCat.Category,""), configEditTaskCat)
 		Else
 			' merge 
 			Dim dfcNew As EditTaskCategoryConfig = DirectCast(mdictEditTasks.Item(CheckItemCat(configEditTaskCat.Category,"")), EditTaskCategoryConfig)
