@@ -233,7 +233,7 @@ Imports System.ComponentModel.Design
             mSnapCmds.Add(pssCmd)
         Next
         ' Snapping edits come back through HandleSnappingChanged as PropertyChanged events.
-        ' The handlers are attached only here, to the collections created just above.
+        ' The handlers are attached here, and again in UpdateSnappingInfo when a collection is replaced.
         AddHandler mSnapAgents.BeforeSnapAgentInfoChanged, AddressOf HandleSnappingChanged
         AddHandler mSnapCmds.BeforeSnapAgentInfoChanged, AddressOf HandleSnappingChanged
 
@@ -722,12 +722,14 @@ Imports System.ComponentModel.Design
                 ' The list is copied after the old collection has been cleared, so the
                 ' argument must not be that same collection.
                 mSnapAgents = New SnapAgentInfoCollection(CType(arrSnappingInfo, SnapAgentInfoCollection))
+                AddHandler mSnapAgents.BeforeSnapAgentInfoChanged, AddressOf HandleSnappingChanged
                 'since we upgraded the snapping to 10.0, we know that we are getting a new snapping environment from 10.0 and we should set it to unchanged
                 mSnapCmds.SetAllSnapping(enumChangeState.Unchanged)
             Else
                 mSnapCmds.Clear()
                 mSnapCmds = Nothing
                 mSnapCmds = New SnapCommandItemCollection(CType(arrSnappingInfo, SnapCommandItemCollection))
+                AddHandler mSnapCmds.BeforeSnapAgentInfoChanged, AddressOf HandleSnappingChanged
                 'since we upgraded the snapping to 10.0 (version 1.2 or later);  reset snapping enviornment for 9.3 (just in case the workflow is opened in 9.3);  
                 'this is necessary since the snapping environment is separately set for 9.3 and 10.0
                 mSnapAgents.SetAllSnapping(enumChangeState.Unchanged)
@@ -871,7 +873,7 @@ Imports System.ComponentModel.Design
                         End Try
                     End If
 
-                    If pArcCmdItem.msGuid.Length >= 0 Then
+                    If pArcCmdItem.msProgId.Length > 0 Then
                         marrCmdItems.Add(pArcCmdItem)
                     End If
                 Case "arcmapgpitem" 'ReadWriteStepInfoStyle.sArcMapGPItemTagName use the following code for arcmap; msToolName is supposed to be the command guid
