@@ -865,7 +865,7 @@ Imports System.ComponentModel.Design
                     If pChildNode.Attributes.Count > 0 Then
                         Try
                             'if so, set the params property of the arcmapcmdtiem object to the value in the params attribute
-                            pArcCmdItem.msParams = pChildNode.Attributes("params").InnerXml.Trim
+                            pArcCmdItem.msParams = pChildNode.Attributes("params").Value.Trim
                             'in the case when there is an attribute name but no value set the paramsp roperty of the arcMapCmdItem object to an empty string
                             If pArcCmdItem.msParams Is Nothing Then pArcCmdItem.msParams = String.Empty
                         Catch ex As Exception

@@ -227,7 +227,7 @@ Public Class ArcCommandItemConfig
             Dim sSep As String = ";"
             Dim stp As String = msProgId & sSep & msCategory
             If msParams.Length > 0 Then
-                sBuf.Append(sIndent & "<arcmapcmditem params=""" & msParams & """><![CDATA[" & stp & "]]></arcmapcmditem>" & vbCrLf)
+                sBuf.Append(sIndent & "<arcmapcmditem params=""" & System.Security.SecurityElement.Escape(msParams) & """><![CDATA[" & stp & "]]></arcmapcmditem>" & vbCrLf)
             Else
 
                 sBuf.Append(sIndent & "<arcmapcmditem><![CDATA[" & stp & "]]></arcmapcmditem>" & vbCrLf)
@@ -243,21 +243,21 @@ Public Class ArcCommandItemConfig
                 ' fields lose their angle brackets through StripBrackets.
                 sStep.Append(sIndent & StepInfoGlobal.sTab & "<guid><![CDATA[" & msGuid & "]]></guid>" & vbCrLf)
                 sStep.Append(sIndent & StepInfoGlobal.sTab & "<progid>" & msProgId & "</progid>" & vbCrLf)
-                sStep.Append(sIndent & StepInfoGlobal.sTab & "<category>" & StripBrackets(msCategory) & "</category>" & vbCrLf)
-                sStep.Append(sIndent & StepInfoGlobal.sTab & "<name>" & StripBrackets(msName) & "</name>" & vbCrLf)
+                sStep.Append(sIndent & StepInfoGlobal.sTab & "<category>" & StripBrackets(msCategory).Replace("&", "&amp;") & "</category>" & vbCrLf)
+                sStep.Append(sIndent & StepInfoGlobal.sTab & "<name>" & StripBrackets(msName).Replace("&", "&amp;") & "</name>" & vbCrLf)
                 sStep.Append(sIndent & StepInfoGlobal.sTab & "<bitmap/>" & vbCrLf)
-                sStep.Append(sIndent & StepInfoGlobal.sTab & "<message>" & StripBrackets(msMessage) & "</message>" & vbCrLf)
-                sStep.Append(sIndent & StepInfoGlobal.sTab & "<caption>" & StripBrackets(msCaption) & "</caption>" & vbCrLf)
+                sStep.Append(sIndent & StepInfoGlobal.sTab & "<message>" & StripBrackets(msMessage).Replace("&", "&amp;") & "</message>" & vbCrLf)
+                sStep.Append(sIndent & StepInfoGlobal.sTab & "<caption>" & StripBrackets(msCaption).Replace("&", "&amp;") & "</caption>" & vbCrLf)
                 ' We only write out the Parameter Dialog Style if its not the default one
                 If mParamDlgStyle <> CType(0, enumParameterDialogEditStyle) Then
                     sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgStyle>" & CStr(mParamDlgStyle) & "</paramDlgStyle>" & vbCrLf)
                 End If
                 ' Empty values are omitted, and Init supplies "" again on reading.
-                If msParamDlgValues.Length > 0 Then
-                    sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgValues>" & StripBrackets(msParamDlgValues) & "</paramDlgValues>" & vbCrLf)
+                If Not msParamDlgValues Is Nothing AndAlso msParamDlgValues.Length > 0 Then
+                    sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgValues>" & StripBrackets(msParamDlgValues).Replace("&", "&amp;") & "</paramDlgValues>" & vbCrLf)
                 End If
-                If msParamDlgText.Length > 0 Then
-                    sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgText>" & StripBrackets(msParamDlgText) & "</paramDlgText>" & vbCrLf)
+                If Not msParamDlgText Is Nothing AndAlso msParamDlgText.Length > 0 Then
+                    sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgText>" & StripBrackets(msParamDlgText).Replace("&", "&amp;") & "</paramDlgText>" & vbCrLf)
                 End If
                 sStep.Append(sIndent & "</cmditem>" & vbCrLf)
                 ' The fragment is parsed only as a check. If it is not well-formed, the exception
