@@ -466,9 +466,9 @@ Partial Public Class TargetLayerItem
         ' frame is not written.
         If msName.Length > 0 Then
             sBuf.Append(sIndent & "<targetlayer>" & vbCrLf)
-            sBuf.Append(sIndent & StepInfoGlobal.sTab & "<name><![CDATA[" & msName & "]]></name>" & vbCrLf)
+            sBuf.Append(sIndent & StepInfoGlobal.sTab & "<name><![CDATA[" & msName.Replace("]]>", "]]]]><![CDATA[>") & "]]></name>" & vbCrLf)
             If msSubtype.Length > 0 Then
-                sBuf.Append(sIndent & StepInfoGlobal.sTab & "<subtype>" & msSubtype & "</subtype>" & vbCrLf)
+                sBuf.Append(sIndent & StepInfoGlobal.sTab & "<subtype>" & System.Security.SecurityElement.Escape(msSubtype) & "</subtype>" & vbCrLf)
             End If
             sBuf.Append(sIndent & "</targetlayer>" & vbCrLf)
         End If
@@ -609,7 +609,7 @@ Class TargetLayerItemConverter
         If destinationType Is GetType(TargetLayerItem) Then
             Return True
         End If
-        Return MyBase.CanConvertFrom(context, destinationType)
+        Return MyBase.CanConvertTo(context, destinationType)
     End Function
 #End Region
 End Class
