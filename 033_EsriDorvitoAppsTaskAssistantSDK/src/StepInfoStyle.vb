@@ -586,7 +586,7 @@ Partial Public Class StepInfoStyle
         ' lookup and its dirty mark.
         msName = pStepInfoStyle.Name
         mbIsReserved = pStepInfoStyle.Reserved
-        msFileName = pStepInfoStyle.FileName
+        If bCopyFile Then msFileName = pStepInfoStyle.FileName
 
         ' Images are cloned so the two styles never share an Image object, and disposing one
         ' leaves the other's images usable.
@@ -793,7 +793,7 @@ Public Class StepInfoStyleItemEditor
         ' value must be a StepNodeStyleInfo or Nothing; any other type makes DirectCast throw.
         StyleNodeSelector = DirectCast(value, StepNodeStyleInfo)
 
-        Dim retVal As Object = Nothing
+        Dim retVal As Object = value
         'Get the current style before the dialog box opens
         StepConfiguration.Instance.StyleManager.ResetSessionStyleLists()
 
@@ -812,7 +812,7 @@ Public Class StepInfoStyleItemEditor
              DirectCast(provider.GetService( _
                 GetType(System.Windows.Forms.Design.IWindowsFormsEditorService)), _
                 System.Windows.Forms.Design.IWindowsFormsEditorService)
-        ' Without the editor service the dialog is never shown and the result stays Nothing.
+        ' Without the editor service the dialog is never shown and the original value is returned.
         If Not edSvc Is Nothing Then
             ' Only Cancel rejects. Any other dialog result takes the dialog's
             ' CurrentStepInfoStyle.
