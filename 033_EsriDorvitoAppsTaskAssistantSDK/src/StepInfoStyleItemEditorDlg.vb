@@ -150,6 +150,7 @@ Partial Public Class StepInfoStyleItemEditorDlg
         ' Nothing means no styles were picked, so nothing is written and the folder is not
         ' remembered.
         If (lfrm.SelectedStyles() Is Nothing) Then
+            lfrm.Dispose()
             lfrm = Nothing
             Return
         End If
@@ -157,17 +158,18 @@ Partial Public Class StepInfoStyleItemEditorDlg
         StyleManager.StepInfoStyleFolder = Esri.Dorvito.Common.IO.FileName.GetPathFromFile(lsFilename, True)
         Dim lbSomeStyleWasNotCopied As Boolean = False
         For Each lstyle As StepInfoStyle In lfrm.SelectedStyles()
-            ' save them to file
-            ReadWriteStepInfoStyle.WriteStyleToFile(lstyle)
             ' directions mgr uses the style name for all dictionary lookups
             ' so only save a style name if it's not already used in the app
             If (mpLocalManager.StyleExists(lstyle.Name)) Then
                 'warn user that the style was not imported
                 lbSomeStyleWasNotCopied = True
             Else
+                ' save them to file
+                ReadWriteStepInfoStyle.WriteStyleToFile(lstyle)
                 mpLocalManager.Add(lstyle)
             End If
         Next
+        lfrm.Dispose()
         lfrm = Nothing
         If lbSomeStyleWasNotCopied Then
             MsgBox(My.Resources.sStyleLoadError, MsgBoxStyle.Information, My.Resources.sExportStylesCaption)
