@@ -43,7 +43,6 @@ Public Class StepTemplateInfo
         ' other fields are stored directly.
         Me.LayerName = sLayerName
         msTemplateName = sTemplateName
-        mbIsComposite = False
         mConstructionTool = New ConstructionToolItem()
     End Sub
 
