@@ -140,6 +140,7 @@ Partial Public Class StyleManager
             Return
         End If
 
+        Dim bCopyFailed As Boolean = False
         If Not File.Exists(CustomStyleFile) Then
             'copy any existing custom style file
             For Each sPrev As String In TAMCommon.PreviousTAMs_CurrentUserStylePath
@@ -151,13 +152,15 @@ Partial Public Class StyleManager
                         Exit For
                     End If
                 Catch ex As Exception
+                    LogException("Exception copying custom style file from '" & sPrev & "': ", ex)
+                    bCopyFailed = True
                 End Try
             Next
         End If
 
         ' mpStyles is empty here because of the guard above, so this writes a custom file with no
         ' styles.
-        If Not File.Exists(CustomStyleFile) Then
+        If Not bCopyFailed AndAlso Not File.Exists(CustomStyleFile) Then
             'create an empty custom style file
             ReadWriteStepInfoStyle.SaveCustomStylesToFile(mpStyles)
         End If
