@@ -557,8 +557,9 @@ Public Class frmStyleManager
         End If
 
         Try
-            Dim pExportDlg As New frmImportExportStyles(mpManager)
-            pExportDlg.ShowDialog()
+            Using pExportDlg As New frmImportExportStyles(mpManager)
+                pExportDlg.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -625,7 +626,7 @@ Public Class frmStyleManager
             Exit Sub
         End If
 
-        Dim pWFD As New frmImportExportStyles(pStyleList)
+        Using pWFD As New frmImportExportStyles(pStyleList)
         pWFD.ShowDialog()
         Dim bStyleNameExists As Boolean = False
 
@@ -654,6 +655,7 @@ Public Class frmStyleManager
             End If
 
         End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -678,7 +680,7 @@ Public Class frmStyleManager
 
         If feary IsNot Nothing Then
             ' Create graphics object for measuring text
-            Dim gfx As System.Drawing.Graphics = Graphics.FromHwnd(Handle)
+            Using gfx As System.Drawing.Graphics = Graphics.FromHwnd(Handle)
             Dim iLevel As Integer = 0
             Dim iNameLength As Integer = 0
             Dim iMaxLength As Integer = 0
@@ -703,6 +705,7 @@ Public Class frmStyleManager
                 End If
             Next
             MoveSplitterTo(oPropertyGridView, iMaxLength)
+            End Using
         End If
     End Sub
 
