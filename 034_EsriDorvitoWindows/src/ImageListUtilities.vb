@@ -55,6 +55,8 @@ Public Class ImageListUtilities
 	  If Not imgList.Images.Empty Then
 
 		 Dim ilTemp As New ImageList()
+		 ilTemp.ColorDepth = imgList.ColorDepth
+		 ilTemp.ImageSize = imgList.ImageSize
 		 For Each img In imgList.Images
 			SetBitmapBackgroundTransparent(img, UsePixel)
 			ilTemp.Images.Add(img)
@@ -64,6 +66,7 @@ Public Class ImageListUtilities
 		 imgList.Images.Clear()
 		 CopyImages(ilTemp, imgList)
 		 ilTemp.Images.Clear()
+		 ilTemp.Dispose()
 		 ilTemp = Nothing
 	  End If
    End Sub
