@@ -175,6 +175,7 @@ Public Class MRUMenuItem
             ' Otherwise, we're about to reorder it. Set its Ordinal to 1
             ' before we do that.   
             mParentMenuItem.MenuItems.Remove(mruMenuItem)
+            mhtOrigItemText(MenuTextFromMRUItem(mruMenuItem)) = sItemText
             mruMenuItem.Text = "&1. " + _
                 MenuTextFromMRUItem(mruMenuItem)
         End If
@@ -319,7 +320,7 @@ Public Class MRUMenuItem
             ' Values are read by name, File01 to File09 and then File10, the same scheme
             ' WriteToRegisry uses, so File01 becomes the top entry. A missing or unreadable value
             ' reads as an empty string and is skipped.
-            For i = 1 To key.ValueCount
+            For i = 1 To Math.Min(key.ValueCount, mMaxItems)
                 MRUMenuText = ""
                 Try
                     If i = 10 Then
