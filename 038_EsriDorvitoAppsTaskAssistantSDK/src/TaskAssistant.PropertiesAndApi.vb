@@ -273,7 +273,9 @@ Partial Public Class TaskAssistant
                 mbIsDirty = True
 
             Catch ex As Exception
-
+                mbIsDirty = True
+                LogException("EnforceStepOrder: cannot reset steps:", ex)
+                Throw
             Finally
                 mbIgnoreEvents = bIgnoreEvents
             End Try
