@@ -339,6 +339,7 @@ Partial Public Class TaskAssistant
                         MsgBox(My.Resources.sDragDropError, MsgBoxStyle.Exclamation, My.Resources.sDragDropErrorCaption)
                         mbDragging = False
                         mptInitial = Point.Empty
+                        Return
                     End Try
 
                     Dim saFileNames(0) As String
@@ -588,7 +589,7 @@ Partial Public Class TaskAssistant
 
         ' Label is Nothing when the edit was cancelled, so nothing changes.
         If (e.Label IsNot Nothing) Then
-            If (nodeRenamed.Text.Length = 0) Then
+            If (e.Label.Length = 0) Then
                 e.CancelEdit = True
             Else
                 nodeRenamed.EndEdit(False)
@@ -776,7 +777,9 @@ Partial Public Class TaskAssistant
         If (e.Node.TreeView.LabelEdit) And (e.Node Is e.Node.TreeView.SelectedNode) Then Exit Sub
 
         ' The whole node area is cleared with the tree's back colour before anything is drawn.
-        e.Graphics.FillRectangle(New SolidBrush(tvwsteps.BackColor), e.Bounds)
+        Using backBrush As New SolidBrush(tvwsteps.BackColor)
+            e.Graphics.FillRectangle(backBrush, e.Bounds)
+        End Using
         Dim [step] As StepInfo = DirectCast(e.Node.Tag, StepInfo)
         Dim iconLeft As Integer = e.Node.Bounds.Left
 
@@ -856,8 +859,9 @@ Partial Public Class TaskAssistant
         Else
             ' Draw the background and node text for a node that is not selected.
             e.Graphics.FillRectangle(Brushes.White, nodeBounds)
-            Dim txtbrush As New SolidBrush(txtColor)
-            e.Graphics.DrawString(e.Node.Text, fnt, txtbrush, nodeBounds.Left, nodeBounds.Top)
+            Using txtbrush As New SolidBrush(txtColor)
+                e.Graphics.DrawString(e.Node.Text, fnt, txtbrush, nodeBounds.Left, nodeBounds.Top)
+            End Using
         End If
     End Sub
 End Class
