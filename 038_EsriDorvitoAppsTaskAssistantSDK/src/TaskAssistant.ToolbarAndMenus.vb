@@ -560,6 +560,7 @@ Partial Public Class TaskAssistant
             Else
                 With New frmAssociate(mpCurrentUserProfile, mCurrentWorkflow.FileName)
                     .ShowDialog(Me.ParentForm)
+                    .Dispose()
                 End With
                 ' The profile is written only after the association dialog has closed.
                 Call WriteUserProfileParameters(mpCurrentUserProfile)
@@ -606,6 +607,8 @@ Partial Public Class TaskAssistant
             prichat.MakeTransparent(clr)
             dlg.AboutHeaderImage = CType(prichat, Image)
             dlg.ShowDialog(Me.ParentForm)
+            dlg.Dispose()
+            prichat.Dispose()
 
         ElseIf mnuSender Is mnuCloseWorkflow Then
             If mbRunningInArcmap = True Then
