@@ -160,8 +160,11 @@ Partial Public Class TaskAssistant
                 ' Event logging is switched off during the bulk load and put back to its saved
                 ' value afterwards.
                 LogEvents = False
-                mWorkflowReader.LoadWorkflowFile(sFile, bAppend)
-                LogEvents = bSaveLogEvents
+                Try
+                    mWorkflowReader.LoadWorkflowFile(sFile, bAppend)
+                Finally
+                    LogEvents = bSaveLogEvents
+                End Try
                 OnEndLoadWorkflowFile(New WorkflowEventArgs(sFile, bAppend))
                 Log("ReadWorkflowFromFile - reading and loading xml finished")
 
@@ -493,7 +496,9 @@ Partial Public Class TaskAssistant
         Log("Writing workflow to '" & sFile & "'...")
 
         Dim bResult As Boolean = Me.WriteWorkflowToFile(sFile, False, True)
-        mbIsDirty = False
+        If bResult Then
+            mbIsDirty = False
+        End If
 
         ' A confirmation is shown only when the write succeeded.
         If bShowConfirmation Then
@@ -550,9 +555,8 @@ Partial Public Class TaskAssistant
                 Dim sModifyDate As String = ""
                 mCurrentWorkflow.FileName = sFile
                 TextFileIO.GetFileInfo(sFile, sCreationDate, sModifyDate)
-                ' LastSaved takes the creation date reported for the file, not the modification
-                ' date.
-                mCurrentWorkflow.LastSaved = sCreationDate
+                ' LastSaved takes the modification date reported for the file.
+                mCurrentWorkflow.LastSaved = sModifyDate
                 OnEndWriteWorkflowToFile(New WorkflowEventArgs(sFile))
             End If
 
