@@ -348,7 +348,10 @@ Partial Public Class TaskAssistant
 
     Private Function MeasureText(ByVal sText As String) As Size
         ' Measured with the tree's font so the width matches the drawn label.
-        Dim sizeText As Size = MyBase.CreateGraphics().MeasureString(sText, tvwsteps.Font).ToSize()
+        Dim sizeText As Size
+        Using g As Graphics = MyBase.CreateGraphics()
+            sizeText = g.MeasureString(sText, tvwsteps.Font).ToSize()
+        End Using
         Return sizeText
     End Function
 
@@ -591,7 +594,11 @@ Partial Public Class TaskAssistant
         End If
 
         tNode.ForeColor = fontColor
+        Dim oldFont As Font = tNode.NodeFont
         tNode.NodeFont = nodeFont
+        If Not oldFont Is Nothing AndAlso Not oldFont Is nodeFont AndAlso Not oldFont Is tvwsteps.Font Then
+            oldFont.Dispose()
+        End If
 
 
         If bRecurse Then
