@@ -20,6 +20,7 @@ Public Class MyTreeView
     Inherits TreeView
 
     Public Sub New()
+        AddNodeMouseClickHandler()
     End Sub
 
     Sub AddNodeMouseClickHandler()
@@ -223,6 +224,7 @@ Partial Public Class TaskAssistant
                 ' written after the dialog closes.
                 Dim frmAssoc As New frmAssociate(mpCurrentUserProfile, mCurrentWorkflow.FileName)
                 frmAssoc.ShowDialog(Me.ParentForm)
+                frmAssoc.Dispose()
                 WriteUserProfileParameters(mpCurrentUserProfile)
 
             Case enumWorkForTimer.enumStyleManager
@@ -253,8 +255,8 @@ Partial Public Class TaskAssistant
                 Me.tvwsteps.DrawMode = System.Windows.Forms.TreeViewDrawMode.OwnerDrawText
                 Me.tvwsteps.ImageList = Nothing
                 Me.tvwsteps.Refresh()
+                Me.tvwsteps.ContextMenu = Nothing
             End If
-            Me.tvwsteps.ContextMenu = Nothing
         End If
     End Sub
 
