@@ -83,16 +83,16 @@ Partial Public Class TaskAssistant
             components.Dispose()
         End If
 
-        ' Monitoring is stopped whatever the value of disposing, so finalizer-driven disposal also
-        ' ends it.
-        If mClipboardMonitor IsNot Nothing Then
+        ' Monitoring is stopped only when disposing is true, so finalizer-driven disposal leaves
+        ' managed objects untouched.
+        If disposing AndAlso mClipboardMonitor IsNot Nothing Then
             If mClipboardMonitor.IsMonitoring = True Then mClipboardMonitor.StopMonitoring()
             mClipboardMonitor = Nothing
         End If
 
         ' The recent-workflow list is persisted only at run time and not in view-only mode, so the
         ' designer and view-only hosts leave it untouched.
-        If Not DesignMode AndAlso Not Mode = enumTAMode.modeViewOnly Then
+        If disposing AndAlso Not DesignMode AndAlso Not Mode = enumTAMode.modeViewOnly Then
             ' The open workflow is added before the list is written, so it is saved as a recent
             ' entry. A workflow with an empty file name is skipped.
             If mCurrentWorkflow.FileName.Length > 0 Then AddToMRUList(mCurrentWorkflow.FileName)
