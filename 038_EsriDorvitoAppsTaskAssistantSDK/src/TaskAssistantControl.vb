@@ -388,8 +388,11 @@ Partial Public Class TaskAssistant
                                         pStep.ClearArcGISProperties()
                                     End If
                                     AddNewStep(pStep, pSelectedNode)
+                                Else
+                                    Throw New InvalidOperationException("PasteWorkflow: clipboard xml has no root_task or task_step")
                                 End If
                             Catch
+                                Throw
                             Finally
                                 oDoc = Nothing
                             End Try
