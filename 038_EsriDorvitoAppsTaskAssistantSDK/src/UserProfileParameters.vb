@@ -153,7 +153,7 @@ Public Class UserProfileParameters
     ''' </summary>
     Public Sub RemoveMxdAssocations()
 
-        For Each sKey As String In Me.UserParams.RawParameters.Keys
+        For Each sKey As String In New ArrayList(Me.UserParams.RawParameters.Keys)
 
             If sKey.EndsWith(".mxd") Then
                 UserParams.Remove(sKey)
