@@ -213,9 +213,9 @@ Public Class WorkflowInfo
     ''' LastSaved are not written.
     ''' </summary>
     Public Sub WriteToWorkflowXMLString(ByVal sBuf As StringBuilder)
-        sBuf.Append(StepInfoGlobal.sTab + "<Author>" + msAuthor + "</Author>" + vbCrLf)
-        sBuf.Append(StepInfoGlobal.sTab + "<GUID>" + msGuid + "</GUID>" + vbCrLf)
-        sBuf.Append(StepInfoGlobal.sTab + "<Version>" + msVersion + "</Version>" + vbCrLf)
+        sBuf.Append(StepInfoGlobal.sTab + "<Author>" + System.Security.SecurityElement.Escape(msAuthor) + "</Author>" + vbCrLf)
+        sBuf.Append(StepInfoGlobal.sTab + "<GUID>" + System.Security.SecurityElement.Escape(msGuid) + "</GUID>" + vbCrLf)
+        sBuf.Append(StepInfoGlobal.sTab + "<Version>" + System.Security.SecurityElement.Escape(msVersion) + "</Version>" + vbCrLf)
         sBuf.Append(StepInfoGlobal.sTab + "<log>" + mbLogHistory.ToString + "</log>" + vbCrLf)
         sBuf.Append(StepInfoGlobal.sTab + "<LockSteps>" + mbLockStep.ToString + "</LockSteps>" + vbCrLf)
         sBuf.Append(StepInfoGlobal.sTab + "<EvalSteps>" + mbEvaluateSteps.ToString + "</EvalSteps>" + vbCrLf)
