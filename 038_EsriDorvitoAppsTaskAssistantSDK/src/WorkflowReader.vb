@@ -137,7 +137,7 @@ Friend Class WorkflowReader
 
         ' here we test for IDs that exist but dialog is not found in TAM.
         sXPath = "//arcmapcmditem[starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.MeasureTool') or " _
-                & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.FindCommand') or " _
+                & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.Findcommand') or " _
                 & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.IdentifyTool')]"
         pXNode = domWorkflow.SelectSingleNode(sXPath)
         If pXNode IsNot Nothing Then
@@ -267,7 +267,7 @@ Friend Class WorkflowReader
             'error FindCommand:2.1 to FindCommands:2.X.FindFeaturesCommand (with parameter changes)
             'error IdentifyTool:3.1 to IdentifyAttributeCommands:2.1.IdentifyCommand
             sXPath = "//arcmapcmditem[starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.MeasureTool') or " _
-                    & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.FindCommand') or " _
+                    & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.Findcommand') or " _
                     & "starts-with(normalize-space(translate(.,'CS','cs')),'esriArcMapUI.IdentifyTool')]"
             pNodeIter = pNav.Select(sXPath)
             If (pNodeIter IsNot Nothing) And (pNodeIter.Count > 0) Then
@@ -497,7 +497,7 @@ Friend Class WorkflowReader
             ' If the transform is missing, the user is asked to pick one. The result is Nothing if
             ' the user cancels this question, "" if the file dialog returns nothing, or else the
             ' chosen path.
-            If MsgBox(String.Format(My.Resources.sTransformFileLoadError, sTransformFileName), MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.Critical, My.Resources.sTransformFileCaption) = MsgBoxResult.Ok Then
+            If MsgBox(String.Format(My.Resources.sTransformFileLoadError, sTransformFileName), MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, My.Resources.sTransformFileCaption) = MsgBoxResult.Ok Then
                 Dim pComDlg As New CommonDlgSupport()
                 pComDlg.InitialFolder = TAConfig.Instance.InstallDataPath
                 Dim pParentWindow As IWin32Window = Nothing
@@ -570,7 +570,9 @@ Friend Class WorkflowReader
             ' The file's timestamp is recorded as the workflow's last-saved time for statistics.
             ' This runs after loading, which may have replaced WorkflowItem data.
             TextFileIO.GetFileInfo(sFileName, strTime, strAge)
-            mta.WorkflowItem.LastSaved = strTime
+            If mta IsNot Nothing Then
+                mta.WorkflowItem.LastSaved = strTime
+            End If
         End If
     End Sub
 
@@ -670,9 +672,16 @@ Friend Class WorkflowReader
                 End If
 
                 Dim pNode As XmlNode
-                For Each pNode In pList
-                    LoadWorkflowSteps(pNode, tNodeStart, tNodeSibling)
-                Next
+                If tNodeSibling Is Nothing Then
+                    For Each pNode In pList
+                        LoadWorkflowSteps(pNode, tNodeStart, tNodeSibling)
+                    Next
+                Else
+                    ' Each step goes just after the same sibling, so they are added last to first.
+                    For i As Integer = pList.Count - 1 To 0 Step -1
+                        LoadWorkflowSteps(pList(i), tNodeStart, tNodeSibling)
+                    Next
+                End If
             End If
         End If
     End Sub
