@@ -358,8 +358,9 @@ Public Class frmValidate
                             'pull out the entry for the layer that came in and replace it with the new layer (that exists in the current datafame)
                             Dim currLayer As LayerInfo = Nothing
                             ' The old layer is found by name, ignoring case.
-                            For Each currLayer In currStepInfo.LayerInfo
-                                If currLayer.Name.ToLower.CompareTo(layerName.ToLower) = 0 Then
+                            For Each layerItem As LayerInfo In currStepInfo.LayerInfo
+                                If layerItem.Name.ToLower.CompareTo(layerName.ToLower) = 0 Then
+                                    currLayer = layerItem
                                     Exit For
                                 End If
                             Next
@@ -430,7 +431,9 @@ Public Class frmValidate
     Private Sub tvwStepItems_DrawNode(sender As Object, e As DrawTreeNodeEventArgs) Handles tvwStepItems.DrawNode
         ' The whole row is cleared first, because the text rectangle below may not cover the
         ' node's full bounds.
-        e.Graphics.FillRectangle(New SolidBrush(Me.tvwStepItems.BackColor), e.Bounds)
+        Using backBrush As New SolidBrush(Me.tvwStepItems.BackColor)
+            e.Graphics.FillRectangle(backBrush, e.Bounds)
+        End Using
 
         If Not e.Node Is Nothing Then
             If e.Node.IsVisible Then
