@@ -36,7 +36,7 @@ Public Class ComInterop
 
     ' This is a maximum size on the character buffer that must  be supplied
     ' to retrieve the description of the category.
-    Public Const CATDESC_MAX As Integer = 128 + 1
+    Public Const CATDESC_MAX As Integer = 128
 
 #End Region
 
@@ -95,7 +95,7 @@ Public Class ComInterop
         CLASS_E_NOAGGREGATION = &H80040110 ' This class cannot be created as part of an aggregate.
 
         E_NOINTERFACE = &H80004002 ' The specific interface is not supported by the object
-        E_INVALIDARG = &H80007005  ' One or more arguments are not valid
+        E_INVALIDARG = &H80070057  ' One or more arguments are not valid
         E_POINTER = &H80004003     ' Invalid pointer
     End Enum
 
@@ -107,7 +107,7 @@ Public Class ComInterop
         ''' <summary>
         ''' The layout is sequential, so field order and sizes must match the native struct.
         ''' CharSet Unicode with SizeConst CATDESC_MAX makes the description an inline buffer of
-        ''' 129 UTF-16 characters (258 bytes). A longer string is cut to 128 characters plus the
+        ''' 128 UTF-16 characters (256 bytes). A longer string is cut to 127 characters plus the
         ''' terminator.
         ''' </summary>
         Public catid As Guid ' Category Id
@@ -118,14 +118,14 @@ Public Class ComInterop
         Public lcid As Integer
         ' Localized name of category,  a null terminated Unicode string. The
         ' maximum length, including the trailing null character, is defined by
-        ' CATDESC_MAX. The string should be no longer than 128 characters,
+        ' CATDESC_MAX. The string should be no longer than 127 characters,
         ' excluding the trailing null character.
 
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=ComInterop.CATDESC_MAX)> _
         Public szDescription As String
 
         ''' <summary>
-        ''' Fills the description with CATDESC_MAX (129) spaces so the field is not Nothing when
+        ''' Fills the description with CATDESC_MAX (128) spaces so the field is not Nothing when
         ''' marshaled. The enumerator's output replaces it.
         ''' </summary>
         Public Sub Init()
