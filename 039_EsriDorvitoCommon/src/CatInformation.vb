@@ -32,7 +32,7 @@ Public Class CatInformation
     Public Function GetClassesForCategory(ByVal guidCATID As Guid) As ComInterop.IEnumGuid
         Dim mipEnumIID As ComInterop.IEnumGuid
         Try
-            Dim rgCATID(1) As Guid
+            Dim rgCATID(0) As Guid
             rgCATID(0) = guidCATID
             Dim rgReqCatid(1) As Guid
             mipEnumIID = mipCatInfo.EnumClassesOfCategories(rgCATID.Length, rgCATID, 0, rgReqCatid)
