@@ -117,7 +117,7 @@ Public Class WindowsPinvoke
         ByRef lpSource As IntPtr, _
         ByVal dwMessageId As Integer, _
         ByVal dwLanguageId As Integer, _
-        <Out()> ByRef lpBuffer As StringBuilder, _
+        <Out()> ByVal lpBuffer As StringBuilder, _
         ByVal nSize As Integer, _
         ByRef Arguments As IntPtr _
         ) As Integer
