@@ -334,8 +334,8 @@ Public Class FeatureLayerHelper
                             If sName.Length > 0 Then
                                 SubType = New LayerSubtype(sName, iCode)
                                 mhtSubtypes.Add(sName, SubType)
-                                sName = ipEnumSubtype.Next(iCode)
                             End If
+                            sName = ipEnumSubtype.Next(iCode)
                         Loop
                     End If
                 Catch ex As Exception
