@@ -48,7 +48,7 @@ Public Class BaseMap
             p.y = CInt(tol)
             ' The esriTransformSize flag converts a distance rather than a location, so the result
             ' does not depend on where the map is panned.
-            ipTransform.TransformCoords(tmp, p, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformForward)
+            ipTransform.TransformCoords(tmp, p, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformReverse)
             rslt = tmp.X
         Catch ex As Exception
             LogException("Exception in ConvertToMapDist:", ex)
@@ -70,7 +70,7 @@ Public Class BaseMap
             Dim mPoint As New WKSPoint
             mPoint.X = tolInMapUnits
             mPoint.Y = tolInMapUnits
-            ipSD.DisplayTransformation.TransformCoords(mPoint, tmp, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformReverse)
+            ipSD.DisplayTransformation.TransformCoords(mPoint, tmp, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformForward)
             rslt = tmp.x
         Catch ex As Exception
             LogException("Exception in ConvertToDeviceUnits:", ex)

@@ -141,7 +141,7 @@ namespace ESRI.ArcGIS.Display
         public void TransformCoords(ref WKSPoint mapPoints, ref tagPOINT devPoints, int numPoints, int options)
         {
             bool size = (options & (int)esriTransformDirection.esriTransformSize) != 0;
-            if ((options & (int)esriTransformDirection.esriTransformReverse) != 0)
+            if ((options & (int)esriTransformDirection.esriTransformForward) != 0)
             {
                 PointF p = size ? new PointF((float)(mapPoints.X * Scale), (float)(mapPoints.Y * Scale)) : ToDevice(mapPoints.X, mapPoints.Y);
                 devPoints.x = (int)Math.Round(p.X); devPoints.y = (int)Math.Round(p.Y);
@@ -277,6 +277,6 @@ namespace ESRI.ArcGIS.Display
     public interface ITextSymbol { }
     public struct tagPOINT { public int x, y; }
     public enum esriRasterOpCode { esriROPCopyPen, esriROPNotXOrPen, esriROPXOrPen }
-    /// <summary>TransformCoords options: Forward goes from device to map, Reverse from map to device; Size converts distances, not positions.</summary>
+    /// <summary>TransformCoords options: Forward goes from map to device, Reverse from device to map; Size converts distances, not positions.</summary>
     public enum esriTransformDirection { esriTransformForward = 1, esriTransformReverse = 2, esriTransformSize = 4 }
 }
