@@ -111,7 +111,7 @@ Public Class DorvitoContentsView
                     LogException("Exception removing object '" & iter.Current().ToString & "' from TOC:", ex)
                 End Try
             End While
-            If is1.Count > 0 Then
+            If bRefresh AndAlso is1.Count > 0 Then
                 Me.mipContentsView.Refresh(is1)
             End If
         End If
@@ -136,7 +136,7 @@ Public Class DorvitoContentsView
                     LogException("Exception adding object '" & iter.Current().ToString & "' from TOC:", ex)
                 End Try
             End While
-            If is1.Count > 0 Then
+            If bRefresh AndAlso is1.Count > 0 Then
                 Me.mipContentsView.Refresh(is1)
             End If
         End If
