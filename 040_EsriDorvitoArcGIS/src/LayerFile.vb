@@ -160,6 +160,7 @@ Public Class LayerFile
             pGxFile.Path = sLayerFile
             pGxFile.[New]()
             Me.Layer = ipLayer
+            pGxFile.Save()
         Catch ex As Exception
             Throw New ApplicationException("Exception in MakeNew:", ex)
         End Try
@@ -318,7 +319,7 @@ Public Class LayerFileReader
             For Each de As DictionaryEntry In msLayerList
                 Dim pLayerFile As LayerFile = CType(de.Value, LayerFile)
                 If Not pLayerFile.IsCompositeLayer Then
-                    If sLayersAlreadyInMap.ToString.IndexOf(pLayerFile.Name & ";") < 0 Then
+                    If sLayersAlreadyInMap.ToString.IndexOf(";" & pLayerFile.Name & ";") < 0 Then
                         If bAddLayersToTop Then
                             pLayerFile.InsertToMap(ipMap)
                         Else
@@ -338,7 +339,7 @@ Public Class LayerFileReader
             For Each de As DictionaryEntry In msLayerList
                 Dim pLayerFile As LayerFile = CType(de.Value, LayerFile)
                 If Not pLayerFile.IsCompositeLayer Then
-                    If sLayersAlreadyInMap.ToString.IndexOf(pLayerFile.Name & ";") < 0 Then
+                    If sLayersAlreadyInMap.ToString.IndexOf(";" & pLayerFile.Name & ";") < 0 Then
                         ' Visibility is set before the layer joins the group. The group itself
                         ' is added to the map even if every standalone layer was skipped and
                         ' it is empty.
@@ -385,7 +386,7 @@ Public Class LayerFileReader
         For Each de As DictionaryEntry In msLayerList
             Dim pLayerFile As LayerFile = CType(de.Value, LayerFile)
             If Not pLayerFile.IsCompositeLayer Then
-                If sLayersAlreadyInMap.ToString.IndexOf(pLayerFile.Name & ";") < 0 Then
+                If sLayersAlreadyInMap.ToString.IndexOf(";" & pLayerFile.Name & ";") < 0 Then
                     If bAddLayersToTop Then
                         pLayerFile.InsertToMap(ipMap)
                     Else

@@ -17,7 +17,7 @@ namespace ESRI.ArcGIS.Catalog
     public interface IGxObjectWizard { void Invoke(int hParent); }
 
 
-    public interface IGxFile { string Path { get; set; } void New(); }
+    public interface IGxFile { string Path { get; set; } void New(); void Save(); }
     public interface IGxCatalogDefaultDatabase { Geodatabase.IWorkspaceName DefaultDatabaseName { get; } }
     /// <summary>
     /// A layer file: the layer's name, visibility and selectability, its sub-layers, and where a feature
@@ -28,7 +28,8 @@ namespace ESRI.ArcGIS.Catalog
         private Carto.ILayer m_layer;
         public string Path { get; set; }
         public void New() { m_layer = null; System.IO.File.WriteAllText(Path, ""); }
-        /// <summary>Read from the file on first use; setting it writes the file.</summary>
+        public void Save() { Write(m_layer).Save(Path); }
+        /// <summary>Read from the file on first use; Save writes it.</summary>
         public Carto.ILayer Layer
         {
             get
@@ -36,7 +37,7 @@ namespace ESRI.ArcGIS.Catalog
                 if (m_layer == null && System.IO.File.Exists(Path) && new System.IO.FileInfo(Path).Length > 0) m_layer = Read(XElement.Load(Path));
                 return m_layer;
             }
-            set { m_layer = value; Write(value).Save(Path); }
+            set { m_layer = value; }
         }
         private static XElement Write(Carto.ILayer layer)
         {
