@@ -513,9 +513,9 @@ Public Class BaseLayerSource : Implements IComparable
                 pFeatureLayerDef.DefinitionExpression = mWhereClause
             ElseIf (mWhereClause.Length < 1) Then
                 pFeatureLayerDef.DefinitionExpression = ""
-            ElseIf pFeatureLayerDef.DefinitionExpression.IndexOf(mWhereClause) < 0 Then
-                'We have an existing filter and a new filter to be applied
-                pFeatureLayerDef.DefinitionExpression = pFeatureLayerDef.DefinitionExpression & " AND " & mWhereClause
+            ElseIf String.Compare(pFeatureLayerDef.DefinitionExpression, mWhereClause) <> 0 Then
+                'We have an existing filter and a new filter to replace it
+                pFeatureLayerDef.DefinitionExpression = mWhereClause
             End If
 
         Catch ex As System.Runtime.InteropServices.COMException
