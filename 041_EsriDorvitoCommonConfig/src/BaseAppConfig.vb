@@ -122,6 +122,7 @@ Public MustInherit Class BaseAppConfig
         ' is not read again. msSectionName ends up holding the last section initialised, and
         ' that is the only one Save writes.
         If mhtSections.Contains(sSectionName) Then
+            mpParams = TryCast(mhtSections(sSectionName), ConfigParameters)
         Else
             mhtSections.Add(sSectionName, sSectionName)
             msSectionName = sSectionName
@@ -154,6 +155,7 @@ Public MustInherit Class BaseAppConfig
                     mpParams = New ConfigParameters(sSectionName)
                 End If
             End Try
+            mhtSections(sSectionName) = mpParams
         End If
 
     End Sub   ' Init
