@@ -505,8 +505,8 @@ Public Class ConfigParameters
     ''' <remarks></remarks>
     Public Shared Function ReadFromXMLString(ByVal strName As String, ByVal strXML As String) As ConfigParameters
         ' A Nothing strXML throws NullReferenceException on Trim, and blank text throws
-        ' ApplicationException. Any failure inside the Try below is swallowed and leaves
-        ' nvcParam Nothing, the same as XML that yields no tables.
+        ' ApplicationException. Any failure inside the Try below is rethrown as
+        ' ApplicationException. XML that yields no tables leaves nvcParam Nothing.
         Dim nvcParam As NameValueCollection = Nothing, reader As XmlReader, ds As DataSet
         ' Does it exist?
         If Not strXML.Trim.Length > 0 Then
@@ -514,7 +514,7 @@ Public Class ConfigParameters
             Throw New ApplicationException("No xml was provided.")
         End If
         ' Only the first table the DataSet infers is used, and other tables in the text are
-        ' ignored. Errors from DataTableToNVC are swallowed too.
+        ' ignored. Errors from DataTableToNVC are rethrown too.
         Try
             ' Create a XML reader
             reader = XmlReader.Create(New StringReader(strXML))
@@ -527,7 +527,8 @@ Public Class ConfigParameters
                 nvcParam = NVCHelper.DataTableToNVC(ds.Tables(0))
             End If
         Catch ex As Exception
-            ' Ignore errors
+            ' Report the failure
+            Throw New ApplicationException("Unable to read the xml.", ex)
         End Try
         ' Return a reference to the Configuration Parameters
         Return New ConfigParameters(strName, nvcParam)
@@ -554,8 +555,8 @@ Public Class ConfigParameters
             ' No, then throw an exception
             Throw New ApplicationException("The xml configuration file '" & strXMLConfigFile & "' does not exist.")
         End If
-        ' Open and parse errors are swallowed, so a malformed file, or one that cannot be
-        ' opened after the existence check, gives the same result as a file with no tables.
+        ' Open and parse errors are rethrown as ApplicationException, so a malformed file, or
+        ' one that cannot be opened after the existence check, is reported to the caller.
         Try
             ds = New DataSet
             ' Read the if from the XML file into a dataset
@@ -569,7 +570,8 @@ Public Class ConfigParameters
                 nvcParam = NVCHelper.DataTableToNVC(ds.Tables(0))
             End If
         Catch ex As Exception
-            ' Ignore errors
+            ' Report the failure
+            Throw New ApplicationException("Unable to read the xml configuration file '" & strXMLConfigFile & "'.", ex)
         End Try
         ' Return a reference to the Configuration Parameters
         Return New ConfigParameters(strName, nvcParam)
@@ -911,8 +913,8 @@ Public MustInherit Class DecryptEncryptParameters
         ' no flag key at all, every parameter is transformed. With only
         ' CryptoEncryptedGIS="false" present, no parameter is transformed. With
         ' CryptoEncryptedConnectStrings="true" and keys ConnectStringMain and GisUrl, only
-        ' ConnectStringMain is transformed. CryptoEncryptedAll="true" also selects the flag
-        ' keys themselves.
+        ' ConnectStringMain is transformed. CryptoEncryptedAll="true" selects every key except
+        ' the flag keys themselves.
         Dim sFlags() As String = {"CryptoEncryptedAll", _
                                   "CryptoEncryptedConnectStrings", _
                                   "CryptoEncryptedGIS"}
@@ -930,6 +932,10 @@ Public MustInherit Class DecryptEncryptParameters
             ' Reached only when none of the three flag keys exists, so a section without flags
             ' has every value transformed.
             Return True
+        End If
+        ' The flag keys themselves are never transformed
+        If Array.IndexOf(sFlags, sParameterName) >= 0 Then
+            Return False
         End If
         ' Only use parameters that meet any of the flags
         Return pParams.ReadBoolean("CryptoEncryptedAll") _
