@@ -288,9 +288,9 @@ Public Class MxdEventHandler
     ''' Detaches listeners to host app so as to be no longer notified by IActiveViews
     ''' </summary>
     Private Sub ClearActiveViewEvents()
-    ' Handlers are detached from whatever map currently has focus, not from m_Map. If the document
-    ' has no focus map, nothing is detached and m_Map keeps its value.
-    Dim pMap As IMap = CType(CType(m_ipApp.Document, IMxDocument).FocusMap, Map)
+    ' Handlers are detached from m_Map, the map they were attached to. If no map is wired,
+    ' nothing is detached.
+    Dim pMap As IMap = m_Map
 
     If (pMap IsNot Nothing) Then
       ' Resetting m_Map lets the next WireUpActiveViewEvents pass its identity check and attach
