@@ -165,7 +165,7 @@ Public Class AssemblyHelper
         nvcCustAttr.Add("MajorVersion", myFVI.ProductMajorPart.ToString)
         nvcCustAttr.Add("MinorVersion", myFVI.ProductMinorPart.ToString)
         nvcCustAttr.Add("BuildNumber", myFVI.ProductBuildPart.ToString)
-        nvcCustAttr.Add("ProductVersion", myFVI.ProductVersion.ToString)
+        nvcCustAttr.Add("ProductVersion", myFVI.ProductVersion)
 
         'set defaults for not found custom attributes
         If bTitle = False Then nvcCustAttr.Add("Title", "")
