@@ -89,7 +89,8 @@ Public Class NVCHelper
             'only take the first one found
             For Each key In nvcSource.Keys
                 ' Only the first value survives, so extra values of multi-valued keys are dropped.
-                nvcRtn.Item(key) = nvcSource.GetValues(key)(0)
+                Dim values As String() = nvcSource.GetValues(key)
+                nvcRtn.Item(key) = If(values Is Nothing, Nothing, values(0))
             Next
         Else
             'nvcTarget is nothing.
