@@ -51,6 +51,7 @@ Public Class RegistryHelper
         Dim bFound As Boolean = False
         ' Cleared first, so a failed open leaves IsInitialized False even if a key was open
         ' before.
+        If mrKey IsNot Nothing Then mrKey.Close()
         mrKey = Nothing
 
         Try
