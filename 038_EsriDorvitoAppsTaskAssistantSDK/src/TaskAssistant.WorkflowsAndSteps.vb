@@ -296,8 +296,11 @@ Partial Public Class TaskAssistant
 
                 OnBeginLoadWorkflowXML(New WorkflowXMLEventArgs(sWorkflowXML, bAppend))
                 LogEvents = False
-                mWorkflowReader.LoadWorkflowXML(tNodeStart, tNodeSibling, sWorkflowXML, bAppend)
-                LogEvents = bSaveLogEvents
+                Try
+                    mWorkflowReader.LoadWorkflowXML(tNodeStart, tNodeSibling, sWorkflowXML, bAppend)
+                Finally
+                    LogEvents = bSaveLogEvents
+                End Try
                 OnEndLoadWorkflowXML(New WorkflowXMLEventArgs(sWorkflowXML, bAppend))
             Catch e As ApplicationException
                 MsgBox(My.Resources.Resources.sWorkflowLoadError & e.Message, MsgBoxStyle.Exclamation, My.Resources.Resources.sWorkflowLoadErrorCaption2)
