@@ -532,8 +532,9 @@ Partial Public Class TaskAssistant
 
         ClearCutNode()
         Log("Writing workflow to '" & sWorkflowFile & "'...")
-        Me.WriteWorkflowToFile(sWorkflowFile, False, True)
-        mbIsDirty = False
+        If Me.WriteWorkflowToFile(sWorkflowFile, False, True) Then
+            mbIsDirty = False
+        End If
     End Sub
 
     ''' <summary>Writes current workflow to a TAM file.</summary>
