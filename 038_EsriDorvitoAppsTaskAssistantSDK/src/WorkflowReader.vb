@@ -571,7 +571,7 @@ Friend Class WorkflowReader
             ' This runs after loading, which may have replaced WorkflowItem data.
             TextFileIO.GetFileInfo(sFileName, strTime, strAge)
             If mta IsNot Nothing Then
-                mta.WorkflowItem.LastSaved = strTime
+                mta.WorkflowItem.LastSaved = strAge
             End If
         End If
     End Sub
