@@ -830,7 +830,7 @@ Friend Class WorkflowReader
             End If
         Catch ex As Exception
             sTransformContent = ""
-            MsgBox(My.Resources.sWorkflowConvertError2, MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, My.Resources.sWorkflowConvertErrorCaption2)
+            MsgBox(My.Resources.sWorkflowConvertError2, MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, My.Resources.sWorkflowConvertErrorCaption2)
             ' The error is shown and then rethrown. ReadWorkflowFile and ReadWorkflowXML catch it,
             ' log it, and return "".
             Throw
