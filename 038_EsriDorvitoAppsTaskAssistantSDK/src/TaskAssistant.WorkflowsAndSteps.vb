@@ -569,13 +569,13 @@ Partial Public Class TaskAssistant
             If bNoMessages Then
                 Throw
             End If
-            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError3, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
+            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError3, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
         Catch e As Exception
             bSucceeded = False
             If bNoMessages Then
                 Throw
             End If
-            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError4, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
+            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError4, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
         Finally
             Cursor = Cursors.Default
         End Try
