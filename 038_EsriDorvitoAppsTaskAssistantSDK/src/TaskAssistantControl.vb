@@ -36,7 +36,7 @@ Partial Public Class TaskAssistant
         If pStep Is Nothing Then
             ' Are you sure you want to delete the whole workflow !!!!
             If MsgBox(My.Resources.sNodesDeleteAll,
-                MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical,
+                MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical,
                 My.Resources.sNodesDeleteCaption) = MsgBoxResult.Yes Then
                 CloseWorkflow(True)
             End If
@@ -55,7 +55,7 @@ Partial Public Class TaskAssistant
         If node Is Nothing Then
             ' Are you sure you want to delete the whole workflow !!!!
             If MsgBox(My.Resources.sNodesDeleteAll2,
-                MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical,
+                MsgBoxStyle.YesNo + MsgBoxStyle.Critical,
                 My.Resources.sNodesDeleteCaption2) = MsgBoxResult.Yes Then
                 CloseWorkflow(False)
             End If
@@ -122,7 +122,7 @@ Partial Public Class TaskAssistant
             BeginCloseWorkflow(False)
         Else
             ' No workflow currently loaded - error closing workflow.
-            MsgBox(My.Resources.sWorkflowCloseError, MsgBoxStyle.Question +
+            MsgBox(My.Resources.sWorkflowCloseError,
             MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, My.Resources.sWorkflowCloseErrorCaption)
         End If
     End Sub
@@ -158,7 +158,7 @@ Partial Public Class TaskAssistant
                     If tvwsteps.Nodes.Count >= 2 Then
                         ' Are you sure you want to close ALL workflows?
                         resp = MsgBox(My.Resources.sWorkflowCloseAll, MsgBoxStyle.Critical +
-                            MsgBoxStyle.OkCancel + MsgBoxStyle.Question, My.Resources.sWorkflowCloseAllCaption)
+                            MsgBoxStyle.OkCancel, My.Resources.sWorkflowCloseAllCaption)
                         If resp <> MsgBoxResult.Ok Then
                             Return
                         End If
@@ -281,7 +281,7 @@ Partial Public Class TaskAssistant
                 Log("PasteWorkflow: data is String but is not xml")
                 ' Steps cannot be copied from other applications. Only from within Task Assistant.
                 MsgBox(My.Resources.sWorkflowPasteError,
-                    MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, My.Resources.sWorkflowPasteErrorCaption)
+                    MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, My.Resources.sWorkflowPasteErrorCaption)
             Else
                 Dim pSelectedNode As TreeNode
                 If bUseSelectedNode Then
@@ -295,7 +295,7 @@ Partial Public Class TaskAssistant
                     If mtvwWrapper.NodeHasNodeAsParent(pSelectedNode, mNodeCut) Then
                         ' Cannot paste workflow into itself.
                         MsgBox(My.Resources.sNodePasteError,
-                            MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, My.Resources.sNodePasteErrorCaption)
+                            MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, My.Resources.sNodePasteErrorCaption)
                         Return
                     End If
                 End If
@@ -401,7 +401,7 @@ Partial Public Class TaskAssistant
                         LogException("PasteWorkflow: ", ex)
                         ' An error has occurred pasting from clipboard. Steps that are being pasted must be contained in a workflow.
                         MsgBox(My.Resources.sWorkflowPasteError2,
-                            MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, My.Resources.sWorkflowPasteErrorCaption)
+                            MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, My.Resources.sWorkflowPasteErrorCaption)
                         ClearCutNode()
                         Return
                     Finally
