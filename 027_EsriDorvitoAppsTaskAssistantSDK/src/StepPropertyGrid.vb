@@ -734,10 +734,9 @@ Imports Esri.Dorvito.Windows.Component
             sConfigFile = CommonDlgSupport.OpenFile(ParentForm, sOpeningMsg, CommonDlgSupport.XMLFILEFILTER)
         Else
             If Not File.Exists(sConfigFile) Then
-                ' The button bits combine as 1 Or 2 = 3 (YesNoCancel) and the icon bits as 16 Or
-                ' 32 = 48 (Exclamation). Only Yes goes on to the browse dialog. No or Cancel
-                ' returns False.
-                Dim result As Integer = MsgBox(String.Format(My.Resources.sConfigFileBrowseMsg, sConfigFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, My.Resources.sConfigFileNotFoundError)
+                ' The button bits combine as 1 Or 2 = 3 (YesNoCancel). Only Yes goes on to the
+                ' browse dialog. No or Cancel returns False.
+                Dim result As Integer = MsgBox(String.Format(My.Resources.sConfigFileBrowseMsg, sConfigFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Critical, My.Resources.sConfigFileNotFoundError)
                 If result <> MsgBoxResult.Yes Then Exit Function
                 sConfigFile = CommonDlgSupport.OpenFile(ParentForm, sOpeningMsg, CommonDlgSupport.XMLFILEFILTER)
             End If
