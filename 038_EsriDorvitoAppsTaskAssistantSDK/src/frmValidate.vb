@@ -342,6 +342,7 @@ Public Class frmValidate
                     Try
 						Dim fixDataFrame As New frmFixDataframe()
 						newPropVal = fixDataFrame.GetNewDataFrame(valItem.ValidationMsg, StepConfiguration.Instance.GetDataFrameNames)
+						fixDataFrame.Dispose()
                         If newPropVal.Length > 0 Then
                             currStepInfo.DataFrame = newPropVal
                         End If
@@ -353,6 +354,7 @@ Public Class frmValidate
                         Dim layerName As String = valItem.GetErrorItem
                         Dim fixLayer As New frmFixLayer()
                         newPropVal = fixLayer.GetNewLayer(valItem.ValidationMsg, StepConfiguration.Instance.GetLayerItems(currStepInfo.DataFrame))
+                        fixLayer.Dispose()
                         If newPropVal.Length > 0 Then
                             'modifying collection layerinfo.
                             'pull out the entry for the layer that came in and replace it with the new layer (that exists in the current datafame)
@@ -382,6 +384,7 @@ Public Class frmValidate
 
                         Dim fixTargetLayer As New frmFixTargetLayer()
                         Dim newTargetLayerItem As TargetLayerItem = fixTargetLayer.GetNewTargetLayer(valItem.ValidationMsg, StepConfiguration.Instance.GetLayerItems(currStepInfo.DataFrame))
+                        fixTargetLayer.Dispose()
                         If Not newTargetLayerItem Is Nothing Then
                             ' The chosen target layer is tied to the step's current data frame.
                             newTargetLayerItem.DataFrameName = currStepInfo.DataFrame
@@ -398,6 +401,7 @@ Public Class frmValidate
                     Try
                         Dim fixTemplate As New frmFixTemplate()
                         Dim newTemplateItem As StepTemplateInfo = fixTemplate.GetNewTemplate(valItem.ValidationMsg, StepConfiguration.Instance.GetLayerItems(currStepInfo.DataFrame), StepConfiguration.Instance.GetCompositeTemplates(currStepInfo.DataFrame), currStepInfo.TemplateItem)
+                        fixTemplate.Dispose()
                         If Not newTemplateItem Is Nothing Then
                             currStepInfo.ForceProperties = True
                             ' Only the layer and template names are copied into the existing
