@@ -459,6 +459,7 @@ Partial Public Class TaskAssistant
         Dim frmProps As New WorkflowProperties
         AddHandler frmProps.WorkflowPropertiesModified, AddressOf WorkflowPropertiesModified
         frmProps.ShowWorkflowProperties(mCurrentWorkflow, mMode = enumTAMode.modeExecuteOnly)
+        frmProps.Dispose()
     End Sub
 
     Private Sub WorkflowPropertiesModified(ByVal sender As Object, ByVal e As WorkflowInfoEventArgs)
