@@ -91,6 +91,7 @@ Partial Public Class TaskAssistant
                 ' Cancelling the dialog abandons the whole load. Nothing has been changed yet, and
                 ' BeginUpdate and the wait cursor have not been applied.
                 If frmOverwriteStyle.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
+                    frmOverwriteStyle.Dispose()
                     Return
                 End If
 
@@ -111,6 +112,7 @@ Partial Public Class TaskAssistant
                         mStyleFileActionOnOpenWorkflow = enumStyleFileReadAction.AddNew
                     End If
                 End If
+                frmOverwriteStyle.Dispose()
             End If
         End If
 
