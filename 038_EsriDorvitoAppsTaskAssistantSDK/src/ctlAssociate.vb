@@ -435,6 +435,7 @@ Public Class ctlAssociate
 
             Dim frmExport As New frmImportExportAssociations(mpParams, False)
             frmExport.ShowDialog()
+            frmExport.Dispose()
 
         Catch ex As Exception
 
@@ -503,6 +504,7 @@ Public Class ctlAssociate
         If frmImport.SelectedItems Is Nothing Then
 
             cp = Nothing
+            frmImport.Dispose()
             Exit Sub
         End If
 
@@ -561,6 +563,7 @@ Public Class ctlAssociate
             End If
 
         Next
+        frmImport.Dispose()
 
         'reload
         Call LoadAssociations()
