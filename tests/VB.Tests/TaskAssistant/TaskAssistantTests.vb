@@ -82,6 +82,21 @@ Namespace WorkflowTree
             End Using
         End Sub
 
+        <Fact>
+        Public Sub AStepLabelEditedToNothingKeepsItsName()
+            Dim frm As Form = Nothing
+            Using ta As TaskAssistant = TAHost.Open(frm)
+                ta.OpenWorkflow(TAHost.TempFile("label.xml", TAHost.Workflow))
+                Dim node As TreeNode = ta.TreeView.Nodes(0).Nodes(0)
+                ta.TreeView.LabelEdit = True
+                node.BeginEdit()
+                ta.TreeView.Controls.OfType(Of TextBox)().Single().Text = ""
+                node.EndEdit(False)
+                Assert.Equal("Select parcels", CType(node.Tag, StepInfo).Name)
+                frm.Dispose()
+            End Using
+        End Sub
+
         ''' <summary>Types each file in turn into the file dialogs as they show; a message box (the save confirmation) is closed.</summary>
         Private Shared Function PickFiles(ByVal ParamArray sFiles() As String) As Timer
             Dim files As New Queue(Of String)(sFiles), seen As New HashSet(Of Form)
