@@ -97,6 +97,27 @@ Namespace WorkflowTree
             End Using
         End Sub
 
+        <Fact>
+        Public Sub AWorkflowThatCouldNotBeSavedIsStillOfferedForSavingOnClose()
+            Dim sDir As String = Path.Combine(Path.GetDirectoryName(TAHost.TempFile("x")), "gone")
+            Directory.CreateDirectory(sDir)
+            Dim sFile As String = Path.Combine(sDir, "unsaved.xml")
+            File.WriteAllText(sFile, TAHost.Workflow)
+            Dim frm As Form = Nothing, seen As New List(Of String)
+            Using ta As TaskAssistant = TAHost.Open(frm),
+                  tmrError As Timer = ArcMapTaskAssistant.CloseWhenShown("Error Saving Workflow " & sFile, seen),
+                  tmrSave As Timer = ArcMapTaskAssistant.CloseWhenShown("Saving Workflow", seen)
+                ta.OpenWorkflow(sFile)
+                ta.AddNewStep("Check", "")
+                Directory.Delete(sDir, True)
+                ta.SaveWorkflow(False, False)
+                ta.CloseWorkflow(False)
+                Assert.Equal(2, seen.Count)
+                Assert.StartsWith("Save current workflow?", seen(1))
+                frm.Dispose()
+            End Using
+        End Sub
+
         ''' <summary>Types each file in turn into the file dialogs as they show; a message box (the save confirmation) is closed.</summary>
         Private Shared Function PickFiles(ByVal ParamArray sFiles() As String) As Timer
             Dim files As New Queue(Of String)(sFiles), seen As New HashSet(Of Form)
