@@ -51,6 +51,17 @@ Namespace WorkflowTree
         End Sub
 
         <Fact>
+        Public Sub AllMapAssociationsAreRemovedFromTheProfile()
+            TAHost.Install()
+            Dim sFolder As String = Path.GetDirectoryName(TAHost.TempFile("TaskAssistantUserProfile.xml",
+                "<UserProfile><add key=""a.mxd"" value=""one.xml"" /><add key=""b.mxd"" value=""two.xml"" /><add key=""version"" value=""10.7"" /></UserProfile>"))
+            Dim pProfile As New UserProfileParameters(sFolder)
+            pProfile.RemoveMxdAssocations()
+            Assert.Equal(0, pProfile.MxdAssociations().Count)
+            Assert.Equal("10.7", pProfile.UserParams.ReadString("version"))
+        End Sub
+
+        <Fact>
         Public Sub OnlyCheckedAssociationsAreImported()
             Dim sFile As String = TAHost.TempFile("import.tasa",
                 "<Associations><add key=""a.mxd"" value=""one.xml,two.xml"" /><add key=""b.mxd"" value=""three.xml"" /><add key=""notes"" value=""x"" /></Associations>")
