@@ -108,6 +108,7 @@ Public Class TaskAssistantHelpCMD
             End If
 
         Catch ex As Exception
+            LogException("Exception showing help: ", ex)
         End Try
     End Sub
 
