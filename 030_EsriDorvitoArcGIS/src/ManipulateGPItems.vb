@@ -357,6 +357,7 @@ Public Class ManipulateGPItems
                         ipToolbox = ipEnumTbx.Next()
                     Catch ex As Exception
                         LogException("exception in GetArcToolboxToolboxes : mytoolboxes ", ex)
+                        Exit While
                     End Try
                 End While
             End If
@@ -378,6 +379,7 @@ Public Class ManipulateGPItems
                                 ipToolbox = ipEnumTbx.Next()
                             Catch ex As Exception
                                 LogException("exception in GetArcToolboxToolboxes : toolbox dir ", ex)
+                                Exit While
                             End Try
                         End While
                     End If
