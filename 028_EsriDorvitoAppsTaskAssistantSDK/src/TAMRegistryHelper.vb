@@ -64,7 +64,7 @@ Public Class TAMRegistryHelper
             If regHelper.HKLMOpen(False, False) = True Then
                 sInstallPath = CType(regHelper.GetValue(KeyInstallPath), String)
             End If
-            If sInstallPath.Length = 0 Then
+            If String.IsNullOrEmpty(sInstallPath) Then
                 regHelper = Nothing
                 regHelper = New RegistryHelper(TAMRegistryHelper.Install64BitRegKey)
                 If regHelper.HKLMOpen(False, False) = True Then
@@ -89,7 +89,7 @@ Public Class TAMRegistryHelper
             If regHelper.HKLMOpen(False, False) = True Then
                 sInstallVersion = CType(regHelper.GetValue(KeyInstallVersion), String)
             End If
-            If sInstallVersion.Length = 0 Then
+            If String.IsNullOrEmpty(sInstallVersion) Then
                 regHelper = Nothing
                 regHelper = New RegistryHelper(TAMRegistryHelper.Install64BitRegKey)
                 If regHelper.HKLMOpen(False, False) = True Then
@@ -129,7 +129,7 @@ Public Class TAMRegistryHelper
             If regHelper.HKLMOpen(False, False) = True Then
                 sBuildVersion = CType(regHelper.GetValue(KeyBuildVersion), String)
             End If
-            If sBuildVersion.Length = 0 Then
+            If String.IsNullOrEmpty(sBuildVersion) Then
                 regHelper = Nothing
                 regHelper = New RegistryHelper(TAMRegistryHelper.Install64BitRegKey)
                 If regHelper.HKLMOpen(False, False) = True Then
