@@ -138,6 +138,21 @@ Public Class MapTests
     End Sub
 
     <Fact>
+    Public Sub AStandaloneLayerFileIsAddedBesideAGroupWhoseLayerNameEndsInItsName()
+        Dim sDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim sData As String = Path.Combine(sDir, "data.xml")
+        Call <Data><Roads shapeType="Polyline"/><MainRoads shapeType="Polyline"/></Data>.Save(sData)
+        Dim ipWorkspace As IFeatureWorkspace = New ESRI.ArcGIS.DataSourcesGDB.FileGDBWorkspaceFactoryClass().OpenFromFile(sData, 0)
+        Dim ipLand As New GroupLayerClass With {.Name = "Land"}
+        ipLand.Add(New FeatureLayerClass With {.Name = "Main Roads", .FeatureClass = ipWorkspace.OpenFeatureClass("MainRoads")})
+        Call New LayerFile().MakeNew(ipLand, Path.Combine(sDir, "Land.lyr"))
+        Call New LayerFile().MakeNew(New FeatureLayerClass With {.Name = "Roads", .FeatureClass = ipWorkspace.OpenFeatureClass("Roads")}, Path.Combine(sDir, "Roads.lyr"))
+        Dim ipMap As IMap = New MapClass
+        Call New LayerFileReader().AddLayerFilesToMap(sDir, ipMap, False, True, True)
+        Assert.Equal({"Land", "Roads"}, Names(ipMap).OrderBy(Function(s) s))
+    End Sub
+
+    <Fact>
     Public Sub AnXYEventLayerIsBuiltFromATextFile()
         Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName, "wells.csv")
         File.WriteAllLines(sFile, {"ID,NAME,X,Y", "1,North,10.5,20", "2,South,30,40.25"})
@@ -149,6 +164,9 @@ Public Class MapTests
         Assert.Equal(esriGeometryType.esriGeometryPoint, ipLayer.FeatureClass.ShapeType)
         Dim ipPoint As IPoint = CType(ipLayer.FeatureClass.Search(New QueryFilterClass With {.WhereClause = "ID = 2"}, False).NextFeature().Shape, IPoint)
         Assert.Equal({30.0, 40.25}, {ipPoint.X, ipPoint.Y})
+        ' A new where clause replaces the one before.
+        pSource.WhereClause = "ID = 1"
+        Assert.Equal("ID = 1", CType(ipLayer, IFeatureLayerDefinition).DefinitionExpression)
 
         pSource.XYFeatureLayer = Nothing
         pSource.XField = "NAME"
