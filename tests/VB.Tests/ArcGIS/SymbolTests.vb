@@ -39,6 +39,14 @@ Public Class SymbolTests
         Assert.Equal(ElementSymbolizer.DefaultLineWidth, CType(pElem.ElementSymbol, IFillSymbol).Outline.Width)
         pElem = New ElementSymbolizer(New PointClass With {.X = 1, .Y = 1})
         Assert.Equal(ElementSymbolizer.DefaultMarkerSize, CType(pElem.ElementSymbol, IMarkerSymbol).Size)
+        ' A changed shared default colour is used by the elements built afterwards.
+        Dim ipDefault As IColor = ElementSymbolizer.DefaultColor
+        ElementSymbolizer.DefaultColor = BasicColors.Red
+        Try
+            Assert.Equal({255, 0, 0}, RGB(CType(New ElementSymbolizer(New PointClass).ElementSymbol, IMarkerSymbol).Color))
+        Finally
+            ElementSymbolizer.DefaultColor = ipDefault
+        End Try
         Dim ex As ArgumentException = Assert.Throws(Of ArgumentException)(Function() New ElementSymbolizer(New RingClass))
         Assert.Equal("Geometries of type esriGeometryRing cannot be symbolized.", ex.Message)
     End Sub
@@ -78,6 +86,8 @@ Public Class SymbolTests
         Using pManagement As New GpManagementHelper()
             pManagement.DissolveFeatures("parcels", "/data", "zones", "ZONE", True)
             Assert.Equal("Executing: Dissolve parcels /data" & Path.DirectorySeparatorChar & "zones ZONE  MULTI_PART" & Environment.NewLine & "Succeeded.", pManagement.GpMessages)
+            ' Helpers compare by their toolbox's name, without case or surrounding spaces.
+            Assert.Equal(0, pManagement.CompareTo(" " & pManagement.ToString().ToUpper() & " "))
         End Using
         Using pAnalysis As New GpAnalysisHelper()
             pAnalysis.Identity("parcels", "zones", "/data/out", "0.5")
