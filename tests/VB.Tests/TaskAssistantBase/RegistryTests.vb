@@ -22,5 +22,17 @@ Namespace TaskAssistantBase
                 WorkflowTree.TAHost.Install()
             End Try
         End Sub
+
+        <Fact>
+        Public Sub TheArcGISInstallPathIsReadFromTheWow6432NodeKeyWhenTheNativeKeyLacksIt()
+            Try
+                Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\Desktop10.7", "RealVersion", "10.7")
+                Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\ESRI\Desktop10.7", "InstallDir", "/opt/ArcGIS/Desktop10.7/")
+                Assert.Equal("/opt/ArcGIS/Desktop10.7/", New ArcGISRegistryHelper().GetInstallPath())
+            Finally
+                Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ESRI\Desktop10.7", False)
+                Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Wow6432Node\ESRI\Desktop10.7", False)
+            End Try
+        End Sub
     End Class
 End Namespace
