@@ -16,6 +16,14 @@ Namespace ArcMapTaskAssistant
             view.SetParameters("List By Source,Source")
             view.OnClick()
             Assert.Equal("Source", doc.CurrentContentsView.Name)
+            ' A tooltip may hold commas: the view's name is the last field.
+            Dim seen As New List(Of String)
+            Using CloseWhenShown("Activate Contents View", seen)
+                view.SetParameters("List By Visibility, Layers Shown,Visible")
+                view.OnClick()
+            End Using
+            Assert.Empty(seen)
+            Assert.Equal("Visible", doc.CurrentContentsView.Name)
 
             Dim sOut As String = WorkflowTree.TAHost.TempFile("ran.txt")
             File.Delete(sOut)
