@@ -27,7 +27,10 @@ Public Class EventHandlerTests
         ipDoc.FocusMap = New MapClass
         app.OpenDocument("parcels.mxd")
         ipDoc.FocusMap.AddLayer(New FeatureLayerClass With {.Name = "Parcels"})
+        Dim ipLeft As IMap = ipDoc.FocusMap
         ipDoc.FocusMap = New MapClass
+        ' The map left behind is no longer heard.
+        ipLeft.AddLayer(New FeatureLayerClass With {.Name = "Roads"})
         ipDoc.FocusMap.AddLayer(New FeatureLayerClass With {.Name = "Wells"})
         Assert.Equal({"added Roads", "deleted Roads", "close", "open", "added Parcels", "view", "added Wells"}, seen)
     End Sub
