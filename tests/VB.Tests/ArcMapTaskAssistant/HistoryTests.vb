@@ -28,6 +28,16 @@ Namespace ArcMapTaskAssistant
                 End Using
                 Assert.Equal("Select parcels;alice;1/2/2024;checked twice" & vbCrLf & "Split parcel;bob;1/3/2024;two lots" & vbCrLf, frm.GetHistoryAsString())
                 Assert.Equal(2, frm.GetHistory().Count)
+                ' A semicolon in a note would add a field to the saved line.
+                lvw.Items(0).Selected = False
+                lvw.Items(1).Selected = True
+                Using tmr As Timer = WhenShown("Edit Notes", Sub(dlg)
+                                                                 Find(Of TextBox)(dlg, "TextBox1").Text = "two lots; one kept"
+                                                                 Find(Of Button)(dlg, "btnOk").PerformClick()
+                                                             End Sub)
+                    lvw.ContextMenu.MenuItems.Cast(Of MenuItem)().Single(Function(m) m.Text = "Edit Notes...").PerformClick()
+                End Using
+                Assert.Equal("Split parcel;bob;1/3/2024;two lots  one kept", frm.GetHistory()(1))
                 ' 007's bridge makes the window's helper by reflection: it reads the history and opens a workflow.
                 Dim sInstall As String = WorkflowTree.TAHost.TempFile("tam")
                 Directory.CreateDirectory(sInstall)
