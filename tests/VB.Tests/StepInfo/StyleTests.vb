@@ -40,5 +40,23 @@ Namespace StepModel
             Assert.True(mgr.StyleExists("Review"))
             Assert.NotNull(mgr.TaskStyle)
         End Sub
+
+        <Fact>
+        Public Sub StyleSavedIntoAFileNotYetThereIsWrittenThere()
+            Dim sFile As String = WorkflowTree.TAHost.TempFile("new.TMStyle")
+            File.Delete(sFile)
+            Dim pStyle As StepInfoStyle = ReadWriteStepInfoStyle.MakeStyle("Survey", True)
+            ' A failed save tells the user in a message box; close it so that the test goes on.
+            Dim tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)?.Close()
+            tmr.Start()
+            Try
+                Assert.True(ReadWriteStepInfoStyle.WriteStyleToFile(pStyle, sFile))
+            Finally
+                tmr.Dispose()
+            End Try
+            Assert.Equal(sFile, pStyle.FileName)
+            Assert.Equal("Survey", ReadWriteStepInfoStyle.ReadStylesFromFile(sFile).Cast(Of StepInfoStyle)().Single().Name)
+        End Sub
     End Class
 End Namespace
