@@ -41,6 +41,12 @@ Namespace StepModel
             Assert.NotNull(mgr.TaskStyle)
         End Sub
 
+        Private Shared Function Node(ByVal sXml As String) As Xml.XmlNode
+            Dim doc As New Xml.XmlDocument()
+            doc.LoadXml(sXml)
+            Return doc.DocumentElement
+        End Function
+
         <Fact>
         Public Sub StyleSavedIntoAFileNotYetThereIsWrittenThere()
             Dim sFile As String = WorkflowTree.TAHost.TempFile("new.TMStyle")
@@ -57,6 +63,20 @@ Namespace StepModel
             End Try
             Assert.Equal(sFile, pStyle.FileName)
             Assert.Equal("Survey", ReadWriteStepInfoStyle.ReadStylesFromFile(sFile).Cast(Of StepInfoStyle)().Single().Name)
+        End Sub
+
+        <Fact>
+        Public Sub StepCommandsAndTargetLayerSurviveASaveAndReload()
+            Dim pStep As New StepInfo(Node("<task_step><name>Split</name>" &
+                                           "<arcmapcmditem params=""a&amp;b"">Split.Tool;Editor</arcmapcmditem><arcmapcmditem/>" &
+                                           "<targetlayer><name>Parcels</name><subtype>Res &amp; Comm</subtype></targetlayer></task_step>"))
+            Dim sb As New System.Text.StringBuilder()
+            pStep.WriteToWorkflowXMLString(sb, False, "")
+            Dim pCopy As New StepInfo(Node("<task_step>" & sb.ToString() & "</task_step>"))
+            Dim pCmd As ArcCommandItemConfig = pCopy.CommandItems.Cast(Of ArcCommandItemConfig)().Single()
+            Assert.Equal("Split.Tool", pCmd.msProgId)
+            Assert.Equal("a&b", pCmd.msParams)
+            Assert.Equal("Res & Comm", pCopy.TargetLayer.LayerSubtype)
         End Sub
     End Class
 End Namespace
