@@ -78,5 +78,17 @@ Namespace StepModel
             Assert.Equal("a&b", pCmd.msParams)
             Assert.Equal("Res & Comm", pCopy.TargetLayer.LayerSubtype)
         End Sub
+
+        <Fact>
+        Public Sub ConfigEntriesHoldingAnAmpersandAreWrittenAndReadBack()
+            Dim sb As New System.Text.StringBuilder()
+            Dim pCmd As New ArcCommandItemConfig(Node("<cmditem><guid>{1}</guid><progid>Cut.Tool</progid><category>Edit &amp; Draw</category><caption>Cut</caption></cmditem>"))
+            pCmd.WriteToXMLString(sb, "", False)
+            Assert.Equal("Edit & Draw", New ArcCommandItemConfig(Node(sb.ToString())).msCategory)
+            sb.Clear()
+            Dim pSnapCmd As New SnapCommandItemConfig("Snap.Tool", "Snap", "Points & Lines", "{2}")
+            pSnapCmd.WriteToXMLString(sb, "", False)
+            Assert.Equal("Points & Lines", New SnapCommandItemConfig(Node(sb.ToString())).msCategory)
+        End Sub
     End Class
 End Namespace
