@@ -90,5 +90,19 @@ Namespace StepModel
             pSnapCmd.WriteToXMLString(sb, "", False)
             Assert.Equal("Points & Lines", New SnapCommandItemConfig(Node(sb.ToString())).msCategory)
         End Sub
+
+        <Fact>
+        Public Sub CompositeTemplateChosenInTheEditorIsFoundByValidation()
+            Dim cfg As StepConfiguration = StepConfiguration.Instance
+            cfg.ClearAllContent()
+            cfg.AddCompositeTemplate("Main map", New CompositeTemplateItemConfig("Block", Guid.Empty, New Collections.Specialized.StringCollection()))
+            Dim pStep As New StepInfo(Node("<task_step><name>Draw</name><dataframe>Main map</dataframe></task_step>"))
+            pStep.TreeNode = New TreeNode(pStep.Name)
+            ' The template editor hands back a new template for the chosen composite.
+            TemplateItemEditor.ControlInvoked = True
+            pStep.TemplateItem = New StepTemplateInfo("Main map", "#Composite#", "Block")
+            pStep.Validate(True, False)
+            Assert.Empty(pStep.ValidationItems.Cast(Of ValidationItem)().Where(Function(i) i.IsError))
+        End Sub
     End Class
 End Namespace
