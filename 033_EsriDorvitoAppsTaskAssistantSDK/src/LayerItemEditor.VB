@@ -41,6 +41,7 @@ Public Class LayerItemEditor
 
         'Vigilance: this gets confusing. When we first fire the Layer ItemEditor it appears it 
         'returns a new instance of StepLayerInfo 
+        If oStepLayersRead Is Nothing Then Return value
         Return oStepLayersRead
 
     End Function
