@@ -334,6 +334,7 @@ Public Class CmdItemEditorDlg
     Private Sub lstCategories_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstCategories.SelectedIndexChanged
         Dim pCmdItemCat As ArcCommandItemCategoryConfig = DirectCast(lstCategories.SelectedItem, ArcCommandItemCategoryConfig)
         lstCommands.Items.Clear()
+        btnDescription.Enabled = False
         If Not (pCmdItemCat Is Nothing) Then
             For Each pCmdItem As Object In pCmdItemCat.ArcCommandItems()
                 If (edtCommandShow.Text.Length > 0) Then
@@ -431,6 +432,7 @@ Public Class CmdItemEditorDlg
         Dim pCmdItemCat As ArcCommandItemCategoryConfig = Nothing
         lstCategories.Items.Clear()
         lstCommands.Items.Clear()
+        btnDescription.Enabled = False
         Dim dictEntry As DictionaryEntry
         Dim pDictEnum As IDictionaryEnumerator = mdictCommandItems.GetEnumerator()
         While pDictEnum.MoveNext()
