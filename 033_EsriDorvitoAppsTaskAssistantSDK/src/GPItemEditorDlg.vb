@@ -585,7 +585,7 @@ Done:
         ' This keeps the current toolbox selected if it still has matching tools. Otherwise the
         ' first listed toolbox is selected.
         If Not lstToolboxes.SelectedItem Is Nothing Then
-            sSelTbx = DirectCast(lstToolboxes.SelectedItem, GPItemToolboxConfig).ToolBox.ToLower
+            sSelTbx = DirectCast(lstToolboxes.SelectedItem, GPItemToolboxConfig).ToolBox.Trim.ToLower
         End If
 
         RefreshLists(edtItemShow.Text, sSelTbx)
