@@ -384,9 +384,9 @@ Public Class KMMenuSkinner
 #Region "MenuBarMenuItem ShadowColor"
     <Browsable(False), DefaultValue(GetType(Color), Nothing)> _
     Public Function GetMenuBarMenuItemShadowColor(ByVal menu_item As MenuItem) As Color
-        ' Color is a structure, so IsNothing is always False and the shared shadow colour is
-        ' always returned.
-        If Not IsNothing(m_MenuBarItemShadowColor) Then
+        ' The shared shadow colour is returned unless the item's MBMItemSCol differs from its
+        ' default.
+        If GetMenuInfo(menu_item).MBMItemSCol = New MenuInfo().MBMItemSCol Then
             Return m_MenuBarItemShadowColor
         Else
             Return GetMenuInfo(menu_item).MBMItemSCol
@@ -436,8 +436,8 @@ Public Class KMMenuSkinner
     End Property
     <Browsable(False), DefaultValue(GetType(Globals.MenuBarItemFillStyles), Nothing)> _
     Public Function GetMenuBarItemFillStyle(ByVal menu_item As MenuItem) As Globals.MenuBarItemFillStyles
-        ' The enum field is never Nothing, so the shared fill style is always returned.
-        If Not IsNothing(m_MenuBarItemFillStyle) Then
+        ' The shared fill style is returned unless the item has its own non-default fill style.
+        If GetMenuInfo(menu_item).MenuBarItemFillStyle = New MenuInfo().MenuBarItemFillStyle Then
             Return m_MenuBarItemFillStyle
         Else
             Return GetMenuInfo(menu_item).MenuBarItemFillStyle
