@@ -582,7 +582,9 @@ Public Class MenuItemDrawing
                 ControlPaint.DrawImageDisabled(e.Graphics, TheMenuImg, IconRect.X, IconRect.Y, SystemColors.GrayText)
 
             End If
+            bmpChk.Dispose()
         End If
+        DarkPen.Dispose()
 
     End Sub 'DrawCheckBox
 
