@@ -77,6 +77,8 @@ Public Class ArcGISToolstripRenderer
             brushInner = New SolidBrush(colorChecked)
         End If
         e.Graphics.FillRectangle(brushInner, MargeInterior)
+        brushOuter.Dispose()
+        brushInner.Dispose()
         ' Draw the icon at position offset horizontally by -1. So in the +2/-2 area.
         e.Graphics.DrawImage(e.Image, New Point(5, 3))
     End Sub
@@ -90,11 +92,13 @@ Public Class ArcGISToolstripRenderer
             ' e.g. an item 25 high gets a 15 pixel bar.
             Dim rect As New Rectangle(2, 5, 1, e.Item.Height - 10)
             e.Graphics.FillRectangle(brush, rect)
+            brush.Dispose()
         Else
             ' Draw extened backcolor for horizontal oriented items
             Dim backRect As New Rectangle(32 - 9, 0, e.Item.Width - 4, e.Item.Height)
             Dim backBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(backBrush, backRect)
+            backBrush.Dispose()
             e.Item.ForeColor = Color.Black
 
             ' Draw separator bar for horizontal oriented items
@@ -103,6 +107,7 @@ Public Class ArcGISToolstripRenderer
             ' end at the item's right edge.
             Dim rect As New Rectangle(32, 3, e.Item.Width - 32, 1)
             e.Graphics.FillRectangle(brush, rect)
+            brush.Dispose()
         End If
     End Sub
 
@@ -154,6 +159,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorChecked)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         If e.Item.Selected Then
@@ -163,6 +170,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         If e.Item.Pressed Then
@@ -172,6 +181,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorCheckedSelect)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
 
@@ -187,11 +198,14 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
             Dim borderPen As New Pen(colorSelectItemBorder)
             ' This vertical line at ButtonBounds.Width + 1 divides the button part from the
             ' drop-down part.
             e.Graphics.DrawLine(borderPen, ToolButton.ButtonBounds.Width + 1, 1, ToolButton.ButtonBounds.Width + 1, ToolButton.ButtonBounds.Height)
+            borderPen.Dispose()
 
         End If
         ' Drawn after the hover fill, so a pressed split button shows the plain border/background
@@ -203,6 +217,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         ' The arrow is drawn last so it stays above the fills. DrawArrow goes through
@@ -254,6 +270,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         ' Painted after the hover fill, so a pressed drop-down covers the highlight.
@@ -264,6 +282,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
     End Sub
