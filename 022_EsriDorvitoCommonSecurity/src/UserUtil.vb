@@ -93,6 +93,7 @@ Public Function GetDomainUsers() As StringCollection
 										   & entry.Properties("DisplayName").Value.ToString()
 				dmncollection.Add(sUserName)
 			End If
+			entry.Dispose()
 		Catch ex As Exception
 		End Try
 	Next
