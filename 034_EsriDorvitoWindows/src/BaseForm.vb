@@ -71,6 +71,7 @@ Public Class BaseForm
             If caption IsNot Nothing Then frm.Caption = caption
             frm.InitialLocation = PointToScreen(ptLocation)
             frm.ShowDialog(Me)
+            frm.Dispose()
         End If
     End Sub
 
