@@ -18,8 +18,8 @@ Public Class LoggerRuleTests
         Assert.Equal(sFile, logger.LogFile)
         Dim sLines() As String = File.ReadAllLines(sFile)
         Assert.Equal("first run", sLines(0))
-        Assert.Equal("Esri.Dorvito.Common.Logging: second run", sLines(1))
-        Assert.StartsWith("Esri.Dorvito.Common.Logging: Save failed, System.InvalidOperationException: disk full", sLines(2))
+        Assert.Equal("VB.Tests: second run", sLines(1))
+        Assert.StartsWith("VB.Tests: Save failed, System.InvalidOperationException: disk full", sLines(2))
         Assert.DoesNotContain("after close", File.ReadAllText(sFile))
     End Sub
 
