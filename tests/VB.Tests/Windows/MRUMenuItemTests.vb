@@ -25,6 +25,10 @@ Public Class MRUMenuItemTests
             AddHandler reloaded.MRUMenuItemClicked, Sub(sender, e) sClicked = e.MRUItemText
             mnuReloaded.MenuItems(0).PerformClick()
             Assert.Equal("/data/a&b.mxd", sClicked)
+
+            Dim mnuShort As New MenuItem("Recent")
+            Dim shortList As New MRUMenuItem(mnuShort, 1, msApp)
+            Assert.Equal({"&1. /data/a&&b.mxd"}, mnuShort.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text))
         Finally
             DeleteKey()
         End Try
@@ -39,6 +43,10 @@ Public Class MRUMenuItemTests
         Next
         mru.AddMenuItem("/A")
         Assert.Equal({"&1. /a", "&2. /c", "&3. /b"}, mnu.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text))
+        Dim sClicked As String = Nothing
+        AddHandler mru.MRUMenuItemClicked, Sub(sender, e) sClicked = e.MRUItemText
+        mnu.MenuItems(0).PerformClick()
+        Assert.Equal("/A", sClicked)
         mru.AddMenuItem("/d")
         Assert.Equal({"&1. /d", "&2. /a", "&3. /c"}, mnu.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text))
         Assert.Same(Nothing, mru.RemoveMenuItem("/b"))
