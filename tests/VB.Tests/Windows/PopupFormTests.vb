@@ -52,5 +52,9 @@ Public Class PopupFormTests
         Assert.Equal({"9", "10", "100"}, items.Select(Function(i) i.SubItems(1).Text))
         Array.Sort(items, New BaseListViewItemComparer(sName, 2, 1))
         Assert.Equal({"100", "10", "9"}, items.Select(Function(i) i.SubItems(1).Text))
+
+        items = {"-0.6", "-1.4"}.Select(Function(s) New ListViewItem({"row", s})).ToArray()
+        Array.Sort(items, New BaseListViewItemComparer(Guid.NewGuid().ToString(), 2, 1))
+        Assert.Equal({"-1.4", "-0.6"}, items.Select(Function(i) i.SubItems(1).Text))
     End Sub
 End Class
