@@ -53,6 +53,41 @@ Public Class DorvitoAppConfigTests
     End Sub
 
     <Fact>
+    Public Sub UnderTheAllFlagEveryValueButTheFlagIsDecrypted()
+        Dim algo As BaseSymmetric = SymmetricFactory.GetSymmetricAlgorithm("TripleDES")
+        Dim sValues() As String = ReadInDomain(Config(
+            <DORVITOConfigEncryption>
+                <add key="CryptoEncryptedAll" value="true"/>
+                <add key="CryptoEncryptionCode" value="TripleDES"/>
+                <add key="CryptoSymmetricKey" value=<%= algo.KeyString %>/>
+                <add key="CryptoSymmetricIV" value=<%= algo.IVString %>/>
+            </DORVITOConfigEncryption>,
+            <DORVITOConfig>
+                <add key="CryptoEncryptedAll" value="true"/>
+                <add key="AppName" value=<%= algo.EncryptValue("Workflow Manager") %>/>
+                <add key="GISDSN" value=<%= algo.EncryptValue("gis1") %>/>
+            </DORVITOConfig>), "AppName", "GISDSN")
+        Assert.Equal({"Workflow Manager", "gis1"}, sValues)
+    End Sub
+
+    Private Class SectionConfig
+        Inherits BaseAppConfig
+        Public Sub New(ByVal sSection As String)
+            Init(sSection)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ASecondConfigOfTheSameSectionSharesItsParameters()
+        Dim sSection As String = "Section" & Guid.NewGuid().ToString("N")
+        Dim first As New SectionConfig(sSection)
+        first("Zoom") = "5"
+        Dim second As New SectionConfig(sSection)
+        Assert.True(second.HasParameter("Zoom"))
+        Assert.Equal("5", second("Zoom"))
+    End Sub
+
+    <Fact>
     Public Sub ParametersFromTheXmlFileNamedInTheSectionOverrideItsOwn()
         Dim sXml As String = Path.GetTempFileName()
         Call <DORVITOConfig>
