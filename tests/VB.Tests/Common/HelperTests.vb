@@ -61,6 +61,16 @@ Public Class HelperTests
     End Sub
 
     <Fact>
+    Public Sub MergeKeepsAKeyThatHasNoValue()
+        Dim merged As NameValueCollection = NVCHelper.MergeAndOverwriteNVC(
+            New NameValueCollection From {{"Comment", Nothing}, {"Server", "db1"}},
+            New NameValueCollection From {{"Server", "db2"}, {"Port", "5151"}})
+        Assert.Equal({"Comment", "Server", "Port"}, merged.AllKeys)
+        Assert.Null(merged("Comment"))
+        Assert.Equal("db1", merged("Server"))
+    End Sub
+
+    <Fact>
     Public Sub ImagesAreIdenticalOnlyWhenEveryPixelMatches()
         Using bmp1 As New Drawing.Bitmap(4, 4), bmp2 As New Drawing.Bitmap(4, 4)
             Assert.True(ImageHelper.ImagesIdentical(bmp1, bmp2))
