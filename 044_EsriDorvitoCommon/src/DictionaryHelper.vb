@@ -21,7 +21,8 @@ Public Class DictionaryHelper
                 ' For a key "a" with values "x" and "y", True stores "x" and False stores "x,y".
                 If bFirstValuePerKeyOnly Then
                     'datatype is string
-                    dict.Item(key) = nvc.GetValues(key)(0)
+                    Dim values As String() = nvc.GetValues(key)
+                    dict.Item(key) = If(values Is Nothing, Nothing, values(0))
                 Else
                     'datatype is a comma separated string
                     dict.Item(key) = nvc.Item(key)
