@@ -58,6 +58,7 @@ Public Class HelperTests
         Assert.Equal("x", DictionaryHelper.NVCToDict(nvc, True)("a"))
         Assert.Equal("x,y", DictionaryHelper.NVCToDict(nvc, False)("a"))
         Assert.Empty(DictionaryHelper.NVCToDict(Nothing, True))
+        Assert.Null(DictionaryHelper.NVCToDict(New NameValueCollection From {{"c", Nothing}}, True)("c"))
     End Sub
 
     <Fact>
