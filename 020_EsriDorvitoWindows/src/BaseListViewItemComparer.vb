@@ -179,13 +179,12 @@ Public Class BaseListViewItemComparer
 
         Dim lItem1 As Long
         ' Scaling by 1,000,000 makes values that differ below about 1e-6 equal, e.g. 1.2345671 and
-        ' 1.2345674 both become 1234567. CInt of a difference outside Int32 range throws
-        ' OverflowException.
+        ' 1.2345674 both become 1234567.
         lItem1 = CLng(dItem1 * 1000000)
         Dim litem2 As Long
         litem2 = CLng(dItem2 * 1000000)
 
-        Return (CInt(lItem1 - litem2))
+        Return lItem1.CompareTo(litem2)
         'return the value
 
     End Function
