@@ -43,7 +43,8 @@ namespace ESRI.ArcGIS.JTXUI.Forms
             lvwUsers.Items.Clear();
             try
             {
-                using (DirectorySearcher searcher = new DirectorySearcher(new DirectoryEntry("LDAP://" + txtDomain.Text),
+                using (DirectoryEntry root = new DirectoryEntry("LDAP://" + txtDomain.Text))
+                using (DirectorySearcher searcher = new DirectorySearcher(root,
                     "(&(objectCategory=person)(objectClass=user))", new[] { "sAMAccountName", "displayName", "mail", "givenName", "sn" }))
                 using (SearchResultCollection results = searcher.FindAll())
                 {
