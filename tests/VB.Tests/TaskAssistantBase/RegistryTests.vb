@@ -10,6 +10,7 @@ Namespace TaskAssistantBase
         Public Sub ProductTypeAndVersionComeFromTheInstallKey()
             Dim reg As New TAMRegistryHelper()
             Try
+                WorkflowTree.TAHost.Install()
                 Registry.SetValue(InstallKey, "ProductType", 1)
                 Registry.SetValue(InstallKey, "ProductVersion", "10.07")
                 Assert.False(reg.IsDesignerInstall())
