@@ -37,8 +37,9 @@ Public Class ArcGISToolstripRenderer
         ' The base background is painted first and then fully covered, so only this gradient
         ' shows: light at the top, gray at the bottom.
         MyBase.OnRenderToolStripBackground(e)
-        Dim Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
-        e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        Using Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+            e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        End Using
     End Sub
 
     '边界颜色
@@ -47,15 +48,18 @@ Public Class ArcGISToolstripRenderer
         Dim rect As Rectangle = e.AffectedBounds
         ' Only the bottom edge gets a border. Bottom is one past the last pixel row, so the -1
         ' puts the line on the last visible row.
-        e.Graphics.DrawLine(New Pen(colorToolStripBorder), rect.Left, rect.Bottom - 1, rect.Right, rect.Bottom - 1)
+        Using borderPen As New Pen(colorToolStripBorder)
+            e.Graphics.DrawLine(borderPen, rect.Left, rect.Bottom - 1, rect.Right, rect.Bottom - 1)
+        End Using
     End Sub
 
     Protected Overrides Sub OnRenderImageMargin(ByVal e As ToolStripRenderEventArgs)
         MyBase.OnRenderImageMargin(e)
         ' A horizontal gradient runs light at the left edge to gray at the right edge of the image
         ' margin.
-        Dim Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, Drawing2D.LinearGradientMode.Horizontal)
-        e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        Using Brush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, colorImageMarginWhite, colorImageMarginGray, Drawing2D.LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(Brush, e.AffectedBounds)
+        End Using
     End Sub
 
     Protected Overrides Sub OnRenderItemCheck(ByVal e As ToolStripItemImageRenderEventArgs)
@@ -73,6 +77,8 @@ Public Class ArcGISToolstripRenderer
             brushInner = New SolidBrush(colorChecked)
         End If
         e.Graphics.FillRectangle(brushInner, MargeInterior)
+        brushOuter.Dispose()
+        brushInner.Dispose()
         ' Draw the icon at position offset horizontally by -1. So in the +2/-2 area.
         e.Graphics.DrawImage(e.Image, New Point(5, 3))
     End Sub
@@ -86,11 +92,13 @@ Public Class ArcGISToolstripRenderer
             ' e.g. an item 25 high gets a 15 pixel bar.
             Dim rect As New Rectangle(2, 5, 1, e.Item.Height - 10)
             e.Graphics.FillRectangle(brush, rect)
+            brush.Dispose()
         Else
             ' Draw extened backcolor for horizontal oriented items
             Dim backRect As New Rectangle(32 - 9, 0, e.Item.Width - 4, e.Item.Height)
             Dim backBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(backBrush, backRect)
+            backBrush.Dispose()
             e.Item.ForeColor = Color.Black
 
             ' Draw separator bar for horizontal oriented items
@@ -99,6 +107,7 @@ Public Class ArcGISToolstripRenderer
             ' end at the item's right edge.
             Dim rect As New Rectangle(32, 3, e.Item.Width - 32, 1)
             e.Graphics.FillRectangle(brush, rect)
+            brush.Dispose()
         End If
     End Sub
 
@@ -114,6 +123,7 @@ Public Class ArcGISToolstripRenderer
         Dim backRect As New Rectangle(32 - 7, 0, e.Item.Width - 4, e.Item.Height)
         Dim backBrush As New SolidBrush(colorToolStripBackground)
         e.Graphics.FillRectangle(backBrush, backRect)
+        backBrush.Dispose()
         e.Item.ForeColor = Color.Black
 
 
@@ -125,10 +135,12 @@ Public Class ArcGISToolstripRenderer
             Dim outerRect As New Rectangle(4 - 1, 0, e.Item.Width - 4, 22 - 1)
             Dim outerBrush As New SolidBrush(colorSelectItemBorder)
             e.Graphics.FillRectangle(outerBrush, outerRect)
+            outerBrush.Dispose()
             ' Draw the inner area
             Dim innerRect As New Rectangle(5 - 1, 1, e.Item.Width - 4 - 2, 22 - 3)
             Dim innerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(innerBrush, innerRect)
+            innerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
     End Sub
@@ -147,6 +159,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorChecked)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         If e.Item.Selected Then
@@ -156,6 +170,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         If e.Item.Pressed Then
@@ -165,6 +181,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorCheckedSelect)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
 
@@ -180,11 +198,14 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
             Dim borderPen As New Pen(colorSelectItemBorder)
             ' This vertical line at ButtonBounds.Width + 1 divides the button part from the
             ' drop-down part.
             e.Graphics.DrawLine(borderPen, ToolButton.ButtonBounds.Width + 1, 1, ToolButton.ButtonBounds.Width + 1, ToolButton.ButtonBounds.Height)
+            borderPen.Dispose()
 
         End If
         ' Drawn after the hover fill, so a pressed split button shows the plain border/background
@@ -196,6 +217,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         ' The arrow is drawn last so it stays above the fills. DrawArrow goes through
@@ -247,6 +270,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorSelectItemBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
         ' Painted after the hover fill, so a pressed drop-down covers the highlight.
@@ -257,6 +282,8 @@ Public Class ArcGISToolstripRenderer
             Dim InnerBrush As New SolidBrush(colorToolStripBackground)
             e.Graphics.FillRectangle(outerBrush, outerRect)
             e.Graphics.FillRectangle(InnerBrush, innerRect)
+            outerBrush.Dispose()
+            InnerBrush.Dispose()
             e.Item.ForeColor = Color.Black
         End If
     End Sub

@@ -179,13 +179,12 @@ Public Class BaseListViewItemComparer
 
         Dim lItem1 As Long
         ' Scaling by 1,000,000 makes values that differ below about 1e-6 equal, e.g. 1.2345671 and
-        ' 1.2345674 both become 1234567. CInt of a difference outside Int32 range throws
-        ' OverflowException.
+        ' 1.2345674 both become 1234567.
         lItem1 = CLng(dItem1 * 1000000)
         Dim litem2 As Long
         litem2 = CLng(dItem2 * 1000000)
 
-        Return (CInt(lItem1 - litem2))
+        Return lItem1.CompareTo(litem2)
         'return the value
 
     End Function
@@ -200,16 +199,16 @@ Public Class BaseListViewItemComparer
     ''' </returns>
     Protected Overridable Function IntegerCompare(ByVal sItem1 As Object, ByVal sItem2 As Object) As Integer
 
-        ' Convert values to integers.
-        Dim x As Integer
-        Dim y As Integer
-        ' VB string-to-Integer conversion rounds fractional text, so "1.4" and "1.2" both become 1
-        ' and compare equal. Non-numeric text throws InvalidCastException, which makes Compare
+        ' Convert values to numbers.
+        Dim x As Double
+        Dim y As Double
+        ' Fractional text keeps its fraction, so "1.4" sorts after "1.2". Non-numeric text throws
+        ' InvalidCastException, which makes Compare
         ' fall back to text.
-        x = CType(sItem1, Integer)
-        y = CType(sItem2, Integer)
+        x = CType(sItem1, Double)
+        y = CType(sItem2, Double)
 
-        Return (x - y)
+        Return x.CompareTo(y)
 
     End Function
 

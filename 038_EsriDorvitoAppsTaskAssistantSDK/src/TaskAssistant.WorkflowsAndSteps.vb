@@ -91,6 +91,7 @@ Partial Public Class TaskAssistant
                 ' Cancelling the dialog abandons the whole load. Nothing has been changed yet, and
                 ' BeginUpdate and the wait cursor have not been applied.
                 If frmOverwriteStyle.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
+                    frmOverwriteStyle.Dispose()
                     Return
                 End If
 
@@ -111,6 +112,7 @@ Partial Public Class TaskAssistant
                         mStyleFileActionOnOpenWorkflow = enumStyleFileReadAction.AddNew
                     End If
                 End If
+                frmOverwriteStyle.Dispose()
             End If
         End If
 
@@ -160,8 +162,11 @@ Partial Public Class TaskAssistant
                 ' Event logging is switched off during the bulk load and put back to its saved
                 ' value afterwards.
                 LogEvents = False
-                mWorkflowReader.LoadWorkflowFile(sFile, bAppend)
-                LogEvents = bSaveLogEvents
+                Try
+                    mWorkflowReader.LoadWorkflowFile(sFile, bAppend)
+                Finally
+                    LogEvents = bSaveLogEvents
+                End Try
                 OnEndLoadWorkflowFile(New WorkflowEventArgs(sFile, bAppend))
                 Log("ReadWorkflowFromFile - reading and loading xml finished")
 
@@ -293,8 +298,11 @@ Partial Public Class TaskAssistant
 
                 OnBeginLoadWorkflowXML(New WorkflowXMLEventArgs(sWorkflowXML, bAppend))
                 LogEvents = False
-                mWorkflowReader.LoadWorkflowXML(tNodeStart, tNodeSibling, sWorkflowXML, bAppend)
-                LogEvents = bSaveLogEvents
+                Try
+                    mWorkflowReader.LoadWorkflowXML(tNodeStart, tNodeSibling, sWorkflowXML, bAppend)
+                Finally
+                    LogEvents = bSaveLogEvents
+                End Try
                 OnEndLoadWorkflowXML(New WorkflowXMLEventArgs(sWorkflowXML, bAppend))
             Catch e As ApplicationException
                 MsgBox(My.Resources.Resources.sWorkflowLoadError & e.Message, MsgBoxStyle.Exclamation, My.Resources.Resources.sWorkflowLoadErrorCaption2)
@@ -493,7 +501,9 @@ Partial Public Class TaskAssistant
         Log("Writing workflow to '" & sFile & "'...")
 
         Dim bResult As Boolean = Me.WriteWorkflowToFile(sFile, False, True)
-        mbIsDirty = False
+        If bResult Then
+            mbIsDirty = False
+        End If
 
         ' A confirmation is shown only when the write succeeded.
         If bShowConfirmation Then
@@ -524,8 +534,9 @@ Partial Public Class TaskAssistant
 
         ClearCutNode()
         Log("Writing workflow to '" & sWorkflowFile & "'...")
-        Me.WriteWorkflowToFile(sWorkflowFile, False, True)
-        mbIsDirty = False
+        If Me.WriteWorkflowToFile(sWorkflowFile, False, True) Then
+            mbIsDirty = False
+        End If
     End Sub
 
     ''' <summary>Writes current workflow to a TAM file.</summary>
@@ -550,9 +561,8 @@ Partial Public Class TaskAssistant
                 Dim sModifyDate As String = ""
                 mCurrentWorkflow.FileName = sFile
                 TextFileIO.GetFileInfo(sFile, sCreationDate, sModifyDate)
-                ' LastSaved takes the creation date reported for the file, not the modification
-                ' date.
-                mCurrentWorkflow.LastSaved = sCreationDate
+                ' LastSaved takes the modification date reported for the file.
+                mCurrentWorkflow.LastSaved = sModifyDate
                 OnEndWriteWorkflowToFile(New WorkflowEventArgs(sFile))
             End If
 
@@ -561,13 +571,13 @@ Partial Public Class TaskAssistant
             If bNoMessages Then
                 Throw
             End If
-            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError3, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
+            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError3, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
         Catch e As Exception
             bSucceeded = False
             If bNoMessages Then
                 Throw
             End If
-            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError4, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
+            MsgBox(String.Format(My.Resources.Resources.sWorkflowWriteError4, e.Message), MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, String.Format(My.Resources.Resources.sWorkflowWriteErrorCaption, sFile))
         Finally
             Cursor = Cursors.Default
         End Try

@@ -58,6 +58,17 @@ Public Class HelperTests
         Assert.Equal("x", DictionaryHelper.NVCToDict(nvc, True)("a"))
         Assert.Equal("x,y", DictionaryHelper.NVCToDict(nvc, False)("a"))
         Assert.Empty(DictionaryHelper.NVCToDict(Nothing, True))
+        Assert.Null(DictionaryHelper.NVCToDict(New NameValueCollection From {{"c", Nothing}}, True)("c"))
+    End Sub
+
+    <Fact>
+    Public Sub MergeKeepsAKeyThatHasNoValue()
+        Dim merged As NameValueCollection = NVCHelper.MergeAndOverwriteNVC(
+            New NameValueCollection From {{"Comment", Nothing}, {"Server", "db1"}},
+            New NameValueCollection From {{"Server", "db2"}, {"Port", "5151"}})
+        Assert.Equal({"Comment", "Server", "Port"}, merged.AllKeys)
+        Assert.Null(merged("Comment"))
+        Assert.Equal("db1", merged("Server"))
     End Sub
 
     <Fact>

@@ -40,5 +40,69 @@ Namespace StepModel
             Assert.True(mgr.StyleExists("Review"))
             Assert.NotNull(mgr.TaskStyle)
         End Sub
+
+        Private Shared Function Node(ByVal sXml As String) As Xml.XmlNode
+            Dim doc As New Xml.XmlDocument()
+            doc.LoadXml(sXml)
+            Return doc.DocumentElement
+        End Function
+
+        <Fact>
+        Public Sub StyleSavedIntoAFileNotYetThereIsWrittenThere()
+            Dim sFile As String = WorkflowTree.TAHost.TempFile("new.TMStyle")
+            File.Delete(sFile)
+            Dim pStyle As StepInfoStyle = ReadWriteStepInfoStyle.MakeStyle("Survey", True)
+            ' A failed save tells the user in a message box; close it so that the test goes on.
+            Dim tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)?.Close()
+            tmr.Start()
+            Try
+                Assert.True(ReadWriteStepInfoStyle.WriteStyleToFile(pStyle, sFile))
+            Finally
+                tmr.Dispose()
+            End Try
+            Assert.Equal(sFile, pStyle.FileName)
+            Assert.Equal("Survey", ReadWriteStepInfoStyle.ReadStylesFromFile(sFile).Cast(Of StepInfoStyle)().Single().Name)
+        End Sub
+
+        <Fact>
+        Public Sub StepCommandsAndTargetLayerSurviveASaveAndReload()
+            Dim pStep As New StepInfo(Node("<task_step><name>Split</name>" &
+                                           "<arcmapcmditem params=""a&amp;b"">Split.Tool;Editor</arcmapcmditem><arcmapcmditem/>" &
+                                           "<targetlayer><name>Parcels</name><subtype>Res &amp; Comm</subtype></targetlayer></task_step>"))
+            Dim sb As New System.Text.StringBuilder()
+            pStep.WriteToWorkflowXMLString(sb, False, "")
+            Dim pCopy As New StepInfo(Node("<task_step>" & sb.ToString() & "</task_step>"))
+            Dim pCmd As ArcCommandItemConfig = pCopy.CommandItems.Cast(Of ArcCommandItemConfig)().Single()
+            Assert.Equal("Split.Tool", pCmd.msProgId)
+            Assert.Equal("a&b", pCmd.msParams)
+            Assert.Equal("Res & Comm", pCopy.TargetLayer.LayerSubtype)
+        End Sub
+
+        <Fact>
+        Public Sub ConfigEntriesHoldingAnAmpersandAreWrittenAndReadBack()
+            Dim sb As New System.Text.StringBuilder()
+            Dim pCmd As New ArcCommandItemConfig(Node("<cmditem><guid>{1}</guid><progid>Cut.Tool</progid><category>Edit &amp; Draw</category><caption>Cut</caption></cmditem>"))
+            pCmd.WriteToXMLString(sb, "", False)
+            Assert.Equal("Edit & Draw", New ArcCommandItemConfig(Node(sb.ToString())).msCategory)
+            sb.Clear()
+            Dim pSnapCmd As New SnapCommandItemConfig("Snap.Tool", "Snap", "Points & Lines", "{2}")
+            pSnapCmd.WriteToXMLString(sb, "", False)
+            Assert.Equal("Points & Lines", New SnapCommandItemConfig(Node(sb.ToString())).msCategory)
+        End Sub
+
+        <Fact>
+        Public Sub CompositeTemplateChosenInTheEditorIsFoundByValidation()
+            Dim cfg As StepConfiguration = StepConfiguration.Instance
+            cfg.ClearAllContent()
+            cfg.AddCompositeTemplate("Main map", New CompositeTemplateItemConfig("Block", Guid.Empty, New Collections.Specialized.StringCollection()))
+            Dim pStep As New StepInfo(Node("<task_step><name>Draw</name><dataframe>Main map</dataframe></task_step>"))
+            pStep.TreeNode = New TreeNode(pStep.Name)
+            ' The template editor hands back a new template for the chosen composite.
+            TemplateItemEditor.ControlInvoked = True
+            pStep.TemplateItem = New StepTemplateInfo("Main map", "#Composite#", "Block")
+            pStep.Validate(True, False)
+            Assert.Empty(pStep.ValidationItems.Cast(Of ValidationItem)().Where(Function(i) i.IsError))
+        End Sub
     End Class
 End Namespace
