@@ -142,7 +142,7 @@ Public Class MenuItemDrawing
         Dim sText As String = mi.Text.Replace("&", "")
 
         Dim m_Font As Font = barInfo.MenuFont
-        ' Disabled items keep the normal menu font from 120 and are grayed. Only the Custom style
+        ' Disabled items keep the normal menu font set above and are grayed. Only the Custom style
         ' changes font and color when an item is highlighted.
         If (mi.Enabled) Then
             If ((e.State And DrawItemState.Selected) <> 0) Then
@@ -337,7 +337,7 @@ Public Class MenuItemDrawing
                         Dim ShadowDest As Rectangle = r
                         ShadowDest.Offset(1, 1)
                         ' This overload copies only the top-left 16x16 pixels of the source image
-                        ' without scaling it. The unselected path at 322 scales the whole image
+                        ' without scaling it. The unselected path below scales the whole image
                         ' into wid x hgt instead, so a large icon can look different when it is
                         ' highlighted.
                         e.Graphics.DrawImage(Shadow, ShadowDest, 0, 0, 16, 16, GraphicsUnit.Pixel)
@@ -351,7 +351,7 @@ Public Class MenuItemDrawing
                     ElseIf (mnuInfo.Icon_Style = Globals.IconStyle.IconBump) Then
                         Dim iconBorder As Rectangle = r
                         ' The border is inflated 3 pixels on each side, so a 16x16 icon gets a
-                        ' 22x22 frame. The highlight at 377 starts to the right of it.
+                        ' 22x22 frame. The highlight from DrawSelectionRect starts to the right of it.
                         iconBorder.Inflate(3, 3)
                         ControlPaint.DrawBorder3D(e.Graphics, iconBorder, Border3DStyle.Bump)
                         e.Graphics.DrawImage(itemImg, r, 0, 0, 16, 16, GraphicsUnit.Pixel)
