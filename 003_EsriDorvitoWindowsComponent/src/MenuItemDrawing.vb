@@ -108,7 +108,7 @@ Public Class MenuItemDrawing
             pen_Line = New Pen(SystemColors.GrayText)
         ElseIf (barInfo.mnuStyle = Globals.MenuStyles.ArcGIS) Then
             pen_Line = New Pen(Globals.ArcGIS_SepLineColor)
-        ElseIf (barInfo.mnuStyle = 0) Then
+        ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPBlue) Then
             pen_Line = New Pen(Globals.XPB_SepLineColor)
         ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPOliveGreen) Then
             pen_Line = New Pen(Globals.XPOG_SepLineColor)
@@ -176,7 +176,7 @@ Public Class MenuItemDrawing
     Private Sub DrawShortCutText(ByVal e As System.Windows.Forms.DrawItemEventArgs, ByVal mi As System.Windows.Forms.MenuItem, ByVal fnt As System.Drawing.Font, ByVal txtBrsh As System.Drawing.Brush)
         Dim mnuInfo As KMMenuSkinner.MenuInfo = KMMenuSkinner.GetMenuInfo(mi)
         ' Shortcut value 0 means no shortcut, and ShowShortcut False hides one that is set.
-        If (mi.ShowShortcut) AndAlso (mi.Shortcut <> 0) Then
+        If (mi.ShowShortcut) AndAlso (mi.Shortcut <> Shortcut.None) Then
             Dim k As Keys = CType(mi.Shortcut, Keys)
             Dim converter As TypeConverter = TypeDescriptor.GetConverter(GetType(System.Windows.Forms.Keys))
             ' The Keys converter turns the key combination into its display text, with modifiers
@@ -221,7 +221,7 @@ Public Class MenuItemDrawing
             ElseIf (barInfo.mnuStyle = Globals.MenuStyles.ArcGIS) Then
                 brush_sidebar = New System.Drawing.Drawing2D.LinearGradientBrush _
                 (r, Globals.ArcGIS_SideBarRightColor, Globals.ArcGIS_SideBarLeftColor, 180.0!, False)
-            ElseIf (barInfo.mnuStyle = 0) Then
+            ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPBlue) Then
                 brush_sidebar = New System.Drawing.Drawing2D.LinearGradientBrush _
                 (r, Globals.XPB_SideBarRightColor, Globals.XPB_SideBarLeftColor, 180.0!, False)
             ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPOliveGreen) Then
@@ -249,7 +249,7 @@ Public Class MenuItemDrawing
             ElseIf (barInfo.mnuStyle = Globals.MenuStyles.ArcGIS) Then
                 brush_sidebar = New System.Drawing.Drawing2D.LinearGradientBrush _
                 (r, Globals.ArcGIS_SideBarRightColor, Globals.ArcGIS_SideBarLeftColor, 180.0!, False)
-            ElseIf (barInfo.mnuStyle = 0) Then
+            ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPBlue) Then
                 brush_sidebar = New System.Drawing.Drawing2D.LinearGradientBrush _
                 (r, Globals.XPB_SideBarRightColor, Globals.XPB_SideBarLeftColor, 180.0!, False)
             ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPOliveGreen) Then
@@ -420,7 +420,7 @@ Public Class MenuItemDrawing
         ElseIf (barInfo.mnuStyle = Globals.MenuStyles.ArcGIS) Then
             brush_sel = New SolidBrush(Globals.ArcGIS_HiLiteColor)
             pen_sel = New Pen(Globals.ArcGIS_BorderColor)
-        ElseIf (barInfo.mnuStyle = 0) Then
+        ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPBlue) Then
             brush_sel = New SolidBrush(Globals.XPB_HiLiteColor)
             pen_sel = New Pen(Globals.XPB_BorderColor)
         ElseIf (barInfo.mnuStyle = Globals.MenuStyles.Office2003_XPOliveGreen) Then
@@ -496,7 +496,7 @@ Public Class MenuItemDrawing
             TheChkNormColor = Globals.ArcGIS_ChkNormalColor
             TheChkHiColor = Globals.ArcGIS_ChkHiLiteColor
             TheBorderColor = Globals.ArcGIS_BorderColor
-        ElseIf (mnuInfo.mnuStyle = 0) Then
+        ElseIf (mnuInfo.mnuStyle = Globals.MenuStyles.Office2003_XPBlue) Then
             TheChkNormColor = Globals.XPB_ChkNormalColor
             TheChkHiColor = Globals.XPB_ChkHiLiteColor
             TheBorderColor = Globals.XPB_BorderColor
