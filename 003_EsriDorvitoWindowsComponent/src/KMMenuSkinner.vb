@@ -817,8 +817,8 @@ Public Class KMMenuSkinner
         If menu_item.Text = "-" Then
             e.ItemHeight = 5
         Else
-            text_size = CType(e.Graphics.MeasureString( _
-              menu_item.Text, Info.MenuFont), SizeF)
+            text_size = e.Graphics.MeasureString( _
+              menu_item.Text, Info.MenuFont)
             Dim shortcut_width As Integer = 0
             Dim item_height As Integer
             ' Add in space for the shortcut.
@@ -880,8 +880,8 @@ Public Class KMMenuSkinner
         Dim Info As MenuInfo = GetMenuInfo(menu_item)
         Dim text_size As SizeF
 
-        text_size = CType(e.Graphics.MeasureString( _
-          menu_item.Text, Info.MenuFont), SizeF)
+        text_size = e.Graphics.MeasureString( _
+          menu_item.Text, Info.MenuFont)
 
         e.ItemWidth = Convert.ToInt32(text_size.Width)
     End Sub

@@ -149,7 +149,7 @@ Public Class MainMenuItemDrawing
             ' Shortcut values are Keys combinations, so the Keys converter renders them as text;
             ' for example, CtrlS becomes "Ctrl+S".
             cName = cName & Chr(2) & _
-                TypeDescriptor.GetConverter(GetType(System.Windows.Forms.Keys)).ConvertToString(CType(keys, [Enum]))
+                TypeDescriptor.GetConverter(GetType(System.Windows.Forms.Keys)).ConvertToString(keys)
         End If
         Return cName
     End Function
