@@ -267,25 +267,25 @@ Public Class KMMenuSkinner
         If Not IsNothing(GetMenuInfo(menu_item).imgList) AndAlso GetMenuInfo(menu_item).imgIndex > -1 Then
             ' The image is drawn at its own size onto a fixed 16x16 bitmap. Anything larger than
             ' 16x16 is cut off at the right and bottom.
-            Dim m_Image As New Bitmap(16, 16)
-            Dim g As Graphics = Graphics.FromImage(m_Image)
+            Dim list_image As New Bitmap(16, 16)
+            Dim g As Graphics = Graphics.FromImage(list_image)
             g.DrawImage(GetMenuItemImageList(menu_item).Images.Item(GetMenuInfo(menu_item).imgIndex), 0, 0)
             g.Dispose()
             ' The top-left pixel is treated as the background colour and made transparent. This is
             ' skipped when that pixel is already fully transparent.
-            If m_Image.GetPixel(0, 0).A > 0 Then
-                m_Image.MakeTransparent(m_Image.GetPixel(0, 0))
+            If list_image.GetPixel(0, 0).A > 0 Then
+                list_image.MakeTransparent(list_image.GetPixel(0, 0))
             End If
-            Return m_Image
+            Return list_image
         ElseIf Not IsNothing(GetMenuInfo(menu_item).SideBarImage) Then
-            Dim m_Image2 As New Bitmap(16, 16)
-            Dim g2 As Graphics = Graphics.FromImage(m_Image2)
+            Dim side_bar_image As New Bitmap(16, 16)
+            Dim g2 As Graphics = Graphics.FromImage(side_bar_image)
             g2.DrawImage(GetMenuInfo(menu_item).SideBarImage, 0, 0)
             g2.Dispose()
-            If m_Image2.GetPixel(0, 0).A > 0 Then
-                m_Image2.MakeTransparent(m_Image2.GetPixel(0, 0))
+            If side_bar_image.GetPixel(0, 0).A > 0 Then
+                side_bar_image.MakeTransparent(side_bar_image.GetPixel(0, 0))
             End If
-            Return m_Image2
+            Return side_bar_image
         Else
             Return Nothing
         End If
@@ -615,9 +615,9 @@ Public Class KMMenuSkinner
         End If
     End Function
     <Browsable(False), DefaultValue(GetType(Color), Nothing)> _
-    Public Sub SetBarColor(ByVal menu_item As MenuItem, ByVal shadow_color As Color)
+    Public Sub SetBarColor(ByVal menu_item As MenuItem, ByVal bar_color As Color)
         Dim Info As MenuInfo = GetMenuInfo(menu_item)
-        Info.m_BarColor = shadow_color
+        Info.m_BarColor = bar_color
         AddOrRemoveIfNecessary(menu_item, Info)
     End Sub
 #End Region
