@@ -36,20 +36,15 @@ Public Class NewLogger
 
     Public shared Function GetDefaultLogger() As BaseLogger
 
-        Dim logIt As BaseLogger
-
         ' Each call connects a new MSMQLogger to the default queue, separate from the shared
         ' DefaultLogger instance.
-        logIt = New MSMQLogger
-
-        Return logIt
+        Return New MSMQLogger
     End Function
 
     Public shared Function GetMessageQueueLogger() As BaseLogger
 
         ' This behaves like GetDefaultLogger: it returns a new logger on the default queue each
         ' time.
-        Dim loggerMSMQ As BaseLogger = New MSMQLogger
-        Return loggerMSMQ 
+        Return New MSMQLogger
     End Function
 End Class
