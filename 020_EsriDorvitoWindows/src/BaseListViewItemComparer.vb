@@ -115,11 +115,11 @@ Public Class BaseListViewItemComparer
             sItem2 = item2.SubItems(miColumn).Text
         End If
 
-        Dim bFirstFlag As Boolean
+        Dim bAscending As Boolean
 
-        bFirstFlag = CBool(oArrayList(miColumn))
+        bAscending = CBool(oArrayList(miColumn))
         ' True compares x to y (ascending); False swaps the arguments (descending).
-        If bFirstFlag Then
+        If bAscending Then
 
             ' Try to compare as if they are dates first, if that fails
             ' try to compare them as if they are integers.  If that
