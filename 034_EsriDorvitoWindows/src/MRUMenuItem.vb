@@ -303,7 +303,7 @@ Public Class MRUMenuItem
 
         ' if there's no MRU key, we're done.
         Dim key As RegistryKey
-        Dim MRUMenuText, sItemText As String
+        Dim sItemText, sMenuText As String
         Dim i, iOrdinal As Integer
         Dim s As Object
 
@@ -321,7 +321,7 @@ Public Class MRUMenuItem
             ' WriteToRegisry uses, so File01 becomes the top entry. A missing or unreadable value
             ' reads as an empty string and is skipped.
             For i = 1 To Math.Min(key.ValueCount, mMaxItems)
-                MRUMenuText = ""
+                sItemText = ""
                 Try
                     If i = 10 Then
                         s = key.GetValue("File" & CStr(i))
@@ -329,26 +329,26 @@ Public Class MRUMenuItem
                         s = key.GetValue("File0" & CStr(i))
                     End If
                     If Not s Is Nothing Then
-                        MRUMenuText = s.ToString
+                        sItemText = s.ToString
                     End If
                 Catch exMRUText As Exception
-                    MRUMenuText = ""
+                    sItemText = ""
                 End Try
 
                 ' Make sure we don't read an empty string
-                If MRUMenuText.Length > 0 Then
+                If sItemText.Length > 0 Then
                     iOrdinal = i
-                    sItemText = MenuTextFromItemText(MRUMenuText)
+                    sMenuText = MenuTextFromItemText(sItemText)
 
                     ' Store original entries that exceed the MAXITEMLEN char limit
-                    mhtOrigItemText.Add(sItemText, MRUMenuText)
+                    mhtOrigItemText.Add(sMenuText, sItemText)
                     If iOrdinal = 10 Then
-                        sItemText = "1&0. " & sItemText
+                        sMenuText = "1&0. " & sMenuText
                     Else
-                        sItemText = "&" + CStr(iOrdinal) + ". " & sItemText
+                        sMenuText = "&" + CStr(iOrdinal) + ". " & sMenuText
                     End If
 
-                    Dim menuItem As New MenuItem(sItemText)
+                    Dim menuItem As New MenuItem(sMenuText)
                     AddHandler menuItem.Click, New EventHandler(AddressOf MRUItem_Click)
                     mParentMenuItem.MenuItems.Add(menuItem)
                 End If
@@ -361,8 +361,8 @@ Public Class MRUMenuItem
     Public Sub WriteToRegisry()
         Dim key As RegistryKey
         Dim n As Integer
-        Dim fullEntryName As String
-        Dim entryName As String
+        Dim sMenuText As String
+        Dim sItemText As String
 
         ' Delete the existing registry key & contents
         Try
@@ -392,17 +392,17 @@ Public Class MRUMenuItem
         ' from the table is written, not the shortened menu text.
         For Each MRUItem As MenuItem In mParentMenuItem.MenuItems
             n += 1
-            fullEntryName = MenuTextFromMRUItem(MRUItem)
-            If mhtOrigItemText.ContainsKey(fullEntryName) Then
-                entryName = CType(mhtOrigItemText(fullEntryName), String)
+            sMenuText = MenuTextFromMRUItem(MRUItem)
+            If mhtOrigItemText.ContainsKey(sMenuText) Then
+                sItemText = CType(mhtOrigItemText(sMenuText), String)
             Else
-                entryName = fullEntryName
+                sItemText = sMenuText
             End If
 
             If n = 10 Then
-                key.SetValue("File" & CStr(n), entryName)
+                key.SetValue("File" & CStr(n), sItemText)
             Else
-                key.SetValue("File0" & CStr(n), entryName)
+                key.SetValue("File0" & CStr(n), sItemText)
             End If
         Next
         key.Close()
