@@ -101,8 +101,7 @@ Public Class WindowsPinvoke
     Public Shared Function GetLastErrorMessage2() As String
         ' ToString puts the type name and error code ahead of the message, so the result is
         ' not the message alone.
-        Dim errorMessage As String = New Win32Exception(Marshal.GetLastWin32Error()).ToString
-        Return errorMessage
+        Return New Win32Exception(Marshal.GetLastWin32Error()).ToString
     End Function
 
 #Region "Win32 API Functions"
