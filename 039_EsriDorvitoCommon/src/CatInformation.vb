@@ -30,16 +30,16 @@ Public Class CatInformation
     End Function
 
     Public Function GetClassesForCategory(ByVal guidCATID As Guid) As ComInterop.IEnumGuid
-        Dim mipEnumIID As ComInterop.IEnumGuid
+        Dim ipEnumClsid As ComInterop.IEnumGuid
         Try
             Dim rgCATID(0) As Guid
             rgCATID(0) = guidCATID
             Dim rgReqCatid(1) As Guid
-            mipEnumIID = mipCatInfo.EnumClassesOfCategories(rgCATID.Length, rgCATID, 0, rgReqCatid)
+            ipEnumClsid = mipCatInfo.EnumClassesOfCategories(rgCATID.Length, rgCATID, 0, rgReqCatid)
         Catch ex As Exception
             Throw New ApplicationException("Unable to create an enumerator for the classes in category '" & guidCATID.ToString("B") & "'", ex)
         End Try
-        Return mipEnumIID
+        Return ipEnumClsid
     End Function
 
     Public Function GetClassesForCategory(ByVal arrCatID() As Guid, ByVal arrReqCatid() As Guid) As ComInterop.IEnumGuid
@@ -49,15 +49,15 @@ Public Class CatInformation
             Throw New ArgumentException("GetClassesForCategory: Null or 'Nothing' parameters are not allowed. Pass an empty array instead")
         End If
 
-        Dim mipEnumIID As ComInterop.IEnumGuid
+        Dim ipEnumClsid As ComInterop.IEnumGuid
         Try
             ' The counts are taken from the array lengths, so they always match what is
             ' marshaled.
-            mipEnumIID = mipCatInfo.EnumClassesOfCategories(arrCatID.Length, arrCatID, arrReqCatid.Length, arrReqCatid)
+            ipEnumClsid = mipCatInfo.EnumClassesOfCategories(arrCatID.Length, arrCatID, arrReqCatid.Length, arrReqCatid)
         Catch ex As Exception
             Throw New ApplicationException("Unable to create an enumerator for the classes in the categories specified.", ex)
         End Try
-        Return mipEnumIID
+        Return ipEnumClsid
     End Function
 
     Public Function GetCategoryDescription(ByVal gCATID As Guid) As String
