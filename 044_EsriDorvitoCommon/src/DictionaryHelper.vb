@@ -102,8 +102,7 @@ Public Class DictionaryHelper
                         ' A Nothing value becomes "".
                         dr.Item("value") = Convert.ToString(oEntry.Value)
                     Catch ex As InvalidCastException
-                        Dim oValue As Object = oEntry.Value
-                        dr.Item("value") = "** " + oValue.GetType().Name + " not converted to string **"
+                        dr.Item("value") = "** " + oEntry.Value.GetType().Name + " not converted to string **"
                     End Try
 
                     dt.Rows.Add(dr)

@@ -6,14 +6,10 @@ Public Class ImageHelper
     ''' <summary>Load an embedded image</summary>
     ''' <param name="sBitmapName">Format for sBitmapName is: "Namespace" + "." + "embedded image name"</param>
     Public Shared Function GetBitmap(ByVal sBitmapName As String) As Bitmap
-        Dim bmp As Bitmap
-
         ' The resource is looked up in the assembly that contains this helper, not the caller's,
         ' and the name is case-sensitive. An unknown name gives no stream, and the Bitmap
         ' constructor then throws.
-        bmp = New System.Drawing.Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(sBitmapName))
-
-        Return bmp
+        Return New System.Drawing.Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(sBitmapName))
     End Function
 
     Public Shared Function GetBitmapFromHBitmap(ByVal bmpPtr As Integer) As Bitmap
