@@ -520,8 +520,8 @@ Public Class DorvitoAppConfig
     Public Overrides Function ParamsAsXML() As String
         ' Entries are written as add elements with key and value attributes, the layout a
         ' NameValueSectionHandler section reads. The encryption section comes first.
-        Dim ht1 As IDictionary = mpEncryptParams.RawParameters
-        Dim ht0 As IDictionary = mpParams.RawParameters
+        Dim dictEncrypt As IDictionary = mpEncryptParams.RawParameters
+        Dim dictApp As IDictionary = mpParams.RawParameters
         Dim ms As New MemoryStream
         Dim xtw As XmlTextWriter = New XmlTextWriter(ms, System.Text.Encoding.UTF8)
 
@@ -530,12 +530,12 @@ Public Class DorvitoAppConfig
         xtw.IndentChar = Convert.ToChar(" ")
         xtw.WriteStartDocument()
         xtw.WriteStartElement(CONFIG_ENCRYPTION_SECTION_NAME)
-        Dim deT1 As DictionaryEntry
-        For Each deT1 In ht1
+        Dim deEncrypt As DictionaryEntry
+        For Each deEncrypt In dictEncrypt
             xtw.WriteStartElement("add")
-            xtw.WriteAttributeString("key", CType(deT1.Key, String))
+            xtw.WriteAttributeString("key", CType(deEncrypt.Key, String))
             Try
-                xtw.WriteAttributeString("value", Convert.ToString(deT1.Value))
+                xtw.WriteAttributeString("value", Convert.ToString(deEncrypt.Value))
             Catch iex As InvalidCastException
 
             End Try
@@ -543,12 +543,12 @@ Public Class DorvitoAppConfig
         Next
         xtw.WriteEndElement()
         xtw.WriteStartElement(CONFIG_APP_SECTION_NAME)
-        Dim deT0 As DictionaryEntry
-        For Each deT0 In ht0
+        Dim deApp As DictionaryEntry
+        For Each deApp In dictApp
             xtw.WriteStartElement("add")
-            xtw.WriteAttributeString("key", CType(deT0.Key, String))
+            xtw.WriteAttributeString("key", CType(deApp.Key, String))
             Try
-                xtw.WriteAttributeString("value", Convert.ToString(deT0.Value))
+                xtw.WriteAttributeString("value", Convert.ToString(deApp.Value))
             Catch iex As InvalidCastException
 
             End Try
@@ -567,7 +567,7 @@ Public Class DorvitoAppConfig
         Dim strResult As String = sr.ReadToEnd
         xtw.Close()
         xtw = Nothing
-        ht0 = Nothing
+        dictApp = Nothing
 
         Return strResult
     End Function
