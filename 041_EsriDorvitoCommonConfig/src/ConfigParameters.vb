@@ -492,8 +492,7 @@ Public Class ConfigParameters
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function ReadFromRegistry(ByVal strName As String, ByVal sRegKey As String) As ConfigParameters
-        Dim nvcParam As NameValueCollection = NVCHelper.ReadNVCFromRegistry(sRegKey)
-        Return New ConfigParameters(strName, nvcParam)
+        Return New ConfigParameters(strName, NVCHelper.ReadNVCFromRegistry(sRegKey))
     End Function
 
     ''' <summary>
@@ -637,8 +636,7 @@ Public Class ConfigParameters
                 End If
             Catch pInvalidCastException As InvalidCastException
                 ' Not a string, then used the Class name as it's value
-                Dim oItem As Object = entry.Value
-                sDictValue = "** " & oItem.GetType.Name & " **"
+                sDictValue = "** " & entry.Value.GetType.Name & " **"
             End Try
             ' If the the dictionary has an entry for the key
             If mdictParam.Contains(sDictKey) Then
@@ -679,8 +677,7 @@ Public Class ConfigParameters
                 End If
             Catch pInvalidCastException As InvalidCastException
                 ' Not a string, then used the Class name as it's value
-                Dim oItem As Object = entry.Value
-                sDictValue = "** " & oItem.GetType.Name & " **"
+                sDictValue = "** " & entry.Value.GetType.Name & " **"
             End Try
             ' If the the dictionary has an entry for the key
             If mdictParam.Contains(sDictKey) Then
@@ -750,7 +747,6 @@ Public Class ConfigParameters
         ' accepts. Any writer failure is rethrown as ApplicationException. The writer puts a
         ' UTF-8 byte order mark into the stream. The StreamReader below detects and drops it,
         ' so the returned string starts at the declaration or the root element.
-        Dim strReturn As String
         ' Define where to write
         Dim pStream As New MemoryStream
         ' Define a writer and it's output properties
@@ -804,8 +800,7 @@ Public Class ConfigParameters
         ' Reset the stream position
         pStream.Position = 0
         ' Can now get the xml string
-        strReturn = New StreamReader(pStream, System.Text.Encoding.UTF8).ReadToEnd
-        Return strReturn
+        Return New StreamReader(pStream, System.Text.Encoding.UTF8).ReadToEnd
     End Function
 
     ''' <summary>
@@ -839,8 +834,7 @@ Public Class ConfigParameters
                 End If
             Catch pInvalidCastException As InvalidCastException
                 ' Not a string, then used the Class name as it's value
-                Dim oItem As Object = entry.Value
-                sValue = "** " & oItem.GetType.Name & " **"
+                sValue = "** " & entry.Value.GetType.Name & " **"
             End Try
             ' Append the parameters to the string in the form of:  "Key: Value"
             sb.Append(sNewLine & sKey & ": " & sValue)
