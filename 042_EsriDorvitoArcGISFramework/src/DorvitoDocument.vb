@@ -92,15 +92,15 @@ Public Class EditorEventHandler
     Private Sub EditorEvents2OnStopOperation()
         ' Starts empty rather than Nothing, so LastOperation is never Nothing even when the
         ' stack lookup fails.
-        Dim msOperation As String = ""
+        Dim sOperation As String = ""
         Try
             ' The newest operation sits at index Count - 1. With an empty stack the index is
-            ' -1 and Item throws, so any failure here leaves msOperation empty instead of
+            ' -1 and Item throws, so any failure here leaves sOperation empty instead of
             ' stopping the event.
-            msOperation = mpApp.Document.OperationStack.Item(mpApp.Document.OperationStack.Count - 1).MenuString
+            sOperation = mpApp.Document.OperationStack.Item(mpApp.Document.OperationStack.Count - 1).MenuString
         Catch ex As Exception
         End Try
-        OnEditEvents2_StopOperation(New EditorOperationEventArgs(mpApp.Editor, msOperation))
+        OnEditEvents2_StopOperation(New EditorOperationEventArgs(mpApp.Editor, sOperation))
     End Sub
 
     Private Sub EditorEvents2OnStartOperation()
