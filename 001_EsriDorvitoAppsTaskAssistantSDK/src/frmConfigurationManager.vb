@@ -246,8 +246,7 @@ Public Class frmConfigurationManager
         lstUsers.Items.Clear()
         Dim pIter As StringEnumerator = mpUsers.Designers.GetEnumerator
         While pIter.MoveNext
-            Dim sID As String = pIter.Current
-            lstUsers.Items.Add(sID)
+            lstUsers.Items.Add(pIter.Current)
         End While
     End Sub
 
