@@ -365,13 +365,13 @@ Public Class FeatureLayerHelper
         Return iRetValue
     End Function
 
-    Public Function FindSubTypeName(ByVal sSubtypeCode As Integer) As String
+    Public Function FindSubTypeName(ByVal iSubtypeCode As Integer) As String
         Dim sRetVal As String = String.Empty
         Dim htLayerSubTypes As IDictionary = Me.LayerSubtypes
         ' Hashtable order is not defined, so if two subtypes share a code, either name may come
         ' back. String.Empty means no match.
         For Each oSubtype As LayerSubtype In htLayerSubTypes.Values
-            If oSubtype.SubtypeCode = sSubtypeCode Then
+            If oSubtype.SubtypeCode = iSubtypeCode Then
                 sRetVal = oSubtype.SubtypeName
                 Exit For
             End If

@@ -239,7 +239,7 @@ Public Class BaseLayerSource : Implements IComparable
     ''' Holds the ITable opened by a subclass ConfigureSource, or one assigned through SourceObject.
     ''' MakeFeatureLayer requires it to be an ITable and IDataset.
     ''' </summary>
-    Protected mthing As Object
+    Protected mSourceObject As Object
     Protected mXCoordFld As String = ""
     Protected mYCoordFld As String = ""
     Protected mWhereClause As String = ""
@@ -301,10 +301,10 @@ Public Class BaseLayerSource : Implements IComparable
     ''' <remarks></remarks>
     Public Property SourceObject() As Object
         Get
-            Return mthing
+            Return mSourceObject
         End Get
         Set(ByVal Value As Object)
-            mthing = Value
+            mSourceObject = Value
         End Set
     End Property
 
@@ -498,9 +498,9 @@ Public Class BaseLayerSource : Implements IComparable
         Dim pTableName As ESRI.ArcGIS.esriSystem.IName
         Try
             If IsNothing(mpFeatureLayer) Then
-                ' The table is opened only once. mthing must be an ITable that is also an
+                ' The table is opened only once. mSourceObject must be an ITable that is also an
                 ' IDataset, whose FullName names the event table.
-                pTableName = CType(CType(mthing, ITable), IDataset).FullName
+                pTableName = CType(CType(mSourceObject, ITable), IDataset).FullName
                 CreateXYEventLayer(pTableName)
             End If
 
@@ -543,7 +543,7 @@ Public Class BaseLayerSource : Implements IComparable
         Try
             ' A failed cast is swallowed and leaves pTable Nothing, so the error surfaces from
             ' IsFieldNumeric instead of here.
-            pTable = CType(mthing, ITable)
+            pTable = CType(mSourceObject, ITable)
         Catch ex As Exception
         End Try
 
@@ -799,7 +799,7 @@ Public Class DbLayerSource : Inherits BaseLayerSource
             End Try
 
             'store the opened table as the source object
-            mthing = pTable
+            mSourceObject = pTable
 
         Catch ex As Exception
             Throw New System.ApplicationException(String.Concat(String.Format(My.Resources.sConnectionOpenTableException, mSourceName), ": ", ex.Message))
@@ -860,7 +860,7 @@ Public Class FileLayerSource : Inherits BaseLayerSource
             End If
 
             'store the opened table as the source object
-            mthing = pTable
+            mSourceObject = pTable
 
             ' SourceName defaults to the file name without extension when the file exists, e.g.
             ' "C:\data\pts.csv" gives "pts"; otherwise it is the whole connection string.
