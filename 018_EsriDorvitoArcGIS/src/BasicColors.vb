@@ -42,11 +42,11 @@ Public Class BasicColors
     ''' Each component is expected in 0 to 255.
     ''' </summary>
     Public Shared Function GetRGBColor(ByVal red As Short, ByVal green As Short, ByVal blue As Short) As IColor
-        Dim rgbred As New RgbColor
-        rgbred.Red = red
-        rgbred.Green = green
-        rgbred.Blue = blue
-        Return rgbred
+        Dim newColor As New RgbColor
+        newColor.Red = red
+        newColor.Green = green
+        newColor.Blue = blue
+        Return newColor
     End Function
 
 End Class

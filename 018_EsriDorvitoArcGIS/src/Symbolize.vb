@@ -287,12 +287,12 @@ Public Class SymbolizePolygonElement
             ' symbol is not an ISimpleFillSymbol.
             Dim ipFillShapeElem As IFillShapeElement = CType(mipGeomElement, IFillShapeElement)
             Dim lFillSym As ISimpleFillSymbol = CType(ipFillShapeElem.Symbol, ISimpleFillSymbol)
-            Dim pLineColor As ILineSymbol = lFillSym.Outline
-            pLineColor.Color = value
+            Dim pOutline As ILineSymbol = lFillSym.Outline
+            pOutline.Color = value
             mOutlineColor = value
             ' The outline and symbol are written back, not left to whether the returned
             ' objects are live.
-            lFillSym.Outline = pLineColor
+            lFillSym.Outline = pOutline
             ipFillShapeElem.Symbol = lFillSym
         End Set
     End Property

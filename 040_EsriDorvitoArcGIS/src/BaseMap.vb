@@ -38,18 +38,18 @@ Public Class BaseMap
         Try
             'figure out what tolerance is in map units for this map
             Dim ipSD As IScreenDisplay = CType(mipMap, IActiveView).ScreenDisplay
-            Dim tmp As WKSPoint
+            Dim mapPoint As WKSPoint
             Dim ipTransform As IDisplayTransformation = ipSD.DisplayTransformation
-            Dim p As tagPOINT
+            Dim devicePoint As tagPOINT
             ' CInt rounds to the nearest whole pixel, with halves going to the even number, so 2.5
             ' becomes 2 and 3.5 becomes 4. Y is given the same value as X, and only X is read
             ' back.
-            p.x = CInt(tol)
-            p.y = CInt(tol)
+            devicePoint.x = CInt(tol)
+            devicePoint.y = CInt(tol)
             ' The esriTransformSize flag converts a distance rather than a location, so the result
             ' does not depend on where the map is panned.
-            ipTransform.TransformCoords(tmp, p, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformReverse)
-            rslt = tmp.X
+            ipTransform.TransformCoords(mapPoint, devicePoint, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformReverse)
+            rslt = mapPoint.X
         Catch ex As Exception
             LogException("Exception in ConvertToMapDist:", ex)
         End Try
@@ -66,12 +66,12 @@ Public Class BaseMap
         Dim rslt As Integer = 0
         Try
             Dim ipSD As IScreenDisplay = CType(mipMap, IActiveView).ScreenDisplay
-            Dim tmp As tagPOINT
-            Dim mPoint As New WKSPoint
-            mPoint.X = tolInMapUnits
-            mPoint.Y = tolInMapUnits
-            ipSD.DisplayTransformation.TransformCoords(mPoint, tmp, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformForward)
-            rslt = tmp.x
+            Dim devicePoint As tagPOINT
+            Dim mapPoint As New WKSPoint
+            mapPoint.X = tolInMapUnits
+            mapPoint.Y = tolInMapUnits
+            ipSD.DisplayTransformation.TransformCoords(mapPoint, devicePoint, 1, esriTransformDirection.esriTransformSize Or esriTransformDirection.esriTransformForward)
+            rslt = devicePoint.x
         Catch ex As Exception
             LogException("Exception in ConvertToDeviceUnits:", ex)
         End Try

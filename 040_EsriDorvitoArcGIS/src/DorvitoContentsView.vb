@@ -53,16 +53,16 @@ Public Class DorvitoContentsView
             Dim iter As IEnumerator = objectsToRefresh.GetEnumerator
             ' Items are gathered into one ISet so the view is refreshed once for all of them. An
             ' item that fails to add is logged and skipped, and an empty set causes no refresh.
-            Dim is1 As ISet = New SetClass()
+            Dim ipRefreshSet As ISet = New SetClass()
             While iter.MoveNext
                 Try
-                    is1.Add(iter.Current())
+                    ipRefreshSet.Add(iter.Current())
                 Catch ex As Exception
                     LogException("Exception adding object '" & iter.Current().ToString & "' from TOC:", ex)
                 End Try
             End While
-            If is1.Count > 0 Then
-                Me.mipContentsView.Refresh(is1)
+            If ipRefreshSet.Count > 0 Then
+                Me.mipContentsView.Refresh(ipRefreshSet)
             End If
         End If
     End Sub
@@ -99,20 +99,20 @@ Public Class DorvitoContentsView
     ''' <param name="bRefresh">flag specifying whether to update the TOC display or not</param>
     Public Overridable Sub RemoveFromSelectedItems(ByVal ObjectsToRemove As System.Collections.IList, ByVal bRefresh As Boolean)
         If Not ObjectsToRemove Is Nothing Then
-            Dim is1 As ISet = New SetClass()
+            Dim ipRefreshSet As ISet = New SetClass()
             ' Only items removed without an exception are added to the set that is refreshed
             ' afterwards.
             Dim iter As IEnumerator = ObjectsToRemove.GetEnumerator()
             While iter.MoveNext
                 Try
                     Me.mipContentsView.RemoveFromSelectedItems(iter.Current)
-                    is1.Add(iter.Current)
+                    ipRefreshSet.Add(iter.Current)
                 Catch ex As Exception
                     LogException("Exception removing object '" & iter.Current().ToString & "' from TOC:", ex)
                 End Try
             End While
-            If bRefresh AndAlso is1.Count > 0 Then
-                Me.mipContentsView.Refresh(is1)
+            If bRefresh AndAlso ipRefreshSet.Count > 0 Then
+                Me.mipContentsView.Refresh(ipRefreshSet)
             End If
         End If
     End Sub
@@ -125,19 +125,19 @@ Public Class DorvitoContentsView
     Public Overridable Sub AddToSelectedItems(ByVal ObjectsToAdd As IList, ByVal bRefresh As Boolean)
         If Not ObjectsToAdd Is Nothing Then
             Dim iter As IEnumerator = ObjectsToAdd.GetEnumerator
-            Dim is1 As ISet = New SetClass()
+            Dim ipRefreshSet As ISet = New SetClass()
             While iter.MoveNext
                 Try
                     ' Only items added without an exception go into the set that is refreshed
                     ' afterwards.
                     Me.mipContentsView.AddToSelectedItems(iter.Current)
-                    is1.Add(iter.Current)
+                    ipRefreshSet.Add(iter.Current)
                 Catch ex As Exception
                     LogException("Exception adding object '" & iter.Current().ToString & "' from TOC:", ex)
                 End Try
             End While
-            If bRefresh AndAlso is1.Count > 0 Then
-                Me.mipContentsView.Refresh(is1)
+            If bRefresh AndAlso ipRefreshSet.Count > 0 Then
+                Me.mipContentsView.Refresh(ipRefreshSet)
             End If
         End If
     End Sub

@@ -206,9 +206,9 @@ Public Class LayerFile
     ''' miReverseSort of 0 makes every comparison 0.
     ''' </summary>
     Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
-        Dim bIsLess As LayerFile = CType(obj, LayerFile)
-        Dim iResult As Integer = SortOrdinal - bIsLess.SortOrdinal
-        If iResult = 0 Then iResult = Name.CompareTo(bIsLess.Name)
+        Dim pOther As LayerFile = CType(obj, LayerFile)
+        Dim iResult As Integer = SortOrdinal - pOther.SortOrdinal
+        If iResult = 0 Then iResult = Name.CompareTo(pOther.Name)
         Return iResult * miReverseSort
     End Function
 
@@ -606,9 +606,9 @@ Public Class ManageLayersInMap
 
     Public Function GetListOfFeatureLayerNames() As IList
 
-        Dim pSelectableLayers As New MapFeatureLayerCollection(mipMap)
+        Dim pFeatureLayers As New MapFeatureLayerCollection(mipMap)
         Dim pList As New ArrayList
-        For Each pLayer As Object In pSelectableLayers.GetLayers()
+        For Each pLayer As Object In pFeatureLayers.GetLayers()
             pList.Add(pLayer.ToString)
         Next
         Return pList
@@ -632,10 +632,10 @@ Public Class ManageLayersInMap
 
     Public Function AnyLayerSelectable() As Boolean
 
-        Dim pSelectableLayers As New MapFeatureLayerCollection(mipMap)
+        Dim pFeatureLayers As New MapFeatureLayerCollection(mipMap)
         ' Stops at the first selectable feature layer. A map with no feature layers returns
         ' False.
-        For Each player As FeatureLayerHelper In pSelectableLayers.GetLayers()
+        For Each player As FeatureLayerHelper In pFeatureLayers.GetLayers()
             If player.FeatureLayer.Selectable Then
                 Return True
             End If
