@@ -109,13 +109,13 @@ Public Class Utils
     End Try
 
     ' Checked on both paths below, against the ID that would be listed.
-    Dim exceptionCaption As New StringCollection()
-    exceptionCaption.Add("{0101CB95-495A-4ECD-B6F1-C32BFFF17DF9}") ' WMS Toolbar
-    exceptionCaption.Add("{4383EF2D-9A23-49FC-ACB9-12BB661F3B67}") ' Esri.Dorvito.Apps.BasicPrintLayout
-    exceptionCaption.Add("{4733FE06-1DBE-4516-AAAA-5CEF479C52D8}") ' CADTools
-    exceptionCaption.Add("{605F0528-1B64-4862-93B1-484A2C534EA3}") ' Mapindex
-    exceptionCaption.Add("{98B0451D-2D7F-4893-9832-88C9D87C7026}") ' PythonAddin
-    exceptionCaption.Add("{C7F3D11D-4724-4226-BF94-71DA47EB11AA}") ' ArcGlobe Toolbar
+    Dim exceptionId As New StringCollection()
+    exceptionId.Add("{0101CB95-495A-4ECD-B6F1-C32BFFF17DF9}") ' WMS Toolbar
+    exceptionId.Add("{4383EF2D-9A23-49FC-ACB9-12BB661F3B67}") ' Esri.Dorvito.Apps.BasicPrintLayout
+    exceptionId.Add("{4733FE06-1DBE-4516-AAAA-5CEF479C52D8}") ' CADTools
+    exceptionId.Add("{605F0528-1B64-4862-93B1-484A2C534EA3}") ' Mapindex
+    exceptionId.Add("{98B0451D-2D7F-4893-9832-88C9D87C7026}") ' PythonAddin
+    exceptionId.Add("{C7F3D11D-4724-4226-BF94-71DA47EB11AA}") ' ArcGlobe Toolbar
 
     Dim pToolbarDef As IToolBarDef
 
@@ -140,7 +140,7 @@ Public Class Utils
                 pUid = New UID
                 pUid.Value = pToolbarDef.Name
                 sCaption = pToolbarDef.Caption
-                If (Not exceptionCaption.Contains(pUid.Value.ToString)) Then
+                If (Not exceptionId.Contains(pUid.Value.ToString)) Then
                   result.Append(sCaption & "," & pUid.Value.ToString & ";")
                 End If
                 ' Set only when the Name was accepted as a UID value, so the add-in form below is
@@ -157,7 +157,7 @@ Public Class Utils
                   pUid = New UID()
                   pUid.Value = "PythonAddin_addin." & pToolbarDef.Name
                   sCaption = pToolbarDef.Caption
-                  If (Not exceptionCaption.Contains(pUid.Value.ToString)) Then
+                  If (Not exceptionId.Contains(pUid.Value.ToString)) Then
                     result.Append(sCaption & "," & pUid.Value.ToString & ";")
                   End If
                 Catch ex As Exception
@@ -177,7 +177,7 @@ Public Class Utils
     Catch ex As Exception
     Finally
       oToolbar = Nothing
-      exceptionCaption = Nothing
+      exceptionId = Nothing
     End Try
 
     msToolbarConfig = result.ToString
@@ -203,7 +203,7 @@ Public Class Utils
     Try
       Dim ipCommandBars As ICommandBars = ipDoc.CommandBars()
       Dim uidTb As New UID
-      Dim tbName As String = "", tbCaption As String = ""
+      Dim tbCaption As String = "", tbId As String = ""
 
       Dim sToolbars() As String = sParams.Split(";")
       Dim sToolb As String
@@ -215,15 +215,15 @@ Public Class Utils
             Dim sParts() As String = sToolb.Split(",")
             ' The second field of a "caption,id" pair is the ID passed to Find. An entry without a
             ' comma is used whole.
-            tbCaption = sParts(1)
-            tbName = sParts(0)
+            tbId = sParts(1)
+            tbCaption = sParts(0)
           Else
-            tbCaption = sToolb
+            tbId = sToolb
           End If
 
           ' The empty segment after the final ';' reaches this line too, and any error it raises
           ' ends only that iteration.
-          uidTb.Value = tbCaption
+          uidTb.Value = tbId
           Dim commandBar As ICommandBar = CType(ipCommandBars.Find(uidTb, False, False), ICommandBar)
           If (commandBar IsNot Nothing) Then
             Select Case mode
@@ -440,7 +440,7 @@ Public Class Utils
       Dim oExtension As ESRI.ArcGIS.esriSystem.IExtension
       Dim pExtCfg As ESRI.ArcGIS.esriSystem.IExtensionConfig
       Dim uidx As UID = New UID()
-      Dim extName As String = "", extCaption As String = ""
+      Dim extCaption As String = "", extId As String = ""
 
       Dim sExtensions() As String = sParams.Split(";")
       Dim sExtension As String
@@ -451,13 +451,13 @@ Public Class Utils
             Dim sParts() As String = sExtension.Split(",")
             ' The second field of a "caption,id" pair is the ID passed to FindExtension. An entry
             ' without a comma is used whole.
-            extCaption = sParts(1)
-            extName = sParts(0)
+            extId = sParts(1)
+            extCaption = sParts(0)
           Else
-            extCaption = sExtension
+            extId = sExtension
           End If
 
-          uidx.Value = extCaption
+          uidx.Value = extId
           oExtension = extMgr.FindExtension(uidx)
           If (oExtension Is Nothing) Then Continue For
 
