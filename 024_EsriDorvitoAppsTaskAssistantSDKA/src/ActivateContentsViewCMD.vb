@@ -77,7 +77,7 @@ Public Class ActivateContentsViewCMD
         Dim sbContentsViews As New System.Text.StringBuilder("")
         Dim sNotRegistered As String = My.Resources.sClassNotRegistered
         Dim sDisplayTOC As String = My.Resources.sDisplayTOC
-        Dim sDisplayName As String = ""
+        Dim sProgID As String = ""
         Dim sName As String
         Dim oTmp As Object
         Dim bDisplayTOC As Boolean = False
@@ -85,27 +85,27 @@ Public Class ActivateContentsViewCMD
         Try
             'Get all of the registered contents views
             Dim pCompCatMgr As IComponentCategoryInfo = New ComponentCategoryManagerClass
-            Dim pCmdCatID As UID = New UIDClass
+            Dim pViewCatID As UID = New UIDClass
 
-            pCmdCatID.Value = "{089874FC-CC18-11D2-9F39-00C04F6BC78E}"
-            Dim illCmds As IEnumUID = pCompCatMgr.GetComponentsInCategory(pCmdCatID)
+            pViewCatID.Value = "{089874FC-CC18-11D2-9F39-00C04F6BC78E}"
+            Dim pEnumClsid As IEnumUID = pCompCatMgr.GetComponentsInCategory(pViewCatID)
 
-            illCmds.Reset()
+            pEnumClsid.Reset()
 
-            Dim uidProgID As ESRI.ArcGIS.esriSystem.UID
-            uidProgID = illCmds.Next
+            Dim uidClsid As ESRI.ArcGIS.esriSystem.UID
+            uidClsid = pEnumClsid.Next
 
             'Iterate Through All Contents Views
-            While Not uidProgID Is Nothing
-                Dim sProgID As String = uidProgID.Value.ToString()
-                Dim guid As New System.Guid(sProgID)
+            While Not uidClsid Is Nothing
+                Dim sClsid As String = uidClsid.Value.ToString()
+                Dim guid As New System.Guid(sClsid)
 
-                sDisplayName = ComInterop.ProgIdFromCLSID(guid)
+                sProgID = ComInterop.ProgIdFromCLSID(guid)
                 ' Classes whose lookup gives the not-registered text are skipped without being
                 ' created.
-                If (sDisplayName.CompareTo(sNotRegistered)) <> 0 Then
+                If (sProgID.CompareTo(sNotRegistered)) <> 0 Then
                     Try
-                        oTmp = CreateObject(sDisplayName)
+                        oTmp = CreateObject(sProgID)
                     Catch ex As Exception
                         ' A class that cannot be created is left as Nothing, so the type test
                         ' below drops it.
@@ -144,11 +144,11 @@ Public Class ActivateContentsViewCMD
                 guid = Nothing
 
                 'Get Next Contents View
-                uidProgID = illCmds.Next
+                uidClsid = pEnumClsid.Next
             End While
 
-            pCmdCatID = Nothing
-            illCmds = Nothing
+            pViewCatID = Nothing
+            pEnumClsid = Nothing
 
         Catch ex As Exception
             ' Entries gathered before the failure stay in the result.
