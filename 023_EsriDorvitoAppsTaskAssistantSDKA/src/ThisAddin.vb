@@ -128,9 +128,9 @@ Public Class TaskAssistantDockWinConfigFileCMD
             If Not m_Hlpr Is Nothing Then
                 If CType(m_Hlpr, ITaskAssistantHelper).IsTAInitialized Then
 
-                    ' Checked only once the assistant is initialized. It needs Mode 0 and the
+                    ' Checked only once the assistant is initialized. It needs customize mode and the
                     ' extension enabled, but not any workflow nodes.
-                    Return m_Hlpr.TAFormInternal.TaskAssistantControl.Mode = 0 And m_Hlpr.TAFormInternal.IsExtensionEnabled
+                    Return m_Hlpr.TAFormInternal.TaskAssistantControl.Mode = TaskAssistant.enumTAMode.modeCustomize And m_Hlpr.TAFormInternal.IsExtensionEnabled
 
                 Else
                     ' Reached only when IsTAInitialized is False, so this always returns False.
@@ -205,8 +205,8 @@ Public Class TaskAssistantDockWinStepBuilderCMD
                 If CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized Then
 
                     ' Stricter than the config file command: it also needs workflow nodes, along
-                    ' with Mode 0 and the extension enabled.
-                    Return m_hlpr.TAFormInternal.TaskAssistantControl.Mode = 0 And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
+                    ' with customize mode and the extension enabled.
+                    Return m_hlpr.TAFormInternal.TaskAssistantControl.Mode = TaskAssistant.enumTAMode.modeCustomize And CType(m_hlpr, ITaskAssistantControl).HasWorkflowNodes And m_hlpr.TAFormInternal.IsExtensionEnabled
                 Else
                     ' Reached only when IsTAInitialized is False, so this always returns False.
                     Return CType(m_hlpr, ITaskAssistantHelper).IsTAInitialized
