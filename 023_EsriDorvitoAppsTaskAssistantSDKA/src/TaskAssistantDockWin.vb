@@ -332,12 +332,12 @@ Public Class TaskAssistantDockWinHelper
             Try
                 ' Implicit COM cast of the hook. If the hook is not a window manager, the
                 ' exception is caught below.
-                Dim iipDockMgr As ESRI.ArcGIS.Framework.IDockableWindowManager = mHook
+                Dim ipDockMgr As ESRI.ArcGIS.Framework.IDockableWindowManager = mHook
                 Dim docID As UID = New UIDClass()
                 ' ProgID of the dockable window class. It must match the registered
                 ' TaskAssistantDockableWin, or GetDockableWindow fails.
                 docID.Value = "Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.TaskAssistantDockableWin"
-                mipDockableWindow = iipDockMgr.GetDockableWindow(docID)
+                mipDockableWindow = ipDockMgr.GetDockableWindow(docID)
                 docID = Nothing
                 ' Setting the caption is inside the Try, so if it throws, the window just
                 ' found is discarded as well.

@@ -95,10 +95,10 @@ Imports Microsoft.VisualBasic
         End If
 
         ''if it does, reload the workflows     
-        Dim msMouse As IMouseCursor = Nothing
+        Dim pMouseCursor As IMouseCursor = Nothing
         Try
-            msMouse = New MouseCursorClass
-            msMouse.SetCursor(2) 'Hourglass
+            pMouseCursor = New MouseCursorClass
+            pMouseCursor.SetCursor(2) 'Hourglass
             If Not mTAControl Is Nothing Then
                 mTAControl.CloseWorkflow(True)
                 mTAControl.Refresh()
@@ -116,12 +116,12 @@ Imports Microsoft.VisualBasic
 
             ' The cursor is reset on both the normal and the exception path, so a failure does not
             ' leave the hourglass showing.
-            msMouse.SetCursor(0)
-            msMouse = Nothing
+            pMouseCursor.SetCursor(0)
+            pMouseCursor = Nothing
         Catch ex As Exception
-            If Not msMouse Is Nothing Then
-                msMouse.SetCursor(0)
-                msMouse = Nothing
+            If Not pMouseCursor Is Nothing Then
+                pMouseCursor.SetCursor(0)
+                pMouseCursor = Nothing
             End If
         End Try
         Return bApplies

@@ -89,12 +89,12 @@ Public Class TaskAssistantSummaryGxView
         If msFile.ToLower.CompareTo(ipSelection.FullName.ToLower) = 0 Then
             Return bApplies
         End If
-        Dim msMouse As IMouseCursor = Nothing
+        Dim pMouseCursor As IMouseCursor = Nothing
 
         ''if it does, reload the workflows
         Try
-            msMouse = New MouseCursorClass
-            msMouse.SetCursor(2) 'Hourglass
+            pMouseCursor = New MouseCursorClass
+            pMouseCursor.SetCursor(2) 'Hourglass
             If Not mfrmTASummary Is Nothing Then
                 ' The text and msFile are cleared first. A failed transform then leaves an empty
                 ' pane, and the next selection of this file tries again.
@@ -113,12 +113,12 @@ Public Class TaskAssistantSummaryGxView
 
             End If
 
-            msMouse.SetCursor(0)
-            msMouse = Nothing
+            pMouseCursor.SetCursor(0)
+            pMouseCursor = Nothing
         Catch ex As Exception
-            If Not msMouse Is Nothing Then
-                msMouse.SetCursor(0)
-                msMouse = Nothing
+            If Not pMouseCursor Is Nothing Then
+                pMouseCursor.SetCursor(0)
+                pMouseCursor = Nothing
             End If
         End Try
         Return bApplies
@@ -235,10 +235,10 @@ Public Class TaskAssistantSummaryGxView
     ''' </summary>
     Private Sub mfrmTASummary_ReloadWorkflow(ByVal sender As Object, ByVal e As System.EventArgs) Handles mfrmTASummary.ReloadWorkflow
         ''transform again
-        Dim msMouse As IMouseCursor = Nothing
+        Dim pMouseCursor As IMouseCursor = Nothing
         Try
-            msMouse = New MouseCursorClass
-            msMouse.SetCursor(2) 'Hourglass
+            pMouseCursor = New MouseCursorClass
+            pMouseCursor.SetCursor(2) 'Hourglass
             If Not mfrmTASummary Is Nothing Then
                 mfrmTASummary.WorkflowText = ""
                 mfrmTASummary.Refresh()
@@ -248,12 +248,12 @@ Public Class TaskAssistantSummaryGxView
             End If
 
 
-            msMouse.SetCursor(0)
-            msMouse = Nothing
+            pMouseCursor.SetCursor(0)
+            pMouseCursor = Nothing
         Catch ex As Exception
-            If Not msMouse Is Nothing Then
-                msMouse.SetCursor(0)
-                msMouse = Nothing
+            If Not pMouseCursor Is Nothing Then
+                pMouseCursor.SetCursor(0)
+                pMouseCursor = Nothing
             End If
         End Try
 
