@@ -166,13 +166,13 @@ Public Class CreateStepFromMxd
             ' Commands that cannot be found are left unset in the step.
             If bUsingClassicSnapping = False Then
                 list = StepConfiguration.Instance.GetAllSnapCmds()
-                For Each items As SnapCommandItemConfig In list
-                    Dim cmditem As ESRI.ArcGIS.Framework.ICommandItem = manipulator.GetCommandItem(items.msGuid)
+                For Each snapItem As SnapCommandItemConfig In list
+                    Dim cmditem As ESRI.ArcGIS.Framework.ICommandItem = manipulator.GetCommandItem(snapItem.msGuid)
                     If cmditem Is Nothing = False Then
                         If cmditem.Command.Checked = True Then
-                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.[On])
+                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(snapItem.msCaption, StepInfo.enumChangeState.[On])
                         Else
-                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(items.msCaption, StepInfo.enumChangeState.Off)
+                            CType([step].SnapCommands, SnapAgentInfoCollection).SetSnapping(snapItem.msCaption, StepInfo.enumChangeState.Off)
                         End If
                     End If
                     cmditem = Nothing
@@ -269,9 +269,9 @@ Public Class CreateStepFromMxd
     Private Sub HighlightLayer(ByVal strLayerName As String, ByVal layerlist As ArrayList)
         Dim i As Integer
         For i = 0 To layerlist.Count - 1
-            Dim [single] As LayerInfo = CType(layerlist(i), LayerInfo)
-            If [single].Name.ToLower.CompareTo(strLayerName.ToLower) = 0 Then
-                [single].TOCHighlight = StepInfo.enumChangeState.[On]
+            Dim layerinfo As LayerInfo = CType(layerlist(i), LayerInfo)
+            If layerinfo.Name.ToLower.CompareTo(strLayerName.ToLower) = 0 Then
+                layerinfo.TOCHighlight = StepInfo.enumChangeState.[On]
             End If
         Next
     End Sub

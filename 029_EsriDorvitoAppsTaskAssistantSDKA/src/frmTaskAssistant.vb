@@ -1587,13 +1587,13 @@ Public Class frmTaskAssistant
         Else
             'Display the current notes in a popup window
             Dim listitem As ListViewItem = lvwHistory.SelectedItems.Item(0)
-            Dim strMods As String = listitem.Text
+            Dim strTask As String = listitem.Text
             Dim strNotes As String
             ' SubItems(3) is the notes column, after task, user and date. Only the first
             ' selected row is edited.
             strNotes = listitem.SubItems(3).Text
             Dim dlgNotes As New Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap.frmNotes
-            dlgNotes.Text = String.Format(My.Resources.sNotes, strMods)
+            dlgNotes.Text = String.Format(My.Resources.sNotes, strTask)
             dlgNotes.Notes = strNotes
             dlgNotes.ShowDialog()
 
@@ -1656,13 +1656,13 @@ Public Class frmTaskAssistant
         Dim myDialog As New Esri.Dorvito.Windows.CommonDlgSupport
         myDialog.InitialFolder = "" '-- '
         ' An empty path means the dialog was cancelled.
-        Dim retVal As String = Esri.Dorvito.Windows.CommonDlgSupport.OpenFile(Me.ParentForm, My.Resources.sLoadHistory, CommonDlgSupport.TEXTFILEFILTER)
-        If retVal.Length = 0 Then
+        Dim sHistoryFile As String = Esri.Dorvito.Windows.CommonDlgSupport.OpenFile(Me.ParentForm, My.Resources.sLoadHistory, CommonDlgSupport.TEXTFILEFILTER)
+        If sHistoryFile.Length = 0 Then
             Exit Sub
         End If
         Dim sContents As String = ""
         Try
-            sContents = Esri.Dorvito.Common.IO.TextFileIO.GetFileAsString(retVal)
+            sContents = Esri.Dorvito.Common.IO.TextFileIO.GetFileAsString(sHistoryFile)
         Catch ex As Exception
             LogException("Exception loading history: ", ex)
             MessageBox.Show(My.Resources.sHistoryLogLoadError, My.Resources.sLoadHistoryCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -1758,12 +1758,12 @@ Public Class frmTaskAssistant
     Private Sub SaveHistory()
         Dim myDialog As New Esri.Dorvito.Windows.CommonDlgSupport
         myDialog.InitialFolder = "" '-- '
-        Dim retVal As String = Esri.Dorvito.Windows.CommonDlgSupport.SaveFileAs(Me.ParentForm, My.Resources.sSaveHistory, CommonDlgSupport.TEXTFILEFILTER)
-        If retVal.Length = 0 Then
+        Dim sHistoryFile As String = Esri.Dorvito.Windows.CommonDlgSupport.SaveFileAs(Me.ParentForm, My.Resources.sSaveHistory, CommonDlgSupport.TEXTFILEFILTER)
+        If sHistoryFile.Length = 0 Then
             Exit Sub
         End If
         Dim sContents As String = Me.GetHistoryAsString
-        Esri.Dorvito.Common.IO.TextFileIO.PutFileAsString(retVal, sContents)
+        Esri.Dorvito.Common.IO.TextFileIO.PutFileAsString(sHistoryFile, sContents)
     End Sub
 
 
