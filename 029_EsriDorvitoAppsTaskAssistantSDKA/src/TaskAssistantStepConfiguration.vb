@@ -948,17 +948,17 @@ Public Class TaskAssistantStepConfiguration
         Try
             Dim clsidArcObjectCategoryID As New UID()
             clsidArcObjectCategoryID.Value = "{B56A7C42-83D4-11D2-A2E9-080009B6F22B}"
-            Dim aiV10Command2 As Object
+            Dim oComponent As Object
             oCategoryFactory = New CategoryFactory()
             ' Uses the same category ID value as the first pass.
             oCategoryFactory.CategoryID = clsidArcObjectCategoryID
             ' CreateNext returns Nothing when the category is exhausted. Objects that are not
             ' ICommand are skipped.
-            aiV10Command2 = oCategoryFactory.CreateNext
-            While Not aiV10Command2 Is Nothing
+            oComponent = oCategoryFactory.CreateNext
+            While Not oComponent Is Nothing
                 Dim oICommand As ICommand
-                If TypeOf aiV10Command2 Is ICommand Then
-                    oICommand = CType(aiV10Command2, ICommand)
+                If TypeOf oComponent Is ICommand Then
+                    oICommand = CType(oComponent, ICommand)
                     Dim sCategory As String = ""
                     Dim sCaption As String = ""
                     Dim sName As String = ""
@@ -1000,9 +1000,9 @@ Public Class TaskAssistantStepConfiguration
                                 ' CLSID. That exception sends the command to the Python add-in
                                 ' attempt below instead of adding it here.
                                 sProgID = oICommand.Name
-                                Dim clsidArcObjectsControlsCategoryID As New UID()
-                                clsidArcObjectsControlsCategoryID.Value = sProgID
-                                Dim clsid As System.Guid = New System.Guid(clsidArcObjectsControlsCategoryID.Value.ToString)
+                                Dim commandUID As New UID()
+                                commandUID.Value = sProgID
+                                Dim clsid As System.Guid = New System.Guid(commandUID.Value.ToString)
                                 Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                 Dim sParameterDialogValues As String = ""
                                 Dim sParameterDialogText As String = ""
@@ -1019,10 +1019,10 @@ Public Class TaskAssistantStepConfiguration
                                 ' name. If that also fails to resolve, the command is not
                                 ' added and nothing is logged.
                                 Try
-                                    Dim clsidArcObjectsControlsCategoryID As New UID()
+                                    Dim commandUID As New UID()
                                     sProgID = "PythonAddin_addin." & oICommand.Name
-                                    clsidArcObjectsControlsCategoryID.Value = sProgID
-                                    Dim clsid As System.Guid = New System.Guid(clsidArcObjectsControlsCategoryID.Value.ToString)
+                                    commandUID.Value = sProgID
+                                    Dim clsid As System.Guid = New System.Guid(commandUID.Value.ToString)
                                     Dim oParameterDialogEditStyle As ArcGIS.enumParameterDialogEditStyle = ArcGIS.enumParameterDialogEditStyle.WIDE_TEXT_BOX
                                     Dim sParameterDialogValues As String = ""
                                     Dim sParameterDialogText As String = ""
@@ -1035,11 +1035,11 @@ Public Class TaskAssistantStepConfiguration
                         End If
                     End If
                 End If
-                aiV10Command2 = Nothing
-                aiV10Command2 = oCategoryFactory.CreateNext
+                oComponent = Nothing
+                oComponent = oCategoryFactory.CreateNext
             End While
             clsidArcObjectCategoryID = Nothing
-            aiV10Command2 = Nothing
+            oComponent = Nothing
             Log("TaskAssistantStepConfiguration done cmd items")
 
         Catch ex As Exception
@@ -1367,10 +1367,10 @@ Public Class TaskAssistantStepConfiguration
                     Dim sCategory As String = ""
                     Dim sMessage As String = ""
                     Dim sName As String = ""
-                    Dim clsidArcObjectsControlsCategoryID As New UID()
-                    clsidArcObjectsControlsCategoryID.Value = "{" + clsid.ToString + "}"
-                    clsidArcObjectsControlsCategoryID.SubType = 1
-                    iCommandItem = iCommandBars.Find(clsidArcObjectsControlsCategoryID, False, False)
+                    Dim commandUID As New UID()
+                    commandUID.Value = "{" + clsid.ToString + "}"
+                    commandUID.SubType = 1
+                    iCommandItem = iCommandBars.Find(commandUID, False, False)
                     If Not iCommandItem Is Nothing Then
                         GetCmdItemData(iCommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
                         ' Only the ProgID, caption, array category and CLSID are stored. The
@@ -1379,7 +1379,7 @@ Public Class TaskAssistantStepConfiguration
                         StepConfiguration.Instance.AddSnapCmdItem(SnapCommandItemConfig)
                     End If
                     iCommandItem = Nothing
-                    clsidArcObjectsControlsCategoryID = Nothing
+                    commandUID = Nothing
                 End If
 
                 clsid = Nothing
@@ -1434,7 +1434,7 @@ Public Class TaskAssistantStepConfiguration
 
         Dim aICommandItem As ICommandItem
 
-        Dim clsidArcObjectsControlsCategoryID As New UID()
+        Dim commandUID As New UID()
 
         '================================================================================
         '=== NEW CODE
@@ -1483,11 +1483,11 @@ Public Class TaskAssistantStepConfiguration
                         For iSubtype As Integer = 1 To iCount 'Subtypes are 1 based
                             If Not iCommandBars Is Nothing Then
 
-                                clsidArcObjectsControlsCategoryID.Value = "{" + clsid.ToString + "}"
+                                commandUID.Value = "{" + clsid.ToString + "}"
 
-                                clsidArcObjectsControlsCategoryID.SubType = iSubtype
+                                commandUID.SubType = iSubtype
 
-                                aICommandItem = iCommandBars.Find(clsidArcObjectsControlsCategoryID, False, False)
+                                aICommandItem = iCommandBars.Find(commandUID, False, False)
 
                                 If Not aICommandItem Is Nothing Then
                                     GetCmdItemData(aICommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
@@ -1520,9 +1520,9 @@ Public Class TaskAssistantStepConfiguration
                     Else
 
                         If Not iCommandBars Is Nothing Then
-                            clsidArcObjectsControlsCategoryID.Value = "{" + clsid.ToString + "}"
-                            clsidArcObjectsControlsCategoryID.SubType = 1
-                            aICommandItem = iCommandBars.Find(clsidArcObjectsControlsCategoryID, False, False)
+                            commandUID.Value = "{" + clsid.ToString + "}"
+                            commandUID.SubType = 1
+                            aICommandItem = iCommandBars.Find(commandUID, False, False)
 
                             If Not aICommandItem Is Nothing Then
                                 GetCmdItemData(aICommandItem, clsid.ToString, sName, sCaption, sCategory, sMessage)
