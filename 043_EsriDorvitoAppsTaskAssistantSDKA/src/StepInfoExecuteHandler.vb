@@ -617,13 +617,13 @@ Public Class StepInfoExecuteHandler
             If pMap Is Nothing Then
                 Return False
             End If
-            Dim mpLayers As FindFeatureLayersInMap = New FindFeatureLayersInMap(pMap)
+            Dim pFindLayers As FindFeatureLayersInMap = New FindFeatureLayersInMap(pMap)
 
             ' The layer is first searched with True and then with False. Both
             ' FireSetTargetLayer and this check use the same two tries.
-            Dim ipFLayer As IFeatureLayer = mpLayers.FindFeatureLayer(sTargetLayer, True)
+            Dim ipFLayer As IFeatureLayer = pFindLayers.FindFeatureLayer(sTargetLayer, True)
             If ipFLayer Is Nothing Then
-                ipFLayer = mpLayers.FindFeatureLayer(sTargetLayer, False)
+                ipFLayer = pFindLayers.FindFeatureLayer(sTargetLayer, False)
             End If
             If Not ipFLayer Is Nothing Then
                 If ipFLayer.FeatureClass Is Nothing Then
@@ -653,10 +653,10 @@ Public Class StepInfoExecuteHandler
             End If
             Dim ipFLayer As IFeatureLayer
             ' The target layer is looked up in the editor's map, not the focus map.
-            Dim mpLayers As FindFeatureLayersInMap = New FindFeatureLayersInMap(mApp.Editor.Map)
-            ipFLayer = mpLayers.FindFeatureLayer(sTargetLayer, True)
+            Dim pFindLayers As FindFeatureLayersInMap = New FindFeatureLayersInMap(mApp.Editor.Map)
+            ipFLayer = pFindLayers.FindFeatureLayer(sTargetLayer, True)
             If ipFLayer Is Nothing Then
-                ipFLayer = mpLayers.FindFeatureLayer(sTargetLayer, False)
+                ipFLayer = pFindLayers.FindFeatureLayer(sTargetLayer, False)
             End If
             If Not ipFLayer Is Nothing Then
                 ' A layer without a feature class is only recorded for the invalid-layer
@@ -1601,21 +1601,21 @@ Public Class StepInfoExecuteHandler
 
     Private Function SearchByFeatureClass(ByVal pLayerInfo As LayerInfo) As IList
         Dim pFindLayers As FindFeatureLayersInMap
-        Dim bReturnFirstFound As Boolean
+        Dim bSearchByFeatureClassName As Boolean
         pFindLayers = New FindFeatureLayersInMap(mApp.FocusMap)
-        bReturnFirstFound = True
+        bSearchByFeatureClassName = True
 
         Dim theFeatureLayer As IFeatureLayer
         Dim colLayers As ArrayList = New ArrayList
         ' First mode returns at most one layer. Other modes return every match. The result is
         ' never Nothing, only empty when nothing is found.
         If mpLayerResults = enumLayerSearchResults.First Then
-            theFeatureLayer = pFindLayers.FindFeatureLayer(pLayerInfo.Name, bReturnFirstFound)
+            theFeatureLayer = pFindLayers.FindFeatureLayer(pLayerInfo.Name, bSearchByFeatureClassName)
             If Not theFeatureLayer Is Nothing Then
                 colLayers.Add(theFeatureLayer)
             End If
         Else
-            Dim pList As IList = pFindLayers.FindFeatureLayers(pLayerInfo.Name, bReturnFirstFound)
+            Dim pList As IList = pFindLayers.FindFeatureLayers(pLayerInfo.Name, bSearchByFeatureClassName)
             If (Not pList Is Nothing) AndAlso pList.Count > 0 Then
                 colLayers.AddRange(pList)
             End If
