@@ -1758,7 +1758,7 @@ Public Class StepInfoExecuteHandler
             ' With no agent for the layer yet, the hit type starts from 0, meaning no parts.
             ' Only the parts set to SETON end up in the new agent. For example, Vertex SETON
             ' with Edge and End UNCHANGED gives a hit type of 1.
-            eHitType = CType(0, esriGeometryHitPartType)
+            eHitType = esriGeometryHitPartType.esriGeometryPartNone
             eHitType = ModifyHitType(eHitType, tsVertex, tsEdge, tsEnd)
             mpSnapping.AddFeatureSnapAgent(ipFLayer, eHitType)
         End If
