@@ -463,7 +463,7 @@ Public Class Utils
 
           ' For a COM object lacking IExtensionConfig, this cast throws rather than returning
           ' Nothing, and the per-entry Catch absorbs it.
-          pExtCfg = CType(CType(oExtension, Object), ESRI.ArcGIS.esriSystem.IExtensionConfig)
+          pExtCfg = CType(oExtension, ESRI.ArcGIS.esriSystem.IExtensionConfig)
           If (pExtCfg Is Nothing) Then Continue For
 
           Select Case mode

@@ -1762,8 +1762,7 @@ Public Class frmTaskAssistant
         If sHistoryFile.Length = 0 Then
             Exit Sub
         End If
-        Dim sContents As String = Me.GetHistoryAsString
-        Esri.Dorvito.Common.IO.TextFileIO.PutFileAsString(sHistoryFile, sContents)
+        Esri.Dorvito.Common.IO.TextFileIO.PutFileAsString(sHistoryFile, Me.GetHistoryAsString)
     End Sub
 
 
