@@ -665,39 +665,39 @@ Public Class frmStyleManager
     ''' <remarks></remarks>
     Private Sub AutoSizeSplitter(Optional RightMargin As Integer = 24)
         'Get PropertyGridView object
-        Dim cc As System.Windows.Forms.Control.ControlCollection = DirectCast(PropertyGrid1.[GetType]().GetProperty("Controls").GetValue(PropertyGrid1, Nothing), Control.ControlCollection)
-        For Each cItem2 As System.Windows.Forms.Control In cc
-            cItem2.[GetType]()
+        Dim oControls As System.Windows.Forms.Control.ControlCollection = DirectCast(PropertyGrid1.[GetType]().GetProperty("Controls").GetValue(PropertyGrid1, Nothing), Control.ControlCollection)
+        For Each oControl As System.Windows.Forms.Control In oControls
+            oControl.[GetType]()
         Next
 
         ' Mono's property grid has no such view, and its splitter keeps its place.
         If PropertyGrid1.[GetType]().GetField("gridView", System.Reflection.BindingFlags.NonPublic Or BindingFlags.[Instance]) Is Nothing Then Return
         Dim oPropertyGridView As Object = PropertyGrid1.[GetType]().InvokeMember("gridView", System.Reflection.BindingFlags.NonPublic Or BindingFlags.[Instance] Or BindingFlags.GetField, Nothing, PropertyGrid1, Nothing)
         'Get all Grid GridEntries
-        Dim feary As System.Windows.Forms.GridItemCollection = DirectCast(oPropertyGridView.GetType().GetField("allGridEntries", BindingFlags.NonPublic Or BindingFlags.DeclaredOnly Or BindingFlags.[Instance]).GetValue(oPropertyGridView), System.Windows.Forms.GridItemCollection)
-        Dim fe As System.Windows.Forms.GridItem = Nothing
-        Dim fe2 As System.Windows.Forms.GridItem = Nothing
+        Dim oGridEntries As System.Windows.Forms.GridItemCollection = DirectCast(oPropertyGridView.GetType().GetField("allGridEntries", BindingFlags.NonPublic Or BindingFlags.DeclaredOnly Or BindingFlags.[Instance]).GetValue(oPropertyGridView), System.Windows.Forms.GridItemCollection)
+        Dim oGridEntry As System.Windows.Forms.GridItem = Nothing
+        Dim oAncestor As System.Windows.Forms.GridItem = Nothing
 
-        If feary IsNot Nothing Then
+        If oGridEntries IsNot Nothing Then
             ' Create graphics object for measuring text
             Using gfx As System.Drawing.Graphics = Graphics.FromHwnd(Handle)
             Dim iLevel As Integer = 0
             Dim iNameLength As Integer = 0
             Dim iMaxLength As Integer = 0
             'Determine longest name
-            For Each fe In feary
+            For Each oGridEntry In oGridEntries
                 iLevel = 0
-                fe2 = fe.Parent
-                While Not fe2 Is Nothing
-                    fe2 = fe2.Parent
+                oAncestor = oGridEntry.Parent
+                While Not oAncestor Is Nothing
+                    oAncestor = oAncestor.Parent
                     iLevel += 1
                 End While
                 ' Only property rows are measured; category rows are not counted.
-                If fe.GridItemType = System.Windows.Forms.GridItemType.Property Then
+                If oGridEntry.GridItemType = System.Windows.Forms.GridItemType.Property Then
                     ' Each nesting level adds one pixel. Example: a 100 pixel label on a property
                     ' inside a category has iLevel 2, so with RightMargin 70 the width is 100 + 70
                     ' + 1 = 171.
-                    iNameLength = CInt(gfx.MeasureString(fe.Label, Font).Width + RightMargin + (iLevel - 1))
+                    iNameLength = CInt(gfx.MeasureString(oGridEntry.Label, Font).Width + RightMargin + (iLevel - 1))
                     'Store the longest name length
                     If iNameLength > iMaxLength Then
                         iMaxLength = iNameLength
