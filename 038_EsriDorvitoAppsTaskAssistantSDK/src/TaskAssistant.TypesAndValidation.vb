@@ -477,12 +477,12 @@ Partial Public Class TaskAssistant
         ' The key is the map file name with its extension replaced by ".mxd". For example,
         ' "C:\Maps\Roads.MXD" becomes "Roads.mxd". The full original path is still passed on.
         ' Returns False when no key matches.
-        Dim sMXDNameTo2 As String = sMXDNameToCheck
-        sMXDNameTo2 = Path.GetFileNameWithoutExtension(sMXDNameTo2)
-        sMXDNameTo2 = sMXDNameTo2 & ".mxd"
+        Dim sMXDKey As String = sMXDNameToCheck
+        sMXDKey = Path.GetFileNameWithoutExtension(sMXDKey)
+        sMXDKey = sMXDKey & ".mxd"
         Dim bRet As Boolean = False
-        If pConfigParameters.HasParameter(sMXDNameTo2) Then
-            bRet = LoadWorkflowFiles(pConfigParameters.ReadString(sMXDNameTo2), sMXDNameToCheck, bPrompt)
+        If pConfigParameters.HasParameter(sMXDKey) Then
+            bRet = LoadWorkflowFiles(pConfigParameters.ReadString(sMXDKey), sMXDNameToCheck, bPrompt)
         End If
         Return bRet
     End Function
