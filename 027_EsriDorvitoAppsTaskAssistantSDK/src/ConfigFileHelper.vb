@@ -90,9 +90,9 @@ Public Class ConfigFileReader
             ' and leaves the loaded configuration as it was.
             If bCheckVersion = True Then
                 '' check version number
-                Dim xmlVall As XmlNode = domWorkflow.DocumentElement.SelectSingleNode("/configfile/version")
-                If xmlVall IsNot Nothing Then
-                    Dim sWorkflowVersion As String = xmlVall.InnerText
+                Dim xmlVersion As XmlNode = domWorkflow.DocumentElement.SelectSingleNode("/configfile/version")
+                If xmlVersion IsNot Nothing Then
+                    Dim sWorkflowVersion As String = xmlVersion.InnerText
                     Dim version As String = (New TAMRegistryHelper()).GetBuildVersion()
                     ' The stored stamp must equal the registry build version as text. For
                     ' example, "10.0" does not match "10.0.0".

@@ -486,9 +486,9 @@ Partial Public Class TaskAssistant
 
                     'forward any other key presses to ArcMap
                     If (mhArcMapParentHwnd <> -1) Then
-                        Dim i6PtrWParam As IntPtr = New IntPtr(e.KeyValue)
+                        Dim iPtrWParam As IntPtr = New IntPtr(e.KeyValue)
                         SetFocus(New IntPtr(mhArcMapParentHwnd))
-                        PostMessage(New IntPtr(mhArcMapParentHwnd), WM_KEYDOWN, i6PtrWParam, IntPtr.Zero)
+                        PostMessage(New IntPtr(mhArcMapParentHwnd), WM_KEYDOWN, iPtrWParam, IntPtr.Zero)
                     End If
             End Select
         Else    'If the TaskAssistant is allowed to handle the keyboard shortcuts
