@@ -109,11 +109,11 @@ Public Class StepConfiguration
 			mdictSnapAgents.Add(CheckItemCat(configSnapAgentCat.Category,""), configSnapAgentCat)
 		Else
 			' merge 
-			Dim dfcNew As SnapAgentCategoryConfig = DirectCast(mdictSnapAgents.Item(CheckItemCat(configSnapAgentCat.Category,"")), SnapAgentCategoryConfig)
+			Dim catNew As SnapAgentCategoryConfig = DirectCast(mdictSnapAgents.Item(CheckItemCat(configSnapAgentCat.Category,"")), SnapAgentCategoryConfig)
 			' An existing category takes in the incoming agents instead of being replaced by
 			' the new config.
 			For Each SnapAgent As String In configSnapAgentCat.SnapAgents
-				dfcNew.Add(SnapAgent)
+				catNew.Add(SnapAgent)
 			Next
 		End If
 	End Sub
@@ -133,13 +133,13 @@ Public Class StepConfiguration
            
            If mdictSnapAgents.Contains(sSnapAgentCategory)
                'Add the SnapAgent item to SnapAgentCategory
-               Dim dfcNew As SnapAgentCategoryConfig = DirectCast(mdictSnapAgents.Item(sSnapAgentCategory), SnapAgentCategoryConfig)
-               dfcNew.Add(sSnapAgentItem)
+               Dim catNew As SnapAgentCategoryConfig = DirectCast(mdictSnapAgents.Item(sSnapAgentCategory), SnapAgentCategoryConfig)
+               catNew.Add(sSnapAgentItem)
            Else
                'Add a new SnapAgentCategory
-               Dim dfcNew As New SnapAgentCategoryConfig(sSnapAgentCategory)
-               dfcNew.Add(sSnapAgentItem)
-               mdictSnapAgents.Add(sSnapAgentCategory, dfcNew)
+               Dim catNew As New SnapAgentCategoryConfig(sSnapAgentCategory)
+               catNew.Add(sSnapAgentItem)
+               mdictSnapAgents.Add(sSnapAgentCategory, catNew)
            End If	
 	End Sub
 
@@ -165,11 +165,11 @@ Public Class StepConfiguration
 			mdictEditTasks.Add(CheckItemCat(configEditTaskCat.Category,""), configEditTaskCat)
 		Else
 			' merge 
-			Dim dfcNew As EditTaskCategoryConfig = DirectCast(mdictEditTasks.Item(CheckItemCat(configEditTaskCat.Category,"")), EditTaskCategoryConfig)
+			Dim catNew As EditTaskCategoryConfig = DirectCast(mdictEditTasks.Item(CheckItemCat(configEditTaskCat.Category,"")), EditTaskCategoryConfig)
 			' An existing category takes in the incoming tasks instead of being replaced by
 			' the new config.
 			For Each EditTask As String In configEditTaskCat.EditTasks
-				dfcNew.Add(EditTask)
+				catNew.Add(EditTask)
 			Next
 		End If
 	End Sub
@@ -187,13 +187,13 @@ Public Class StepConfiguration
            sEditTaskCategory = CheckItemCat(sEditTaskCategory,"")
            If mdictEditTasks.Contains(sEditTaskCategory)
 			'Add the editTask item to EditTaskCategory
-			Dim dfcNew As EditTaskCategoryConfig = DirectCast(mdictEditTasks.Item(sEditTaskCategory), EditTaskCategoryConfig)
-			dfcNew.Add(sEditTaskItem)
+			Dim catNew As EditTaskCategoryConfig = DirectCast(mdictEditTasks.Item(sEditTaskCategory), EditTaskCategoryConfig)
+			catNew.Add(sEditTaskItem)
 		Else
 			'Add a new editTaskCategory
-			Dim dfcNew As New EditTaskCategoryConfig(sEditTaskCategory)
-			dfcNew.Add(sEditTaskItem)
-			mdictEditTasks.Add(sEditTaskCategory, dfcNew)
+			Dim catNew As New EditTaskCategoryConfig(sEditTaskCategory)
+			catNew.Add(sEditTaskItem)
+			mdictEditTasks.Add(sEditTaskCategory, catNew)
 		End If	
 	End Sub
 
@@ -221,13 +221,13 @@ Public Class StepConfiguration
 
 		If mdictCommandItems.Contains(sCommandItemCategory)
 			'Add the CmdItem to CmdItemCategory
-			Dim dfcNew As ArcCommandItemCategoryConfig = DirectCast(mdictCommandItems.Item(sCommandItemCategory), ArcCommandItemCategoryConfig)
-			dfcNew.Add(configCmdItem)
+			Dim catNew As ArcCommandItemCategoryConfig = DirectCast(mdictCommandItems.Item(sCommandItemCategory), ArcCommandItemCategoryConfig)
+			catNew.Add(configCmdItem)
 		Else
 			'Add a new CmdItemCategory
-			Dim dfcNew As New ArcCommandItemCategoryConfig(sCommandItemCategory)
-			dfcNew.Add(configCmdItem)
-			mdictCommandItems.Add(sCommandItemCategory, dfcNew)
+			Dim catNew As New ArcCommandItemCategoryConfig(sCommandItemCategory)
+			catNew.Add(configCmdItem)
+			mdictCommandItems.Add(sCommandItemCategory, catNew)
 		End If	
 	End Sub
 
@@ -280,13 +280,13 @@ Public Class StepConfiguration
            
 		If mdictGPItems.Contains(sToolboxName)
 			'Add the GPTool to ToolboxName
-			Dim dfcNew As GPItemToolboxConfig = DirectCast(mdictGPItems.Item(sToolboxName), GPItemToolboxConfig)
-			dfcNew.Add(toolConfigItem)
+			Dim tbxNew As GPItemToolboxConfig = DirectCast(mdictGPItems.Item(sToolboxName), GPItemToolboxConfig)
+			tbxNew.Add(toolConfigItem)
 		Else
 			'Add a new ToolboxName
-			Dim dfcNew As New GPItemToolboxConfig(sToolboxName)
-			dfcNew.Add(toolConfigItem)
-			mdictGPItems.Add(sToolboxName, dfcNew)
+			Dim tbxNew As New GPItemToolboxConfig(sToolboxName)
+			tbxNew.Add(toolConfigItem)
+			mdictGPItems.Add(sToolboxName, tbxNew)
 		End If	
 	End Sub
 
@@ -323,13 +323,13 @@ Public Class StepConfiguration
 		sConstructionToolCategory = CheckItemCat(sConstructionToolCategory, cmdItemTool.msConstructionCategory)
 		If mdictConstructionTools.Contains(sConstructionToolCategory) Then
 			'Add the ConstructionTool to ConstructionToolCategory
-			Dim dfcNew As ConstructionToolCategoryConfig = DirectCast(mdictConstructionTools.Item(sConstructionToolCategory), ConstructionToolCategoryConfig)
-			dfcNew.Add(cmdItemTool)
+			Dim catNew As ConstructionToolCategoryConfig = DirectCast(mdictConstructionTools.Item(sConstructionToolCategory), ConstructionToolCategoryConfig)
+			catNew.Add(cmdItemTool)
 		Else
 			'Add a new ConstructionToolCategory
-			Dim dfcNew As New ConstructionToolCategoryConfig(sConstructionToolCategory)
-			dfcNew.Add(cmdItemTool)
-			mdictConstructionTools.Add(sConstructionToolCategory, dfcNew)
+			Dim catNew As New ConstructionToolCategoryConfig(sConstructionToolCategory)
+			catNew.Add(cmdItemTool)
+			mdictConstructionTools.Add(sConstructionToolCategory, catNew)
 		End If
 	End Sub
 
