@@ -621,7 +621,7 @@ Partial Public Class TaskAssistant
                 Me.frmDescTooltip.Hide()
             End If
             'Show status string in status form
-            Dim x As Integer = e.Node.Bounds.Right + WM_ERASEBKGND
+            Dim x As Integer = e.Node.Bounds.Right + 20
             Dim y As Integer = e.Node.Bounds.Bottom
             If tbarTaskAssistant.Visible Then
                 y = y + Me.tbarTaskAssistant.Bounds.Height
@@ -654,7 +654,7 @@ Partial Public Class TaskAssistant
 
         If bShowDescription Then
             'Show description string
-            Dim x As Integer = e.Node.Bounds.Right + WM_ERASEBKGND
+            Dim x As Integer = e.Node.Bounds.Right + 20
             Dim y As Integer = e.Node.Bounds.Bottom
             If tbarTaskAssistant.Visible Then
                 y = y + Me.tbarTaskAssistant.Bounds.Height
