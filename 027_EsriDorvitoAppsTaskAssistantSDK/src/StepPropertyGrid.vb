@@ -285,7 +285,7 @@ Imports Esri.Dorvito.Windows.Component
         mnuCopyStep.Enabled = Not SelectedStep Is Nothing
         ' Assigning the WithEvents field moves the BeforeEditingItem subscription to the newly
         ' selected step. This and the menu updates run even when events are being ignored.
-        mpCurrentStep = CType(SelectedStep, StepInfo)
+        mpCurrentStep = SelectedStep
         EnableStepEditMenuItems(False)
 
         If mbLogEvents Then Log("StepDesigner.: OnAfterSelectedStepInfo. IgnoreEvents: " & mbIgnoreEvents)
@@ -450,7 +450,7 @@ Imports Esri.Dorvito.Windows.Component
             Dim pOldStep As StepInfo = New StepInfo(SelectedStep)
             ' pOldStep is copied before CopyStepInfo overwrites the selected step, so
             ' ResetStepEdits can carry both the before and after states.
-            SelectedStep.CopyStepInfo(CType(mpResetStep, IStepInfoWorkflow))
+            SelectedStep.CopyStepInfo(mpResetStep)
             OnResetStepEdits(New StepEditEventArgs(pOldStep, SelectedStep, True))
             EnableStepEditMenuItems(False)
             PropertyGrid1.Refresh()
@@ -540,7 +540,7 @@ Imports Esri.Dorvito.Windows.Component
     Protected Sub CopyStep()
         If PropertyGrid1.SelectedObject Is Nothing Then Exit Sub
         ' The step is placed on the clipboard as the XML text that PasteStepInternal parses.
-        Clipboard.SetDataObject(WriteStepToString(CType(SelectedStep, StepInfo)))
+        Clipboard.SetDataObject(WriteStepToString(SelectedStep))
     End Sub
 
     Protected Sub PasteStep(ByVal bMakeNew As Boolean)

@@ -22,7 +22,7 @@ Public Class StepCmdInfo
    End Function
 
    Protected Overrides Function CloneMe() As Object
-      Dim pStepCmdInfo As New StepCmdInfo(CType(MyBase.CloneItems(), System.Collections.IList))
+      Dim pStepCmdInfo As New StepCmdInfo(MyBase.CloneItems())
       Return pStepCmdInfo
    End Function
 

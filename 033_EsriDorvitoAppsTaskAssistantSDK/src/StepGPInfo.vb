@@ -22,7 +22,7 @@ Public Class StepGPInfo
    End Function
 
    Protected Overrides Function CloneMe() As Object
-      Dim pStepGPInfo As New StepGPInfo(CType(MyBase.CloneItems(), System.Collections.IList))
+      Dim pStepGPInfo As New StepGPInfo(MyBase.CloneItems())
       Return pStepGPInfo
    End Function
 

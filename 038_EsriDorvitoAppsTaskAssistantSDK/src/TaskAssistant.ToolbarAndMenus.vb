@@ -605,7 +605,7 @@ Partial Public Class TaskAssistant
             ' header image.
             Dim clr As Color = prichat.GetPixel(1, 1)
             prichat.MakeTransparent(clr)
-            dlg.AboutHeaderImage = CType(prichat, Image)
+            dlg.AboutHeaderImage = prichat
             dlg.ShowDialog(Me.ParentForm)
             dlg.Dispose()
             prichat.Dispose()
@@ -779,9 +779,7 @@ Partial Public Class TaskAssistant
         mnuNewStep.Enabled = bHasSelection
         mnuDeleteStep.Enabled = bHasSelection And bNotReadOnly
         mnuRenameStep.Enabled = bHasSelection And bNotReadOnly
-        ' bHasSelection And bNotReadOnly is already Boolean, so the CType does not change the
-        ' result.
-        mnuCopyStep.Enabled = CType(bHasSelection And bNotReadOnly, Boolean)
+        mnuCopyStep.Enabled = bHasSelection And bNotReadOnly
     End Sub
     Private Sub EnableToolbarButtons(selNode As TreeNode)
         Dim bHasSelection As Boolean

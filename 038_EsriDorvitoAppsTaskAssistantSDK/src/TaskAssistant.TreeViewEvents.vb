@@ -838,7 +838,7 @@ Partial Public Class TaskAssistant
             fnt = DirectCast(sender, TreeView).Font
             If (mbValidate) Then txtColor = DirectCast(sender, TreeView).ForeColor
         ElseIf (mbValidate) Then
-            Dim nodestyle As StepNodeStyleInfo = DirectCast([step].Style, StepNodeStyleInfo)
+            Dim nodestyle As StepNodeStyleInfo = [step].Style
             If (Not nodestyle Is Nothing) Then txtColor = nodestyle.Style.FontColor
         End If
         ' A colour with alpha 0, such as Color.Empty, counts as unset and falls back to the
