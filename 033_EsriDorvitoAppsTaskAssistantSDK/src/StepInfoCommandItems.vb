@@ -33,7 +33,7 @@ Public Class ArcCommandItemConfig
     Public msCaption As String = My.Resources.sNotAvailable
     Public mBmpImage As Bitmap = Nothing
     Public msParams As String = ""
-    Public mParamDlgStyle As enumParameterDialogEditStyle = CType(0, enumParameterDialogEditStyle)
+    Public mParamDlgStyle As enumParameterDialogEditStyle = enumParameterDialogEditStyle.None
     Public msParamDlgValues As String = ""
     Public msParamDlgText As String = ""
     ''' <summary>
@@ -249,7 +249,7 @@ Public Class ArcCommandItemConfig
                 sStep.Append(sIndent & StepInfoGlobal.sTab & "<message>" & StripBrackets(msMessage).Replace("&", "&amp;") & "</message>" & vbCrLf)
                 sStep.Append(sIndent & StepInfoGlobal.sTab & "<caption>" & StripBrackets(msCaption).Replace("&", "&amp;") & "</caption>" & vbCrLf)
                 ' We only write out the Parameter Dialog Style if its not the default one
-                If mParamDlgStyle <> CType(0, enumParameterDialogEditStyle) Then
+                If mParamDlgStyle <> enumParameterDialogEditStyle.None Then
                     sStep.Append(sIndent & StepInfoGlobal.sTab & "<paramDlgStyle>" & CStr(mParamDlgStyle) & "</paramDlgStyle>" & vbCrLf)
                 End If
                 ' Empty values are omitted, and Init supplies "" again on reading.
@@ -298,7 +298,7 @@ Public Class ArcCommandItemConfig
         msCaption = My.Resources.sNotAvailable
         mBmpImage = Nothing
         msParams = ""
-        mParamDlgStyle = CType(0, enumParameterDialogEditStyle)
+        mParamDlgStyle = enumParameterDialogEditStyle.None
         msParamDlgValues = ""
         msParamDlgText = ""
     End Sub
