@@ -22,8 +22,7 @@ Public Class StepCmdInfo
    End Function
 
    Protected Overrides Function CloneMe() As Object
-      Dim pStepCmdInfo As New StepCmdInfo(MyBase.CloneItems())
-      Return pStepCmdInfo
+      Return New StepCmdInfo(MyBase.CloneItems())
    End Function
 
    ''' <summary>

@@ -22,8 +22,7 @@ Public Class StepGPInfo
    End Function
 
    Protected Overrides Function CloneMe() As Object
-      Dim pStepGPInfo As New StepGPInfo(MyBase.CloneItems())
-      Return pStepGPInfo
+      Return New StepGPInfo(MyBase.CloneItems())
    End Function
 
    ''' <summary>

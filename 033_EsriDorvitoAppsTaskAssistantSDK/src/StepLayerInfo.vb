@@ -60,8 +60,7 @@ Partial Public Class StepLayerInfo
    ''' The copy keeps the data frame name as well as the cloned items.
    ''' </summary>
    Protected Overrides Function CloneMe() As Object
-      Dim pStepLayerInfo As New StepLayerInfo(DataFrameName, MyBase.CloneItems())
-      Return pStepLayerInfo
+      Return New StepLayerInfo(DataFrameName, MyBase.CloneItems())
    End Function
 
    Public Shadows Function Clone() As StepLayerInfo
