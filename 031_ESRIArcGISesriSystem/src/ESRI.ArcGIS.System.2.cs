@@ -12,8 +12,21 @@ namespace ESRI.ArcGIS.esriSystem
 		void ReadFrom([In][MarshalAs(UnmanagedType.Interface)] IStream inputStream);
 		
 		void ReadFromString([In][MarshalAs(UnmanagedType.BStr)] string Text);
+		[DispId(1610678274)]
+		
+		IStream Stream
+		{
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
 		
 		void Read();
+		[DispId(1610678276)]
+		
+		JSONTokenType CurrentTokenType
+		{
+			get;
+		}
 		
 		bool IsStartOfObject();
 		
@@ -95,7 +108,7 @@ namespace ESRI.ArcGIS.esriSystem
 		/// </summary>
 		[DispId(1610678274)]
 		
-		IStream Stream
+		new IStream Stream
 		{
 			[return: MarshalAs(UnmanagedType.Interface)]
 			get;
@@ -104,7 +117,7 @@ namespace ESRI.ArcGIS.esriSystem
 		new void Read();
 		[DispId(1610678276)]
 		
-		JSONTokenType CurrentTokenType
+		new JSONTokenType CurrentTokenType
 		{
 			get;
 		}

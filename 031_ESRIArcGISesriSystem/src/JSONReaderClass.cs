@@ -26,12 +26,23 @@ namespace ESRI.ArcGIS.esriSystem {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern void ReadFromString([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Text);
         
+        public virtual extern IStream Stream {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
+            get;
+        }
+        
         /// <summary>
         /// Moves to the next token; the Is* checks and ReadValue* calls describe the token reached
         /// by the latest Read.
         /// </summary>
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern void Read();
+        
+        public virtual extern ESRI.ArcGIS.esriSystem.JSONTokenType CurrentTokenType {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+        }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         public virtual extern bool IsStartOfObject();
@@ -126,8 +137,7 @@ namespace ESRI.ArcGIS.esriSystem {
         extern void ESRI.ArcGIS.esriSystem.IJSONReader2.ReadFromString([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Text);
         
         /// <summary>
-        /// Only reachable through an IJSONReader2 reference, since it is implemented explicitly and
-        /// has no public counterpart on the class.
+        /// The IJSONReader2 slot; the public Stream above serves IJSONReader.
         /// </summary>
         extern IStream ESRI.ArcGIS.esriSystem.IJSONReader2.Stream {
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
@@ -140,8 +150,8 @@ namespace ESRI.ArcGIS.esriSystem {
         
         /// <summary>
         /// Kind of the token the reader is on, as one JSONTokenType value; this lets a caller
-        /// switch once instead of calling each Is* check in turn. Reachable only through
-        /// IJSONReader2.
+        /// switch once instead of calling each Is* check in turn. The IJSONReader2 slot; the public
+        /// CurrentTokenType above serves IJSONReader.
         /// </summary>
         extern ESRI.ArcGIS.esriSystem.JSONTokenType ESRI.ArcGIS.esriSystem.IJSONReader2.CurrentTokenType {
             [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
