@@ -9,6 +9,7 @@ namespace ESRI.ArcGIS.esriSystem
         /// Redeclared with new so the interop vtable keeps the ITimeValue slots in order; removing
         /// these would shift later slots.
         /// </summary>
+        new ITimeReference TimeReference { [return: MarshalAs(UnmanagedType.Interface)] get; [param: MarshalAs(UnmanagedType.Interface), In] set; }
         new void Project([In, MarshalAs(UnmanagedType.Interface)] ITimeReference TimeReference);
         new void ProjectToUTC();
         new void ProjectFromUTC();

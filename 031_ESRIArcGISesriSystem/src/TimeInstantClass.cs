@@ -25,6 +25,16 @@ public class TimeInstantClass :
 	, IPersistStream
 	, IDocumentVersionSupportGEN
 {
+public virtual extern ITimeReference TimeReference
+{
+    [MethodImpl(MethodImplOptions.InternalCall)]
+    [return: MarshalAs(UnmanagedType.Interface)]
+    get;
+    [MethodImpl(MethodImplOptions.InternalCall)]
+    [param: In, MarshalAs(UnmanagedType.Interface)]
+    set;
+}
+
 /// <summary>
 /// Changes this instant in place to the given reference; the object is mutated rather than a new
 /// instant returned.
@@ -40,8 +50,8 @@ public virtual extern void ProjectFromUTC();
 
 /// <summary>
 /// Explicit ITimeValue members are reached only through an ITimeValue reference; the public
-/// Project, ProjectToUTC and ProjectFromUTC above are separate slots that forward to the same
-/// native object.
+/// TimeReference, Project, ProjectToUTC and ProjectFromUTC above are separate slots that forward
+/// to the same native object.
 /// </summary>
 extern ITimeReference ITimeValue.TimeReference
 {
