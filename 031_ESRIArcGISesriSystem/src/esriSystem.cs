@@ -415,6 +415,9 @@ namespace ESRI.ArcGIS.esriSystem
 	public interface ITimeExtent : ITimeValue
 	{
 
+		/// <summary>TimeReference
+		/// </summary>
+		new ITimeReference TimeReference { [return: MarshalAs(UnmanagedType.Interface)] get; [param: MarshalAs(UnmanagedType.Interface), In] set; }
 		/// <summary>Project(
 		/// </summary>
 		void Project([In, MarshalAs(UnmanagedType.Interface)]ITimeReference TimeReference);
