@@ -10,13 +10,6 @@ namespace ESRI.ArcGIS.esriSystem
     [ComImport, Guid("613C41D5-3325-11D4-8141-00C04F686238"), TypeLibType(TypeLibTypeFlags.FOleAutomation), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IPropertySet2 : IPropertySet
     {
-        [DispId(0x60020000)]
-        int Count
-        {
-            [MethodImpl(MethodImplOptions.InternalCall)]
-            get;
-        }
-
         /// <summary>
         /// Values travel as VARIANTs, which is why they are marshalled as Struct.
         /// </summary>
@@ -42,6 +35,12 @@ namespace ESRI.ArcGIS.esriSystem
         bool IsEqual([In, MarshalAs(UnmanagedType.Interface)] IPropertySet PropertySet);
         [MethodImpl(MethodImplOptions.InternalCall)]
         void RemoveProperty([In, MarshalAs(UnmanagedType.BStr)] string Name);
+        [DispId(0x60020000)]
+        int Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
         /// <summary>
         /// IsEqualNoCase is the last slot, so new members may only be added after it.
         /// </summary>

@@ -13,7 +13,6 @@ namespace ESRI.ArcGIS.esriSystem
     [ComImport, Guid("4C2B3A51-6F0E-4E7B-9D1A-3E8C5B20A101"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IPropertySet
     {
-        int Count { get; }
         object GetProperty(string Name);
         void GetProperties(object names, out object values);
         void GetAllProperties(out object names, out object values);
@@ -21,6 +20,7 @@ namespace ESRI.ArcGIS.esriSystem
         void SetProperties(object names, object values);
         bool IsEqual(IPropertySet PropertySet);
         void RemoveProperty(string Name);
+        int Count { get; }
     }
 
     [ComImport, Guid("4C2B3A51-6F0E-4E7B-9D1A-3E8C5B20A102"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
