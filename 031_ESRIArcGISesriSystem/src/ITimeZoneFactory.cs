@@ -1,5 +1,6 @@
 namespace ESRI.ArcGIS.esriSystem
 {
+    using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
     /// <summary>
@@ -21,6 +22,12 @@ namespace ESRI.ArcGIS.esriSystem
         string[] QueryTimeZoneOlsonIDsFromWindowsID([In, MarshalAs(UnmanagedType.BStr)] string WindowsID);
         [return: MarshalAs(UnmanagedType.BStr)]
         string QueryLocalTimeZoneWindowsID();
+        [DispId(0x60010005)]
+        string FirstTimeZoneWindowsID { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [IndexerName("NextTimeZoneWindowsID"), DispId(0x60010006)]
+        string this[[In, MarshalAs(UnmanagedType.BStr)] string currentTimeZoneWindowsID] { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0x60010007)]
+        int FirstLocaleID { get; }
         /// <summary>
         /// Enumerates locale IDs by passing the current ID to get the next one.
         /// </summary>

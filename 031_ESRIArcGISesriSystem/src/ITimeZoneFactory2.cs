@@ -24,14 +24,14 @@ namespace ESRI.ArcGIS.esriSystem
         /// each ID to get the next.
         /// </summary>
         [DispId(0x60010005)]
-        string FirstTimeZoneWindowsID { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        new string FirstTimeZoneWindowsID { [return: MarshalAs(UnmanagedType.BStr)] get; }
         /// <summary>
         /// IndexerName exposes the indexer to COM as NextTimeZoneWindowsID.
         /// </summary>
         [IndexerName("NextTimeZoneWindowsID"), DispId(0x60010006)]
-        string this[[In, MarshalAs(UnmanagedType.BStr)] string currentTimeZoneWindowsID] { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        new string this[[In, MarshalAs(UnmanagedType.BStr)] string currentTimeZoneWindowsID] { [return: MarshalAs(UnmanagedType.BStr)] get; }
         [DispId(0x60010007)]
-        int FirstLocaleID { get; }
+        new int FirstLocaleID { get; }
         new int get_NextLocaleID([In] int currenteLocaleID);
         [return: MarshalAs(UnmanagedType.Interface)]
         new ILocaleInfo CreateLocaleInfoFromLocaleID([In] int LocaleID);

@@ -41,6 +41,27 @@ public class TimeZoneFactoryClass :
 	[return: MarshalAs(UnmanagedType.BStr)]
 	public virtual extern string QueryLocalTimeZoneWindowsID();
 
+    public virtual extern string FirstTimeZoneWindowsID
+	{
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        get;
+	}
+
+    [IndexerName("NextTimeZoneWindowsID")]
+    public virtual extern string this[[In, MarshalAs(UnmanagedType.BStr)] string currentTimeZoneWindowsID]
+	{
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        get;
+	}
+
+    public virtual extern int FirstLocaleID
+    {
+        [MethodImpl(MethodImplOptions.InternalCall)]
+        get;
+    }
+
     /// <summary>
     /// SpecialName getter for an indexed property: give it the current locale ID and it returns the
     /// next one, starting from FirstLocaleID.
@@ -93,8 +114,7 @@ public class TimeZoneFactoryClass :
 	}
 
     /// <summary>
-    /// Indexer taking the current Windows ID and returning the following one; it has only a getter
-    /// and works solely through ITimeZoneFactory2.
+    /// Indexer taking the current Windows ID and returning the following one; it has only a getter.
     /// </summary>
     extern string ESRI.ArcGIS.esriSystem.ITimeZoneFactory2.this[[In, MarshalAs(UnmanagedType.BStr)] string currentTimeZoneWindowsID]
 	{
