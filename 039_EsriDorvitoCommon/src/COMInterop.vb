@@ -183,12 +183,17 @@ Public Class ComInterop
             ByVal cRequired As Integer, _
            <[In]()> <Marshalas(UnmanagedType.LPArray)> ByVal rgcatidReq() As System.Guid) As ComInterop.IEnumGuid
 
-        Sub IsClassOfCategories( _
+        ''' <summary>
+        ''' Returns the HRESULT: S_OK when the class belongs to the categories, S_FALSE when it
+        ''' does not.
+        ''' </summary>
+        <PreserveSig()> _
+        Function IsClassOfCategories( _
             <[In]()> ByRef rclsid As Guid, _
             ByVal cImplemented As Integer, _
             <[In]()> <Marshalas(UnmanagedType.LPArray)> ByVal rgcatidImpl() As Guid, _
             ByVal cRequired As Integer, _
-            <[In]()> <Marshalas(UnmanagedType.LPArray)> ByVal rgcatidReq() As Guid)
+            <[In]()> <Marshalas(UnmanagedType.LPArray)> ByVal rgcatidReq() As Guid) As Integer
 
 
         Function EnumImplCategoriesOfClass(<[In]()> ByRef rclsid As Guid) As ComInterop.IEnumGuid
