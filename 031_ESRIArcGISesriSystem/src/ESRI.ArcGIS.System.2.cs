@@ -357,6 +357,13 @@ namespace ESRI.ArcGIS.esriSystem
 		/// Returns the text as a byte array rather than a string.
 		/// </summary>
 		byte[] GetStringBuffer();
+		[DispId(1610678275)]
+		
+		IStream Stream
+		{
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
 		
 		void SetFormatted([In] bool Value);
 		

@@ -28,6 +28,7 @@ namespace ESRI.ArcGIS.esriSystem
         public virtual extern void WriteToString();
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern byte[] GetStringBuffer();
+        public virtual extern IStream Stream { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void SetFormatted(bool Value);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
@@ -126,9 +127,8 @@ namespace ESRI.ArcGIS.esriSystem
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         extern byte[] IJSONWriter2.GetStringBuffer();
         /// <summary>
-        /// Stream exists only as explicit implementations of IJSONWriter2, IJSONWriter3 and
-        /// IJSONWriter4, and there is no public Stream member. A JSONWriterClass reference
-        /// therefore cannot read it directly; cast to one of those interfaces first.
+        /// Explicit implementations of Stream serve IJSONWriter2, IJSONWriter3 and IJSONWriter4;
+        /// the public Stream above serves IJSONWriter.
         /// </summary>
         extern IStream IJSONWriter2.Stream { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)] get; }
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
