@@ -253,7 +253,8 @@ namespace ESRI.ArcGIS.JTXUI
             }
 
             // An enabled Save means there are unsaved edits. Choosing Cancel aborts the whole
-            // command, and choosing OK stores the rows before the tool runs.
+            // command, and choosing OK stores the rows before the tool runs. Save still enabled
+            // after ApplyChanges means a row failed validation, and the command stops there.
             if (btnSave.Enabled)
             {
                 if (MessageBox.Show(this, Properties.Resources.SavePendingChanges,
@@ -263,6 +264,7 @@ namespace ESRI.ArcGIS.JTXUI
                     return;
                 }
                 ApplyChanges();
+                if (btnSave.Enabled) { return; }
             }
 
             IGPToolCommandHelper2 ipCommandHelper = new ESRI.ArcGIS.GeoprocessingUI.GPToolCommandHelperClass() as IGPToolCommandHelper2;

@@ -234,6 +234,28 @@ public class TransferTests : ConfigManagerFixture
         Assert.Equal(new[] { "P046" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
     }
 
+    /// <summary>What the replication nodes of the database are named.</summary>
+    static IEnumerable<string> Nodes(string alias) => Db(alias).ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null;
+
+    [Fact]
+    public void CreatingAReplicaWithARowThatCannotBeSavedStopsAtItsMessage()
+    {
+        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory);
+        var said = new List<string>();
+        Select("P046");
+        Click<ManageReplicationCommand>(form =>
+        {
+            DataGridView grid = Get<DataGridView>(form, "dataGridView");
+            grid.Rows[0].Cells["colServerURL"].Value = "http://parent";
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            grid.Rows[1].Cells["colDatabaseName"].Value = "Child";
+            Get<ToolStripButton>(form, "btnCreateReplica").PerformClick();
+            return DialogResult.Cancel;
+        }, Said(said), Said(said));
+        Assert.Equal(new[] { Res.SavePendingChanges, Res.ServerURLRequired }, said);
+        Assert.Empty(Nodes("P046"));
+    }
+
     /// <summary>The directory is the one .ci/run loads into slapd on this machine (.ci/directory.ldif).</summary>
     [Fact]
     public void DomainUsersAreListedAndTheCheckedOnesTheDatabaseLacksAreAdded()
