@@ -596,6 +596,7 @@ namespace ESRI.ArcGIS.JTXUI
                     return;
                 }
                 ApplyChanges();
+                if (btnSave.Enabled) { return; }
             }
 
             IGPToolCommandHelper2 ipCommandHelper = new ESRI.ArcGIS.GeoprocessingUI.GPToolCommandHelperClass() as IGPToolCommandHelper2;

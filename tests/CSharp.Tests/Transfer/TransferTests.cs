@@ -256,6 +256,28 @@ public class TransferTests : ConfigManagerFixture
         Assert.Empty(Nodes("P046"));
     }
 
+    [Fact]
+    public void SynchronizingWithANewRowThatCannotBeSavedStopsAtItsMessage()
+    {
+        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory);
+        var said = new List<string>();
+        Select("P046");
+        Click<ManageReplicationCommand>(form =>
+        {
+            DataGridView grid = Get<DataGridView>(form, "dataGridView");
+            grid.Rows[0].Cells["colServerURL"].Value = "http://parent";
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            grid.Rows[1].Cells["colDatabaseName"].Value = "Child";
+            grid.Rows[1].Cells["colServerURL"].Value = "http://child";
+            Get<ToolStripButton>(form, "btnSave").PerformClick();
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            Get<ToolStripButton>(form, "btnSync").PerformClick();
+            return DialogResult.Cancel;
+        }, Said(said), Said(said));
+        Assert.Equal(new[] { Res.SavePendingChanges, Res.RepositoryNameRequired }, said);
+        Assert.Equal(new[] { "P046", "Child" }, Nodes("P046"));
+    }
+
     /// <summary>The directory is the one .ci/run loads into slapd on this machine (.ci/directory.ldif).</summary>
     [Fact]
     public void DomainUsersAreListedAndTheCheckedOnesTheDatabaseLacksAreAdded()
