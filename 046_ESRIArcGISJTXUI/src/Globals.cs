@@ -521,6 +521,7 @@ namespace ESRI.ArcGIS.JTXUI
                                 Resources.ClearDatabase, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question);
                         if (result == DialogResult.Cancel)
                         {
+                            if (!bInTransaction) { pTransactions.AbortTransaction(); }
                             return false;
                         }
                         else if (result == DialogResult.Yes)

@@ -321,6 +321,23 @@ public class TransferTests : ConfigManagerFixture
     }
 
     [Fact]
+    public void AnImportCancelledAtTheClearDatabasePromptChangesNothingAndEndsItsTransaction()
+    {
+        Select("P046");
+        Click<ExportConfigurationCommand>(Choose(Temp("config.jxl")), box => DialogResult.OK);
+        Select("Other");
+        Store("Other").Document.Root.Element("JTX_MAPS").RemoveNodes();
+        Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdOK", form =>
+        {
+            Get<ListView>(form, "lvwConflicts").Items[0].Selected = true;
+            Get<Button>(form, "cmdResolve").PerformClick();
+        }),
+            Press("cmdResolve", form => Get<CheckBox>(form, "chkSkipTable").Checked = true), box => DialogResult.Cancel);
+        Assert.False(((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction);
+        Assert.Null(Store("Other").Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
+    }
+
+    [Fact]
     public void AnObjectOfAnotherKindOrAFileThatIsNoPackageIsRefusedWithTheCodesMessage()
     {
         var said = new List<string>();
