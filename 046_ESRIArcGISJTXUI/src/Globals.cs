@@ -464,6 +464,7 @@ namespace ESRI.ArcGIS.JTXUI
                         else
                         {
                             pDB.LogMessage(4, 1000, "Cancelled resolving conflicts - unable to import");
+                            if (!bInTransaction) { pTransactions.AbortTransaction(); }
                             // The reader is released before returning, so it does not hold its COM
                             // reference until finalization.
                             if (Marshal.IsComObject(xmlReader)) Marshal.ReleaseComObject(xmlReader);

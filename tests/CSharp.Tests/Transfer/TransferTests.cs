@@ -306,6 +306,7 @@ public class TransferTests : ConfigManagerFixture
         Select("Other");
         Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdCancel"));
         Assert.Null(Store("Other").Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
+        Assert.False(((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction);
 
         Store("Other").Document.Root.Element("JTX_MAPS").RemoveNodes();
         Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdOK", form =>
