@@ -484,8 +484,8 @@ namespace ESRI.ArcGIS.JTXUI
                             {
                                 // A missing or outdated aux table is created or upgraded before
                                 // Resolve, so resolution finds the table in the expected shape.
-                                // These schema changes remain even if a later conflict cancels the
-                                // import.
+                                // A later conflict that cancels the import aborts the transaction
+                                // these schema changes were made in.
                                 CreateTable(pDB, (IJTXImportConflictAuxPropTableNotExist)impConflict);
                             }
                             else if (impConflict is IJTXImpConflictAuxTableUpgrade)
@@ -580,6 +580,7 @@ namespace ESRI.ArcGIS.JTXUI
                 else
                 {
                     pDB.LogMessage(3, 1000, "Unable to resolve all conflicts, not importing");
+                    if (!bInTransaction) { pTransactions.AbortTransaction(); }
                     return false;
                 }
 
