@@ -779,6 +779,7 @@ namespace ESRI.ArcGIS.JTXUI
                         xmlStreamReader = null;
                         xml = "";
                         xml = null;
+                        pTransaction.AbortTransaction();
                         return;
                     }
                 }
@@ -798,6 +799,7 @@ namespace ESRI.ArcGIS.JTXUI
                 {
                     xml = "";
                     xml = null;
+                    pTransaction.AbortTransaction();
                     return;
                 }
             }
@@ -852,6 +854,7 @@ namespace ESRI.ArcGIS.JTXUI
                     {
                         if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                         xmlStreamReader = null;
+                        pTransaction.AbortTransaction();
                         return false;
                     }
                 }
@@ -865,6 +868,7 @@ namespace ESRI.ArcGIS.JTXUI
                 }
                 else
                 {
+                    pTransaction.AbortTransaction();
                     return false;
                 }
             }
@@ -927,6 +931,7 @@ namespace ESRI.ArcGIS.JTXUI
                                 MessageBox.Show(
                                     string.Format(Resources.ImportNotValid, dlgImport.FileName, realName),
                                     Resources.ImportFileError, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                                pTransaction.AbortTransaction();
                                 return;
                             }
                         }
@@ -945,6 +950,7 @@ namespace ESRI.ArcGIS.JTXUI
                             xmlStreamReader = null;
                             xml = "";
                             xml = null;
+                            pTransaction.AbortTransaction();
                             return;
                         }
                     }
@@ -964,6 +970,7 @@ namespace ESRI.ArcGIS.JTXUI
                     {
                         xml = "";
                         xml = null;
+                        pTransaction.AbortTransaction();
                         return;
                     }
                 }

@@ -339,6 +339,24 @@ public class TransferTests : ConfigManagerFixture
     }
 
     [Fact]
+    public void AnObjectImportedOrSentAndLeftAtItsConflictsEndsItsTransaction()
+    {
+        Func<bool> inTransaction = () => { Select("Other"); return ((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction; };
+        Select(In("P046", Res.MapsFolder) + "\\City Base");
+        Click<ExportObjectCommand>(Choose(Temp("map.jxl")), box => DialogResult.OK);
+        Select(In("Other", Res.MapsFolder));
+        Click<ImportObjectCommand>(Choose(Temp("map.jxl")), Press("cmdCancel"));
+        Assert.False(inTransaction());
+
+        Select(In("P046", Res.MapsFolder) + "\\City Base");
+        ContextMenuStrip menu = Tree.ContextMenuStrip;
+        menu.GetType().GetMethod("OnOpening", F).Invoke(menu, new object[] { new System.ComponentModel.CancelEventArgs() });
+        var sendTo = (ToolStripMenuItem)menu.Items.Cast<ToolStripItem>().Single(i => i.Text == Res.SendTo);
+        Answering(sendTo.DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "Other").PerformClick, Press("cmdCancel"), box => DialogResult.OK);
+        Assert.False(inTransaction());
+    }
+
+    [Fact]
     public void AnObjectOfAnotherKindOrAFileThatIsNoPackageIsRefusedWithTheCodesMessage()
     {
         var said = new List<string>();
