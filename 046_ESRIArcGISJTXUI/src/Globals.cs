@@ -464,6 +464,7 @@ namespace ESRI.ArcGIS.JTXUI
                         else
                         {
                             pDB.LogMessage(4, 1000, "Cancelled resolving conflicts - unable to import");
+                            if (!bInTransaction) { pTransactions.AbortTransaction(); }
                             // The reader is released before returning, so it does not hold its COM
                             // reference until finalization.
                             if (Marshal.IsComObject(xmlReader)) Marshal.ReleaseComObject(xmlReader);
@@ -483,8 +484,8 @@ namespace ESRI.ArcGIS.JTXUI
                             {
                                 // A missing or outdated aux table is created or upgraded before
                                 // Resolve, so resolution finds the table in the expected shape.
-                                // These schema changes remain even if a later conflict cancels the
-                                // import.
+                                // A later conflict that cancels the import aborts the transaction
+                                // these schema changes were made in.
                                 CreateTable(pDB, (IJTXImportConflictAuxPropTableNotExist)impConflict);
                             }
                             else if (impConflict is IJTXImpConflictAuxTableUpgrade)
@@ -521,6 +522,7 @@ namespace ESRI.ArcGIS.JTXUI
                                 Resources.ClearDatabase, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question);
                         if (result == DialogResult.Cancel)
                         {
+                            if (!bInTransaction) { pTransactions.AbortTransaction(); }
                             return false;
                         }
                         else if (result == DialogResult.Yes)
@@ -578,6 +580,7 @@ namespace ESRI.ArcGIS.JTXUI
                 else
                 {
                     pDB.LogMessage(3, 1000, "Unable to resolve all conflicts, not importing");
+                    if (!bInTransaction) { pTransactions.AbortTransaction(); }
                     return false;
                 }
 
@@ -776,6 +779,7 @@ namespace ESRI.ArcGIS.JTXUI
                         xmlStreamReader = null;
                         xml = "";
                         xml = null;
+                        pTransaction.AbortTransaction();
                         return;
                     }
                 }
@@ -795,6 +799,7 @@ namespace ESRI.ArcGIS.JTXUI
                 {
                     xml = "";
                     xml = null;
+                    pTransaction.AbortTransaction();
                     return;
                 }
             }
@@ -849,6 +854,7 @@ namespace ESRI.ArcGIS.JTXUI
                     {
                         if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                         xmlStreamReader = null;
+                        pTransaction.AbortTransaction();
                         return false;
                     }
                 }
@@ -862,6 +868,7 @@ namespace ESRI.ArcGIS.JTXUI
                 }
                 else
                 {
+                    pTransaction.AbortTransaction();
                     return false;
                 }
             }
@@ -924,6 +931,7 @@ namespace ESRI.ArcGIS.JTXUI
                                 MessageBox.Show(
                                     string.Format(Resources.ImportNotValid, dlgImport.FileName, realName),
                                     Resources.ImportFileError, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                                pTransaction.AbortTransaction();
                                 return;
                             }
                         }
@@ -942,6 +950,7 @@ namespace ESRI.ArcGIS.JTXUI
                             xmlStreamReader = null;
                             xml = "";
                             xml = null;
+                            pTransaction.AbortTransaction();
                             return;
                         }
                     }
@@ -961,6 +970,7 @@ namespace ESRI.ArcGIS.JTXUI
                     {
                         xml = "";
                         xml = null;
+                        pTransaction.AbortTransaction();
                         return;
                     }
                 }

@@ -234,6 +234,50 @@ public class TransferTests : ConfigManagerFixture
         Assert.Equal(new[] { "P046" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
     }
 
+    /// <summary>What the replication nodes of the database are named.</summary>
+    static IEnumerable<string> Nodes(string alias) => Db(alias).ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null;
+
+    [Fact]
+    public void CreatingAReplicaWithARowThatCannotBeSavedStopsAtItsMessage()
+    {
+        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory);
+        var said = new List<string>();
+        Select("P046");
+        Click<ManageReplicationCommand>(form =>
+        {
+            DataGridView grid = Get<DataGridView>(form, "dataGridView");
+            grid.Rows[0].Cells["colServerURL"].Value = "http://parent";
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            grid.Rows[1].Cells["colDatabaseName"].Value = "Child";
+            Get<ToolStripButton>(form, "btnCreateReplica").PerformClick();
+            return DialogResult.Cancel;
+        }, Said(said), Said(said));
+        Assert.Equal(new[] { Res.SavePendingChanges, Res.ServerURLRequired }, said);
+        Assert.Empty(Nodes("P046"));
+    }
+
+    [Fact]
+    public void SynchronizingWithANewRowThatCannotBeSavedStopsAtItsMessage()
+    {
+        Set(Registry.LocalMachine, Constants.SOFTWARE_ARCGIS_KEY, Constants.ARCGIS_INSTALLDIR_KEY, AppDomain.CurrentDomain.BaseDirectory);
+        var said = new List<string>();
+        Select("P046");
+        Click<ManageReplicationCommand>(form =>
+        {
+            DataGridView grid = Get<DataGridView>(form, "dataGridView");
+            grid.Rows[0].Cells["colServerURL"].Value = "http://parent";
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            grid.Rows[1].Cells["colDatabaseName"].Value = "Child";
+            grid.Rows[1].Cells["colServerURL"].Value = "http://child";
+            Get<ToolStripButton>(form, "btnSave").PerformClick();
+            Get<ToolStripButton>(form, "btnAddRow").PerformClick();
+            Get<ToolStripButton>(form, "btnSync").PerformClick();
+            return DialogResult.Cancel;
+        }, Said(said), Said(said));
+        Assert.Equal(new[] { Res.SavePendingChanges, Res.RepositoryNameRequired }, said);
+        Assert.Equal(new[] { "P046", "Child" }, Nodes("P046"));
+    }
+
     /// <summary>The directory is the one .ci/run loads into slapd on this machine (.ci/directory.ldif).</summary>
     [Fact]
     public void DomainUsersAreListedAndTheCheckedOnesTheDatabaseLacksAreAdded()
@@ -262,6 +306,7 @@ public class TransferTests : ConfigManagerFixture
         Select("Other");
         Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdCancel"));
         Assert.Null(Store("Other").Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
+        Assert.False(((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction);
 
         Store("Other").Document.Root.Element("JTX_MAPS").RemoveNodes();
         Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdOK", form =>
@@ -274,6 +319,41 @@ public class TransferTests : ConfigManagerFixture
         Assert.Null(other.ConfigurationManager.GetStatus("Extra"));
         Assert.NotNull(((JTXDatabase)other).Store.Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
         Assert.True(((IJTXUser3)other.ConfigurationManager.GetUser(Environment.UserName)).IsAdministrator);
+    }
+
+    [Fact]
+    public void AnImportCancelledAtTheClearDatabasePromptChangesNothingAndEndsItsTransaction()
+    {
+        Select("P046");
+        Click<ExportConfigurationCommand>(Choose(Temp("config.jxl")), box => DialogResult.OK);
+        Select("Other");
+        Store("Other").Document.Root.Element("JTX_MAPS").RemoveNodes();
+        Click<ImportConfigurationCommand>(Choose(Temp("config.jxl")), Press("cmdOK", form =>
+        {
+            Get<ListView>(form, "lvwConflicts").Items[0].Selected = true;
+            Get<Button>(form, "cmdResolve").PerformClick();
+        }),
+            Press("cmdResolve", form => Get<CheckBox>(form, "chkSkipTable").Checked = true), box => DialogResult.Cancel);
+        Assert.False(((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction);
+        Assert.Null(Store("Other").Find("JTX_HOLD_TYPES", "HOLD_TYPE_NAME", "Waiting for data"));
+    }
+
+    [Fact]
+    public void AnObjectImportedOrSentAndLeftAtItsConflictsEndsItsTransaction()
+    {
+        Func<bool> inTransaction = () => { Select("Other"); return ((ESRI.ArcGIS.Geodatabase.ITransactions)f.GetCurrentDatabase().JTXWorkspace).InTransaction; };
+        Select(In("P046", Res.MapsFolder) + "\\City Base");
+        Click<ExportObjectCommand>(Choose(Temp("map.jxl")), box => DialogResult.OK);
+        Select(In("Other", Res.MapsFolder));
+        Click<ImportObjectCommand>(Choose(Temp("map.jxl")), Press("cmdCancel"));
+        Assert.False(inTransaction());
+
+        Select(In("P046", Res.MapsFolder) + "\\City Base");
+        ContextMenuStrip menu = Tree.ContextMenuStrip;
+        menu.GetType().GetMethod("OnOpening", F).Invoke(menu, new object[] { new System.ComponentModel.CancelEventArgs() });
+        var sendTo = (ToolStripMenuItem)menu.Items.Cast<ToolStripItem>().Single(i => i.Text == Res.SendTo);
+        Answering(sendTo.DropDownItems.Cast<ToolStripItem>().Single(i => i.Text == "Other").PerformClick, Press("cmdCancel"), box => DialogResult.OK);
+        Assert.False(inTransaction());
     }
 
     [Fact]
