@@ -1116,6 +1116,7 @@ Public Class StepInfoExecuteHandler
         For Each pStepLayerInfo In layerInfoList
             ' NOTE: Important to check mhtInvalidLayers only here and not within following loop.
             If Not mhtInvalidLayers.ContainsKey(pStepLayerInfo.Name) Then
+                bLayerFound = False
 
                 Dim colLayers As IList
                 If mpLayerSearchOption1 = enumLayerSearchOption.byFeatureClass Then
@@ -1154,8 +1155,8 @@ Public Class StepInfoExecuteHandler
 
                 If mpLayerSearchOption2 <> enumLayerSearchOption.None Then
                     ' In First mode, the second search option runs only while no layer has
-                    ' been found. In other modes, both options run and apply their settings
-                    ' for every LayerInfo.
+                    ' been found for this LayerInfo. In other modes, both options run. Either
+                    ' way, the layers the second search finds get the step's settings.
                     If mpLayerResults = enumLayerSearchResults.First Then
                         'In this case, execute a 2nd search only when no layer has been found yet
                         If Not bLayerFound Then
@@ -1172,29 +1173,29 @@ Public Class StepInfoExecuteHandler
                         ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
                             colLayers = SearchByLayerName(pStepLayerInfo)
                         End If
-
-                        'In this case, a 2nd search is executed for all LayerInfo's
-                        If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
-                            For Each iplayer In colLayers
-                                'Check to see if layer is valid
-                                Try
-                                    If iplayer.Valid Then
-                                        If Not ApplyStepSettingsTolayer(pStepLayerInfo, iplayer, bUsingClassicSnapping, lyrsToggleTocOn, lyrsToggleTocOff, lyrsToggleOn, lyrsToggleOff) Then
-                                            bNoneFound = False
-                                            Exit For
-                                        End If
-                                    Else
-                                        If Not mhtInvalidLayers.ContainsKey(iplayer.Name) Then
-                                            mhtInvalidLayers.Add(iplayer.Name, My.Resources.sLayerBroken2)
-                                        End If
-                                    End If
-                                Catch ex As Exception
-                                    LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
-                                End Try
-                            Next iplayer
-                            If Not bNoneFound Then Exit For
-                        End If 'count
                     End If 'First/All
+
+                    'In this case, the 2nd search's layers are processed as in part1
+                    If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
+                        For Each iplayer In colLayers
+                            'Check to see if layer is valid
+                            Try
+                                If iplayer.Valid Then
+                                    If Not ApplyStepSettingsTolayer(pStepLayerInfo, iplayer, bUsingClassicSnapping, lyrsToggleTocOn, lyrsToggleTocOff, lyrsToggleOn, lyrsToggleOff) Then
+                                        bNoneFound = False
+                                        Exit For
+                                    End If
+                                Else
+                                    If Not mhtInvalidLayers.ContainsKey(iplayer.Name) Then
+                                        mhtInvalidLayers.Add(iplayer.Name, My.Resources.sLayerBroken2)
+                                    End If
+                                End If
+                            Catch ex As Exception
+                                LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
+                            End Try
+                        Next iplayer
+                        If Not bNoneFound Then Exit For
+                    End If 'count
                 End If 'SearchOption2 <> enumLayerSearchOption.None
             Else
                 Log("Layer '" & pStepLayerInfo.Name & "' has been marked as invalid. Skipped.")

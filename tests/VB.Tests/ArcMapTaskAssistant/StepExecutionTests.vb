@@ -1,4 +1,5 @@
 Imports ESRI.ArcGIS.ArcMapUI
+Imports ESRI.ArcGIS.Carto
 Imports ESRI.ArcGIS.Framework
 Imports Esri.Dorvito.Apps.TaskAssistantSDK
 Imports Esri.Dorvito.Apps.TaskAssistantSDK.Arcmap
@@ -57,6 +58,26 @@ Namespace ArcMapTaskAssistant
                 ta.SelectedStep = CType(ta.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
                 Assert.Equal(StepInfo.enumStepEvaluation.mInvalid, following.Evaluation)
                 Assert.Equal("The geoprocessing tool 'Buffer_analysis' was not found.", following.EvaluationMessage)
+            Finally
+                Close(win)
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' A layer that the first search (by feature class) misses is looked for by its name and gets the step's settings,
+        ''' beside a layer that the first search found for the step's other layer setting.
+        ''' </summary>
+        <Fact>
+        Public Sub ALayerFoundOnlyByTheSecondSearchGetsTheStepsSettings()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, WorkflowTree.TAHost.Workflow.Replace("</description></task_step>", "</description><layer><name>Streets</name><visible>0</visible></layer><layer><name>Land</name><visible>0</visible></layer></task_step>"))
+            Try
+                Dim ipMap As IMap = MapTests.WithLayers(CType(app.Document, IMxDocument).FocusMap)
+                Dim exec As New StepInfoExecuteHandler(app, frm.TaskAssistantControl, Nothing) With {.FirstSearchOption = enumLayerSearchOption.byFeatureClass, .SecondSearchOption = enumLayerSearchOption.byLayerName}
+                Dim pStep As StepInfo = CType(frm.TaskAssistantControl.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
+                Assert.True(exec.DoIt(pStep))
+                Assert.Equal({False, False}, {ipMap.Layer(0).Visible, ipMap.Layer(2).Visible})
             Finally
                 Close(win)
             End Try
