@@ -955,6 +955,7 @@ Public Class StepInfoExecuteHandler
             For Each pStepLayerInfo As LayerInfo In layerInfoList
                 'For Layers found "a lot", skip duplicated LayerInfo name (For layerInfo names not field found)
                 If Not invalidLayers.ContainsKey(pStepLayerInfo.Name) Then
+                    bAllEnumsAreFound = False
                     Dim colLayers As IList
                     If mpLayerSearchOption1 = enumLayerSearchOption.byFeatureClass Then
                         colLayers = SearchByFeatureClass(pStepLayerInfo)
@@ -984,6 +985,7 @@ Public Class StepInfoExecuteHandler
                                     If Not foundLayers.Contains(sKey) Then
                                         foundLayers.Add(sKey, sKey)
                                     End If
+                                    bAllEnumsAreFound = True
                                 End If
                             Catch ex As Exception
                                 LogException("Exception accessing layer in 1st enumeration for '" & pStepLayerInfo.Name & "'", ex)
@@ -1009,33 +1011,33 @@ Public Class StepInfoExecuteHandler
                             ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
                                 colLayers = SearchByLayerName(pStepLayerInfo)
                             End If
-
-                            'In this case, a 2nd search is executed for all LayerInfo's
-                            If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
-                                For Each iplayer As ESRI.ArcGIS.Carto.ILayer In colLayers
-                                    'Check to see if layer is valid 
-                                    Try
-                                        Dim bLayerIsValid As Boolean = iplayer.Valid
-                                        If bLayerIsValid AndAlso TypeOf iplayer Is IFeatureLayer AndAlso CType(iplayer, IFeatureLayer).FeatureClass Is Nothing Then
-                                            bLayerIsValid = False
-                                        End If
-
-                                        sKey = iplayer.Name.ToLower
-                                        If Not bLayerIsValid Then
-                                            If Not invalidLayers.ContainsKey(sKey) Then
-                                                invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
-                                            End If
-                                        Else
-                                            If Not foundLayers.Contains(sKey) Then
-                                                foundLayers.Add(sKey, sKey)
-                                            End If
-                                        End If
-                                    Catch ex As Exception
-                                        LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
-                                    End Try
-                                Next
-                            End If 'count
                         End If 'First/All
+
+                        'In this case, the 2nd search's layers are recorded as in part1
+                        If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
+                            For Each iplayer As ESRI.ArcGIS.Carto.ILayer In colLayers
+                                'Check to see if layer is valid 
+                                Try
+                                    Dim bLayerIsValid As Boolean = iplayer.Valid
+                                    If bLayerIsValid AndAlso TypeOf iplayer Is IFeatureLayer AndAlso CType(iplayer, IFeatureLayer).FeatureClass Is Nothing Then
+                                        bLayerIsValid = False
+                                    End If
+
+                                    sKey = iplayer.Name.ToLower
+                                    If Not bLayerIsValid Then
+                                        If Not invalidLayers.ContainsKey(sKey) Then
+                                            invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
+                                        End If
+                                    Else
+                                        If Not foundLayers.Contains(sKey) Then
+                                            foundLayers.Add(sKey, sKey)
+                                        End If
+                                    End If
+                                Catch ex As Exception
+                                    LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
+                                End Try
+                            Next
+                        End If 'count
                     End If 'SearchOption2 <> enumLayerSearchOption.None
                 Else
                     Log("Layer '" & pStepLayerInfo.Name & "' has been marked as invalid. Skipped.")

@@ -82,5 +82,21 @@ Namespace ArcMapTaskAssistant
                 Close(win)
             End Try
         End Sub
+
+        ''' <summary>A layer that the first search (by feature class) misses and the second (by name) finds lets the step proceed.</summary>
+        <Fact>
+        Public Sub AStepWhoseLayerOnlyTheSecondSearchFindsCanProceed()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, WorkflowTree.TAHost.Workflow.Replace("</description></task_step>", "</description><layer><name>Land</name><visible>0</visible></layer></task_step>"))
+            Try
+                MapTests.WithLayers(CType(app.Document, IMxDocument).FocusMap)
+                Dim exec As New StepInfoExecuteHandler(app, frm.TaskAssistantControl, Nothing) With {.FirstSearchOption = enumLayerSearchOption.byFeatureClass, .SecondSearchOption = enumLayerSearchOption.byLayerName}
+                Dim pStep As StepInfo = CType(frm.TaskAssistantControl.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
+                Assert.True(exec.DoEvaluateStep(pStep), pStep.EvaluationMessage)
+            Finally
+                Close(win)
+            End Try
+        End Sub
     End Class
 End Namespace
