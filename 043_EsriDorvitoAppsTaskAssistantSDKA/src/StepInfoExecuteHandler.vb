@@ -722,7 +722,7 @@ Public Class StepInfoExecuteHandler
                     ' found wins. In check mode, no editable-layer filter is applied, because
                     ' no edit session may exist.
                     While pTemplate Is Nothing And layerIndex < templates.Count
-                        pTemplate = FindTemplateOnAnyLayer(mApp.Editor.Map, Nothing, templates(layerIndex), template.TemplateName)
+                        pTemplate = FindTemplateOnAnyLayer(pBaseMap.Map(), Nothing, templates(layerIndex), template.TemplateName)
                         layerIndex = layerIndex + 1
                     End While
                 End If

@@ -98,5 +98,50 @@ Namespace ArcMapTaskAssistant
                 Close(win)
             End Try
         End Sub
+
+        ''' <summary>A composite template is looked for in the step's data frame, not in the editor's (the focus) map.</summary>
+        <Fact>
+        Public Sub ACompositeTemplateIsLookedForInTheStepsDataFrame()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win)
+            Try
+                Dim ipBlocks As New FeatureLayerClass With {.Name = "Blocks"}
+                ipBlocks.AddExtension(New Templates With {.Template = New BlockTemplate With {.Layer = ipBlocks}})
+                Dim ipOther As New MapClass With {.Name = "Other"}
+                ipOther.AddLayer(ipBlocks)
+                CType(app.Document, IMxDocument).Maps.Add(ipOther)
+                StepConfiguration.Instance.AddCompositeTemplate("Other", New CompositeTemplateItemConfig("Block", Guid.Empty, New Specialized.StringCollection From {"Block"}))
+                Dim pStep As StepInfo = CType(frm.TaskAssistantControl.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
+                With pStep.TemplateItem
+                    .DataFrameName = "Other"
+                    .LayerName = "#Composite#"
+                    .TemplateName = "Block"
+                End With
+                Dim exec As New StepInfoExecuteHandler(app, frm.TaskAssistantControl, Nothing)
+                Assert.True(exec.DoEvaluateStep(pStep), pStep.EvaluationMessage)
+            Finally
+                Close(win)
+            End Try
+        End Sub
+
+        ''' <summary>An edit template of a composite, as its Tags name it.</summary>
+        Private Class BlockTemplate
+            Implements IEditTemplate
+            Public ReadOnly Property Name As String = "Block parcels" Implements IEditTemplate.Name
+            Public Property Layer As ILayer Implements IEditTemplate.Layer
+            Public ReadOnly Property Tags As String = "<composite><Name>Block</Name></composite>" Implements IEditTemplate.Tags
+            Public ReadOnly Property Tool As Guid Implements IEditTemplate.Tool
+        End Class
+
+        ''' <summary>A layer's template manager holding one template.</summary>
+        Private Class Templates
+            Implements IEditTemplateManager
+            Public Template As IEditTemplate
+            Public ReadOnly Property Count As Integer = 1 Implements IEditTemplateManager.Count
+            Public Function EditTemplate(ByVal Index As Integer) As IEditTemplate Implements IEditTemplateManager.EditTemplate
+                Return Template
+            End Function
+        End Class
     End Class
 End Namespace
