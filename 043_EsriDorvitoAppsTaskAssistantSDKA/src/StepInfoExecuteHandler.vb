@@ -975,15 +975,16 @@ Public Class StepInfoExecuteHandler
                                     bLayerIsValid = False
                                 End If
                                 ' Layer keys are lowercased, so names that differ only in case
-                                ' are treated as one layer.
+                                ' are treated as one layer. A found layer is recorded under its
+                                ' LayerInfo's name, which a search by feature class may not share.
                                 sKey = iplayer.Name.ToLower
                                 If Not bLayerIsValid Then
                                     If Not invalidLayers.ContainsKey(sKey) Then
                                         invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
                                     End If
                                 Else
-                                    If Not foundLayers.Contains(sKey) Then
-                                        foundLayers.Add(sKey, sKey)
+                                    If Not foundLayers.Contains(pStepLayerInfo.Name.ToLower) Then
+                                        foundLayers.Add(pStepLayerInfo.Name.ToLower, sKey)
                                     End If
                                     bAllEnumsAreFound = True
                                 End If
@@ -1029,8 +1030,8 @@ Public Class StepInfoExecuteHandler
                                             invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
                                         End If
                                     Else
-                                        If Not foundLayers.Contains(sKey) Then
-                                            foundLayers.Add(sKey, sKey)
+                                        If Not foundLayers.Contains(pStepLayerInfo.Name.ToLower) Then
+                                            foundLayers.Add(pStepLayerInfo.Name.ToLower, sKey)
                                         End If
                                     End If
                                 Catch ex As Exception
@@ -1042,8 +1043,8 @@ Public Class StepInfoExecuteHandler
                 Else
                     Log("Layer '" & pStepLayerInfo.Name & "' has been marked as invalid. Skipped.")
                 End If 'bLayerHashtable
-                ' A LayerInfo whose name matches no found or invalid layer counts as not
-                ' found.
+                ' A LayerInfo with no found layer, whose name matches no invalid layer,
+                ' counts as not found.
                 sKey = pStepLayerInfo.Name.ToLower
                 If Not foundLayers.Contains(sKey) And Not invalidLayers.Contains(sKey) AndAlso _
                     Not notFoundLayers.Contains(sKey) Then

@@ -98,6 +98,21 @@ Namespace ArcMapTaskAssistant
                 Close(win)
             End Try
         End Sub
+        ''' <summary>A layer found by its feature class, under another layer name, lets the step proceed.</summary>
+        <Fact>
+        Public Sub AStepWhoseLayerIsFoundByItsFeatureClassCanProceed()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, WorkflowTree.TAHost.Workflow.Replace("</description></task_step>", "</description><layer><name>Streets</name><visible>0</visible></layer></task_step>"))
+            Try
+                MapTests.WithLayers(CType(app.Document, IMxDocument).FocusMap)
+                Dim exec As New StepInfoExecuteHandler(app, frm.TaskAssistantControl, Nothing) With {.FirstSearchOption = enumLayerSearchOption.byFeatureClass}
+                Dim pStep As StepInfo = CType(frm.TaskAssistantControl.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
+                Assert.True(exec.DoEvaluateStep(pStep), pStep.EvaluationMessage)
+            Finally
+                Close(win)
+            End Try
+        End Sub
 
         ''' <summary>A composite template is looked for in the step's data frame, not in the editor's (the focus) map.</summary>
         <Fact>
