@@ -958,9 +958,9 @@ Public Class StepInfoExecuteHandler
                     bAllEnumsAreFound = False
                     Dim colLayers As IList
                     If mpLayerSearchOption1 = enumLayerSearchOption.byFeatureClass Then
-                        colLayers = SearchByFeatureClass(pStepLayerInfo)
+                        colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                     ElseIf mpLayerSearchOption1 = enumLayerSearchOption.byLayerName Then
-                        colLayers = SearchByLayerName(pStepLayerInfo)
+                        colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                     Else
                         colLayers = Nothing
                     End If
@@ -1000,17 +1000,17 @@ Public Class StepInfoExecuteHandler
                             'In this case, execute a 2nd search only when bAllEnumIsFound = False and all Enum options are not tried
                             If Not bAllEnumsAreFound Then
                                 If mpLayerSearchOption2 = enumLayerSearchOption.byFeatureClass Then
-                                    colLayers = SearchByFeatureClass(pStepLayerInfo)
+                                    colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                                 ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
-                                    colLayers = SearchByLayerName(pStepLayerInfo)
+                                    colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                                 End If
                             End If
                         Else
                             'Do it as part1
                             If mpLayerSearchOption2 = enumLayerSearchOption.byFeatureClass Then
-                                colLayers = SearchByFeatureClass(pStepLayerInfo)
+                                colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                             ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
-                                colLayers = SearchByLayerName(pStepLayerInfo)
+                                colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                             End If
                         End If 'First/All
 
@@ -1603,10 +1603,10 @@ Public Class StepInfoExecuteHandler
 
     End Sub
 
-    Private Function SearchByFeatureClass(ByVal pLayerInfo As LayerInfo) As IList
+    Private Function SearchByFeatureClass(ByVal pLayerInfo As LayerInfo, Optional ByVal ipMap As IMap = Nothing) As IList
         Dim pFindLayers As FindFeatureLayersInMap
         Dim bSearchByFeatureClassName As Boolean
-        pFindLayers = New FindFeatureLayersInMap(mApp.FocusMap)
+        pFindLayers = New FindFeatureLayersInMap(If(ipMap, mApp.FocusMap))
         bSearchByFeatureClassName = True
 
         Dim theFeatureLayer As IFeatureLayer
@@ -1627,14 +1627,14 @@ Public Class StepInfoExecuteHandler
         Return colLayers
     End Function
 
-    Private Function SearchByLayerName(ByVal pLayerInfo As LayerInfo) As IList
+    Private Function SearchByLayerName(ByVal pLayerInfo As LayerInfo, Optional ByVal ipMap As IMap = Nothing) As IList
         Dim pFindLayers As FindLayersInMap
-        pFindLayers = New FindLayersInMap(mApp.FocusMap, False)
+        pFindLayers = New FindLayersInMap(If(ipMap, mApp.FocusMap), False)
 
         Dim layerFound As ILayer
         Dim colLayers As ArrayList = New ArrayList
         ' The same First or All rule as SearchByFeatureClass applies, but the layer is matched
-        ' by its name in the focus map.
+        ' by its name in the given map, or else in the focus map.
         If mpLayerResults = enumLayerSearchResults.First Then
             layerFound = pFindLayers.FindLayer(pLayerInfo.Name)
             If Not layerFound Is Nothing Then

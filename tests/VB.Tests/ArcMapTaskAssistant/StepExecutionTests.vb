@@ -139,6 +139,21 @@ Namespace ArcMapTaskAssistant
                 Close(win)
             End Try
         End Sub
+        ''' <summary>A step's layer setting is checked in the step's data frame, not in the focus map.</summary>
+        <Fact>
+        Public Sub AStepsLayerIsLookedForInTheStepsDataFrame()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Dim frm As frmTaskAssistant = WithWorkflow(app, win, WorkflowTree.TAHost.Workflow.Replace("</description></task_step>", "</description><dataframe>Other</dataframe><layer><name>Roads</name><visible>0</visible></layer></task_step>"))
+            Try
+                CType(app.Document, IMxDocument).Maps.Add(MapTests.WithLayers(New MapClass With {.Name = "Other"}))
+                Dim exec As New StepInfoExecuteHandler(app, frm.TaskAssistantControl, Nothing)
+                Dim pStep As StepInfo = CType(frm.TaskAssistantControl.TreeView.Nodes(0).Nodes(0).Tag, StepInfo)
+                Assert.True(exec.DoEvaluateStep(pStep), pStep.EvaluationMessage)
+            Finally
+                Close(win)
+            End Try
+        End Sub
 
         ''' <summary>An edit template of a composite, as its Tags name it.</summary>
         Private Class BlockTemplate
