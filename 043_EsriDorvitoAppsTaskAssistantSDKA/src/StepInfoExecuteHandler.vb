@@ -722,7 +722,7 @@ Public Class StepInfoExecuteHandler
                     ' found wins. In check mode, no editable-layer filter is applied, because
                     ' no edit session may exist.
                     While pTemplate Is Nothing And layerIndex < templates.Count
-                        pTemplate = FindTemplateOnAnyLayer(mApp.Editor.Map, Nothing, templates(layerIndex), template.TemplateName)
+                        pTemplate = FindTemplateOnAnyLayer(pBaseMap.Map(), Nothing, templates(layerIndex), template.TemplateName)
                         layerIndex = layerIndex + 1
                     End While
                 End If
@@ -955,11 +955,12 @@ Public Class StepInfoExecuteHandler
             For Each pStepLayerInfo As LayerInfo In layerInfoList
                 'For Layers found "a lot", skip duplicated LayerInfo name (For layerInfo names not field found)
                 If Not invalidLayers.ContainsKey(pStepLayerInfo.Name) Then
+                    bAllEnumsAreFound = False
                     Dim colLayers As IList
                     If mpLayerSearchOption1 = enumLayerSearchOption.byFeatureClass Then
-                        colLayers = SearchByFeatureClass(pStepLayerInfo)
+                        colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                     ElseIf mpLayerSearchOption1 = enumLayerSearchOption.byLayerName Then
-                        colLayers = SearchByLayerName(pStepLayerInfo)
+                        colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                     Else
                         colLayers = Nothing
                     End If
@@ -974,16 +975,18 @@ Public Class StepInfoExecuteHandler
                                     bLayerIsValid = False
                                 End If
                                 ' Layer keys are lowercased, so names that differ only in case
-                                ' are treated as one layer.
+                                ' are treated as one layer. A found layer is recorded under its
+                                ' LayerInfo's name, which a search by feature class may not share.
                                 sKey = iplayer.Name.ToLower
                                 If Not bLayerIsValid Then
                                     If Not invalidLayers.ContainsKey(sKey) Then
                                         invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
                                     End If
                                 Else
-                                    If Not foundLayers.Contains(sKey) Then
-                                        foundLayers.Add(sKey, sKey)
+                                    If Not foundLayers.Contains(pStepLayerInfo.Name.ToLower) Then
+                                        foundLayers.Add(pStepLayerInfo.Name.ToLower, sKey)
                                     End If
+                                    bAllEnumsAreFound = True
                                 End If
                             Catch ex As Exception
                                 LogException("Exception accessing layer in 1st enumeration for '" & pStepLayerInfo.Name & "'", ex)
@@ -997,51 +1000,51 @@ Public Class StepInfoExecuteHandler
                             'In this case, execute a 2nd search only when bAllEnumIsFound = False and all Enum options are not tried
                             If Not bAllEnumsAreFound Then
                                 If mpLayerSearchOption2 = enumLayerSearchOption.byFeatureClass Then
-                                    colLayers = SearchByFeatureClass(pStepLayerInfo)
+                                    colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                                 ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
-                                    colLayers = SearchByLayerName(pStepLayerInfo)
+                                    colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                                 End If
                             End If
                         Else
                             'Do it as part1
                             If mpLayerSearchOption2 = enumLayerSearchOption.byFeatureClass Then
-                                colLayers = SearchByFeatureClass(pStepLayerInfo)
+                                colLayers = SearchByFeatureClass(pStepLayerInfo, pMap)
                             ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
-                                colLayers = SearchByLayerName(pStepLayerInfo)
+                                colLayers = SearchByLayerName(pStepLayerInfo, pMap)
                             End If
-
-                            'In this case, a 2nd search is executed for all LayerInfo's
-                            If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
-                                For Each iplayer As ESRI.ArcGIS.Carto.ILayer In colLayers
-                                    'Check to see if layer is valid 
-                                    Try
-                                        Dim bLayerIsValid As Boolean = iplayer.Valid
-                                        If bLayerIsValid AndAlso TypeOf iplayer Is IFeatureLayer AndAlso CType(iplayer, IFeatureLayer).FeatureClass Is Nothing Then
-                                            bLayerIsValid = False
-                                        End If
-
-                                        sKey = iplayer.Name.ToLower
-                                        If Not bLayerIsValid Then
-                                            If Not invalidLayers.ContainsKey(sKey) Then
-                                                invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
-                                            End If
-                                        Else
-                                            If Not foundLayers.Contains(sKey) Then
-                                                foundLayers.Add(sKey, sKey)
-                                            End If
-                                        End If
-                                    Catch ex As Exception
-                                        LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
-                                    End Try
-                                Next
-                            End If 'count
                         End If 'First/All
+
+                        'In this case, the 2nd search's layers are recorded as in part1
+                        If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
+                            For Each iplayer As ESRI.ArcGIS.Carto.ILayer In colLayers
+                                'Check to see if layer is valid 
+                                Try
+                                    Dim bLayerIsValid As Boolean = iplayer.Valid
+                                    If bLayerIsValid AndAlso TypeOf iplayer Is IFeatureLayer AndAlso CType(iplayer, IFeatureLayer).FeatureClass Is Nothing Then
+                                        bLayerIsValid = False
+                                    End If
+
+                                    sKey = iplayer.Name.ToLower
+                                    If Not bLayerIsValid Then
+                                        If Not invalidLayers.ContainsKey(sKey) Then
+                                            invalidLayers.Add(sKey, My.Resources.sLayerBroken2)
+                                        End If
+                                    Else
+                                        If Not foundLayers.Contains(pStepLayerInfo.Name.ToLower) Then
+                                            foundLayers.Add(pStepLayerInfo.Name.ToLower, sKey)
+                                        End If
+                                    End If
+                                Catch ex As Exception
+                                    LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
+                                End Try
+                            Next
+                        End If 'count
                     End If 'SearchOption2 <> enumLayerSearchOption.None
                 Else
                     Log("Layer '" & pStepLayerInfo.Name & "' has been marked as invalid. Skipped.")
                 End If 'bLayerHashtable
-                ' A LayerInfo whose name matches no found or invalid layer counts as not
-                ' found.
+                ' A LayerInfo with no found layer, whose name matches no invalid layer,
+                ' counts as not found.
                 sKey = pStepLayerInfo.Name.ToLower
                 If Not foundLayers.Contains(sKey) And Not invalidLayers.Contains(sKey) AndAlso _
                     Not notFoundLayers.Contains(sKey) Then
@@ -1116,6 +1119,7 @@ Public Class StepInfoExecuteHandler
         For Each pStepLayerInfo In layerInfoList
             ' NOTE: Important to check mhtInvalidLayers only here and not within following loop.
             If Not mhtInvalidLayers.ContainsKey(pStepLayerInfo.Name) Then
+                bLayerFound = False
 
                 Dim colLayers As IList
                 If mpLayerSearchOption1 = enumLayerSearchOption.byFeatureClass Then
@@ -1154,8 +1158,8 @@ Public Class StepInfoExecuteHandler
 
                 If mpLayerSearchOption2 <> enumLayerSearchOption.None Then
                     ' In First mode, the second search option runs only while no layer has
-                    ' been found. In other modes, both options run and apply their settings
-                    ' for every LayerInfo.
+                    ' been found for this LayerInfo. In other modes, both options run. Either
+                    ' way, the layers the second search finds get the step's settings.
                     If mpLayerResults = enumLayerSearchResults.First Then
                         'In this case, execute a 2nd search only when no layer has been found yet
                         If Not bLayerFound Then
@@ -1172,29 +1176,29 @@ Public Class StepInfoExecuteHandler
                         ElseIf mpLayerSearchOption2 = enumLayerSearchOption.byLayerName Then
                             colLayers = SearchByLayerName(pStepLayerInfo)
                         End If
-
-                        'In this case, a 2nd search is executed for all LayerInfo's
-                        If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
-                            For Each iplayer In colLayers
-                                'Check to see if layer is valid
-                                Try
-                                    If iplayer.Valid Then
-                                        If Not ApplyStepSettingsTolayer(pStepLayerInfo, iplayer, bUsingClassicSnapping, lyrsToggleTocOn, lyrsToggleTocOff, lyrsToggleOn, lyrsToggleOff) Then
-                                            bNoneFound = False
-                                            Exit For
-                                        End If
-                                    Else
-                                        If Not mhtInvalidLayers.ContainsKey(iplayer.Name) Then
-                                            mhtInvalidLayers.Add(iplayer.Name, My.Resources.sLayerBroken2)
-                                        End If
-                                    End If
-                                Catch ex As Exception
-                                    LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
-                                End Try
-                            Next iplayer
-                            If Not bNoneFound Then Exit For
-                        End If 'count
                     End If 'First/All
+
+                    'In this case, the 2nd search's layers are processed as in part1
+                    If (Not colLayers Is Nothing) AndAlso colLayers.Count > 0 Then
+                        For Each iplayer In colLayers
+                            'Check to see if layer is valid
+                            Try
+                                If iplayer.Valid Then
+                                    If Not ApplyStepSettingsTolayer(pStepLayerInfo, iplayer, bUsingClassicSnapping, lyrsToggleTocOn, lyrsToggleTocOff, lyrsToggleOn, lyrsToggleOff) Then
+                                        bNoneFound = False
+                                        Exit For
+                                    End If
+                                Else
+                                    If Not mhtInvalidLayers.ContainsKey(iplayer.Name) Then
+                                        mhtInvalidLayers.Add(iplayer.Name, My.Resources.sLayerBroken2)
+                                    End If
+                                End If
+                            Catch ex As Exception
+                                LogException("Exception accessing layer in 2nd enumeration for '" & pStepLayerInfo.Name & "'", ex)
+                            End Try
+                        Next iplayer
+                        If Not bNoneFound Then Exit For
+                    End If 'count
                 End If 'SearchOption2 <> enumLayerSearchOption.None
             Else
                 Log("Layer '" & pStepLayerInfo.Name & "' has been marked as invalid. Skipped.")
@@ -1599,10 +1603,10 @@ Public Class StepInfoExecuteHandler
 
     End Sub
 
-    Private Function SearchByFeatureClass(ByVal pLayerInfo As LayerInfo) As IList
+    Private Function SearchByFeatureClass(ByVal pLayerInfo As LayerInfo, Optional ByVal ipMap As IMap = Nothing) As IList
         Dim pFindLayers As FindFeatureLayersInMap
         Dim bSearchByFeatureClassName As Boolean
-        pFindLayers = New FindFeatureLayersInMap(mApp.FocusMap)
+        pFindLayers = New FindFeatureLayersInMap(If(ipMap, mApp.FocusMap))
         bSearchByFeatureClassName = True
 
         Dim theFeatureLayer As IFeatureLayer
@@ -1623,14 +1627,14 @@ Public Class StepInfoExecuteHandler
         Return colLayers
     End Function
 
-    Private Function SearchByLayerName(ByVal pLayerInfo As LayerInfo) As IList
+    Private Function SearchByLayerName(ByVal pLayerInfo As LayerInfo, Optional ByVal ipMap As IMap = Nothing) As IList
         Dim pFindLayers As FindLayersInMap
-        pFindLayers = New FindLayersInMap(mApp.FocusMap, False)
+        pFindLayers = New FindLayersInMap(If(ipMap, mApp.FocusMap), False)
 
         Dim layerFound As ILayer
         Dim colLayers As ArrayList = New ArrayList
         ' The same First or All rule as SearchByFeatureClass applies, but the layer is matched
-        ' by its name in the focus map.
+        ' by its name in the given map, or else in the focus map.
         If mpLayerResults = enumLayerSearchResults.First Then
             layerFound = pFindLayers.FindLayer(pLayerInfo.Name)
             If Not layerFound Is Nothing Then
