@@ -144,6 +144,7 @@ Public Class ReadWriteStepInfoStyle
     ' We are always reading an array of StepInfoStyles so, that's what should be here...
     Dim sf As New SoapFormatter
     sf.AssemblyFormat = FormatterAssemblyStyle.Simple
+    sf.Binder = New StyleFileBinder
 
     Dim pStepInfoStyle As StepInfoStyle = Nothing
 
@@ -252,6 +253,7 @@ Public Class ReadWriteStepInfoStyle
     Dim fs As FileStream = Nothing
     Dim sf As New SoapFormatter
     sf.AssemblyFormat = FormatterAssemblyStyle.Simple
+    sf.Binder = New StyleFileBinder
 
     ' Since we want to be able to save into a file that already has styles 
     ' in it, we have to either deserialize the target file and add to it, 
@@ -440,6 +442,7 @@ Public Class ReadWriteStepInfoStyle
       Dim fs As FileStream = Nothing
       Dim sf As New SoapFormatter
       sf.AssemblyFormat = FormatterAssemblyStyle.Simple
+      sf.Binder = New StyleFileBinder
 
       ' open the file for read, then mark it to be written back to the same 
       ' file only if originally deserialized to an array...
@@ -508,6 +511,7 @@ Public Class ReadWriteStepInfoStyle
                                         ) As Boolean
     Dim sf As New SoapFormatter
     sf.AssemblyFormat = FormatterAssemblyStyle.Simple
+    sf.Binder = New StyleFileBinder
 
     Dim fs As FileStream = Nothing
 
@@ -532,6 +536,32 @@ Public Class ReadWriteStepInfoStyle
     sf = Nothing
     Return bOldStyle
   End Function
+
+#End Region
+
+#Region "Style File Binder"
+
+  ''' <summary>
+  '''   Lets a style file create only the types that the style writers put in it: the style
+  '''   list, its styles and their pictures and colours. Any other type is refused.
+  ''' </summary>
+  Private Class StyleFileBinder
+    Inherits Runtime.Serialization.SerializationBinder
+
+    Private Shared ReadOnly mStyleFileTypes As Type() = {GetType(StepInfoStyleList), GetType(StepInfoStyle), _
+                                                          GetType(ArrayList), GetType(Color), _
+                                                          GetType(Bitmap), GetType(Imaging.Metafile)}
+
+    Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+      Dim sAssembly As String = New Reflection.AssemblyName(assemblyName).Name
+      For Each t As Type In mStyleFileTypes
+        If t.FullName = typeName AndAlso t.Assembly.GetName().Name = sAssembly Then
+          Return t
+        End If
+      Next
+      Throw New Runtime.Serialization.SerializationException("The type '" & typeName & "' does not belong in a style file.")
+    End Function
+  End Class
 
 #End Region
 

@@ -41,6 +41,38 @@ Namespace StepModel
             Assert.NotNull(mgr.TaskStyle)
         End Sub
 
+        ' A serializable type that is not part of a style; it notes when a reader creates it.
+        <Serializable>
+        Private Class NotAStyle
+            Implements Runtime.Serialization.ISerializable
+            Public Shared Created As Boolean
+            Public Sub New()
+            End Sub
+            Protected Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+                Created = True
+            End Sub
+            Public Sub GetObjectData(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext) Implements Runtime.Serialization.ISerializable.GetObjectData
+            End Sub
+        End Class
+
+        <Fact>
+        Public Sub StyleFileReadsItsStylesAndPicturesButNoOtherType()
+            Dim pStyles As New StepInfoStyleList()
+            pStyles.Add(ReadWriteStepInfoStyle.MakeStyle("Review", True, New Bitmap(16, 16), Nothing, Nothing))
+            Dim sFile As String = WorkflowTree.TAHost.TempFile("pictures.TMStyle")
+            Assert.True(ReadWriteStepInfoStyle.ExportStylesToFile(pStyles, sFile))
+            Dim pRead As StepInfoStyle = ReadWriteStepInfoStyle.ReadStylesFromFile(sFile).Cast(Of StepInfoStyle)().Single()
+            Assert.Equal(16, pRead.DefaultImage.Width)
+
+            Dim pOthers As New StepInfoStyleList()
+            CType(pOthers, IList).Add(New NotAStyle())
+            Dim sOther As String = WorkflowTree.TAHost.TempFile("other.TMStyle")
+            Assert.True(ReadWriteStepInfoStyle.ExportStylesToFile(pOthers, sOther))
+            NotAStyle.Created = False
+            Assert.Null(ReadWriteStepInfoStyle.ReadStylesFromFile(sOther))
+            Assert.False(NotAStyle.Created, "a type that is not part of a style is not created")
+        End Sub
+
         Private Shared Function Node(ByVal sXml As String) As Xml.XmlNode
             Dim doc As New Xml.XmlDocument()
             doc.LoadXml(sXml)
