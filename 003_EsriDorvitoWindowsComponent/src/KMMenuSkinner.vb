@@ -81,6 +81,17 @@ Public Class KMMenuSkinner
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            ' The shared table would otherwise keep this skinner's items, and through their
+            ' handlers the skinner itself, alive after its form is gone.
+            For Each menu_item As MenuItem In mMenuItems
+                m_MenuInfo.Remove(menu_item)
+                menu_item.OwnerDraw = False
+                RemoveHandler menu_item.MeasureItem, AddressOf Me.Parent_MeasureItem
+                RemoveHandler menu_item.DrawItem, AddressOf Me.Parent_DrawItem
+                RemoveHandler menu_item.MeasureItem, AddressOf Me.Client_MeasureItem
+                RemoveHandler menu_item.DrawItem, AddressOf Me.Client_DrawItem
+            Next
+            mMenuItems.Clear()
         End If
         MyBase.Dispose(disposing)
     End Sub
@@ -119,7 +130,7 @@ Public Class KMMenuSkinner
     Public Shared m_MenuBarColor As Color = Color.LightSeaGreen
     ''' <summary>
     ''' Maps each MenuItem instance to its MenuInfo. Being Shared, it keeps a reference to every
-    ''' item in it until that item is removed by AddOrRemoveIfNecessary.
+    ''' item in it until that item is removed by AddOrRemoveIfNecessary or its skinner is disposed.
     ''' </summary>
     Public Shared m_MenuInfo As New Hashtable
     Public Shared m_MenuBarItemFillStyle As Globals.MenuBarItemFillStyles
@@ -129,6 +140,8 @@ Public Class KMMenuSkinner
 #End Region
 
     Private mpMenuItemDrawing As MenuItemDrawing = Nothing
+    ' The items this skinner put in the shared table, released when it is disposed.
+    Private mMenuItems As New ArrayList
     Private mpMainMenuItemDrawing As MainMenuItemDrawing = Nothing
 
 
@@ -207,6 +220,7 @@ Public Class KMMenuSkinner
             If (menu_info.IsDefault()) Then
                 'Remove from table
                 m_MenuInfo.Remove(menu_item)
+                mMenuItems.Remove(menu_item)
                 menu_item.OwnerDraw = False
                 ' WindowMenu is evaluated again here. The item must still have the same kind of
                 ' parent as when it was added, or the other handler pair is targeted and the
@@ -225,6 +239,7 @@ Public Class KMMenuSkinner
             Else
                 'Add to table
                 m_MenuInfo.Add(menu_item, menu_info)
+                mMenuItems.Add(menu_item)
                 ' OwnerDraw is set before the handlers are attached. Only owner-drawn items raise
                 ' MeasureItem and DrawItem.
                 menu_item.OwnerDraw = True

@@ -89,4 +89,18 @@ Public Class KMMenuSkinnerTests
             Assert.True(iGrey > 5, "the disabled caption is drawn in grey")
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ItemsLeaveTheSharedTableWhenTheirFormsSkinnerIsDisposed()
+        Dim components As New System.ComponentModel.Container
+        Dim skinner As New KMMenuSkinner(components)
+        Dim item As New MenuItem("Help")
+        Dim mnu As New ContextMenu({item})
+        skinner.SetMenuFontColor(item, Color.Red)
+        Assert.True(KMMenuSkinner.m_MenuInfo.Contains(item))
+
+        components.Dispose()
+        Assert.False(KMMenuSkinner.m_MenuInfo.Contains(item))
+        Assert.False(item.OwnerDraw)
+    End Sub
 End Class
