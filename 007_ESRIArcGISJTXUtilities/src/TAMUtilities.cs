@@ -19,6 +19,8 @@ namespace ESRI.ArcGIS.JTX.Utilities
     public static class TAMUtilities
     {
         private const string TAM_EXT_CLSID = "{A9B14990-7D97-4fd6-9717-7017700F386E}";
+        // WaitUntilTALoaded polls every 500 ms, so this gives up after 30 seconds.
+        private const int TA_LOAD_POLLS = 60;
 
         public static string GetTAMInstallPath()
         {
@@ -96,8 +98,8 @@ namespace ESRI.ArcGIS.JTX.Utilities
         }
 
         /// <summary>
-        /// Polls every 500 ms with no timeout, so it blocks the calling thread until initialization
-        /// finishes. False only on failure.
+        /// Polls every 500 ms, blocking the calling thread until initialization finishes or 30
+        /// seconds pass. False on failure or when Task Assistant is still not initialized.
         /// </summary>
         public static bool WaitUntilTALoaded(ESRI.ArcGIS.Framework.IApplication app)
         {
@@ -112,7 +114,8 @@ namespace ESRI.ArcGIS.JTX.Utilities
                 {
                     Type typ = typTADWHelper.GetInterface("ITaskAssistantHelper");
                     bool bLoaded = true;
-                    while (bLoaded)
+                    int iPolls = 0;
+                    while (bLoaded && iPolls++ < TA_LOAD_POLLS)
                     {
                         if ((bool)typ.GetProperty("IsTAInitialized").GetValue(oTADW, null))
                         {
@@ -123,7 +126,7 @@ namespace ESRI.ArcGIS.JTX.Utilities
                             Thread.Sleep(500);
                         }
                     }
-                    return true;
+                    return !bLoaded;
                 }
 
             }

@@ -39,10 +39,7 @@ Namespace ArcMapTaskAssistant
                 End Using
                 Assert.Equal("Split parcel;bob;1/3/2024;two lots  one kept", frm.GetHistory()(1))
                 ' 007's bridge makes the window's helper by reflection: it reads the history and opens a workflow.
-                Dim sInstall As String = WorkflowTree.TAHost.TempFile("tam")
-                Directory.CreateDirectory(sInstall)
-                Process.Start("ln", "-sfn """ & WorkflowTree.TAHost.BaseDir & """ """ & Path.Combine(sInstall, "bin") & """").WaitForExit()
-                Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\TaskAssistantManager\10.8", "InstallDir", sInstall)
+                InstallBridge()
                 Assert.Equal(frm.GetHistoryAsString(), TAMUtilities.GetTAHistory(app))
                 TAMUtilities.LoadTAWorkflow(app, WorkflowTree.TAHost.TempFile("ta020b.xml", WorkflowTree.TAHost.Workflow.Replace("Edit parcels", "Check parcels")))
                 Assert.Equal("Check parcels", frm.TaskAssistantControl.TreeView.Nodes(1).Text)
@@ -52,6 +49,30 @@ Namespace ArcMapTaskAssistant
                 Close(win)
                 Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ESRI\TaskAssistantManager\10.8", False)
             End Try
+        End Sub
+
+        <Fact>
+        Public Sub WaitingForATaskAssistantWhoseExtensionIsOffGivesFalse()
+            Dim app As New MxApplicationClass
+            Dim win As TaskAssistantDockableWin = Nothing
+            Window(app, win)
+            Try
+                InstallBridge()
+                Dim wait As Task(Of Boolean) = Task.Run(Function() TAMUtilities.WaitUntilTALoaded(app))
+                Assert.True(wait.Wait(TimeSpan.FromMinutes(1)))
+                Assert.False(wait.Result)
+            Finally
+                Close(win)
+                Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ESRI\TaskAssistantManager\10.8", False)
+            End Try
+        End Sub
+
+        ''' <summary>The task assistant's install folder, whose bin holds the libraries that 007's bridge loads.</summary>
+        Private Shared Sub InstallBridge()
+            Dim sInstall As String = WorkflowTree.TAHost.TempFile("tam")
+            Directory.CreateDirectory(sInstall)
+            Process.Start("ln", "-sfn """ & WorkflowTree.TAHost.BaseDir & """ """ & Path.Combine(sInstall, "bin") & """").WaitForExit()
+            Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\ESRI\TaskAssistantManager\10.8", "InstallDir", sInstall)
         End Sub
 
         ''' <summary>Needs the data source TaskAssistantLog (README: PostgreSQL through unixODBC, table TALog).</summary>
