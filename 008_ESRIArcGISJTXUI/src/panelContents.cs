@@ -1287,16 +1287,12 @@ namespace ESRI.ArcGIS.JTXUI
         /// </param>
         public void AddSearchQuery(IJTXTempJobQuery ipTempJobQuery, string strName)
         {
-            if (strName.Equals(""))
-            {
-                // The generated name numbers from the current child count. With two searches
-                // already listed, the new one gets number 3.
-                string strFullName = !String.IsNullOrEmpty(strName) ? strName : string.Format(Properties.Resources.SearchResultCount, m_searchTreeNode.Nodes.Count + 1);
-                AddQueryNodeToTree(m_searchTreeNode, ipTempJobQuery, strFullName);
-            }
+            // Without a name, the generated name numbers from the current child count. With two
+            // searches already listed, the new one gets number 3.
+            string strFullName = !String.IsNullOrEmpty(strName) ? strName : string.Format(Properties.Resources.SearchResultCount, m_searchTreeNode.Nodes.Count + 1);
+            AddQueryNodeToTree(m_searchTreeNode, ipTempJobQuery, strFullName);
 
-            // This is set whether or not a node was added, so RunLastJobQuery and export reuse
-            // target this search.
+            // RunLastJobQuery and export reuse target this search.
             m_ipLastQueryExecuted = ipTempJobQuery.JobQuery;
         }
 

@@ -156,6 +156,10 @@ public class JobsViewTests : IDisposable
         Click(Node(string.Format(UIText("SearchResultCount"), 1)));
         Assert.Equal(new[] { "Parcel split", "Parcel split (review)" }, Column("JOB_NAME"));
         Assert.Equal(2, Grid.Rows.Count);
+
+        Contents.AddSearchQuery(new TempJobQuery(query), "Parcel jobs");
+        Click(Node("Parcel jobs"));
+        Assert.Equal(2, Grid.Rows.Count);
     }
 
     [Fact]
