@@ -158,16 +158,16 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools.Forms
     {
       for (int i = 0; i < nodes.Count; i++)
       {
-        // With AllLayers every node counts whatever its check state. Otherwise a group's children
-        // are only visited if the group itself is checked.
+        // With AllLayers every node counts whatever its check state. Otherwise only checked ones
+        // do; a group's children are visited whether or not the group itself is checked.
         if (nodes[i].Checked || AllLayers)
         {
           // Group nodes carry an IGroupLayer tag, so only feature layers are added.
           if (nodes[i].Tag is IFeatureLayer)
             layers.Add((IFeatureLayer)nodes[i].Tag);
-
-          AddLayers(nodes[i].Nodes, ref layers);
         }
+
+        AddLayers(nodes[i].Nodes, ref layers);
       }
 
     }
@@ -284,13 +284,14 @@ namespace ESRI.ArcGIS.JTX.GDBHistoryTransactionTools.Forms
     }
 
     /// <summary>
-    /// Counts every checked node, group nodes included, and descends whatever the parent's state.
+    /// Counts the checked feature layer nodes, as SelectedLayers lists them, and descends whatever
+    /// the parent's state.
     /// </summary>
     private void CountLayers(TreeNodeCollection nodes, ref int count)
     {
       for (int i = 0; i < nodes.Count; i++)
       {
-        if (nodes[i].Checked)
+        if (nodes[i].Checked && nodes[i].Tag is IFeatureLayer)
           count++;
 
         CountLayers(nodes[i].Nodes, ref count);

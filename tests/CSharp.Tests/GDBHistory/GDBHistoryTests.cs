@@ -284,6 +284,30 @@ public class GDBHistoryTests
     }
 
     [Fact]
+    public void ALayerTickedInsideAnUntickedGroupIsTheOneLoaded()
+    {
+        var group = new GroupLayerClass { Name = "Base" };
+        group.Add(new FeatureLayerClass { Name = "Parcels", FeatureClass = Data.OpenFeatureClass("Parcels") });
+        Map.AddLayer(group);
+        HistoryLoader loader = Loader(l =>
+        {
+            Find<CheckBox>(l, "chkJob").Checked = true;
+            Find<TextBox>(l, "txtJobID").Text = "2";
+            Find<RadioButton>(l, "rbSelectedLayers").Checked = true;
+        });
+        Button ok = Find<Button>(loader, "cmdOK");
+        TreeNode groupNode = Find<TreeView>(loader, "trvLayers").Nodes.Cast<TreeNode>().Single(n => n.Text == "Base");
+        groupNode.Checked = true;
+        Assert.False(ok.Enabled);
+        groupNode.Checked = false;
+        groupNode.Nodes[0].Checked = true;
+        Assert.True(ok.Enabled);
+        Assert.True(HistoryLoaderCommand.LoadChanges(m_db, Map, loader));
+        var history = (ICompositeLayer)Map.get_Layer(0);
+        Assert.Equal(new[] { 0, 1, 1 }, Enumerable.Range(0, 3).Select(i => Elements(history.get_Layer(i))));
+    }
+
+    [Fact]
     public void LoaderAcceptsOnlyANamedLayerWithAFilterAndAPositiveJobID()
     {
         HistoryLoader loader = new HistoryLoader { Database = m_db, Map = Map };
