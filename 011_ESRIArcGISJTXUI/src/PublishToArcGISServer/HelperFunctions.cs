@@ -223,7 +223,7 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
             {
                 lblServerTypeValue.Text = Properties.Resources.ServiceDefinitionServerTypeAGS;// Server Type: ArcObjects
             }
-            else if (gisConnection.PublishServerType == esriPublishServerType.esriServerTypeSpatialDataServer)
+            else if (gisConnection.PublishServerType == esriPublishServerType.esriServerTypeArcGISOnline)
             {
                 lblServerTypeValue.Text = Properties.Resources.ServiceDefinitionServerTypeAGO;// Server Type: ArcGIS Online
             }

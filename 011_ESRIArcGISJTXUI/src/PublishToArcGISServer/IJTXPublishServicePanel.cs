@@ -35,7 +35,7 @@ namespace ESRI.ArcGIS.JTXUI.PublishToArcGISServer
 	/// <summary>
 	/// The kinds of server a connection reaches.
 	/// </summary>
-	public enum esriPublishServerType { esriServerTypeUnknown, esriServerTypeArcObjects, esriServerTypeSpatialDataServer }
+	public enum esriPublishServerType { esriServerTypeUnknown, esriServerTypeArcObjects, esriServerTypeSpatialDataServer, esriServerTypeArcGISOnline }
 
 	/// <summary>
 	/// A server connection in the server list: its name, connection and kind.
