@@ -221,7 +221,7 @@ public class TransferTests : ConfigManagerFixture
             grid.Rows[1].Cells["colServerURL"].Value = "http://child";
             grid.Rows[1].Cells["colReplicaType"].Value = true;
             Get<ToolStripButton>(form, "btnCreateReplica").PerformClick();
-            Assert.Equal(new[] { "P046", "Child" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
+            Assert.Equal(new[] { "P046", "Child" }, Nodes("P046"));
             Get<ToolStripButton>(form, "btnSync").PerformClick();
             grid.Rows[1].Selected = true;
             Get<ToolStripButton>(form, "btnDelete").PerformClick();
@@ -231,7 +231,7 @@ public class TransferTests : ConfigManagerFixture
             Res.ReplicationCreateReplica + ": " + Res.ReplicationCreateReplicaSuccess + ": Executing: CreateJobDataReplica P046 http://parent Child true http://child" + Environment.NewLine + "Succeeded.",
             Res.ReplicationSyncReplica + ": " + Res.ReplicationSyncReplicaSuccess + ": Executing: SynchronizeJobData P046 http://parent Child true http://child " + DateTime.MinValue.ToString(System.Globalization.CultureInfo.InvariantCulture) + Environment.NewLine + "Succeeded.",
             Res.ConfirmDeleteReplicationNodes }, said);
-        Assert.Equal(new[] { "P046" }, Db("P046").ConfigurationManager is IJTXConfiguration3 c ? Enumerable.Range(0, c.ReplicationNodes.Count).Select(i => c.ReplicationNodes[i].Name) : null);
+        Assert.Equal(new[] { "P046" }, Nodes("P046"));
     }
 
     /// <summary>What the replication nodes of the database are named.</summary>
