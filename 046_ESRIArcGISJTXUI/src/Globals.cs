@@ -838,6 +838,7 @@ namespace ESRI.ArcGIS.JTXUI
                     {
                         if (actual != objectName)
                         {
+                            if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                             throw (new Exception(Resources.ImportNotValid1));
                         }
                     }
@@ -931,6 +932,7 @@ namespace ESRI.ArcGIS.JTXUI
                                 MessageBox.Show(
                                     string.Format(Resources.ImportNotValid, dlgImport.FileName, realName),
                                     Resources.ImportFileError, MessageBoxButtons.OK, MessageBoxIcon.Error);
+                                if (Marshal.IsComObject(xmlStreamReader)) Marshal.ReleaseComObject(xmlStreamReader);
                                 pTransaction.AbortTransaction();
                                 return;
                             }
